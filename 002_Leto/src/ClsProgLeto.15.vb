@@ -1,0 +1,5 @@
+Imports torvemex.base
+Partial Public Class ClsProgLeto
+    Inherits ClsProg
+
+End Class

@@ -1,0 +1,56 @@
+Partial Class FrmCald
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents chkModul As System.Windows.Forms.CheckBox
+    Friend WithEvents grpModul As System.Windows.Forms.GroupBox
+    Friend WithEvents rbtTipoMod3 As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtTipoMod2 As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtTipoMod1 As System.Windows.Forms.RadioButton
+    Friend WithEvents txtNt As System.Windows.Forms.TextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents txtPhiMaxMod As System.Windows.Forms.TextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents txtPhiMinMod As System.Windows.Forms.TextBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox5 As GroupBox
+    Friend WithEvents Label79 As Label
+    Friend WithEvents txtWaf As TextBox
+    Friend WithEvents Label80 As Label
+    Friend WithEvents Label81 As Label
+    Friend WithEvents Label77 As Label
+    Friend WithEvents txtWbr As TextBox
+    Friend WithEvents Label78 As Label
+    Friend WithEvents Label76 As Label
+    Friend WithEvents chkMult As CheckBox
+    Friend WithEvents grpMult As GroupBox
+    Friend WithEvents chkWbrMin As CheckBox
+    Friend WithEvents Label102 As Label
+    Friend WithEvents txtWbrMin As TextBox
+    Friend WithEvents Label103 As Label
+    Friend WithEvents Label100 As Label
+    Friend WithEvents txtP1chOnMin As TextBox
+    Friend WithEvents Label101 As Label
+    Friend WithEvents Label98 As Label
+    Friend WithEvents txtPhiCnMin As TextBox
+    Friend WithEvents Label99 As Label
+    Friend WithEvents chkCirc As CheckBox
+    Friend WithEvents Label75 As Label
+    Friend WithEvents cboCombust As ComboBox
+    Friend WithEvents Label74 As Label
+    Friend WithEvents cboIsol As ComboBox
+    Friend WithEvents cboMgn As ComboBox
+    Friend WithEvents Label72 As Label
+    Friend WithEvents cboUbic3 As ComboBox
+    Friend WithEvents Label71 As Label
+    Friend WithEvents Label68 As Label
+    Friend WithEvents txtP1gnEnv As TextBox
+    Friend WithEvents Label69 As Label
+    Friend WithEvents Label66 As Label
+    Friend WithEvents txtP1chOff As TextBox
+    Friend WithEvents Label64 As Label
+    Friend WithEvents txtP1chOn As TextBox
+    Friend WithEvents cboCamino As ComboBox
+    Friend WithEvents cboAria As ComboBox
+End Class

@@ -1,0 +1,56 @@
+Partial Class FrmCaldProg
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents chkModul As System.Windows.Forms.CheckBox
+    Friend WithEvents grpModul As System.Windows.Forms.GroupBox
+    Friend WithEvents rbtTipoMod3 As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtTipoMod2 As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtTipoMod1 As System.Windows.Forms.RadioButton
+    Friend WithEvents txtNt As System.Windows.Forms.TextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents txtPhiMaxMod As System.Windows.Forms.TextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents txtPhiMinMod As System.Windows.Forms.TextBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label79 As System.Windows.Forms.Label
+    Friend WithEvents txtWaf As System.Windows.Forms.TextBox
+    Friend WithEvents Label80 As System.Windows.Forms.Label
+    Friend WithEvents Label81 As System.Windows.Forms.Label
+    Friend WithEvents Label77 As System.Windows.Forms.Label
+    Friend WithEvents txtWbr As System.Windows.Forms.TextBox
+    Friend WithEvents Label78 As System.Windows.Forms.Label
+    Friend WithEvents Label76 As System.Windows.Forms.Label
+    Friend WithEvents chkMult As System.Windows.Forms.CheckBox
+    Friend WithEvents grpMult As System.Windows.Forms.GroupBox
+    Friend WithEvents chkWbrMin As System.Windows.Forms.CheckBox
+    Friend WithEvents Label102 As System.Windows.Forms.Label
+    Friend WithEvents txtWbrMin As System.Windows.Forms.TextBox
+    Friend WithEvents Label103 As System.Windows.Forms.Label
+    Friend WithEvents Label100 As System.Windows.Forms.Label
+    Friend WithEvents txtP1chOnMin As System.Windows.Forms.TextBox
+    Friend WithEvents Label101 As System.Windows.Forms.Label
+    Friend WithEvents Label98 As System.Windows.Forms.Label
+    Friend WithEvents txtPhiCnMin As System.Windows.Forms.TextBox
+    Friend WithEvents Label99 As System.Windows.Forms.Label
+    Friend WithEvents chkCirc As System.Windows.Forms.CheckBox
+    Friend WithEvents Label75 As System.Windows.Forms.Label
+    Friend WithEvents cboCombust As System.Windows.Forms.ComboBox
+    Friend WithEvents Label74 As System.Windows.Forms.Label
+    Friend WithEvents cboIsol As System.Windows.Forms.ComboBox
+    Friend WithEvents cboMgn As System.Windows.Forms.ComboBox
+    Friend WithEvents Label72 As System.Windows.Forms.Label
+    Friend WithEvents cboUbic3 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label71 As System.Windows.Forms.Label
+    Friend WithEvents Label68 As System.Windows.Forms.Label
+    Friend WithEvents txtP1gnEnv As System.Windows.Forms.TextBox
+    Friend WithEvents Label69 As System.Windows.Forms.Label
+    Friend WithEvents Label66 As System.Windows.Forms.Label
+    Friend WithEvents txtP1chOff As System.Windows.Forms.TextBox
+    Friend WithEvents Label64 As System.Windows.Forms.Label
+    Friend WithEvents txtP1chOn As System.Windows.Forms.TextBox
+    Friend WithEvents cboCamino As System.Windows.Forms.ComboBox
+    Friend WithEvents cboAria As System.Windows.Forms.ComboBox
+End Class

@@ -1,0 +1,4 @@
+Partial Class FrmCaldProg
+    Inherits System.Windows.Forms.Form
+
+End Class

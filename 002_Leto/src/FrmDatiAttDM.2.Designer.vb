@@ -1,0 +1,56 @@
+Partial Class FrmDatiAttDM
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents rbtCertPropr As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtCertNuovo As System.Windows.Forms.RadioButton
+    Friend WithEvents txtSubDa1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents TxtComCat As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtInterno As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents txtIndir As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents txtPiano As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents rbtCertRiqual As System.Windows.Forms.RadioButton
+    Friend WithEvents btnAPE As System.Windows.Forms.Button
+    Friend WithEvents grdRacc As DataGridView
+    Friend WithEvents txtInfo As System.Windows.Forms.TextBox
+    Friend WithEvents tabDatiCert As TabControl
+    Friend WithEvents TabPage1 As TabPage
+    Friend WithEvents TabPage2 As TabPage
+    Friend WithEvents TabPage3 As TabPage
+    Friend WithEvents TabPage8 As TabPage
+    Friend WithEvents GroupBox4 As GroupBox
+    Friend WithEvents rbtTipoCertEnte As RadioButton
+    Friend WithEvents rbtTipoCertSocieta As RadioButton
+    Friend WithEvents rbtTipoCertTecnico As RadioButton
+    Friend WithEvents txtOrdine As TextBox
+    Friend WithEvents Label35 As Label
+    Friend WithEvents txtTitolo As TextBox
+    Friend WithEvents Label36 As Label
+    Friend WithEvents txtCertifEmail As TextBox
+    Friend WithEvents Label32 As Label
+    Friend WithEvents txtCertifIndir As TextBox
+    Friend WithEvents Label33 As Label
+    Friend WithEvents txtCertifNome As TextBox
+    Friend WithEvents Label34 As Label
+    Friend WithEvents Label42 As Label
+    Friend WithEvents GroupBox11 As GroupBox
+    Friend WithEvents rbtOggGruppo As RadioButton
+    Friend WithEvents rbtOggUnit As RadioButton
+    Friend WithEvents rbtOggEdif As RadioButton
+    Friend WithEvents GroupBox12 As GroupBox
+    Friend WithEvents txtCertAltro As TextBox
+    Friend WithEvents rbtCertAltro As RadioButton
+    Friend WithEvents txtNrUI As TextBox
+    Friend WithEvents Label43 As Label
+    Friend WithEvents rbtCertRistrutt As RadioButton
+    Friend WithEvents rbtCertLoc As RadioButton
+    Friend WithEvents btnFoto As Button
+    Friend WithEvents picFoto As PictureBox
+    Friend WithEvents Label3 As Label
+    Friend WithEvents txtSezione As TextBox
+    Friend WithEvents Label45 As Label
+End Class

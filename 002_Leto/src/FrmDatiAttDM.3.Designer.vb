@@ -1,0 +1,55 @@
+Partial Class FrmDatiAttDM
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtPart As System.Windows.Forms.TextBox
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents txtFoglio As System.Windows.Forms.TextBox
+    Friend WithEvents txtSub8 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSub7 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSub6 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSub5 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSub4 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSub3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSub2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSub1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents txtSubA4 As System.Windows.Forms.TextBox
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents txtSubDa4 As System.Windows.Forms.TextBox
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents txtSubA3 As System.Windows.Forms.TextBox
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents txtSubDa3 As System.Windows.Forms.TextBox
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents txtSubA2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents txtSubDa2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents txtSubA1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents txtSub20 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSub19 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSub18 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSub17 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSub16 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSub15 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSub14 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSub13 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSub12 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSub11 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSub10 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSub9 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox13 As System.Windows.Forms.GroupBox
+    Friend WithEvents cboClasse As System.Windows.Forms.ComboBox
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents txtEpTot As System.Windows.Forms.TextBox
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents rbtSoprallNo As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtSoprallSi As System.Windows.Forms.RadioButton
+    Friend WithEvents Label57 As System.Windows.Forms.Label
+    Friend WithEvents btnElimFoto As System.Windows.Forms.Button
+    Friend WithEvents txtInfoCert As System.Windows.Forms.TextBox
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,57 @@
+Partial Class FrmDatiAttDM
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents dtpValidAqe As DateTimePicker
+    Friend WithEvents dtpValidApe As DateTimePicker
+    Friend WithEvents ErrDatiGen As ErrorProvider
+    Friend WithEvents BtnXMLemilia As Button
+    Friend WithEvents LblComune As Label
+    Friend WithEvents TxtCap As TextBox
+    Friend WithEvents Label41 As Label
+    Friend WithEvents Label39 As Label
+    Friend WithEvents TxtCertifCognome As TextBox
+    Friend WithEvents TxtCertifDenomin As TextBox
+    Friend WithEvents Label59 As Label
+    Friend WithEvents BtnSalvaCertif As Button
+    Friend WithEvents BtnCaricaCert As Button
+    Friend WithEvents BtnElimCatasto As Button
+    Friend WithEvents TxtCodCat As TextBox
+    Friend WithEvents GroupBox6 As GroupBox
+    Friend WithEvents TlpCatasto As TableLayoutPanel
+    Friend WithEvents CboCatasto As ComboBox
+    Friend WithEvents DtpEmiss As DateTimePicker
+    Friend WithEvents Label25 As Label
+    Friend WithEvents TbpER As TabPage
+    Friend WithEvents GrpProf As GroupBox
+    Friend WithEvents TxtCognome As TextBox
+    Friend WithEvents Label38 As Label
+    Friend WithEvents TxtAzienda As TextBox
+    Friend WithEvents LblAzienda As Label
+    Friend WithEvents TxtNome As TextBox
+    Friend WithEvents Label31 As Label
+    Friend WithEvents Label30 As Label
+    Friend WithEvents RbtProfDir As RadioButton
+    Friend WithEvents RbtProfMecc As RadioButton
+    Friend WithEvents RbtProfElettr As RadioButton
+    Friend WithEvents RbtProfArch As RadioButton
+    Friend WithEvents CboTitolo As ComboBox
+    Friend WithEvents Label29 As Label
+    Friend WithEvents CboTipoInterv As ComboBox
+    Friend WithEvents TxtSistElab As TextBox
+    Friend WithEvents Label26 As Label
+    Friend WithEvents Label28 As Label
+    Friend WithEvents TxtProprietario As TextBox
+    Friend WithEvents TxtOrigDati As TextBox
+    Friend WithEvents Label27 As Label
+    Friend WithEvents GroupBox7 As GroupBox
+    Friend WithEvents Label60 As Label
+    Friend WithEvents DtpTitoloAbil As DateTimePicker
+    Friend WithEvents Label37 As Label
+    Friend WithEvents TxtTitoloAbil As TextBox
+    Friend WithEvents CboTitoloAbil As ComboBox
+    Friend WithEvents Label70 As Label
+    Friend WithEvents TxtCarImpIllum As TextBox
+    Friend WithEvents Label69 As Label
+    Friend WithEvents TxtFonteImpAcs As TextBox
+    Friend WithEvents Label68 As Label
+End Class

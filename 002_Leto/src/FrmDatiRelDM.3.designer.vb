@@ -1,0 +1,54 @@
+Partial Class FrmDatiRelDM
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents rbnRiflSolareSi As RadioButton
+    Friend WithEvents Label96 As Label
+    Friend WithEvents txbClasseBacs As TextBox
+    Friend WithEvents Label14 As Label
+    Friend WithEvents rbnTeleriscaldamentoSi As RadioButton
+    Friend WithEvents Label148 As Label
+    Friend WithEvents txbMotivTeleRisc As TextBox
+    Friend WithEvents lblTeleriscSi As Label
+    Friend WithEvents rbnTeleriscaldamentoNo As RadioButton
+    Friend WithEvents rbtContabFreddoNo As RadioButton
+    Friend WithEvents rbtContabFreddoDir As RadioButton
+    Friend WithEvents rbtContabAcsNo As RadioButton
+    Friend WithEvents rbtContabAcsDir As RadioButton
+    Friend WithEvents Label107 As Label
+    Friend WithEvents Label106 As Label
+    Friend WithEvents rbtContabCaloreNo As RadioButton
+    Friend WithEvents rbtContabCaloreDir As RadioButton
+    Friend WithEvents Label105 As Label
+    Friend WithEvents txbMisEnergia As TextBox
+    Friend WithEvents Label104 As Label
+    Friend WithEvents rbnMisEnergiaNo As RadioButton
+    Friend WithEvents rbnMisEnergiaSi As RadioButton
+    Friend WithEvents Label103 As Label
+    Friend WithEvents txbClimPassivaNO As TextBox
+    Friend WithEvents rbnClimPassivaNo As RadioButton
+    Friend WithEvents rbnClimPassivaSi As RadioButton
+    Friend WithEvents Label101 As Label
+    Friend WithEvents txbRiflSolareNODescr As TextBox
+    Friend WithEvents Label16 As Label
+    Friend WithEvents txbContabNO As TextBox
+    Friend WithEvents Label17 As Label
+    Friend WithEvents rbnFiltroSicurezzaNo As RadioButton
+    Friend WithEvents rbnFiltroSicurezzaSi As RadioButton
+    Friend WithEvents Label119 As Label
+    Friend WithEvents txbDurezzaAcqua As TextBox
+    Friend WithEvents Label118 As Label
+    Friend WithEvents rbnCondizChimicoNo As RadioButton
+    Friend WithEvents rbnCondizChimicoSi As RadioButton
+    Friend WithEvents Label117 As Label
+    Friend WithEvents Label21 As Label
+    Friend WithEvents Label22 As Label
+    Friend WithEvents Label23 As Label
+    Friend WithEvents Label24 As Label
+    Friend WithEvents Label25 As Label
+    Friend WithEvents Label26 As Label
+    Friend WithEvents Label27 As Label
+    Friend WithEvents rbnContatoreVolumeNo As RadioButton
+    Friend WithEvents rbnContatoreVolumeSi As RadioButton
+    Friend WithEvents Label121 As Label
+    Friend WithEvents rbnContatoreAcquaNo As RadioButton
+End Class

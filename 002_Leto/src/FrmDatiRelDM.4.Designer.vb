@@ -1,0 +1,60 @@
+Partial Class FrmDatiRelDM
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents rbnContatoreAcquaSi As System.Windows.Forms.RadioButton
+    Friend WithEvents Label120 As System.Windows.Forms.Label
+    Friend WithEvents txbCentralinaClimatica As System.Windows.Forms.TextBox
+    Friend WithEvents Label129 As System.Windows.Forms.Label
+    Friend WithEvents txbRegolazCentrale As System.Windows.Forms.TextBox
+    Friend WithEvents Label128 As System.Windows.Forms.Label
+    Friend WithEvents txbGestioneTermico As System.Windows.Forms.TextBox
+    Friend WithEvents Label127 As System.Windows.Forms.Label
+    Friend WithEvents txbConduzioneEstiva As System.Windows.Forms.TextBox
+    Friend WithEvents Label126 As System.Windows.Forms.Label
+    Friend WithEvents txbConduzInvernale As System.Windows.Forms.TextBox
+    Friend WithEvents Label125 As System.Windows.Forms.Label
+    Friend WithEvents txbDimCaratt As System.Windows.Forms.TextBox
+    Friend WithEvents Label132 As System.Windows.Forms.Label
+    Friend WithEvents txbNumApparE As System.Windows.Forms.TextBox
+    Friend WithEvents Label131 As System.Windows.Forms.Label
+    Friend WithEvents txbNappContab As System.Windows.Forms.TextBox
+    Friend WithEvents Label130 As System.Windows.Forms.Label
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents txbMinAscensori As System.Windows.Forms.TextBox
+    Friend WithEvents txbIlluminaz As System.Windows.Forms.TextBox
+    Friend WithEvents txbSolTermici As System.Windows.Forms.TextBox
+    Friend WithEvents txbFotovoltaici As System.Windows.Forms.TextBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label138 As System.Windows.Forms.Label
+    Friend WithEvents txbTipoSupportoFV As System.Windows.Forms.TextBox
+    Friend WithEvents txbTipoInstallFV As System.Windows.Forms.TextBox
+    Friend WithEvents txbConnessFV As System.Windows.Forms.TextBox
+    Friend WithEvents txbImpiantoIntegrazione As System.Windows.Forms.TextBox
+    Friend WithEvents txbTipoSupportoST As System.Windows.Forms.TextBox
+    Friend WithEvents txbTipoInstalazST As System.Windows.Forms.TextBox
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents rbtUsoPubblNo As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtUsoPubblSi As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents rbtPubblNo As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtPubblSi As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents rbtContabFreddoInd As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtContabAcsInd As System.Windows.Forms.RadioButton
+
+End Class

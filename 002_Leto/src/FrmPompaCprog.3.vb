@@ -1,0 +1,26 @@
+Partial Public Class FrmPompaCprog
+    Inherits System.Windows.Forms.Form
+
+#Region "Eventi"
+
+    Private Sub TxtAnno_TextChanged(sender As Object, e As EventArgs) Handles txtAnno.TextChanged
+        ' An empty box stores 0, since CInt cannot convert an empty string.
+        If txtAnno.Text = "" Then
+            pdc.Anno = 0
+        Else
+            pdc.Anno = CInt(txtAnno.Text)
+        End If
+    End Sub
+
+    Private Sub TxtCatasto_TextChanged(sender As Object, e As EventArgs) Handles txtCatasto.TextChanged
+        pdc.catasto = txtCatasto.Text
+    End Sub
+
+    Private Sub TxtAnno_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtAnno.KeyPress
+        ' The key is replaced by the value Interi returns before the box receives it.
+        e.KeyChar = torvemex.base.ZenvozoUtil.Interi(e.KeyChar)
+    End Sub
+
+#End Region
+
+End Class
