@@ -95,7 +95,7 @@ Public Class ClsClima
 
     Private mConnCli As OleDbConnection
     Private mConnCliUte As OleDbConnection
-    Public Event CreaClima As Action(Of Boolean)
+    Public Event ApriClima As Action(Of Boolean)
     'Variabili per il calcolo
     Private mLatGrProv1 As Integer
     Private mLatGrProv2 As Integer
@@ -300,6 +300,7 @@ Public Class ClsClima
             End If
             With New FrmImportaExcel
                 .Tag = filePath
+                .Clima = Me
                 .ShowDialog()
             End With
             Return True
@@ -567,7 +568,7 @@ Public Class ClsClima
         cmd.CommandText = String.Format("SELECT * FROM localita WHERE IDloc={0}", _ID)
         reader = cmd.ExecuteReader
         If reader.Read Then
-            ' The field is set instead of IndNorma, so neither CreaClima nor the reload from the
+            ' The field is set instead of IndNorma, so neither ApriClima nor the reload from the
             ' standard tables runs.
             mIndNorma = -1
             If Enumerable.Range(0, reader.FieldCount).Any(Function(f) reader.GetName(f).Equals("zc")) Then
@@ -922,9 +923,9 @@ Public Class ClsClima
         End Get
         Set(value As Integer)
             If mIndNorma <> value Then
-                ' CreaClima fires only when crossing between user (negative) and standard values.
+                ' ApriClima fires only when crossing between user (negative) and standard values.
                 If (mIndNorma < 0) <> (value < 0) Then
-                    RaiseEvent CreaClima(TypeOf Me Is ClsClimaOra)
+                    RaiseEvent ApriClima(TypeOf Me Is ClsClimaOra)
                 End If
                 mIndNorma = value
                 If value = 0 Then    'Uni10349:1994

@@ -1808,8 +1808,8 @@ Public Class ClsClimaOra
         ElseIf f.FilterIndex = 2 Then
             ImportaCSV(file)
         Else
-            ' Spreadsheet import is left to FrmImportaExcel, which gets the path in Tag.
-            Dim frm As New FrmImportaExcel With {.Tag = file}
+            ' Spreadsheet import is left to FrmImportaExcel, which gets the path in Tag and this climate.
+            Dim frm As New FrmImportaExcel With {.Tag = file, .Clima = Me}
             frm.ShowDialog()
         End If
 

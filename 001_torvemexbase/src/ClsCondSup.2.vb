@@ -281,6 +281,14 @@ Public Class ClsCondSup
             Return mURe(Index)
         End Get
     End Property
+    ''' <summary>
+    ''' URe as a percentage (ClsProg prints it with format "0").
+    ''' </summary>
+    Public ReadOnly Property Urel(Index As Integer) As Double
+        Get
+            Return 100 * mURe(Index)
+        End Get
+    End Property
     Public ReadOnly Property Psat80(Index As Integer) As Double
         Get
             Return mPsat80(Index)

@@ -363,8 +363,8 @@ Public Class ClsControTerra
         TipoTerr = 1
     End Sub
 
-    Public Sub Salva(ByVal cnn As System.Data.OleDb.OleDbConnection, ByVal ID As Integer)
-        Dim Comm As New System.Data.OleDb.OleDbCommand("", cnn)
+    Public Sub Salva(ByVal cnn As OleDb.OleDbConnection, ByVal ID As Integer)
+        Dim Comm As New OleDb.OleDbCommand("", cnn)
 
         Comm.CommandText = String.Format("INSERT INTO controterra (IDpar,bVesp,P,z,h,spess,area,Upav) " &
                                          "VALUES ({0},{1},{2},{3},{4},{5},{6},{7})", ID, mBvesp,
@@ -410,9 +410,9 @@ Public Class ClsControTerra
         Comm.ExecuteNonQuery()
     End Sub
 
-    Public Sub Apri(ByVal cnn As System.Data.OleDb.OleDbConnection, ByVal ID As Integer)
-        Dim Comm As New System.Data.OleDb.OleDbCommand(String.Format("SELECT * FROM controterra WHERE IDpar={0}", ID), cnn)
-        Dim mrd As System.Data.OleDb.OleDbDataReader
+    Public Sub Apri(ByVal cnn As OleDb.OleDbConnection, ByVal ID As Integer)
+        Dim Comm As New OleDb.OleDbCommand(String.Format("SELECT * FROM controterra WHERE IDpar={0}", ID), cnn)
+        Dim mrd As OleDb.OleDbDataReader
         ' If the query fails, for example when the table is absent, the object is left unchanged.
         Try
             mrd = Comm.ExecuteReader
@@ -483,7 +483,7 @@ Public Class ClsControTerra
     ''' Column names must match those used by Salva and Apri. Errors are shown in a message box, not
     ''' raised.
     ''' </summary>
-    Private Sub CreaTabella(ByVal cnn As System.Data.OleDb.OleDbConnection)
+    Private Sub CreaTabella(ByVal cnn As OleDb.OleDbConnection)
         Dim sqlStr As String = "CREATE TABLE controterra ("
         sqlStr &= "IDpar Integer DEFAULT (0),"
         sqlStr &= "bVesp TINYINT DEFAULT (0),"
@@ -499,7 +499,7 @@ Public Class ClsControTerra
         sqlStr &= "fw Double DEFAULT (0),"
         sqlStr &= "eps Double DEFAULT (0),"
         sqlStr &= "Vvent Double DEFAULT (0))"
-        Dim cmd As New System.Data.OleDb.OleDbCommand(sqlStr, cnn)
+        Dim cmd As New OleDb.OleDbCommand(sqlStr, cnn)
 
         Try
             cmd.ExecuteNonQuery()

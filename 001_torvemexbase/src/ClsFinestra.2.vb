@@ -14,6 +14,9 @@ Public Class ClsFinestra
     ''' Pann is set before InitHandler because mPann starts as Nothing and InitHandler subscribes to
     ''' its GetArea event.
     ''' </summary>
+    Public Sub New()
+        Me.New(ZenvozoIO.Prog?.Clima)
+    End Sub
     Public Sub New(ByRef cli As ClsClima)
         Pann = New ClsPareteTermica
         InitHandler()
@@ -757,9 +760,9 @@ Public Class ClsFinestra
         End Try
     End Sub
 
-    Overloads Overrides Sub Apri(ByVal cnn As System.Data.OleDb.OleDbConnection, ByVal ID As Integer)
-        Dim cmd As New System.Data.OleDb.OleDbCommand, sSQL As String
-        Dim DR As System.Data.OleDb.OleDbDataReader
+    Overloads Overrides Sub Apri(ByVal cnn As OleDb.OleDbConnection, ByVal ID As Integer)
+        Dim cmd As New OleDb.OleDbCommand, sSQL As String
+        Dim DR As OleDb.OleDbDataReader
         sSQL = String.Format("SELECT * FROM finestre WHERE ID={0}", ID)
         cmd.Connection = cnn
         cmd.CommandText = sSQL
@@ -852,10 +855,10 @@ Public Class ClsFinestra
         _bCalcU = False
     End Sub
 
-    Overloads Overrides Sub ApriOrient(ByVal cnn As System.Data.OleDb.OleDbConnection, ByVal ID As Integer)
-        Dim cmd As New System.Data.OleDb.OleDbCommand(String.Format( _
+    Overloads Overrides Sub ApriOrient(ByVal cnn As OleDb.OleDbConnection, ByVal ID As Integer)
+        Dim cmd As New OleDb.OleDbCommand(String.Format( _
         "SELECT * FROM finOrient WHERE ID={0} ORDER BY orient", ID), cnn)
-        Dim DR As System.Data.OleDb.OleDbDataReader
+        Dim DR As OleDb.OleDbDataReader
         Try
             DR = cmd.ExecuteReader()
         Catch ex As Exception
@@ -1046,7 +1049,7 @@ Public Class ClsFinestra
         If Scherm.TipoCalc > 0 Then Scherm.Salva(cnn, ID)
     End Sub
 
-    Overloads Overrides Sub Salva(ByVal cnn As System.Data.OleDb.OleDbConnection, ByVal ID As Integer)
+    Overloads Overrides Sub Salva(ByVal cnn As OleDb.OleDbConnection, ByVal ID As Integer)
         Dim trn As OleDbTransaction, cmd As OleDbCommand
         ' The transaction covers only the main row; the parts are saved after the commit.
         trn = cnn.BeginTransaction() : cmd = New OleDbCommand("", cnn, trn)
@@ -1091,7 +1094,7 @@ Public Class ClsFinestra
         If Scherm.TipoCalc > 0 Then Scherm.Salva(cnn, ID)
     End Sub
 
-    Overloads Overrides Sub Salva(ByVal cnn As System.Data.OleDb.OleDbConnection, ByVal IDzona As Integer, ByVal IDstrutt As Integer, ByVal IDfin As Integer, ByVal IDprog As Integer)
+    Overloads Overrides Sub Salva(ByVal cnn As OleDb.OleDbConnection, ByVal IDzona As Integer, ByVal IDstrutt As Integer, ByVal IDfin As Integer, ByVal IDprog As Integer)
         Dim cmd As OleDbCommand
         cmd = New OleDbCommand( _
             "INSERT INTO finProg (IDzona, IDstrutt, IDfin, IDprog) VALUES (@IDzona, @IDstrutt, @IDfin, @IDprog)", cnn)
@@ -1119,7 +1122,7 @@ Public Class ClsFinestra
         Next
     End Sub
 
-    Overloads Overrides Sub SalvaOrient(ByVal cnn As System.Data.OleDb.OleDbConnection, ByVal ID As Integer)
+    Overloads Overrides Sub SalvaOrient(ByVal cnn As OleDb.OleDbConnection, ByVal ID As Integer)
         Dim i As Integer
         For i = 0 To 8
             If mNr(i) > 0 Then
@@ -1156,8 +1159,8 @@ Public Class ClsFinestra
         End Try
         ' All parts are deleted whatever the BOpa value, so rows left by an earlier opacity
         ' setting go too.
-        Telaio.Elimina(cnn, ID) : Trasp.Elimina(cnn, ID) : GiuntoTrasp.Elimina(cnn, ID, 1)
-        Pann.Elimina(cnn, ID, "pannelli", "ID") : GiuntoPann.Elimina(cnn, ID, 2)
+        Telaio.Elimina(cnn, ID) : Trasp.Elimina(cnn, ID) : GiuntoTrasp.Elimina(cnn, ID, CByte(1))
+        Pann.Elimina(cnn, ID, "pannelli", "ID") : GiuntoPann.Elimina(cnn, ID, CByte(2))
         Oscur.Elimina(cnn, ID) : Scherm.Elimina(cnn, ID)
     End Sub
 

@@ -3,6 +3,15 @@ Partial Public Class ClsFinestraOra
     Protected mOmbreOra() As ClsOmbreOra
 
     ''' <summary>
+    ''' The constructor Clone calls: nine hourly shadings on the climate.
+    ''' </summary>
+    Public Sub New(ByVal cli As ClsClimaOra)
+        MyBase.New(cli)
+        ReDim mOmbreOra(8)
+        InitOmbreOra(cli)
+    End Sub
+
+    ''' <summary>
     ''' Index 0 is horizontal (Beta 0). Indices 1 to 8 are vertical, with Gamma stepping by -pi/4
     ''' and wrapped into (-pi, pi]. For example, j=5 gives -pi and j=6 gives 3pi/4.
     ''' </summary>

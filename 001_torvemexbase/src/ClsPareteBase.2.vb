@@ -1,4 +1,5 @@
 Imports System.Data.OleDb, System.Drawing, System.Drawing.Drawing2D, MigraDoc.DocumentObjectModel
+Imports Color = System.Drawing.Color, Font = System.Drawing.Font
 Imports System.Windows.Forms
 Imports System.Data.SQLite
 ''' <summary>
@@ -108,7 +109,7 @@ Public Class ClsPareteBase
     ''' <summary>
     ''' Loads one wall row and, when the layer table name ends in Mat, its layers.
     ''' </summary>
-    Public Overrides Sub Apri(ByVal cnn As Data.OleDb.OleDbConnection, ByVal tabella As String, ByVal tabellaMat As String, ByVal ID As Integer, ByVal IDpar As Integer, Optional ct As String = "")
+    Public Overrides Sub Apri(ByVal cnn As OleDb.OleDbConnection, ByVal tabella As String, ByVal tabellaMat As String, ByVal ID As Integer, ByVal IDpar As Integer, Optional ct As String = "")
         Dim cmd As New OleDbCommand
         Dim DR As OleDbDataReader
         Dim sSelect As String = String.Format("SELECT * FROM {0} WHERE", tabella)
@@ -196,7 +197,7 @@ Public Class ClsPareteBase
         mOrient = If(Campi.Contains("orient"), CInt(DR("orient")), 1)
     End Sub
 
-    Public Overridable Sub ApriParMat(ByVal cnn As Data.OleDb.OleDbConnection, ByVal tabella As String, ByVal ID As Integer, ByVal IDpar As Integer)
+    Public Overridable Sub ApriParMat(ByVal cnn As OleDb.OleDbConnection, ByVal tabella As String, ByVal ID As Integer, ByVal IDpar As Integer)
         Dim cmd As New OleDbCommand
         Dim DR As OleDbDataReader
         Dim sSelect As String = String.Format("SELECT * FROM {0} WHERE", tabella)
@@ -266,7 +267,7 @@ Public Class ClsPareteBase
         DR.Close()
     End Sub
 
-    Public Overrides Sub Salva(ByVal cnn As Data.OleDb.OleDbConnection, ByVal tabella As String, ByVal tabellaMat As String, ByVal ID As Integer, ByVal IDpar As Integer)
+    Public Overrides Sub Salva(ByVal cnn As OleDb.OleDbConnection, ByVal tabella As String, ByVal tabellaMat As String, ByVal ID As Integer, ByVal IDpar As Integer)
         Dim cmd As New OleDbCommand("", cnn)
         cmd.CommandText = String.Format("INSERT INTO {0} (ID, IDpar, descr, massaSup, spess, area, orient) ", tabella) & _
           "VALUES (@ID, @IDpar, @descr, @massaSup, @spess, @area, @orient)"

@@ -90,6 +90,9 @@ Public Class ClsPareteLeto
             End Select
         End Get
     End Property
+    Public Sub New()
+        Me.New(ZenvozoIO.Prog?.Clima)
+    End Sub
     Public Sub New(ByVal cli As ClsClima)
         MyBase.New()
         Clima = cli
@@ -223,10 +226,10 @@ Public Class ClsPareteLeto
         ' caller.
         SupEst.Apri(DR)
     End Sub
-    Public Overrides Sub ApriOrient(ByVal cnn As System.Data.OleDb.OleDbConnection, ByVal ID As Integer)
+    Public Overrides Sub ApriOrient(ByVal cnn As OleDb.OleDbConnection, ByVal ID As Integer)
         Dim cmd As New OleDb.OleDbCommand(String.Format("SELECT * FROM parOrient WHERE IDpar={0} ORDER BY orient", ID), cnn)
         Try
-            Dim DR As System.Data.OleDb.OleDbDataReader = cmd.ExecuteReader
+            Dim DR As OleDb.OleDbDataReader = cmd.ExecuteReader
             If Not DR.HasRows Then Exit Sub
             ' mArea is zeroed only when rows exist, so an element without orientation rows keeps
             ' its current area.
@@ -292,7 +295,7 @@ Public Class ClsPareteLeto
         Catch
         End Try
     End Sub
-    Public Overrides Sub Salva(ByVal cnn As System.Data.OleDb.OleDbConnection, ByVal tabella As String, ByVal tabellaMat As String, ByVal ID As Integer, ByVal IDpar As Integer)
+    Public Overrides Sub Salva(ByVal cnn As OleDb.OleDbConnection, ByVal tabella As String, ByVal tabellaMat As String, ByVal ID As Integer, ByVal IDpar As Integer)
         MyBase.Salva(cnn, tabella, tabellaMat, ID, IDpar)
         Dim cmd As New OleDb.OleDbCommand("", cnn)
         Try
@@ -554,7 +557,7 @@ Public Class ClsPareteLeto
         End Try
         '*** Fine inserto modifica 08/05/08 
     End Sub
-    Public Overrides Sub SalvaOrient(ByVal cnn As System.Data.OleDb.OleDbConnection, ByVal ID As Integer)
+    Public Overrides Sub SalvaOrient(ByVal cnn As OleDb.OleDbConnection, ByVal ID As Integer)
 
         For inx = 0 To 8
             ' Only positive areas are written. A slot reduced to 0 leaves its old database row and

@@ -7,6 +7,13 @@ Public MustInherit Class ClsProg
     Protected mClima As ClsClima
     Private mTipoInterv As TipoIntervento
     ''' <summary>
+    ''' Codes 0 to 5 of mTipoIntervDescr (FrmDatiEdif stores a Byte); only the two the code names.
+    ''' </summary>
+    Public Enum TipoIntervento As Byte
+        Sostituzione = 2
+        Esistente = 5
+    End Enum
+    ''' <summary>
     ''' Indexed by TipoInterv Mod 10. Entry 0 covers three intervention types on separate lines.
     ''' </summary>
     Private ReadOnly mTipoIntervDescr() As String = {"Nuova costruzione" & vbCrLf & "Demolizione e ricostruzione" & vbCrLf & "Ampliamento con nuovo impianto", "Ampliamento con estensione di impianto", "Ristrutturazione importante di 1° livello", "Ristrutturazione importante di 2° livello", "Riqualificazione energetica", "Edificio esistente senza necessità di confronto con i limiti"}
@@ -621,7 +628,7 @@ Public MustInherit Class ClsProg
 
             'stampo la densità dell'aria
             riga = tab.AddRow
-            riga(0).AddParagraph("Densità dell'aria [kg/m" & ZenvozoRtfRep.Exp & "]")
+            riga(0).AddParagraph("Densità dell'aria [kg/m³]")
             riga(1).AddParagraph(.RhoA.ToString("0.000"))
 
             'stampo la durata della stagione di riscaldamento
@@ -631,7 +638,7 @@ Public MustInherit Class ClsProg
 
             'stampo l'irradianza media del mese di massima insolazione
             riga = tab.AddRow
-            riga(0).AddParagraph("Irradianza media del mese di massima insolazione [W/m" & ZenvozoRtfRep.Exp & "]")
+            riga(0).AddParagraph("Irradianza media del mese di massima insolazione [W/m²]")
             riga(1).AddParagraph(.Ims.ToString("0.0"))
 
             'stampo la velocità del vento media annuale

@@ -178,11 +178,11 @@ Public Class ClsSupEsterna
         End Try
     End Sub
 
-    Public Sub Apri(ByVal cnn As Data.OleDb.OleDbConnection, ByVal tabella As String, ByVal ID As Integer, ByVal IDpar As Integer)
+    Public Sub Apri(ByVal cnn As OleDb.OleDbConnection, ByVal tabella As String, ByVal ID As Integer, ByVal IDpar As Integer)
         Dim stm As String = String.Format("SELECT * FROM {0} WHERE ID={1}", tabella, ID)
         If IDpar > 0 Then stm &= String.Format(" AND IDpar={0}", IDpar)
-        Dim Comm As New Data.OleDb.OleDbCommand(stm, cnn)
-        Dim DR As Data.OleDb.OleDbDataReader
+        Dim Comm As New OleDb.OleDbCommand(stm, cnn)
+        Dim DR As OleDb.OleDbDataReader
         Try
             DR = Comm.ExecuteReader()
         Catch ex As Exception
@@ -196,7 +196,7 @@ Public Class ClsSupEsterna
     ''' When bPar is 0, a new row is inserted. Otherwise the row with ID and IDpar is updated. The
     ''' other columns are written afterwards, one at a time.
     ''' </summary>
-    Public Sub Salva(ByVal cnn As Data.OleDb.OleDbConnection, ByVal tabella As String, ByVal ID As Integer, ByVal IDpar As Integer, ByVal bPar As Byte)
+    Public Sub Salva(ByVal cnn As OleDb.OleDbConnection, ByVal tabella As String, ByVal ID As Integer, ByVal IDpar As Integer, ByVal bPar As Byte)
         Dim stmUpd As String = String.Format("UPDATE {0} SET indCol={1}, alpha={2}, bIrr={3}, eps={4} WHERE ID={5} And IDpar={6}", tabella,
                                              mIndCol, ZenvozoUtil.VirgPunto(mAlpha.ToString), bIrr, ZenvozoUtil.VirgPunto(mEps.ToString), ID, IDpar)
         If bPar = 0 Then
@@ -204,7 +204,7 @@ Public Class ClsSupEsterna
                                    mIndCol, ZenvozoUtil.VirgPunto(mAlpha.ToString), bIrr, ZenvozoUtil.VirgPunto(mEps.ToString))
         End If
 
-        Dim Comm As New Data.OleDb.OleDbCommand(stmUpd, cnn)
+        Dim Comm As New OleDb.OleDbCommand(stmUpd, cnn)
         Try
             Comm.ExecuteNonQuery()
         Catch ex As Exception
@@ -391,7 +391,7 @@ Public Class ClsSupEsterna
         Dim Comm As New SQLiteCommand(stmIns, cnn)
         Comm.ExecuteNonQuery()
     End Sub
-    Private Sub CreaTabella(ByVal cnn As Data.OleDb.OleDbConnection, ByVal tabella As String)
+    Private Sub CreaTabella(ByVal cnn As OleDb.OleDbConnection, ByVal tabella As String)
         Dim stmIns As String = String.Format("CREATE TABLE {0}(
 	    ID INTEGER DEFAULT 0,
         IDpar INTEGER DEFAULT 0,
@@ -407,7 +407,7 @@ Public Class ClsSupEsterna
         R INTEGER DEFAULT 0,
 	    G INTEGER DEFAULT 0,
 	    B INTEGER DEFAULT 0)", tabella)
-        Dim Comm As New Data.OleDb.OleDbCommand(stmIns, cnn)
+        Dim Comm As New OleDb.OleDbCommand(stmIns, cnn)
         Comm.ExecuteNonQuery()
     End Sub
 

@@ -1,7 +1,7 @@
 Public Class ClsTelaio
     Public Property Descr As String = ""
     Public Sub Salva(cnn As OleDb.OleDbConnection, ID As Integer)
-        Dim OleDbTrans As System.Data.OleDb.OleDbTransaction = cnn.BeginTransaction()
+        Dim OleDbTrans As OleDb.OleDbTransaction = cnn.BeginTransaction()
         Dim OleDbCmd As New OleDb.OleDbCommand("", cnn, OleDbTrans)
         With OleDbCmd
             .CommandText = "INSERT INTO finTelai (ID, descr, mat, spess, AprE, AprI, AsvE, AsvI, Af, Uf, tipoMat, tipoDato)" +

@@ -607,11 +607,11 @@ Public Class ClsTerra
     ''' <summary>
     ''' Mirrors the SQLite loader, except that the first query does not filter on bVesp.
     ''' </summary>
-    Overridable Sub Apri(cnn As System.Data.OleDb.OleDbConnection, ID As Integer, IDterr As Integer)
-        Dim cmd As New System.Data.OleDb.OleDbCommand("", cnn)
+    Overridable Sub Apri(cnn As OleDb.OleDbConnection, ID As Integer, IDterr As Integer)
+        Dim cmd As New OleDb.OleDbCommand("", cnn)
         Dim tipoAgg As Byte = 0
         cmd.CommandText = String.Format("SELECT * FROM terra WHERE ID={0} AND IDterr={1}", ID, IDterr)
-        Dim dr As System.Data.OleDb.OleDbDataReader
+        Dim dr As OleDb.OleDbDataReader
         Dim al, ll As Double
         Try
             dr = cmd.ExecuteReader
@@ -761,8 +761,8 @@ Public Class ClsTerra
     ''' <summary>
     ''' A failed insert is ignored, and the updates below still run against any existing row.
     ''' </summary>
-    Public Sub Salva(ByVal cnn As System.Data.OleDb.OleDbConnection, ByVal ID As Integer, Optional ByVal IDterr As Integer = 0)
-        Dim cmd As New System.Data.OleDb.OleDbCommand("", cnn)
+    Public Sub Salva(ByVal cnn As OleDb.OleDbConnection, ByVal ID As Integer, Optional ByVal IDterr As Integer = 0)
+        Dim cmd As New OleDb.OleDbCommand("", cnn)
         Try
             cmd.CommandText = "INSERT INTO terra (ID, IDterr, bVesp, descr, tipoTerr, lambda) VALUES (" & CStr(ID) & "," & CStr(IDterr) & "," & CStr(mBvesp) & ",?," & CStr(mTipoTerr) & "," & ZenvozoUtil.VirgPunto(mTerra.Lambda.ToString) & ")"
             cmd.Parameters.AddWithValue("@descr", If(descr, ""))
@@ -850,3 +850,14 @@ Public Class ClsTerra
 
     End Sub
 End Class
+
+Namespace Enumerations
+    ''' <summary>
+    ''' Reference-U tables of ClsProg.Urif for the ground: Plafone the floor slab (Pav), Angolo the
+    ''' buried band along the perimeter (Par).
+    ''' </summary>
+    Public Enum enumGeoRif
+        Angolo = 1
+        Plafone = 2
+    End Enum
+End Namespace

@@ -19,7 +19,7 @@ Public Class FrmLocUte
         Try
 
             Dim tb As New DataTable()
-            Using cmd As New System.Data.OleDb.OleDbCommand("SELECT IDloc,nome FROM localita ORDER BY nome", Prog.Clima.ConnCliUte)
+            Using cmd As New OleDb.OleDbCommand("SELECT IDloc,nome FROM localita ORDER BY nome", Prog.Clima.ConnCliUte)
                 tb.Load(cmd.ExecuteReader())
             End Using
 

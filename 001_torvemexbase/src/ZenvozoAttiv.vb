@@ -22,6 +22,7 @@ Public NotInheritable Class ZenvozoAttiv
         tep_sito = 8
         tep_codice = 9
         infinito = 10
+        accred_Sito = socio_piu ' highest type the site sign-in sets (VerifSocio)
     End Enum
     Public Shared bTipoAttiv As TipoAttiv
     Public Shared Sub AvviaSoftware(giorni As Integer, CallMain As Action)
@@ -140,7 +141,7 @@ Public NotInheritable Class ZenvozoAttiv
     End Function
     Public Shared Function AttivaTEP(user As String, pass As String, codMac As String) As Boolean
         Dim pb As New PocoBody With {.email = user, .password = pass, .codice_software = My.Application.Info.Title, .codice_macchina = codMac}
-        Dim request As WebRequest = WebRequest.Create("https://my.servizi.example/api/v1/attivazione")
+        Dim request As WebRequest = WebRequest.Create(My.Settings.UrlServizi & "/api/v1/attivazione")
         request.Method = "POST"
         request.ContentType = "application/json; charset=utf-8"
         InsertBody(request, pb)
@@ -182,7 +183,7 @@ Public NotInheritable Class ZenvozoAttiv
     End Sub
     Public Shared Function DisattivaTEP(user As String, pass As String, codMac As String) As Boolean
         Dim pb As New PocoBody With {.email = user, .password = pass, .codice_software = My.Application.Info.Title, .codice_macchina = codMac}
-        Dim request As WebRequest = WebRequest.Create("https://my.servizi.example/api/v1/disattivazione")
+        Dim request As WebRequest = WebRequest.Create(My.Settings.UrlServizi & "/api/v1/disattivazione")
         request.Method = "POST"
         request.ContentType = "application/json; charset=utf-8"
         InsertBody(request, pb)
@@ -505,7 +506,7 @@ Public NotInheritable Class ZenvozoAttiv
         Sv(0) = ""
         Sv(1) = ""
         Try
-            Dim response As WebResponse = WebRequest.Create("https://www.portale.example/software/versioni.txt").GetResponse
+            Dim response As WebResponse = WebRequest.Create(My.Settings.UrlPortale & "/software/versioni.txt").GetResponse
             If response.ContentLength > 0 Then
                 Dim TheReader As New System.IO.StreamReader(response.GetResponseStream)
                 Dim line As String
@@ -668,7 +669,7 @@ Public NotInheritable Class ZenvozoAttiv
         Dim se As String = "1"
         Dim es As String = ""
         Try
-            Dim request As WebRequest = WebRequest.Create("https://www.portale.example/oauth/disableSwInstallation")
+            Dim request As WebRequest = WebRequest.Create(My.Settings.UrlPortale & "/oauth/disableSwInstallation")
             request.Method = "POST"
             request.ContentType = "application/x-www-form-urlencoded"
             Dim authorization As String = "Bearer " & tkn
@@ -706,7 +707,7 @@ Public NotInheritable Class ZenvozoAttiv
         Dim se As String = "0"
         Dim bP As String = "0"
         Try
-            Dim request As WebRequest = WebRequest.Create("https://www.portale.example/oauth/me")
+            Dim request As WebRequest = WebRequest.Create(My.Settings.UrlPortale & "/oauth/me")
             request.Method = "POST"
             request.ContentType = "application/x-www-form-urlencoded"
             Dim authorization As String = "Bearer " & tkn
@@ -753,7 +754,7 @@ Public NotInheritable Class ZenvozoAttiv
     Private Shared Function CreaToken(user As String, pass As String) As String
         Dim token As String = ""
         Try
-            Dim request As WebRequest = WebRequest.Create("https://www.portale.example/oauth/token")
+            Dim request As WebRequest = WebRequest.Create(My.Settings.UrlPortale & "/oauth/token")
             request.Method = "POST"
             request.ContentType = "application/x-www-form-urlencoded"
             Dim clientId As String = "YOUR_CLIENT_ID"

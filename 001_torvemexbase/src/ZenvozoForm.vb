@@ -8,7 +8,7 @@ Imports System.Data.SQLite
 ''' <summary>
 ''' Shared helpers for loading data into grids, styling forms and linking controls.
 ''' </summary>
-Module ZenvozoForm
+Public Module ZenvozoForm
     <DllImport("user32.dll")>
     Public Function SendMessage(hWnd As IntPtr, msg As Integer, wParam As Boolean, lParam As Integer) As Integer
     End Function
@@ -254,6 +254,15 @@ Module ZenvozoForm
         pi.SetValue(dgv, True, Nothing)
         Return
     End Sub
+    ''' <summary>
+    ''' Form colours from col (as ClsProg.ColForm does with fixed ones), then the icon.
+    ''' </summary>
+    Public Sub ColForm(frm As Form, icon As Icon, col As ClsSistCol)
+        frm.BackColor = col.SfondoForm
+        frm.ForeColor = col.TestoForm
+        frm.Icon = icon
+        ColControlli(frm.Controls, col.SfondoCtr)
+    End Sub
     Public Sub InitFormFiglio(ByRef frm As Form)
         With frm
             .AutoScroll = True
@@ -383,7 +392,7 @@ Module ZenvozoForm
     ''' Assumes the grid has no rows yet, because rows 0 to 11 are addressed directly. With bTot = 1
     ''' a grey row 12 is added for the annual total.
     ''' </summary>
-    Public Sub MesiGrd(ByRef grd As DataGridView, ByVal bTot As Byte)
+    Public Sub MesiGrd(ByRef grd As DataGridView, Optional ByVal bTot As Byte = 0)
         With grd
             .Rows.Add(12)
             For i As Integer = 1 To 12

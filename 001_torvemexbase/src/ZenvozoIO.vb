@@ -21,6 +21,7 @@ Public Module ZenvozoIO
         Nessuna = 0
         Sì = 1
         SìTutti = 2
+        Chiedi = 3
     End Enum
     ''' <summary>
     ''' Selects the format StringaConn builds; any value other than Sqlite falls into the OleDb
@@ -29,6 +30,7 @@ Public Module ZenvozoIO
     Public Enum TipoConn
         OleDb = 1
         Sqlite = 2
+        Access = OleDb ' the name Leto's modIO.2 uses
     End Enum
     ''' <summary>
     ''' Application folder; its DATI subfolder holds the reference database and the templates copied

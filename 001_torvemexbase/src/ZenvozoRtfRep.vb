@@ -1,14 +1,18 @@
 Imports MigraDoc.DocumentObjectModel
 Imports MigraDoc.DocumentObjectModel.Tables
 
-Public Module ZenvozoRtfRep
-    Private _table2 As Table
-    Public lightGray As Color = Color.FromRgb(242, 242, 242)
+''' <summary>
+''' A class of Shared members, not a Module: its one-letter T would otherwise be taken as the loop
+''' variable of an undeclared For t (Leto ClsStruttGraf.vb); callers always write ZenvozoRtfRep.x.
+''' </summary>
+Public NotInheritable Class ZenvozoRtfRep
+    Private Shared _table2 As Table
+    Public Shared lightGray As Color = Color.FromRgb(242, 242, 242)
 
     ''' <summary>
     ''' Built once on first read and then shared: every caller gets the same Table instance.
     ''' </summary>
-    Public ReadOnly Property Table2 As Table
+    Public Shared ReadOnly Property Table2 As Table
         Get
             If _table2 Is Nothing Then
                 InitializeTable2()
@@ -17,7 +21,7 @@ Public Module ZenvozoRtfRep
         End Get
     End Property
 
-    Private Sub InitializeTable2()
+    Private Shared Sub InitializeTable2()
 
         _table2 = New Table()
         _table2.Borders.Width = 1
@@ -27,14 +31,14 @@ Public Module ZenvozoRtfRep
         _table2.AddColumn("11.5cm").Format.Alignment = ParagraphAlignment.Left
     End Sub
 
-    Public Sub AddImageToParagraph(img As Image, par As Paragraph, Optional width As Double = 0, Optional align As ParagraphAlignment = ParagraphAlignment.Left)
+    Public Shared Sub AddImageToParagraph(img As Image, par As Paragraph, Optional width As Double = 0, Optional align As ParagraphAlignment = ParagraphAlignment.Left)
 
         ' With no image or no paragraph, nothing is changed.
         If img IsNot Nothing AndAlso par IsNot Nothing Then
 
             par.Format.Alignment = align
 
-            Using ms As New IO.MemoryStream
+            Using ms As New System.IO.MemoryStream
                 ' Save to memory using the Png format
                 ms.Position = 0
                 img.Save(ms, Imaging.ImageFormat.Png)
@@ -55,9 +59,9 @@ Public Module ZenvozoRtfRep
         End If
     End Sub
 
-    Public Function ChartToImage(ch As Windows.Forms.DataVisualization.Charting.Chart) As Image
+    Public Shared Function ChartToImage(ch As Windows.Forms.DataVisualization.Charting.Chart) As Image
 
-        Using ms As New IO.MemoryStream
+        Using ms As New System.IO.MemoryStream
             ' Save to memory using the Png format
             ch.SaveImage(ms, Windows.Forms.DataVisualization.Charting.ChartImageFormat.Png)
             ' The stream must be rewound after SaveImage, or FromStream would start reading at the
@@ -67,4 +71,33 @@ Public Module ZenvozoRtfRep
         End Using
     End Function
 
-End Module
+    ''' <summary>
+    ''' T and FT return the paragraph they receive so calls can be chained. FT looks tipo up in
+    ''' styles (case-insensitive); any other value is applied as a document style name.
+    ''' </summary>
+    Public Shared Function T(p As Paragraph, testo As String) As Paragraph
+        p.AddText(testo)
+        Return p
+    End Function
+
+    Public Shared Function FT(p As Paragraph, testo As String, tipo As String) As Paragraph
+        Dim fText = p.AddFormattedText(testo)
+        If styles.ContainsKey(tipo) Then
+            styles(tipo).Invoke(fText)
+        Else
+            fText.Style = tipo
+        End If
+        Return p
+    End Function
+
+    ' Mappa stile → azione da applicare al FormattedText
+    Private Shared ReadOnly styles As New Dictionary(Of String, Action(Of FormattedText))(StringComparer.OrdinalIgnoreCase) From {
+        {"ped", Sub(f) f.Subscript = True},
+        {"sym", Sub(f) f.Font.Name = "Symbol"},
+        {"Symbol", Sub(f) f.Font.Name = "Symbol"},
+        {"Arial", Sub(f) f.Font.Name = "Arial"},
+        {"Segoe UI Symbol", Sub(f) f.Font.Name = "Segoe UI Symbol"},
+        {"Wingdings", Sub(f) f.Font.Name = "Wingdings"}
+    }
+
+End Class

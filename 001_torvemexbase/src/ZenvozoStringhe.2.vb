@@ -130,7 +130,7 @@ Public Module ZenvozoStringhe
     ''' Index is 0-based. bSigla = 1 returns the short code and any other value the full name, e.g.
     ''' 2 gives "SE" or "Sud-Est". Out of range gives an empty string.
     ''' </summary>
-    Public Function Sorient(ByVal Index As Integer, ByVal bSigla As Byte) As String
+    Public Function Sorient(ByVal Index As Integer, Optional ByVal bSigla As Byte = 0) As String
 
         Dim mS() As String = {
             "Orizzontale", "Sud", "Sud-Est", "Est",

@@ -114,6 +114,7 @@ Public Module ZenvozoUtil
         Return str
     End Function
 
+    <System.Runtime.CompilerServices.Extension>
     Public Function VirgPunto(str As String) As String
         If str Is Nothing Then Return ""
         Return Replace(str, ",", ".")
@@ -125,6 +126,7 @@ Public Module ZenvozoUtil
         End If
         Return car
     End Function
+    <System.Runtime.CompilerServices.Extension>
     Public Function Interi(car As Char) As Char
         ' '-' is punctuation, so it is let through explicitly for negative numbers. Symbols such
         ' as '+' are not letters or punctuation and pass.
@@ -135,6 +137,7 @@ Public Module ZenvozoUtil
         Return car
     End Function
 
+    <System.Runtime.CompilerServices.Extension>
     Public Function Reali(car As Char) As Char
         If (Char.IsLetter(car)) Then
             car = Nothing

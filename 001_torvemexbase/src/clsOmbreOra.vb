@@ -590,13 +590,13 @@ Public Class ClsOmbreOra
     End Sub
 
     'lettura database msAcess
-    Public Sub Apri(ByVal cnn As Data.OleDb.OleDbConnection, ByVal tipo As Byte, ByVal ID As Integer, ByVal nr As Integer)
+    Public Sub Apri(ByVal cnn As OleDb.OleDbConnection, ByVal tipo As Byte, ByVal ID As Integer, ByVal nr As Integer)
         Dim cli As New ClsOmbreOra(mClima)
 
-        Dim cmd As Data.OleDb.OleDbCommand
-        cmd = New Data.OleDb.OleDbCommand(String.Format("SELECT * FROM ombreOra WHERE tipo={0} AND ID={1} AND nr={2}", tipo, ID, nr), cnn)
+        Dim cmd As OleDb.OleDbCommand
+        cmd = New OleDb.OleDbCommand(String.Format("SELECT * FROM ombreOra WHERE tipo={0} AND ID={1} AND nr={2}", tipo, ID, nr), cnn)
 
-        Dim DR As Data.OleDb.OleDbDataReader
+        Dim DR As OleDb.OleDbDataReader
         Try
             DR = cmd.ExecuteReader()
         Catch
@@ -644,8 +644,8 @@ Public Class ClsOmbreOra
         End Try
     End Sub
 
-    Public Sub Salva(ByVal cnn As Data.OleDb.OleDbConnection, ByVal tipo As Byte, ByVal ID As Integer, ByVal nr As Integer)
-        Dim cmd = New Data.OleDb.OleDbCommand("", cnn)
+    Public Sub Salva(ByVal cnn As OleDb.OleDbConnection, ByVal tipo As Byte, ByVal ID As Integer, ByVal nr As Integer)
+        Dim cmd = New OleDb.OleDbCommand("", cnn)
 
         ' Always inserts and never updates, so saving again with the same tipo, ID and nr adds
         ' another row, and Apri reads only one of them.

@@ -823,7 +823,7 @@ Public Class ClsCaldaia
         ' With no efficiency (TipoGen below 12) or no nominal power, the monthly FC, Qbr, Qaf, Ql
         ' and Qin become 0 and the method stops.
         If (mEta = 0 And mTipoGen < 12) Or mPhiPn = 0 Then
-            For mese = 1 To 12
+            For mese As Integer = 1 To 12
                 mFC(mese) = 0
                 mQbr(mese) = 0
                 mQaf(mese) = 0

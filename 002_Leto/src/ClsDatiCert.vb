@@ -82,9 +82,9 @@ Public Class ClsDatiCert
     ''' Rewrites the whole certificate row for IDcert. The DELETE runs first so that saving again
     ''' leaves one row, not two, for the UPDATEs below to match.
     ''' </summary>
-    Public Sub Salva(ByRef cnn As System.Data.OleDb.OleDbConnection, IDcert As Integer)
-        Dim cmd As Data.OleDb.OleDbCommand
-        cmd = New Data.OleDb.OleDbCommand("DELETE FROM datiCert WHERE IDcert=" & IDcert, cnn)
+    Public Sub Salva(ByRef cnn As OleDb.OleDbConnection, IDcert As Integer)
+        Dim cmd As OleDb.OleDbCommand
+        cmd = New OleDb.OleDbCommand("DELETE FROM datiCert WHERE IDcert=" & IDcert, cnn)
         'Cancello eventuale precedente certificato
         Try
             cmd.ExecuteNonQuery()
@@ -142,11 +142,11 @@ Public Class ClsDatiCert
         SalvaER(cnn, IDcert)
     End Sub
 
-    Private Sub SalvaER(ByRef cnn As System.Data.OleDb.OleDbConnection, IDcert As Integer)
+    Private Sub SalvaER(ByRef cnn As OleDb.OleDbConnection, IDcert As Integer)
         ' Unlike Salva, a failing DELETE here does not create the table. The message is shown and
         ' neither the ER data nor the persons are saved.
         Dim q As String = $"DELETE FROM datiCertER WHERE IDcert={IDcert}"
-        Dim cmd As New Data.OleDb.OleDbCommand(q, cnn)
+        Dim cmd As New OleDb.OleDbCommand(q, cnn)
         'Cancello eventuale precedente certificato
         Try
             cmd.ExecuteNonQuery()
@@ -190,10 +190,10 @@ Public Class ClsDatiCert
         Next
     End Sub
 
-    Public Sub Apri(ByRef cnn As System.Data.OleDb.OleDbConnection, IDcert As Integer)
-        Dim ris As Data.OleDb.OleDbDataReader
-        Dim cmd As Data.OleDb.OleDbCommand
-        cmd = New Data.OleDb.OleDbCommand("Select * FROM datiCert WHERE IDcert=" & IDcert, cnn)
+    Public Sub Apri(ByRef cnn As OleDb.OleDbConnection, IDcert As Integer)
+        Dim ris As OleDb.OleDbDataReader
+        Dim cmd As OleDb.OleDbCommand
+        cmd = New OleDb.OleDbCommand("Select * FROM datiCert WHERE IDcert=" & IDcert, cnn)
         ris = cmd.ExecuteReader
         If ris.HasRows Then
             ris.Read()
@@ -293,10 +293,10 @@ Public Class ClsDatiCert
         ApriER(cnn, IDcert)
     End Sub
 
-    Private Sub ApriER(ByRef cnn As System.Data.OleDb.OleDbConnection, IDcert As Integer)
+    Private Sub ApriER(ByRef cnn As OleDb.OleDbConnection, IDcert As Integer)
         Dim q As String = $"SELECT * FROM datiCertER WHERE IDcert={IDcert}"
-        Dim ris As Data.OleDb.OleDbDataReader
-        Dim cmd As New Data.OleDb.OleDbCommand(q, cnn)
+        Dim ris As OleDb.OleDbDataReader
+        Dim cmd As New OleDb.OleDbCommand(q, cnn)
         ' If the table cannot be read, the ER fields and persons keep their current values.
         Try
             ris = cmd.ExecuteReader
@@ -345,10 +345,10 @@ Public Class ClsDatiCert
         ris.Close()
     End Sub
 
-    Private Sub ApriPersone(ByRef cnn As System.Data.OleDb.OleDbConnection, IDcert As Integer)
+    Private Sub ApriPersone(ByRef cnn As OleDb.OleDbConnection, IDcert As Integer)
         Dim q As String = $"SELECT * FROM datiCertERpersone WHERE IDcert={IDcert} ORDER BY TipoPersona"
-        Dim ris As Data.OleDb.OleDbDataReader
-        Dim cmd As New Data.OleDb.OleDbCommand(q, cnn)
+        Dim ris As OleDb.OleDbDataReader
+        Dim cmd As New OleDb.OleDbCommand(q, cnn)
         Try
             ris = cmd.ExecuteReader
         Catch ex As Exception
@@ -376,7 +376,7 @@ Public Class ClsDatiCert
         ris.Close()
     End Sub
 
-    Private Sub CreaTabella(ByRef cnn As System.Data.OleDb.OleDbConnection)
+    Private Sub CreaTabella(ByRef cnn As OleDb.OleDbConnection)
         Dim test As String
         ' Dates are TEXT columns, matching the ToShortDateString values written by Salva.
         test = "CREATE TABLE daticert (
@@ -411,8 +411,8 @@ Public Class ClsDatiCert
         tipoVetro TEXT,
         tipoOmbre TEXT)"
 
-        Dim cmd As Data.OleDb.OleDbCommand
-        cmd = New Data.OleDb.OleDbCommand(test, cnn)
+        Dim cmd As OleDb.OleDbCommand
+        cmd = New OleDb.OleDbCommand(test, cnn)
         ' Errors are ignored here. If creation fails, the INSERT that follows in Salva raises its
         ' own error.
         Try

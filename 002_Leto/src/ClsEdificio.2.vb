@@ -59,9 +59,6 @@ Partial Public Class ClsEdificio
                                                      Else
                                                        stru = zo.struttInt.Where(Function(x) x.finestre.Contains(newFin)).FirstOrDefault
                                                      End If
-                                                     ' Runs once for every zone, whether or not the zone
-                                                     ' contains the window.
-                                                     newFin.SetConfHist(zo.IsHist, False)
                                                    End Sub)
 
             Else
@@ -129,10 +126,9 @@ Partial Public Class ClsEdificio
                                                                 Where fin.Descr = oldFin.Descr
                                                        For Each el In re.ToList
                                                          Dim ind As Integer = stru.finestre.IndexOf(el)
-                                                         ' Each match is moved to the end and then removed by
-                                                         ' index, so what is left keeps its relative order.
-                                                         stru.finestre.Move(ind, stru.finestre.Count - 1)
-                                                         stru.finestre.RemoveAt(stru.finestre.Count - 1)
+                                                         ' Each match is removed by index, so what is left keeps
+                                                         ' its relative order.
+                                                         stru.finestre.RemoveAt(ind)
                                                        Next
                                                      Next
 
@@ -254,9 +250,6 @@ Partial Public Class ClsEdificio
                                                          ter = zo.controterra.Where(Function(x) x.ponti.Contains(newPon)).FirstOrDefault
                                                        End If
                                                      End If
-                                                     newPon.SetConfHist(zo.IsHist, False)
-                                                     ' *** aggiorna smodificate di zona e strutture -> qui le riferimenti sarno di zona i ine esterno, meglio fare a capo
-                                                     zo.WriteOld()
                                                    End Sub)
 
             Else
@@ -322,12 +315,9 @@ Partial Public Class ClsEdificio
                                                                 Where fin.Descr = oldPon.Descr
                                                        For Each el In re.ToList
                                                          Dim ind As Integer = stru.finestre.IndexOf(el)
-                                                         stru.finestre.Move(ind, stru.finestre.Count - 1)
-                                                         stru.finestre.RemoveAt(stru.finestre.Count - 1)
+                                                         stru.finestre.RemoveAt(ind)
                                                        Next
                                                      Next
-                                                     ' *** aggiorna smodificate di zona e strutture -> qui le riferimenti sarno di zona i ine esterno, meglio fare a capo
-                                                     zo.WriteOld()
                                                    End Sub)
 
               '****************************

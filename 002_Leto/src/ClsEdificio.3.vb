@@ -538,4 +538,12 @@ Partial Public Class ClsEdificio
 
     End Sub
 
+    ''' <summary>
+    ''' Daily irradiation of orientation orient (0 to 8) in month mese; as in CalcQHndRif, 6 to 8
+    ''' take the climate values of 4, 3 and 2.
+    ''' </summary>
+    Public Function IrrH(ByVal orient As Integer, ByVal mese As Integer) As Double
+        Return Prog.Clima.Mesi(mese).IrrGiorno(If(orient > 5, 10 - orient, orient))
+    End Function
+
 End Class

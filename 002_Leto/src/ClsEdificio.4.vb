@@ -24,7 +24,7 @@ Partial Public Class ClsEdificio
         Call CalcC(Index + 1)
         Call CalcHT(Index)
         Call zona.InitRaffr(bImp)
-        For mese = 1 To 12
+        For mese As Integer = 1 To 12
             QT = zona.CalcQT(zona.TintE, Prog.Clima.Mesi(mese).Te, GiorniMese(mese))
             Qex = CalcQex(Index, mese, GiorniMese(mese))
             If bImp = 1 Then
@@ -60,7 +60,7 @@ Partial Public Class ClsEdificio
         If bImp = 1 Then
             Tint = zona.TmeseRaffrIniImp
             Tmese = zona.TmeseRaffrFinImp
-            For mese = 0 To 8
+            For mese As Integer = 0 To 8
                 IrrRifI(mese) = zona.IrrMeseRaffrIniImp(mese)
                 IrrRifF(mese) = zona.IrrMeseRaffrFinImp(mese)
             Next
@@ -69,7 +69,7 @@ Partial Public Class ClsEdificio
         Else
             Tint = zona.TmeseRaffrIniFabb
             Tmese = zona.TmeseRaffrFinFabb
-            For mese = 0 To 8
+            For mese As Integer = 0 To 8
                 IrrRifI(mese) = zona.IrrMeseRaffrIniFabb(mese)
                 IrrRifF(mese) = zona.IrrMeseRaffrFinFabb(mese)
             Next
@@ -82,7 +82,7 @@ Partial Public Class ClsEdificio
         'Metodo speditivo come da UNI EN ISO 52016:2018 25/06/2021
         'Fabbisogni estivi (calcolati in regime non stazionario e quindi diversi dai terminali invernali)
         'Introduco anche il parametro Tmese indicante/connotante la stagionalità dell'impianto
-        For mese = 1 To 12
+        For mese As Integer = 1 To 12
             ' nGiorni is the number of active cooling days in the month. Zones with no cooling
             ' plant follow the zone's own season.
             If bImp = 1 Then

@@ -24,18 +24,6 @@ Partial Public Class ClsEdificio
 
 #End Region
 
-    Public ReadOnly Property EPren() As Double
-        Get
-            Return mEPren
-        End Get
-    End Property
-
-    Public ReadOnly Property EPnren() As Double
-        Get
-            Return mEPnren
-        End Get
-    End Property
-
 #Region "Uso vettore combustibile"
     ''' <summary>
     ''' Rebuilds fuel use per energy carrier. Slots 0 to 14 are cleared first, because everything
@@ -106,6 +94,12 @@ Partial Public Class ClsEdificio
             Return mUsoCombust(Index)
         End Get
     End Property
+    ''' <summary>Same quantities as UsoCombust (slot layout of CalcUsoCombust), as the XML export names them.</summary>
+    Public ReadOnly Property FabbQ_M_P(ByVal Index As Integer) As Double
+        Get
+            Return mUsoCombust(Index)
+        End Get
+    End Property
 
 
     ''' <summary>
@@ -136,15 +130,15 @@ Partial Public Class ClsEdificio
                         ' instead: Tint in heating months and TintE in the others.
                         If ut(i) = 0 Then
                             If Prog.Clima.Risc(i) > 0 Then
-                                impRisc(v.IDimpRisc - 1).uta.Utp(i) = Prog.Clima.Tint
+                                impRisc(v.IDimpRisc - 1).uta.ThetaExt(i) = Prog.Clima.Tint
                             Else
-                                impRisc(v.IDimpRisc - 1).uta.Utp(i) = Prog.Clima.TintE
+                                impRisc(v.IDimpRisc - 1).uta.ThetaExt(i) = Prog.Clima.TintE
                             End If
                         Else
-                            impRisc(v.IDimpRisc - 1).uta.Utp(i) = ut(i)
+                            impRisc(v.IDimpRisc - 1).uta.ThetaExt(i) = ut(i)
                         End If
                     Next
-                    ' CalcQnd has to run after Utp is filled for all twelve months, because
+                    ' CalcQnd has to run after ThetaExt is filled for all twelve months, because
                     ' ThetaOutRe is read from it next.
                     impRisc(v.IDimpRisc - 1).uta.CalcQnd()
                     For i As Integer = 1 To 12
@@ -275,6 +269,39 @@ Partial Public Class ClsEdificio
         ' CalcQgnOut runs before CalcQin, in the same order used for heating.
         imp.CalcQgnOut()
         imp.CalcQin()
+    End Sub
+
+    ''' <summary>
+    ''' Water user circuit of zone Index (1-based) in its cooling plant: mean power, flow and
+    ''' temperatures of the zone's emitters.
+    ''' </summary>
+    Public Sub CalcThetaDistrUteC(ByVal Index As Integer)
+        Dim n As Integer = zoneH(Index - 1).IDimpRaffr
+        If n < 1 OrElse n > impRaffr.Count Then Return
+        For i As Integer = 1 To 12
+            impRaffr(n - 1).distrUtenza.circAcqua(Index - 1).PhiAvg(i) = impRaffr(n - 1).emiss(Index - 1).Qih(i)
+        Next
+        CalcThetaDistrUte(impRaffr(n - 1), Index)
+    End Sub
+
+    ''' <summary>
+    ''' Water user circuit of zone c in heating plant n (both 1-based), whose PhiAvg is already set.
+    ''' </summary>
+    Public Sub CalcThetaDistrUteH(ByVal n As Integer, ByVal c As Integer)
+        CalcThetaDistrUte(impRisc(n - 1), c)
+    End Sub
+
+    Private Sub CalcThetaDistrUte(ByVal imp As ClsImpianto, ByVal c As Integer)
+        Dim em As ClsEmissione = imp.emiss(c - 1)
+        Dim circ As ClsCircuito = imp.distrUtenza.circAcqua(c - 1)
+        For i As Integer = 1 To 12
+            ' Setting the emitters' mean power works out their water temperatures and flow.
+            em(i) = circ.PhiAvg(i)
+            circ.ThetaWf(i) = em.ThetaWf(i)
+            circ.ThetaWr(i) = em.ThetaWr(i)
+            circ.ThetaAvg(i) = em.ThetaWavg(i)
+            circ(i) = em.Vavg(i)
+        Next
     End Sub
 
     ''' <summary>

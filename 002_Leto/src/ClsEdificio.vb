@@ -259,11 +259,6 @@ Partial Public Class ClsEdificio
                             ' Runs the duplicate check now that LN carries the handler, since LN
                             ' may already appear elsewhere in ParProg.
                             Par_PropertyChanged(LN, New System.ComponentModel.PropertyChangedEventArgs("Descr"))
-                            ' Forza un ricalcolo poiché la direzione della parete potrebbe essere cambiata
-                            Enumerable.Concat(Me.zoneH, Me.zoneU).ToList.ForEach(Sub(Z)
-                                                                                     Z.Sincronizza2()
-                                                                                     Z.ForzaRicalcolo()
-                                                                                 End Sub)
                         Else
                             bUsed = True
                         End If
@@ -304,11 +299,6 @@ Partial Public Class ClsEdificio
                     If Enumerable.Any(lParUsed) Then
                         If MessageBox.Show(String.Format("Elemento '{0}' utilizzato nel progetto, eliminarlo ovunque?", LV.Descr), "Elimina", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                             RemoveHandler LV.PropertyChanged, AddressOf Par_PropertyChanged
-                            ' Forza un ricalcolo poiché la direzione della parete potrebbe essere cambiata
-                            Enumerable.Concat(Me.zoneH, Me.zoneU).ToList.ForEach(Sub(Z)
-                                                                                     Z.Sincronizza2()
-                                                                                     Z.ForzaRicalcolo()
-                                                                                 End Sub)
                         Else
                             bUsed = True
                         End If

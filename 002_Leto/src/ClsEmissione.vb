@@ -844,6 +844,14 @@ Public Class ClsEmissione
             Return mVavg(Index)
         End Get
     End Property
+    ''' <summary>
+    ''' Mean power (kW) the emitters take in month Index over their active days: Qin / (24 giorni).
+    ''' </summary>
+    Public ReadOnly Property Qih(ByVal Index As Integer) As Double
+        Get
+            Return If(mGiorniAtt(Index) > 0, mQin(Index) / (24 * mGiorniAtt(Index)), 0)
+        End Get
+    End Property
     Public ReadOnly Property DeltaThetaEdes() As Double
 
         Get

@@ -55,6 +55,52 @@ Public Class ClsGeneratore
     Protected mBpriorAcs As Byte 'Priorità dell'acqua calda sanitaria 0- nessuna priorità; 1- decide il servizio invernale; 2- decide il servizio ACS; 3- produzione in abbinamento
     Protected mAnno As Integer
     Public catasto As String = ""
+    ''' <summary>CatGen, the subclass Clone builds.</summary>
+    Public Enum EnumCatGen
+        ScaldaAcqua = -1
+        Generic = 0
+        caldaia = 1
+        PompaCalore = 2
+        biomasse = 3
+        cogeneratore = 4
+        Telerisc = 5
+        SolTerm = 6
+        EmissDir = 7
+    End Enum
+    ''' <summary>Bservizio: 0 heating, 1 hot water, 3 cooling.</summary>
+    Public Enum enumServ
+        risc = 0
+        acs = 1
+        raffr = 3
+    End Enum
+    Public Enum TipoServizio
+        riscaldamento = 0
+        ACS = 1
+        termico = 1
+    End Enum
+    ''' <summary>TipoGen of a cogenerator (FrmCogen.cboTipo + 1).</summary>
+    Public Enum enumGen
+        cogenMotore = 1
+        cogenFC = 2
+        stirling = 3
+    End Enum
+    ''' <summary>TipoCalc of a cogenerator: 2 is the monthly load-profile method.</summary>
+    Public Enum enumCalcGen
+        noCti = 2
+    End Enum
+    ''' <summary>Heat-pump TipoGen, IndElemIn and IndElemOut: list position + 1, 0 not chosen.</summary>
+    Public Enum TipoPompaH
+        daDefinire = 0
+    End Enum
+    Public Enum SorgenteFredda
+        DaDefinire = 0
+        Aria = 1
+        Acqua = 2
+        Terreno = 3
+    End Enum
+    Public Enum PozzoCaldo
+        DaDefinire = 0
+    End Enum
 
 
     Protected mPhiPnTot As Double 'Potenza della sorgente nelle condizioni tipiche di progetto
@@ -492,9 +538,9 @@ Public Class ClsGeneratore
         mQWpNrenTot = 0
         mQWauxTot = 0
 
-        For mese = 1 To 12
+        For mese As Integer = 1 To 12
             Select Case Bservizio
-                Case ClsServizio.TipoServizio.riscaldamento
+                Case TipoServizio.riscaldamento
                     mQHin(mese) = mQin(mese)
                     mQWin(mese) = 0
                     mQHpRen(mese) = mQpRen(mese)
@@ -503,7 +549,7 @@ Public Class ClsGeneratore
                     mQWpNren(mese) = 0
                     mQHaux(mese) = mQaux(mese)
                     mQWaux(mese) = 0
-                Case ClsServizio.TipoServizio.ACS
+                Case TipoServizio.ACS
                     mQHin(mese) = 0
                     mQWin(mese) = mQin(mese)
                     mQHpRen(mese) = 0

@@ -37,11 +37,11 @@ Public Class ClsPompa
     ''' already existing, is ignored and the next table is still attempted. This lets the method run
     ''' on a database that already has some of the tables.
     ''' </summary>
-    Protected Overloads Sub CreaTabella(ByRef cnn As System.Data.OleDb.OleDbConnection)
+    Protected Overloads Sub CreaTabella(ByRef cnn As OleDb.OleDbConnection)
         Dim sql As String
-        Dim cmd As System.Data.OleDb.OleDbCommand
+        Dim cmd As OleDb.OleDbCommand
 
-        cmd = New System.Data.OleDb.OleDbCommand
+        cmd = New OleDb.OleDbCommand
         cmd.Connection = cnn
 
         ' Crea una tabella

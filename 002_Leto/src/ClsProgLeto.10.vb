@@ -181,7 +181,7 @@ Partial Public Class ClsProgLeto
 
             End Try
             'Finito di caricare i parametri mi ri-calcolo i trasmittanze
-            If Not o.bPsiConnoto Then o.CalcPsi()
+            If o.BcalcPsi = 1 Then o.CalcPsi()
             ' The stored U always ends up in Psi, whatever CalcPsi computed just before.
             o.Psi = DbRs("U")
 

@@ -1,5 +1,7 @@
 Imports System.Data.SQLite
 Imports torvemex.base
+Imports enum_CatGen = Leto.ClsGeneratore.EnumCatGen
+Imports enum_servGen = Leto.ClsGeneratore.enumServ
 
 Partial Public Class ClsProgLeto
     Inherits ClsProg

@@ -330,7 +330,7 @@ Partial Public Class ClsProgLeto
                 If Not rdr Is Nothing Then
                     While rdr.Read
                         ' IDs 8 and 9 fill single flags and ignore valEta. Every other ID indexes
-                        ' Beta and ValEta directly. A failing row ends the whole loop, with no
+                        ' BcorrEta and ValEta directly. A failing row ends the whole loop, with no
                         ' reader close.
                         Select Case CInt(rdr("ID"))
                             Case 8
@@ -338,7 +338,7 @@ Partial Public Class ClsProgLeto
                             Case 9
                                 .Bvalv = CByte(rdr("bCorrEta"))
                             Case Else
-                                .Beta(CInt(rdr("ID"))) = CByte(rdr("bCorrEta"))
+                                .BcorrEta(CInt(rdr("ID"))) = CByte(rdr("bCorrEta"))
                                 .ValEta(CInt(rdr("ID"))) = CDbl(rdr("valEta"))
                         End Select
                     End While

@@ -7,8 +7,6 @@ Imports torvemex.base
 Partial Public Class ClsProgLeto
     Inherits ClsProg
 
-    Public Overrides Property Clima As ClsClima
-
 
     ''' <summary>
     ''' Returns the reference thermal-bridge value for bridge type ct in the current climate zone.
@@ -47,7 +45,7 @@ Partial Public Class ClsProgLeto
     ''' Opens conn itself and always closes it in Finally, so the caller must pass a closed
     ''' connection. Errors are shown to the user and not rethrown.
     ''' </summary>
-    Public Overrides Async Function Salva(conn As OleDbConnection) As Task
+    Public Overrides Async Function SalvaAsync(conn As OleDbConnection) As Task
 
         conn.Open()
         Dim el As FrmMainLeto = FrmMainLeto
@@ -150,7 +148,7 @@ Partial Public Class ClsProgLeto
     ''' Opens cnn itself, so a failure in OpenAsync reaches the caller without the message box.
     ''' Errors after that are shown and swallowed. The same instance is returned either way.
     ''' </summary>
-    Public Overrides Async Function Apri(cnn As SQLiteConnection) As Task(Of ClsProg)
+    Public Overrides Async Function ApriAsync(cnn As SQLiteConnection) As Task(Of ClsProg)
 
         Await cnn.OpenAsync()
         Dim el As FrmMainLeto = FrmMainLeto
@@ -271,7 +269,7 @@ Partial Public Class ClsProgLeto
     ''' Opens cnn itself and closes it in Finally. A failure in OpenAsync reaches the caller
     ''' directly. Later errors are shown and the same instance is still returned.
     ''' </summary>
-    Public Overrides Async Function Apri(cnn As OleDbConnection) As Task(Of ClsProg)
+    Public Overrides Async Function ApriAsync(cnn As OleDbConnection) As Task(Of ClsProg)
         Await cnn.OpenAsync()
         Dim el As FrmMainLeto = FrmMainLeto
         Try

@@ -160,7 +160,7 @@ Partial Public Class ClsProgLeto
             VerGen(i)
         Next
     End Sub
-    Private Sub ApriCertif(cnn As System.Data.OleDb.OleDbConnection)
+    Private Sub ApriCertif(cnn As OleDb.OleDbConnection)
         Dim cmd = New OleDbCommand("SELECT * FROM certificati ORDER BY ID", cnn)
         Try
             Dim rs As OleDbDataReader = cmd.ExecuteReader

@@ -7,7 +7,7 @@ Public Class ClsScaldaAcqua
 
     Private mVersione As Byte
 
-    Public Overrides Sub Salva(ByRef cnn As System.Data.OleDb.OleDbConnection, ByVal IDimp As Integer, ByVal IDgen As Integer)
+    Public Overrides Sub Salva(ByRef cnn As OleDb.OleDbConnection, ByVal IDimp As Integer, ByVal IDgen As Integer)
         ' The base record is written first. The scld row holds only the version, keyed by IDimp
         ' and ID.
         MyBase.Salva(cnn, IDimp, IDgen)
@@ -33,7 +33,7 @@ Public Class ClsScaldaAcqua
     End Sub
 
 
-    Public Overrides Sub Apri(ByRef cnn As System.Data.OleDb.OleDbConnection, ByVal IDimp As Integer, ByVal IDgen As Integer)
+    Public Overrides Sub Apri(ByRef cnn As OleDb.OleDbConnection, ByVal IDimp As Integer, ByVal IDgen As Integer)
         MyBase.Apri(cnn, IDimp, IDgen)
 
         Dim dbCMD As New OleDb.OleDbCommand("Select * FROM scld WHERE IDimp=" & IDimp & " And ID = " & IDgen, cnn)
@@ -52,7 +52,7 @@ Public Class ClsScaldaAcqua
 
     End Sub
 
-    Private Sub CreaTabella(ByRef cnn As System.Data.OleDb.OleDbConnection)
+    Private Sub CreaTabella(ByRef cnn As OleDb.OleDbConnection)
         Dim sSQL As String
 
         sSQL = "CREATE TABLE scld (

@@ -310,17 +310,17 @@ Public Class ClsStrutt
             Ht = mHt
         End Get
     End Property
-    Public ReadOnly Property HtOpa() As Double
+    Public ReadOnly Property HtOpa() As Double Implements ClsInvolucro.IStruttura.HtOpa
         Get
             HtOpa = mHtOpa
         End Get
     End Property
-    Public ReadOnly Property HtFin() As Double
+    Public ReadOnly Property HtFin() As Double Implements ClsInvolucro.IStruttura.HtFin
         Get
             HtFin = mHtFin
         End Get
     End Property
-    Public ReadOnly Property HtPon() As Double
+    Public ReadOnly Property HtPon() As Double Implements ClsInvolucro.IStruttura.HtPon
         Get
             HtPon = mHtPon
         End Get

@@ -189,9 +189,9 @@ Public Class ClsStruttGraf
             ' i or j equal to 0 is the ElemPrinc record written by Salva. Grid cells use 1-based i
             ' and j.
             If RS("i") * RS("j") = 0 Then
-                ElemPrinc = e.Clone
+                ElemPrinc = e.Clone(False)
             Else
-                Elementi(RS("i") - 1)(RS("j") - 1) = e.Clone
+                Elementi(RS("i") - 1)(RS("j") - 1) = e.Clone(False)
             End If
         Loop
         RS.Close()

@@ -59,6 +59,23 @@ Public Class ClsTubo
     Private mAlpha As Double = 0.6  'Fattore di assorbimento della muratura all'esterno
     Private mBetaE As Double = 10   'Fattore di scambio termico superficiale esterno in W/mq
     Public PhiL(12) As Double
+    ''' <summary>Bubic: the 1-based entries of the location list in frmUtubiAcqua.</summary>
+    Public Enum Ubicazione
+        Non_riscaldato = 1                              'corrente all'esterno
+        non_risc_regione_sup = 2                        'in centrale termica
+        serra = 3                                       'in ambiente climatizzato
+        soffitta_orizz_ventilata = 4                    'incassata, dentro l'isolamento
+        muro_soffitto_verso_locale_non_riscaldato = 5   'incassata, fuori dall'isolamento
+        cavedio = 6                                     'incassata in struttura non isolata
+        soffitta_orizz_non_ventilata = 7                'incassata in struttura interna
+        senza_medianera = 8                             'interrata
+        muratura_verso_locale_non_risc = 9              'in ambiente non climatizzato
+        muro_controterra = 10                           'incassata verso ambiente non riscaldato
+    End Enum
+    ''' <summary>bDistr of hot-water pipes: 1 is the recirculation loop.</summary>
+    Public Enum Distribuzione
+        circolazione = 1
+    End Enum
 
     Public Sub Salva(ByRef cnn As OleDbConnection, IDimp As Integer, bServizio As Byte, bDistr As Byte, IDcirc As Integer, IDtubo As Integer)
         ' Any DELETE failure is taken to mean the tables are missing, and CreaTabella creates all

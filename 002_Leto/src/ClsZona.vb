@@ -711,7 +711,7 @@ Public Class ClsZona
     ''' </summary>
     Public Function CopertRisc() As Double
         Dim Ris As Double = 0
-        For Each val In maxImpRisc
+        For Each val As Double In maxImpRisc
             Ris += val
         Next
         Return Ris

@@ -55,7 +55,7 @@ Public Class FrmClima
     Private Sub CaricaProv()
         cboProv.Items.Clear()
 
-        Using cmdProv As New System.Data.OleDb.OleDbCommand("SELECT ID, sigla, prov FROM prov ORDER BY prov", Prog.Clima.ConnCli)
+        Using cmdProv As New OleDb.OleDbCommand("SELECT ID, sigla, prov FROM prov ORDER BY prov", Prog.Clima.ConnCli)
             Using readerProv As OleDb.OleDbDataReader = cmdProv.ExecuteReader
                 Do While readerProv.Read
                     Dim ck As ClsCboItem
@@ -74,7 +74,7 @@ Public Class FrmClima
     Private Sub CaricaLocalita()
         cboLoc.Items.Clear()
 
-        Using cmdLoc As New System.Data.OleDb.OleDbCommand("SELECT IDloc, nome FROM localita ORDER BY nome", Prog.Clima.ConnCliUte)
+        Using cmdLoc As New OleDb.OleDbCommand("SELECT IDloc, nome FROM localita ORDER BY nome", Prog.Clima.ConnCliUte)
             Using readerLoc As OleDb.OleDbDataReader = cmdLoc.ExecuteReader
                 Do While readerLoc.Read
                     Dim ck As ClsCboItem
@@ -180,7 +180,7 @@ Public Class FrmClima
         lblIstat.Text = ""
         LblCodCat.Text = ""
 
-        Using cmdComuni As New System.Data.OleDb.OleDbCommand("", Prog.Clima.ConnCli)
+        Using cmdComuni As New OleDb.OleDbCommand("", Prog.Clima.ConnCli)
             cmdComuni.CommandText = "SELECT ID, sigla, comune FROM comuni WHERE sigla=@sigla ORDER BY comune"
             cmdComuni.Parameters.AddWithValue("@sigla", Prog.Clima.Sigla)
 

@@ -147,7 +147,7 @@ Public Class FrmElementi
                 conn.Open()
                 Using fimp As New FrmImporta()
                     fimp.item = New ClsPareteLeto()
-                    fimp.cmd = New Data.OleDb.OleDbCommand("", conn)
+                    fimp.cmd = New OleDb.OleDbCommand("", conn)
                     fimp.CallAddItem = Sub(item As ClsInvolucro) Prog.edif.ParProg.Add(DirectCast(item, ClsPareteLeto))
                     fimp.ShowDialog()
                 End Using
@@ -342,7 +342,7 @@ Public Class FrmElementi
                 conn.Open()
                 Using fimp As New FrmImporta()
                     fimp.item = New ClsFinestra()
-                    fimp.cmd = New Data.OleDb.OleDbCommand("", conn)
+                    fimp.cmd = New OleDb.OleDbCommand("", conn)
                     fimp.CallAddItem = Sub(item As ClsInvolucro) Prog.edif.FinProg.Add(DirectCast(item, ClsFinestra))
                     fimp.ShowDialog()
                 End Using
@@ -526,7 +526,7 @@ Public Class FrmElementi
                 conn.Open()
                 Using fimp As New FrmImporta()
                     fimp.item = New ClsGiunto()
-                    fimp.cmd = New Data.OleDb.OleDbCommand("", conn)
+                    fimp.cmd = New OleDb.OleDbCommand("", conn)
                     fimp.CallAddItem = Sub(item As ClsInvolucro) Prog.edif.PonProg.Add(DirectCast(item, ClsGiunto))
                     fimp.GrdImp.Tag = Prog.edif.bMisInt
                     fimp.ShowDialog()

@@ -570,7 +570,7 @@ Partial Class FrmSolTermProg
         '
         'BtnInfo
         '
-        Me.BtnInfo.BackgroundImage = torvemex.base.My.Resources.Resources.info
+        Me.BtnInfo.BackgroundImage = My.Resources.Resources.info
         Me.BtnInfo.BackgroundImageLayout = ImageLayout.Center
         Me.BtnInfo.Location = New Point(44, 46)
         Me.BtnInfo.Name = "BtnInfo"

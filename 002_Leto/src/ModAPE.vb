@@ -20,7 +20,7 @@ Partial Module ModAPE
         dt.volume_riscaldato = ZenvozoUtil.VirgPunto(cert.VolL.ToString("0.00"))
         dt.rapporto_sv = ZenvozoUtil.VirgPunto(cert.SV.ToString("0.0000"))
 
-        Dim request As WebRequest = WebRequest.Create("https://services-duee.enea.it/api/edificisimili/request")
+        Dim request As WebRequest = WebRequest.Create(My.Settings.UrlEnea & "/api/edificisimili/request")
         request.Method = "POST"
         request.ContentType = "application/json; charset=utf-8"
         ' The body is written here, outside the Try, so a failure while sending it reaches the

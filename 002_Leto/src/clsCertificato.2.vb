@@ -41,6 +41,17 @@ Public Class ClsCertificato
     Public bVerEst As Byte ' Verifica requisiti minimi involucro
     Public indHnd As Integer
     Public indCnd As Integer
+    ''' <summary>
+    ''' Envelope quality: 1 winter (indHnd), 2 summer (indCnd); 1 high, 2 medium, 3 low, 0 not worked out.
+    ''' </summary>
+    Public Property Qualita(ByVal i As Integer) As Integer
+        Get
+            Return If(i = 1, indHnd, indCnd)
+        End Get
+        Set(value As Integer)
+            If i = 1 Then indHnd = value Else indCnd = value
+        End Set
+    End Property
     Private mQHndFabbr As Double
     Private mQCndFabbr As Double
     Private mQHndImp As Double

@@ -31,7 +31,7 @@ Public Class ClsDistribuzione
     Private mQauxWtot As Double
     Private mQauxAtot As Double
     Public Bassente As Byte = 0
-    Public Overloads Sub Salva(ByRef cnn As System.Data.OleDb.OleDbConnection, IDimp As Integer)
+    Public Overloads Sub Salva(ByRef cnn As OleDb.OleDbConnection, IDimp As Integer)
 
         Dim strSql As String
         strSql = "DELETE FROM distrib WHERE IDimp=" & IDimp & " AND bServizio=" & mBservizio & " AND tipoDistr=" & mTipoDistr
@@ -190,7 +190,7 @@ Public Class ClsDistribuzione
 
     End Sub
 
-    Public Overloads Sub Apri(ByRef cnn As System.Data.OleDb.OleDbConnection, ByVal IDimp As Integer)
+    Public Overloads Sub Apri(ByRef cnn As OleDb.OleDbConnection, ByVal IDimp As Integer)
 
         Dim cmd As New OleDbCommand("SELECT * FROM distrib WHERE IDimp=" & IDimp & " AND bServizio=" & mBservizio & " AND tipoDistr=" & mTipoDistr, cnn)
         Dim dr As OleDbDataReader = cmd.ExecuteReader()

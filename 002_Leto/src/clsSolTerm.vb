@@ -652,10 +652,10 @@ Public Class ClsSolTerm
 
         If mArea = 0 Then
             For fi = 1 To 12
-                sttSistH.set_Qout(fi, 0)
-                sttSistW.set_Qout(fi, 0)
-                sttSistH.set_Qin(fi, 0)
-                sttSistW.set_Qin(fi, 0)
+                sttSistH.Qout(fi) = 0
+                sttSistW.Qout(fi) = 0
+                sttSistH.Qin(fi) = 0
+                sttSistW.Qin(fi) = 0
             Next
             Exit Sub
         End If
@@ -690,9 +690,9 @@ Public Class ClsSolTerm
 
             ' This guard also keeps the divisions by mPh(fi) * mQout(fi) below away from zero.
             If (mPh(fi) * mQout(fi) = 0) Or mArea = 0 Then
-                sttSistH.set_Qin(fi, 0)
-                sttSistH.set_Qout(fi, 0)
-                sttSistH.set_Qaux(fi, 0)
+                sttSistH.Qin(fi) = 0
+                sttSistH.Qout(fi) = 0
+                sttSistH.Qaux(fi) = 0
             Else
                 'calcola il rapporto di forma
                 If sttSistH.Vnom = 0 Or mNrAcc = 0 Then
@@ -733,15 +733,15 @@ Public Class ClsSolTerm
                 etaSol = a * sttSistH.Y(fi) + b * sttSistH.X(fi) + c * sttSistH.Y(fi) ^ 2 _
                     + d * sttSistH.X(fi) ^ 2 + e * sttSistH.Y(fi) ^ 3 + f * sttSistH.X(fi) ^ 3
 
-                sttSistH.set_Qout(fi, mPh(fi) * mQout(fi) * etaSol)
-                If sttSistH.get_Qout(fi) < 0 Then sttSistH.set_Qout(fi, 0)
+                sttSistH.Qout(fi) = mPh(fi) * mQout(fi) * etaSol
+                If sttSistH.Qout(fi) < 0 Then sttSistH.Qout(fi) = 0
 
             End If
 
             If (mPw(fi) * mQout(fi) = 0) Or mArea = 0 Then
-                sttSistW.set_Qin(fi, 0)
-                sttSistW.set_Qout(fi, 0)
-                sttSistW.set_Qaux(fi, 0)
+                sttSistW.Qin(fi) = 0
+                sttSistW.Qout(fi) = 0
+                sttSistW.Qaux(fi) = 0
             Else
                 'calcola il rapporto di forma
                 If sttSistW.Vnom = 0 Or mNrAcc = 0 Then
@@ -774,9 +774,9 @@ Public Class ClsSolTerm
                 etaSol = a * sttSistW.Y(fi) + b * sttSistW.X(fi) + c * sttSistW.Y(fi) ^ 2 _
                     + d * sttSistW.X(fi) ^ 2 + e * sttSistW.Y(fi) ^ 3 + f * sttSistW.X(fi) ^ 3
 
-                sttSistW.set_Qout(fi, mPw(fi) * mQout(fi) * etaSol)
+                sttSistW.Qout(fi) = mPw(fi) * mQout(fi) * etaSol
 
-                If sttSistW.get_Qout(fi) < 0 Then sttSistW.set_Qout(fi, 0)
+                If sttSistW.Qout(fi) < 0 Then sttSistW.Qout(fi) = 0
 
             End If
         Next
@@ -802,7 +802,7 @@ Public Class ClsSolTerm
 
         mQlTot = 0
         For i = 1 To 12
-            mQl(i) = etaPerd * (mQout(i) - sttSistH.get_Qout(i) - sttSistW.get_Qout(i))
+            mQl(i) = etaPerd * (mQout(i) - sttSistH.Qout(i) - sttSistW.Qout(i))
             If mQl(i) < 0 Then mQl(i) = 0
             mQlTot = mQlTot + mQl(i)
 
@@ -824,11 +824,11 @@ Public Class ClsSolTerm
         For i = 1 To 12
             ' When the requirement exceeds the solar output, mQin is replaced by the solar output
             ' and the remainder stays in mQres. Otherwise mQres is zero and mQin keeps its value.
-            mQres(i) = mQin(i) - (sttSistH.get_Qout(i) + sttSistW.get_Qout(i))
+            mQres(i) = mQin(i) - (sttSistH.Qout(i) + sttSistW.Qout(i))
             If mQres(i) < 0 Then
                 mQres(i) = 0
             Else
-                mQin(i) = (sttSistH.get_Qout(i) + sttSistW.get_Qout(i))
+                mQin(i) = (sttSistH.Qout(i) + sttSistW.Qout(i))
             End If
 
             ' A month with no demand counts as fully covered. Example: Qout 1000, Qres 400 gives
@@ -898,12 +898,12 @@ Public Class ClsSolTerm
         ' returns.
         If mArea = 0 Then
             For i = 1 To 12
-                sttSistH.set_Qout(i, 0)
-                sttSistW.set_Qout(i, 0)
-                sttSistH.set_Qin(i, 0)
-                sttSistW.set_Qin(i, 0)
-                sttSistH.set_Qaux(i, 0)
-                sttSistW.set_Qaux(i, 0)
+                sttSistH.Qout(i) = 0
+                sttSistW.Qout(i) = 0
+                sttSistH.Qin(i) = 0
+                sttSistW.Qin(i) = 0
+                sttSistH.Qaux(i) = 0
+                sttSistW.Qaux(i) = 0
             Next
             Exit Sub
         End If
@@ -912,23 +912,23 @@ Public Class ClsSolTerm
         For i = 1 To 12
 
             If mBaux = 0 Then
-                sttSistH.set_Qaux(i, 0)
+                sttSistH.Qaux(i) = 0
             Else
                 ' Spreads Waux * 2 over the months in proportion to pannello.Im. Heating is
                 ' weighted by Prog.Clima.Risc(i) over pannello.IriscTot, hot water over
                 ' pannello.Itot, and each is scaled by its share.
-                sttSistH.set_Qaux(i, mWaux * 2 * pannello.Im(i) * Prog.Clima.Risc(i) * mPh(i) / pannello.IriscTot)
+                sttSistH.Qaux(i) = mWaux * 2 * pannello.Im(i) * Prog.Clima.Risc(i) * mPh(i) / pannello.IriscTot
             End If
 
             If mBaux = 0 Then
-                sttSistW.set_Qaux(i, 0)
+                sttSistW.Qaux(i) = 0
             Else
 
-                sttSistW.set_Qaux(i, mWaux * 2 * pannello.Im(i) * mPw(i) / pannello.Itot)
+                sttSistW.Qaux(i) = mWaux * 2 * pannello.Im(i) * mPw(i) / pannello.Itot
             End If
 
 
-            mQaux(i) = sttSistH.get_Qaux(i) + sttSistW.get_Qaux(i)
+            mQaux(i) = sttSistH.Qaux(i) + sttSistW.Qaux(i)
             mQauxTot = mQauxTot + mQaux(i)
 
         Next i

@@ -206,6 +206,7 @@ Public Class FrmImpRiscUta
 
     Private Sub BtnRec_Click(sender As Object, e As EventArgs) Handles btnRec.Click
 
+        frmRec.indImp = indImp
         frmRec.ShowDialog()
         ' Assigning the text triggers the same recalculation as typing a new efficiency.
         txtEtaRe.Text = risc.uta.rec.Eta.ToString("0.00")

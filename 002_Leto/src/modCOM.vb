@@ -1,5 +1,5 @@
 Imports torvemex.base
-Module modCom
+Partial Module modCom
     Public config As Integer = 2
 
     ''' <summary>

@@ -14,7 +14,7 @@ Module modIO
     ''' name first.
     ''' </summary>
     Public sFile As String
-    Public connLeto As System.Data.OleDb.OleDbConnection
+    Public connLeto As OleDb.OleDbConnection
     ''' <summary>
     ''' This is the upper bound for rows scanned in every sheet. Data rows start at 5, so at most
     ''' rows 5 to 2999 are read.
@@ -1184,7 +1184,7 @@ Module modIO
     ''' </summary>
     ''' <remarks></remarks>
     Public Async Function SalvaProgLeto() As Task
-        Dim dbProgLeto As System.Data.OleDb.OleDbConnection
+        Dim dbProgLeto As OleDb.OleDbConnection
         Dim pProgLeto As String
         ' With no current file the user picks one. Closing the dialog leaves FileName empty, and
         ' nothing is saved.
@@ -1214,10 +1214,10 @@ Module modIO
             Application.UseWaitCursor = False
             Exit Function
         End Try
-        dbProgLeto = New System.Data.OleDb.OleDbConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.access, pProgLeto, ""))
+        dbProgLeto = New OleDb.OleDbConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.access, pProgLeto, ""))
         ' The connection is disposed before the copy, so the database file is no longer held open.
         Try
-            Await Prog.Salva(dbProgLeto)
+            Await Prog.SalvaAsync(dbProgLeto)
         Finally
             dbProgLeto.Dispose()
         End Try
@@ -1255,11 +1255,11 @@ Module modIO
             ' the two formats apart. Anything else is opened as an Access database through OleDb.
             If New System.IO.StreamReader(sFile).ReadLine.StartsWith("SQLite") Then
                 Using dbProgLeto = New System.Data.SQLite.SQLiteConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.sqlite, sFile, ""))
-                    Prog = Await Leto.Prog.Apri(dbProgLeto)
+                    Prog = Await Leto.Prog.ApriAsync(dbProgLeto)
                 End Using
             Else
-                Using dbProgLeto = New System.Data.OleDb.OleDbConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.access, sFile, ""))
-                    Prog = Await Leto.Prog.Apri(dbProgLeto)
+                Using dbProgLeto = New OleDb.OleDbConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.access, sFile, ""))
+                    Prog = Await Leto.Prog.ApriAsync(dbProgLeto)
                 End Using
             End If
         Catch ex As Exception

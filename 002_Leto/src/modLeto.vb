@@ -30,6 +30,46 @@ Module modLeto
         BOC = 3
         PAN = 4
     End Enum
+    ''' <summary>Service codes of plants (bServizio): 0 heating, 1 hot water, 3 cooling.</summary>
+    Public Enum TipoImpianto
+        iRiscaldamento = 0
+        iAcquaCalda = 1
+        iRaffrescamento = 3
+    End Enum
+    Public Enum Servizio
+        risc = 0
+        acs = 1
+        frigo = 3
+        RAFFR = 3
+    End Enum
+    ''' <summary>Generator categories (CatGen) by energy carrier; 4 is cogeneration.</summary>
+    Public Enum CatEnergia
+        serCO = 4
+    End Enum
+    ''' <summary>Zone uses (DestUso) that keep one sub-zone as large as the zone: 1 residential, 18 industrial.</summary>
+    Public Enum E_Uso
+        Servizi = 1
+        AltriUsi = 18
+    End Enum
+    ''' <summary>Zone types (ClsZona.Tipo): 0 heated, then the unheated kinds of StipoZona.</summary>
+    Public Enum TipoZonaEn
+        riscaldata = 0
+    End Enum
+    Public Enum TIPO_ZONA
+        INTERRATO = 1
+        SERRA = 2
+        ALTRA = 3
+        SOTTOTETTO = 4
+        CIRCOLAZIONE = 5
+    End Enum
+    ''' <summary>Unheated zone whose ground floor is stored (basement, ClsZona.Tipo 1).</summary>
+    Public Enum enClasseAmb
+        HeatedGarage = 1
+    End Enum
+    ''' <summary>ClsDatiCert.tipoCert of the conventional (Superbonus) certificate: 10 before, 11 after the works.</summary>
+    Public Enum tipocertificazione
+        convenzionale = 10
+    End Enum
     Public Sub CaricaTermEmiss(ByRef emiss As ClsEmissione, ByRef txtDescr As TextBox, _
                                       ByRef cboEmiss As ComboBox, ByRef cboTipo As ComboBox, _
                                       ByRef txtThetaF As TextBox, ByRef txtThetaR As TextBox, _

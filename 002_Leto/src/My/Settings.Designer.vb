@@ -53,6 +53,15 @@ Namespace My
                 Return CType(Me("modBCTSConnectionString"),String)
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://services-duee.enea.it")>  _
+        Public ReadOnly Property UrlEnea() As String
+            Get
+                Return CType(Me("UrlEnea"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 

@@ -229,6 +229,26 @@ Namespace My.Resources
         '''<summary>
         '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
         '''</summary>
+        Friend ReadOnly Property frecciaGiu() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("frecciaGiu", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
+        '''</summary>
+        Friend ReadOnly Property frecciaGiuN() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("frecciaGiuN", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
+        '''</summary>
         Friend ReadOnly Property frecciaRotAntiOrario() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("frecciaRotAntiOrario", resourceCulture)
@@ -242,6 +262,56 @@ Namespace My.Resources
         Friend ReadOnly Property frecciaRotOrario() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("frecciaRotOrario", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
+        '''</summary>
+        Friend ReadOnly Property frecciaSu() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("frecciaSu", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
+        '''</summary>
+        Friend ReadOnly Property frecciaSuN() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("frecciaSuN", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
+        '''</summary>
+        Friend ReadOnly Property Icona_finestre() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("Icona_finestre", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
+        '''</summary>
+        Friend ReadOnly Property Icona_opaco() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("Icona_opaco", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
+        '''</summary>
+        Friend ReadOnly Property Icona_pontitermici() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("Icona_pontitermici", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
             End Get
         End Property
@@ -272,6 +342,26 @@ Namespace My.Resources
         Friend ReadOnly Property iconaPan() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("iconaPan", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
+        '''</summary>
+        Friend ReadOnly Property info() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("info", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Cerca una risorsa localizzata di tipo System.Drawing.Bitmap.
+        '''</summary>
+        Friend ReadOnly Property info1() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("info1", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
             End Get
         End Property
