@@ -3,6 +3,8 @@
 -- statements and UpdateCampo calls write, and the fields its readers (dr("col")) read.
 -- Both files are built from this one script; every column has a default so that a reader never
 -- meets NULL where the code converts with CDbl/CInt.
+-- emissProg (ClsEmissione with zone 0) has the columns of emiss, datiRelDM those of datiRel;
+-- datiRelDM and erog are read only by the SQLite project path (ApriAsync(SQLiteConnection)).
 CREATE TABLE accum (IDimp INTEGER DEFAULT 0, ID INTEGER DEFAULT 0, descr TEXT DEFAULT '', bServizio BYTE DEFAULT 0, bCalcKboll BYTE DEFAULT 0, Ss DOUBLE DEFAULT 0, ds DOUBLE DEFAULT 0, lambdaS DOUBLE DEFAULT 0, Kboll DOUBLE DEFAULT 0, thetaS DOUBLE DEFAULT 0, bUbic BYTE DEFAULT 0, IDnonRisc INTEGER DEFAULT 0);
 CREATE TABLE anagr (committente TEXT DEFAULT '', indirizzo TEXT DEFAULT '', telefono TEXT DEFAULT '', email TEXT DEFAULT '', esecutore TEXT DEFAULT '', commento TEXT DEFAULT '');
 CREATE TABLE ascensori (ID INTEGER DEFAULT 0, Tipo TEXT DEFAULT '', descr TEXT DEFAULT '', Anno INTEGER DEFAULT 0, mill DOUBLE DEFAULT 0, IndFreq BYTE DEFAULT 0, Cd INTEGER DEFAULT 0, NrFerm BYTE DEFAULT 0, H DOUBLE DEFAULT 0, P DOUBLE DEFAULT 0, TipoImp BYTE DEFAULT 0, TipoArg BYTE DEFAULT 0, BmassaBil BYTE DEFAULT 0, k DOUBLE DEFAULT 0, Espc DOUBLE DEFAULT 0, indQuadro BYTE DEFAULT 0, Binverter BYTE DEFAULT 0, tipoIll BYTE DEFAULT 0, Bspegn BYTE DEFAULT 0, nrImp BYTE DEFAULT 1, BmanovraColl BYTE DEFAULT 0, Eapp DOUBLE DEFAULT 0, Eill DOUBLE DEFAULT 0, Ealtri DOUBLE DEFAULT 0, Dgen BYTE DEFAULT 31, Dfeb BYTE DEFAULT 28, Dmar BYTE DEFAULT 31, Dapr BYTE DEFAULT 30, Dmag BYTE DEFAULT 31, Dgiu BYTE DEFAULT 30, Dlug BYTE DEFAULT 31, Dago BYTE DEFAULT 31, Dset BYTE DEFAULT 30, Dott BYTE DEFAULT 31, Dnov BYTE DEFAULT 30, Ddic BYTE DEFAULT 31);

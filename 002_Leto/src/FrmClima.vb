@@ -486,7 +486,7 @@ Public Class FrmClima
 
     Private Sub ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AnnoToolStripMenuItem.Click, MeseToolStripMenuItem.Click
         Dim mese As Boolean = sender Is MeseToolStripMenuItem
-        Prog.ApriClima(mese)
+        Prog.ApriClima(Not mese) ' annual data are hourly (ClsClimaOra)
         ' Only after a completed import is the list reloaded and the new location selected by ID.
         If Prog.Clima.Importa Then
             CaricaLocalita()

@@ -43,5 +43,4 @@ Partial Public Class FrmPompaC
     ''' nonzero value counts as true. Comparing it to True therefore matches only -1, while testing
     ''' it directly matches every nonzero value.
     ''' </summary>
-    Dim bSalva As Integer
 End Class

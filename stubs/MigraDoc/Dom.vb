@@ -49,37 +49,27 @@ Namespace MigraDoc.DocumentObjectModel
         Public Sub New(points As Double)
             _pt = points : _set = True
         End Sub
-        Public ReadOnly Property IsEmpty As Boolean
+        Friend ReadOnly Property IsEmpty As Boolean
             Get
                 Return Not _set
             End Get
         End Property
-        Public ReadOnly Property Point As Double
+        Friend ReadOnly Property Point As Double
             Get
                 Return _pt
             End Get
         End Property
-        Public ReadOnly Property Centimeter As Double
-            Get
-                Return _pt / 72 * 2.54
-            End Get
-        End Property
-        Public ReadOnly Property Millimeter As Double
-            Get
-                Return _pt / 72 * 25.4
-            End Get
-        End Property
-        Public Shared ReadOnly Empty As New Unit
+        Friend Shared ReadOnly Empty As New Unit
         Public Shared Function FromPoint(v As Double) As Unit
             Return New Unit(v)
         End Function
         Public Shared Function FromCentimeter(v As Double) As Unit
             Return New Unit(v * 72 / 2.54)
         End Function
-        Public Shared Function FromMillimeter(v As Double) As Unit
+        Friend Shared Function FromMillimeter(v As Double) As Unit
             Return New Unit(v * 72 / 25.4)
         End Function
-        Public Shared Function Parse(s As String) As Unit
+        Friend Shared Function Parse(s As String) As Unit
             s = If(s, "").Trim().ToLowerInvariant()
             If s = "" Then Return Empty
             Dim i = s.Length
@@ -105,15 +95,6 @@ Namespace MigraDoc.DocumentObjectModel
         Public Shared Widening Operator CType(v As Integer) As Unit
             Return New Unit(v)
         End Operator
-        Public Shared Narrowing Operator CType(u As Unit) As Double
-            Return u._pt
-        End Operator
-        Public Shared Operator +(a As Unit, b As Unit) As Unit
-            Return New Unit(a._pt + b._pt)
-        End Operator
-        Public Shared Operator -(a As Unit, b As Unit) As Unit
-            Return New Unit(a._pt - b._pt)
-        End Operator
         Public Overrides Function ToString() As String
             Return _pt.ToString("0.###", CultureInfo.InvariantCulture) & "pt"
         End Function
@@ -121,43 +102,43 @@ Namespace MigraDoc.DocumentObjectModel
 
     Public Structure Color
         Private _argb As UInteger, _set As Boolean
-        Public Sub New(argb As UInteger)
+        Friend Sub New(argb As UInteger)
             _argb = argb : _set = True
         End Sub
         Public Sub New(r As Byte, g As Byte, b As Byte)
             Me.New(&HFF000000UI Or (CUInt(r) << 16) Or (CUInt(g) << 8) Or b)
         End Sub
-        Public ReadOnly Property IsEmpty As Boolean
+        Friend ReadOnly Property IsEmpty As Boolean
             Get
                 Return Not _set
             End Get
         End Property
-        Public ReadOnly Property Argb As UInteger
+        Friend ReadOnly Property Argb As UInteger
             Get
                 Return _argb
             End Get
         End Property
-        Public ReadOnly Property A As Byte
+        Friend ReadOnly Property A As Byte
             Get
                 Return CByte(_argb >> 24)
             End Get
         End Property
-        Public ReadOnly Property R As Byte
+        Friend ReadOnly Property R As Byte
             Get
                 Return CByte((_argb >> 16) And &HFFUI)
             End Get
         End Property
-        Public ReadOnly Property G As Byte
+        Friend ReadOnly Property G As Byte
             Get
                 Return CByte((_argb >> 8) And &HFFUI)
             End Get
         End Property
-        Public ReadOnly Property B As Byte
+        Friend ReadOnly Property B As Byte
             Get
                 Return CByte(_argb And &HFFUI)
             End Get
         End Property
-        Public Shared Function FromArgb(a As Byte, r As Byte, g As Byte, b As Byte) As Color
+        Friend Shared Function FromArgb(a As Byte, r As Byte, g As Byte, b As Byte) As Color
             Return New Color((CUInt(a) << 24) Or (CUInt(r) << 16) Or (CUInt(g) << 8) Or b)
         End Function
         Public Shared Function FromRgb(r As Byte, g As Byte, b As Byte) As Color
@@ -288,7 +269,7 @@ Namespace MigraDoc.DocumentObjectModel
                 _color = v
             End Set
         End Property
-        Public Function Clone() As Font
+        Friend Function Clone() As Font
             Return DirectCast(MemberwiseClone(), Font)
         End Function
         ''' <summary>Lays the values set here over <paramref name="b"/>.</summary>
@@ -322,14 +303,6 @@ Namespace MigraDoc.DocumentObjectModel
                 _color = v
             End Set
         End Property
-        Public Property Visible As Boolean
-            Get
-                Return _visible.GetValueOrDefault(True)
-            End Get
-            Set(v As Boolean)
-                _visible = v
-            End Set
-        End Property
         ''' <summary>Removes the border: nothing is drawn on this side.</summary>
         Public Sub Clear()
             _visible = False : _width = Unit.Empty : _color = Nothing
@@ -359,14 +332,6 @@ Namespace MigraDoc.DocumentObjectModel
                 _color = v
             End Set
         End Property
-        Public Property Visible As Boolean
-            Get
-                Return _visible.GetValueOrDefault(True)
-            End Get
-            Set(v As Boolean)
-                _visible = v
-            End Set
-        End Property
         Public ReadOnly Property Top As Border
             Get
                 Return _t
@@ -391,7 +356,7 @@ Namespace MigraDoc.DocumentObjectModel
             _width = Unit.Empty : _color = Nothing : _visible = False
             _t.Clear() : _b.Clear() : _l.Clear() : _r.Clear()
         End Sub
-        Public Function Clone() As Borders
+        Friend Function Clone() As Borders
             Dim c = DirectCast(MemberwiseClone(), Borders)
             c._t = _t.Copy : c._b = _b.Copy : c._l = _l.Copy : c._r = _r.Copy
             Return c
@@ -433,7 +398,7 @@ Namespace MigraDoc.DocumentObjectModel
                 _color = v
             End Set
         End Property
-        Public Function Clone() As Shading
+        Friend Function Clone() As Shading
             Return DirectCast(MemberwiseClone(), Shading)
         End Function
     End Class
@@ -442,13 +407,12 @@ Namespace MigraDoc.DocumentObjectModel
         Public Property ListType As ListType
     End Class
 
-    Public Class TabStop
-        Public Property Position As Unit
-        Public Property Alignment As TabAlignment
+    Friend Class TabStop
+        Friend Position As Unit, Alignment As TabAlignment
     End Class
 
     Public Class ParagraphFormat
-        Friend _align As ParagraphAlignment?, _before, _after, _left, _right, _first As Unit
+        Friend _align As ParagraphAlignment?, _before, _after, _left As Unit
         Friend _lsr As LineSpacingRule?
         Friend _font As New Font, _borders As New Borders, _shading As New Shading, _list As ListInfo
         Friend _tabs As New List(Of TabStop)
@@ -484,22 +448,6 @@ Namespace MigraDoc.DocumentObjectModel
                 _left = v
             End Set
         End Property
-        Public Property RightIndent As Unit
-            Get
-                Return _right
-            End Get
-            Set(v As Unit)
-                _right = v
-            End Set
-        End Property
-        Public Property FirstLineIndent As Unit
-            Get
-                Return _first
-            End Get
-            Set(v As Unit)
-                _first = v
-            End Set
-        End Property
         Public Property LineSpacingRule As LineSpacingRule
             Get
                 Return _lsr.GetValueOrDefault
@@ -508,25 +456,14 @@ Namespace MigraDoc.DocumentObjectModel
                 _lsr = v
             End Set
         End Property
-        Public Property Font As Font
+        Public ReadOnly Property Font As Font
             Get
                 Return _font
             End Get
-            Set(v As Font)
-                _font = v.Clone
-            End Set
         End Property
-        Public Property Borders As Borders
+        Public ReadOnly Property Borders As Borders
             Get
                 Return _borders
-            End Get
-            Set(v As Borders)
-                _borders = v.Clone
-            End Set
-        End Property
-        Public ReadOnly Property Shading As Shading
-            Get
-                Return _shading
             End Get
         End Property
         Public Property ListInfo As ListInfo
@@ -541,7 +478,7 @@ Namespace MigraDoc.DocumentObjectModel
         Public Sub AddTabStop(position As Unit, Optional alignment As TabAlignment = TabAlignment.Left)
             _tabs.Add(New TabStop With {.Position = position, .Alignment = alignment})
         End Sub
-        Public Function Clone() As ParagraphFormat
+        Friend Function Clone() As ParagraphFormat
             Dim c = DirectCast(MemberwiseClone(), ParagraphFormat)
             c._font = _font.Clone : c._borders = _borders.Clone : c._shading = _shading.Clone
             c._tabs = New List(Of TabStop)(_tabs)
@@ -553,8 +490,6 @@ Namespace MigraDoc.DocumentObjectModel
             If Not _before.IsEmpty Then b._before = _before
             If Not _after.IsEmpty Then b._after = _after
             If Not _left.IsEmpty Then b._left = _left
-            If Not _right.IsEmpty Then b._right = _right
-            If Not _first.IsEmpty Then b._first = _first
             If _lsr.HasValue Then b._lsr = _lsr
             _font.ApplyTo(b._font)
             _borders.ApplyTo(b._borders)
@@ -565,25 +500,16 @@ Namespace MigraDoc.DocumentObjectModel
     End Class
 
     Public Class Style
-        Public ReadOnly Property Name As String
-        Public Property BaseStyle As String
-        Public Property Font As Font
+        Friend ReadOnly Name As String, BaseStyle As String
+        Public ReadOnly Property Font As Font
             Get
                 Return ParagraphFormat.Font
             End Get
-            Set(v As Font)
-                ParagraphFormat.Font = v
-            End Set
         End Property
         Public Property ParagraphFormat As New ParagraphFormat
-        Public Sub New(name As String, baseStyle As String)
+        Friend Sub New(name As String, baseStyle As String)
             Me.Name = name : Me.BaseStyle = baseStyle
         End Sub
-        Friend Function Clone() As Style
-            Dim c = DirectCast(MemberwiseClone(), Style)
-            c.ParagraphFormat = ParagraphFormat.Clone
-            Return c
-        End Function
     End Class
 
     Public Class Styles
@@ -611,14 +537,6 @@ Namespace MigraDoc.DocumentObjectModel
             _list(name) = s
             Return s
         End Function
-        Friend Function Clone() As Styles
-            Dim c As New Styles
-            c._list.Clear()
-            For Each kv In _list
-                c._list(kv.Key) = kv.Value.Clone
-            Next
-            Return c
-        End Function
         ''' <summary>The paragraph format of a style with its base styles applied under it.</summary>
         Friend Function Resolve(name As String) As ParagraphFormat
             Dim s = Item(If(name, "Normal"))
@@ -632,7 +550,7 @@ Namespace MigraDoc.DocumentObjectModel
     ''' <summary>Page size and margins; a section's values not set come from the document's DefaultPageSetup.</summary>
     Public Class PageSetup
         Friend _v(7) As Unit, _oddEven As Boolean?
-        Public Property PageWidth As Unit
+        Friend Property PageWidth As Unit
             Get
                 Return _v(0)
             End Get
@@ -640,7 +558,7 @@ Namespace MigraDoc.DocumentObjectModel
                 _v(0) = v
             End Set
         End Property
-        Public Property PageHeight As Unit
+        Friend Property PageHeight As Unit
             Get
                 Return _v(1)
             End Get
@@ -680,7 +598,7 @@ Namespace MigraDoc.DocumentObjectModel
                 _v(5) = v
             End Set
         End Property
-        Public Property HeaderDistance As Unit
+        Friend Property HeaderDistance As Unit
             Get
                 Return _v(6)
             End Get
@@ -688,7 +606,7 @@ Namespace MigraDoc.DocumentObjectModel
                 _v(6) = v
             End Set
         End Property
-        Public Property FooterDistance As Unit
+        Friend Property FooterDistance As Unit
             Get
                 Return _v(7)
             End Get
@@ -712,7 +630,7 @@ Namespace MigraDoc.DocumentObjectModel
             Next
             Return p
         End Function
-        Public Function Clone() As PageSetup
+        Friend Function Clone() As PageSetup
             Dim c = DirectCast(MemberwiseClone(), PageSetup)
             c._v = DirectCast(_v.Clone, Unit())
             Return c
@@ -732,38 +650,23 @@ Namespace MigraDoc.DocumentObjectModel
     Public Class DocumentElements
         Inherits DocumentObject
         Friend ReadOnly Items As New List(Of DocumentObject)
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Items.Count
-            End Get
-        End Property
-        Default Public ReadOnly Property Item(i As Integer) As DocumentObject
-            Get
-                Return Items(i)
-            End Get
-        End Property
-        Public ReadOnly Property LastObject As DocumentObject
-            Get
-                Return If(Items.Count = 0, Nothing, Items(Items.Count - 1))
-            End Get
-        End Property
-        Public Sub Add(o As DocumentObject)
+        Friend Sub Add(o As DocumentObject)
             o.Parent = Me
             Items.Add(o)
         End Sub
-        Public Function AddParagraph(Optional text As String = Nothing, Optional style As String = Nothing) As Paragraph
+        Friend Function AddParagraph(Optional text As String = Nothing, Optional style As String = Nothing) As Paragraph
             Dim p As New Paragraph
             If text IsNot Nothing Then p.AddText(text)
             If style IsNot Nothing Then p.Style = style
             Add(p)
             Return p
         End Function
-        Public Function AddTable() As Tables.Table
+        Friend Function AddTable() As Tables.Table
             Dim t As New Tables.Table
             Add(t)
             Return t
         End Function
-        Public Function AddImage(fileName As String) As Shapes.Image
+        Friend Function AddImage(fileName As String) As Shapes.Image
             Dim i As New Shapes.Image(fileName)
             Add(i)
             Return i
@@ -812,26 +715,15 @@ Namespace MigraDoc.DocumentObjectModel
         Public Function AddImage(fileName As String) As Shapes.Image
             Return Elements.AddImage(fileName)
         End Function
-        Public Function AddTextFrame() As Shapes.TextFrame
-            Return Elements.AddTextFrame()
-        End Function
         Public Sub Add(p As Paragraph)
             Elements.Add(p)
         End Sub
         Public Sub Add(t As Tables.Table)
             Elements.Add(t)
         End Sub
-        Public Sub Add(i As Shapes.Image)
-            Elements.Add(i)
-        End Sub
         Public ReadOnly Property LastTable As Tables.Table
             Get
-                Return TryCast(Elements.LastObject, Tables.Table)
-            End Get
-        End Property
-        Public ReadOnly Property LastParagraph As Paragraph
-            Get
-                Return TryCast(Elements.LastObject, Paragraph)
+                Return If(Elements.Items.Count = 0, Nothing, TryCast(Elements.Items.Last, Tables.Table))
             End Get
         End Property
         Friend Overrides Function CloneObject() As DocumentObject
@@ -844,7 +736,7 @@ Namespace MigraDoc.DocumentObjectModel
     Public Class Document
         Inherits DocumentObject
         Public Property UseCmykColor As Boolean
-        Public Property Styles As New Styles
+        Public ReadOnly Property Styles As New Styles
         Public Property DefaultPageSetup As PageSetup = PageSetup.CreateDefault
         Public ReadOnly Property Sections As New Sections With {.Parent = Me}
         Public Function AddSection() As Section
@@ -852,18 +744,6 @@ Namespace MigraDoc.DocumentObjectModel
         End Function
         Public Function AddStyle(name As String, baseStyle As String) As Style
             Return Styles.AddStyle(name, baseStyle)
-        End Function
-        Public ReadOnly Property LastSection As Section
-            Get
-                Return If(Sections.Count = 0, Nothing, Sections(Sections.Count - 1))
-            End Get
-        End Property
-        Public Function Clone() As Document
-            Dim c As New Document With {.UseCmykColor = UseCmykColor, .Styles = Styles.Clone, .DefaultPageSetup = DefaultPageSetup.Clone}
-            For Each s In Sections.Items
-                c.Sections.Add(DirectCast(s.CloneObject, Section))
-            Next
-            Return c
         End Function
     End Class
 
@@ -877,22 +757,12 @@ Namespace MigraDoc.DocumentObjectModel
             Return Items.GetEnumerator
         End Function
         Friend ReadOnly Items As New List(Of Section)
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Items.Count
-            End Get
-        End Property
-        Default Public ReadOnly Property Item(i As Integer) As Section
-            Get
-                Return Items(i)
-            End Get
-        End Property
-        Public Function AddSection() As Section
+        Friend Function AddSection() As Section
             Dim s As New Section
             Add(s)
             Return s
         End Function
-        Public Sub Add(s As Section)
+        Friend Sub Add(s As Section)
             s.Parent = Me
             Items.Add(s)
         End Sub
@@ -1025,14 +895,8 @@ Namespace MigraDoc.DocumentObjectModel
         Public Sub AddTab()
             AddInline(New Character(True))
         End Sub
-        Public Sub AddLineBreak()
-            AddInline(New Character(False))
-        End Sub
         Public Function AddPageField() As Fields.PageField
             Return DirectCast(AddInline(New Fields.PageField), Fields.PageField)
-        End Function
-        Public Function AddNumPagesField() As Fields.NumPagesField
-            Return DirectCast(AddInline(New Fields.NumPagesField), Fields.NumPagesField)
         End Function
         Public Function AddImage(fileName As String) As Shapes.Image
             Return DirectCast(AddInline(New Shapes.Image(fileName)), Shapes.Image)
@@ -1067,22 +931,6 @@ Namespace MigraDoc.DocumentObjectModel
                 _font.Bold = v
             End Set
         End Property
-        Public Property Italic As Boolean
-            Get
-                Return _font.Italic
-            End Get
-            Set(v As Boolean)
-                _font.Italic = v
-            End Set
-        End Property
-        Public Property Underline As Underline
-            Get
-                Return _font.Underline
-            End Get
-            Set(v As Underline)
-                _font.Underline = v
-            End Set
-        End Property
         Public Property Subscript As Boolean
             Get
                 Return _font.Subscript
@@ -1107,22 +955,6 @@ Namespace MigraDoc.DocumentObjectModel
                 _font.Name = v
             End Set
         End Property
-        Public Property Size As Unit
-            Get
-                Return _font.Size
-            End Get
-            Set(v As Unit)
-                _font.Size = v
-            End Set
-        End Property
-        Public Property Color As Color
-            Get
-                Return _font.Color
-            End Get
-            Set(v As Color)
-                _font.Color = v
-            End Set
-        End Property
         Public Function Clone() As FormattedText
             Return DirectCast(CloneObject(), FormattedText)
         End Function
@@ -1137,13 +969,10 @@ Namespace MigraDoc.DocumentObjectModel
         Inherits InlineContainer
         Public Property Style As String
         Private _format As New ParagraphFormat
-        Public Property Format As ParagraphFormat
+        Public ReadOnly Property Format As ParagraphFormat
             Get
                 Return _format
             End Get
-            Set(v As ParagraphFormat)
-                _format = v.Clone
-            End Set
         End Property
         Public Function Clone() As Paragraph
             Return DirectCast(CloneObject(), Paragraph)
@@ -1159,9 +988,6 @@ End Namespace
 
 Namespace MigraDoc.DocumentObjectModel.Fields
     Public Class PageField
-        Inherits DocumentObject
-    End Class
-    Public Class NumPagesField
         Inherits DocumentObject
     End Class
 End Namespace

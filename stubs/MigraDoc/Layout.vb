@@ -170,7 +170,7 @@ Namespace MigraDoc.Rendering
     Friend Class Flow
         Public Ops As New List(Of Op)
         Public Left, Width, Y, Top, Bottom, MaxY As Double
-        Public Page As Integer, PageCount As Integer
+        Public Page As Integer
         Public BreakPage As Action
         Public Function Fits(h As Double) As Boolean
             Return BreakPage Is Nothing OrElse Y + h <= Bottom + 0.01 OrElse Y <= Top + 0.01
@@ -185,7 +185,7 @@ Namespace MigraDoc.Rendering
     Friend Class DocumentLayout
         Private ReadOnly doc As Document
         Private pages As New List(Of RenderedPage)
-        Private sec As Section, body As Flow, pageCount As Integer, usesNumPages As Boolean
+        Private sec As Section, body As Flow
 
         Private Sub New(d As Document)
             doc = d
@@ -194,14 +194,13 @@ Namespace MigraDoc.Rendering
         Friend Shared Function Run(d As Document) As List(Of RenderedPage)
             Dim l As New DocumentLayout(d)
             l.LayAll()
-            If l.usesNumPages Then l.pageCount = l.pages.Count : l.pages = New List(Of RenderedPage) : l.LayAll()
             Return l.pages
         End Function
 
         Private Sub LayAll()
             For Each s In doc.Sections.Items
                 sec = s
-                body = New Flow With {.BreakPage = AddressOf NewPage, .PageCount = pageCount}
+                body = New Flow With {.BreakPage = AddressOf NewPage}
                 NewPage()
                 LayElements(s.Elements, body, "Normal", Nothing)
             Next
@@ -224,7 +223,7 @@ Namespace MigraDoc.Rendering
             Dim ps = p.Section.PageSetup.Over(doc.DefaultPageSetup)
             For Each hfs In {p.Section.Headers, p.Section.Footers}
                 Dim hf = If(ps.OddAndEvenPagesHeaderFooter AndAlso number Mod 2 = 0, hfs.EvenPage, hfs.Primary)
-                If hf.Elements.Count = 0 Then Continue For
+                If hf.Elements.Items.Count = 0 Then Continue For
                 Dim box = LayBox(hf.Elements, p.Width - ps.LeftMargin.Point - ps.RightMargin.Point, If(hfs.IsHeader, "Header", "Footer"), {hf.Format}, number)
                 Dim y = If(hfs.IsHeader, ps.HeaderDistance.Point, p.Height - ps.FooterDistance.Point - box.MaxY)
                 For Each o In box.Ops
@@ -235,7 +234,7 @@ Namespace MigraDoc.Rendering
 
         ''' <summary>Lays elements into a box of the given width, at 0,0, without page breaks.</summary>
         Private Function LayBox(els As DocumentElements, width As Double, style As String, formats As IList(Of ParagraphFormat), Optional page As Integer = 0) As Flow
-            Dim f As New Flow With {.Width = width, .Bottom = Double.MaxValue, .Page = If(page = 0, body.Page, page), .PageCount = pageCount}
+            Dim f As New Flow With {.Width = width, .Bottom = Double.MaxValue, .Page = If(page = 0, body.Page, page)}
             LayElements(els, f, style, formats)
             Return f
         End Function
@@ -296,9 +295,8 @@ Namespace MigraDoc.Rendering
                     CollectAtoms(ft, fn, list, f)
                 ElseIf TypeOf o Is Character Then
                     list.Add(New Atom With {.Tab = DirectCast(o, Character).IsTab, .Break = Not DirectCast(o, Character).IsTab, .Cf = CharFormat.From(baseFont)})
-                ElseIf TypeOf o Is Fields.PageField OrElse TypeOf o Is Fields.NumPagesField Then
-                    If TypeOf o Is Fields.NumPagesField Then usesNumPages = True
-                    AddText(If(TypeOf o Is Fields.PageField, f.Page, Math.Max(f.PageCount, f.Page)).ToString, baseFont, list)
+                ElseIf TypeOf o Is Fields.PageField Then
+                    AddText(f.Page.ToString, baseFont, list)
                 ElseIf TypeOf o Is Image Then
                     Dim img = DirectCast(o, Image), sz = ImageSize(img, f.Width)
                     list.Add(New Atom With {.Img = img, .ImgW = sz.Width, .ImgH = sz.Height, .W = sz.Width, .Cf = CharFormat.From(baseFont)})
@@ -342,8 +340,8 @@ Namespace MigraDoc.Rendering
             Dim pf = ResolveFormat(p, style, formats)
             Dim atoms As New List(Of Atom)
             CollectAtoms(p, pf.Font, atoms, f)
-            Dim left = pf.LeftIndent.Point, avail = Math.Max(10, f.Width - left - pf.RightIndent.Point)
-            Dim lines = BreakLines(atoms, avail, pf.FirstLineIndent.Point, pf, CharFormat.From(pf.Font))
+            Dim left = pf.LeftIndent.Point, avail = Math.Max(10, f.Width - left)
+            Dim lines = BreakLines(atoms, avail, pf, CharFormat.From(pf.Font))
             Dim hasBox = pf._borders.IsSet OrElse (Not pf._shading._color.IsEmpty AndAlso pf._shading._color.A > 0)
             f.Advance(pf.SpaceBefore.Point)
             Dim boxTop = f.Y, boxIndex = f.Ops.Count
@@ -354,8 +352,8 @@ Namespace MigraDoc.Rendering
                     f.BreakPage()
                     boxTop = f.Y : boxIndex = f.Ops.Count
                 End If
-                Dim x0 = f.Left + left + If(li = 0, pf.FirstLineIndent.Point, 0)
-                Dim extra = avail - ln.Width - If(li = 0, pf.FirstLineIndent.Point, 0), gap = 0.0
+                Dim x0 = f.Left + left
+                Dim extra = avail - ln.Width, gap = 0.0
                 Select Case pf.Alignment
                     Case ParagraphAlignment.Center : x0 += Math.Max(0, extra / 2)
                     Case ParagraphAlignment.Right : x0 += Math.Max(0, extra)
@@ -385,15 +383,14 @@ Namespace MigraDoc.Rendering
         End Sub
 
         Private Shared Sub DrawParaBox(pf As ParagraphFormat, f As Flow, left As Double, top As Double, bottom As Double, index As Integer)
-            Dim x1 = f.Left + left, x2 = f.Left + f.Width - pf.RightIndent.Point
+            Dim x1 = f.Left + left, x2 = f.Left + f.Width
             If Not pf._shading._color.IsEmpty AndAlso pf._shading._color.A > 0 Then f.Ops.Insert(index, New Op With {.Kind = OpKind.Rect, .X = x1, .Y = top, .X2 = x2 - x1, .Y2 = bottom - top, .Color = pf._shading._color})
             DrawBorders(f.Ops, pf._borders, x1, top, x2, bottom)
         End Sub
 
-        Private Function BreakLines(atoms As List(Of Atom), avail As Double, firstIndent As Double, pf As ParagraphFormat, cf As CharFormat) As List(Of Line)
+        Private Function BreakLines(atoms As List(Of Atom), avail As Double, pf As ParagraphFormat, cf As CharFormat) As List(Of Line)
             Dim lines As New List(Of Line), ln As New Line, x = 0.0
-            Dim limit = Function() avail - If(lines.Count = 0, firstIndent, 0)
-            Dim finish = Sub()
+                        Dim finish = Sub()
                              If ln.Atoms.Count = 0 OrElse ln.Atoms.All(Function(a) a.Tab OrElse a.Break) Then
                                  Dim xf = Measure.GetFont(cf.Family, cf.Size, cf.Bold, cf.Italic)
                                  ln.Ascent = Measure.Ascent(xf) : ln.Descent = Measure.Descent(xf)
@@ -418,8 +415,8 @@ Namespace MigraDoc.Rendering
                     ln.Atoms.Add(a) : finish() : i += 1 : Continue While
                 End If
                 If a.Tab Then
-                    Dim pos = NextTab(pf, x + If(lines.Count = 0, firstIndent, 0)) - If(lines.Count = 0, firstIndent, 0)
-                    If pos > limit() AndAlso ln.Atoms.Count > 0 Then finish() : Continue While
+                    Dim pos = NextTab(pf, x)
+                    If pos > avail AndAlso ln.Atoms.Count > 0 Then finish() : Continue While
                     ln.Tabs.Add(ln.Atoms.Count)
                     a.X = pos : ln.Atoms.Add(a) : x = pos : i += 1 : Continue While
                 End If
@@ -430,11 +427,11 @@ Namespace MigraDoc.Rendering
                     If atoms(j).Space OrElse j + 1 >= atoms.Count OrElse atoms(j + 1).Tab OrElse atoms(j + 1).Break OrElse atoms(j + 1).Img IsNot Nothing OrElse atoms(j).Img IsNot Nothing Then Exit Do
                     j += 1
                 Loop
-                If x + w > limit() AndAlso ln.Atoms.Count > 0 AndAlso Not ln.Atoms.All(Function(k) k.Tab) Then finish() : Continue While
-                If x + w > limit() AndAlso a.Text IsNot Nothing AndAlso a.Text.Length > 1 AndAlso i = j Then
+                If x + w > avail AndAlso ln.Atoms.Count > 0 AndAlso Not ln.Atoms.All(Function(k) k.Tab) Then finish() : Continue While
+                If x + w > avail AndAlso a.Text IsNot Nothing AndAlso a.Text.Length > 1 AndAlso i = j Then
                     ' A single word longer than the line: cut it where it fits.
                     Dim n = a.Text.Length - 1
-                    While n > 1 AndAlso x + Measure.Width(a.Text.Substring(0, n), a.Font) > limit()
+                    While n > 1 AndAlso x + Measure.Width(a.Text.Substring(0, n), a.Font) > avail
                         n -= 1
                     End While
                     Dim rest As New Atom With {.Text = a.Text.Substring(n), .Cf = a.Cf, .Font = a.Font, .Space = a.Space, .SpaceW = a.SpaceW, .W = Measure.Width(a.Text.Substring(n), a.Font)}
@@ -450,7 +447,7 @@ Namespace MigraDoc.Rendering
             End While
             If ln.Atoms.Count > 0 OrElse lines.Count = 0 Then finish()
             For Each l In lines
-                AlignTabs(l, pf, If(l Is lines(0), firstIndent, 0))
+                AlignTabs(l, pf)
             Next
             Return lines
         End Function
@@ -464,10 +461,10 @@ Namespace MigraDoc.Rendering
         End Function
 
         ''' <summary>Centre and right tab stops: the text after the tab is centred on or ends at the stop.</summary>
-        Private Shared Sub AlignTabs(ln As Line, pf As ParagraphFormat, indent As Double)
+        Private Shared Sub AlignTabs(ln As Line, pf As ParagraphFormat)
             For ti = 0 To ln.Tabs.Count - 1
                 Dim tabAtom = ln.Atoms(ln.Tabs(ti))
-                Dim stopDef = pf._tabs.FirstOrDefault(Function(t) Math.Abs(t.Position.Point - pf.LeftIndent.Point - indent - tabAtom.X) < 0.5)
+                Dim stopDef = pf._tabs.FirstOrDefault(Function(t) Math.Abs(t.Position.Point - pf.LeftIndent.Point - tabAtom.X) < 0.5)
                 If stopDef Is Nothing OrElse stopDef.Alignment = TabAlignment.Left Then Continue For
                 Dim a0 = ln.Tabs(ti) + 1, a1 = If(ti + 1 < ln.Tabs.Count, ln.Tabs(ti + 1) - 1, ln.Atoms.Count - 1)
                 If a1 < a0 Then Continue For
@@ -490,9 +487,9 @@ Namespace MigraDoc.Rendering
             Dim w = img.Width.Point, h = img.Height.Point
             Dim nw = If(nat.HasValue, nat.Value.Width, 12.0), nh = If(nat.HasValue, nat.Value.Height, 12.0)
             If img.Width.IsEmpty AndAlso img.Height.IsEmpty Then
-                w = nw * img.ScaleWidth : h = nh * img.ScaleHeight
+                w = nw : h = nh
             ElseIf img.Height.IsEmpty Then
-                h = If(img.LockAspectRatio OrElse True, w * nh / nw, nh)
+                h = w * nh / nw
             ElseIf img.Width.IsEmpty Then
                 w = h * nw / nh
             End If
@@ -522,7 +519,7 @@ Namespace MigraDoc.Rendering
             Dim inner = LayBox(tf.Elements, w, "Normal", Nothing)
             Dim h = If(tf.Height.IsEmpty, inner.MaxY, tf.Height.Point)
             If Not f.Fits(h) Then f.BreakPage()
-            Dim x = f.Left + If(tf.Left.ShapePosition = ShapePosition.Undefined, tf.Left.Position.Point, If(tf.Left.ShapePosition = ShapePosition.Right, f.Width - w, If(tf.Left.ShapePosition = ShapePosition.Center, (f.Width - w) / 2, 0)))
+            Dim x = f.Left + If(tf.Left.ShapePosition = ShapePosition.Right, f.Width - w, If(tf.Left.ShapePosition = ShapePosition.Center, (f.Width - w) / 2, 0))
             Dim y = f.Y + tf.Top.Point
             If tf.FillFormat.Visible AndAlso Not tf.FillFormat.Color.IsEmpty Then f.Ops.Add(New Op With {.Kind = OpKind.Rect, .X = x, .Y = y, .X2 = w, .Y2 = h, .Color = tf.FillFormat.Color})
             For Each o In inner.Ops
@@ -564,7 +561,7 @@ Namespace MigraDoc.Rendering
             For c = 0 To nc - 1
                 xs(c + 1) = xs(c) + If(t.Columns(c).Width.IsEmpty, Unit.FromCentimeter(2.5).Point, t.Columns(c).Width.Point)
             Next
-            Dim x0 = f.Left + t.Rows.LeftIndent.Point
+            Dim x0 = f.Left
             If t.Rows.Alignment = RowAlignment.Center Then x0 = f.Left + (f.Width - xs(nc)) / 2
             If t.Rows.Alignment = RowAlignment.Right Then x0 = f.Left + f.Width - xs(nc)
             ' Cells hidden under a merge are skipped; each visible cell is laid out in its own box.

@@ -7,18 +7,11 @@ Imports PdfSharp.Drawing
 Namespace MigraDoc.Rendering
 
     Public Class PdfDocumentRenderer
-        Public Sub New()
-        End Sub
         ''' <summary>Text is always written with Unicode fonts; the flag is kept for the callers.</summary>
         Public Sub New(unicode As Boolean)
         End Sub
         Public Property Document As Document
         Public Property PdfDocument As PdfSharp.Pdf.PdfDocument
-        Public ReadOnly Property PageCount As Integer
-            Get
-                Return If(PdfDocument Is Nothing, 0, PdfDocument.PageCount)
-            End Get
-        End Property
         Public Sub RenderDocument()
             PdfDocument = New PdfSharp.Pdf.PdfDocument
             ' One XImage per picture, so a picture used many times is embedded once.
@@ -120,11 +113,6 @@ Namespace MigraDoc.Rendering.Forms
             End Set
         End Property
 
-        Public ReadOnly Property PageCount As Integer
-            Get
-                Return pages.Count
-            End Get
-        End Property
 
         Public Sub FirstPage()
             Page = 1
@@ -291,8 +279,6 @@ Namespace MigraDoc.DocumentObjectModel.IO
                     sb.Append(If(DirectCast(o, Character).IsTab, "\tab ", "\linebreak "))
                 ElseIf TypeOf o Is Fields.PageField Then
                     sb.Append("\field(Page)")
-                ElseIf TypeOf o Is Fields.NumPagesField Then
-                    sb.Append("\field(NumPages)")
                 ElseIf TypeOf o Is Shapes.Image Then
                     sb.Append("\image")
                 End If

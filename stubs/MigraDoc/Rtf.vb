@@ -20,8 +20,8 @@ Namespace MigraDoc.RtfRendering
         Friend Function RenderToString(d As Document) As String
             doc = d : fonts = New List(Of String) : colorList = New List(Of UInteger)
             Dim body As New StringBuilder
-            For si = 0 To d.Sections.Count - 1
-                Dim s = d.Sections(si), ps = s.PageSetup.Over(d.DefaultPageSetup)
+            For si = 0 To d.Sections.Items.Count - 1
+                Dim s = d.Sections.Items(si), ps = s.PageSetup.Over(d.DefaultPageSetup)
                 If si > 0 Then body.Append("\sect")
                 body.Append($"\sectd\pgwsxn{Tw(ps.PageWidth)}\pghsxn{Tw(ps.PageHeight)}\marglsxn{Tw(ps.LeftMargin)}\margrsxn{Tw(ps.RightMargin)}\margtsxn{Tw(ps.TopMargin)}\margbsxn{Tw(ps.BottomMargin)}\headery{Tw(ps.HeaderDistance)}\footery{Tw(ps.FooterDistance)}").AppendLine()
                 For Each hfs In {s.Headers, s.Footers}
@@ -85,7 +85,7 @@ Namespace MigraDoc.RtfRendering
         End Function
 
         Private Sub HeaderFooter(sb As StringBuilder, hf As DocumentObjectModel.HeaderFooter, kw As String)
-            If hf.Elements.Count = 0 Then Return
+            If hf.Elements.Items.Count = 0 Then Return
             sb.Append("{\" & kw & " ")
             Elements(sb, hf.Elements, If(hf.IsHeader, "Header", "Footer"), {hf.Format}, False)
             sb.Append("}").AppendLine()
@@ -112,7 +112,7 @@ Namespace MigraDoc.RtfRendering
             sb.Append("\pard\plain")
             If inCell Then sb.Append("\intbl")
             sb.Append({"\ql", "\qc", "\qr", "\qj"}(pf.Alignment))
-            sb.Append($"\li{Tw(pf.LeftIndent)}\ri{Tw(pf.RightIndent)}\fi{Tw(pf.FirstLineIndent)}\sb{Tw(pf.SpaceBefore)}\sa{Tw(pf.SpaceAfter)}")
+            sb.Append($"\li{Tw(pf.LeftIndent)}\sb{Tw(pf.SpaceBefore)}\sa{Tw(pf.SpaceAfter)}")
             For Each t In pf._tabs
                 sb.Append({"", "\tqc", "\tqr", "\tqdec"}(t.Alignment) & "\tx" & Tw(t.Position))
             Next
@@ -139,8 +139,8 @@ Namespace MigraDoc.RtfRendering
                     Inlines(sb, ft, fn)
                 ElseIf TypeOf o Is Character Then
                     sb.Append(If(DirectCast(o, Character).IsTab, "\tab ", "\line "))
-                ElseIf TypeOf o Is Fields.PageField OrElse TypeOf o Is Fields.NumPagesField Then
-                    Run(sb, f, "{\field{\*\fldinst " & If(TypeOf o Is Fields.PageField, "PAGE", "NUMPAGES") & "}{\fldrslt 1}}")
+                ElseIf TypeOf o Is Fields.PageField Then
+                    Run(sb, f, "{\field{\*\fldinst PAGE}{\fldrslt 1}}")
                 ElseIf TypeOf o Is Shapes.Image Then
                     Picture(sb, DirectCast(o, Shapes.Image))
                 End If
@@ -193,7 +193,7 @@ Namespace MigraDoc.RtfRendering
                     If cell.MergeDown > 0 Then vfirst(r, c) = True
                 Next
             Next
-            Dim left = t.Rows.LeftIndent.Point
+            Dim left = 0.0
             For r = 0 To nr - 1
                 Dim row = t.Rows(r), x = left
                 Dim rh = If(row.Height.IsEmpty, t.Rows.Height, row.Height)

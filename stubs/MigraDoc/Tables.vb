@@ -19,29 +19,20 @@ Namespace MigraDoc.DocumentObjectModel.Tables
         Inherits ElementContainer
         Friend _format As New ParagraphFormat, _borders As New Borders, _shading As New Shading
         Friend _va As VerticalAlignment?, _tp, _bp, _lp, _rp As Unit
-        Public Property Format As ParagraphFormat
+        Public ReadOnly Property Format As ParagraphFormat
             Get
                 Return _format
             End Get
-            Set(v As ParagraphFormat)
-                _format = v.Clone
-            End Set
         End Property
-        Public Property Borders As Borders
+        Public ReadOnly Property Borders As Borders
             Get
                 Return _borders
             End Get
-            Set(v As Borders)
-                _borders = v.Clone
-            End Set
         End Property
-        Public Property Shading As Shading
+        Public ReadOnly Property Shading As Shading
             Get
                 Return _shading
             End Get
-            Set(v As Shading)
-                _shading = v.Clone
-            End Set
         End Property
         Public Property VerticalAlignment As VerticalAlignment
             Get
@@ -112,9 +103,6 @@ Namespace MigraDoc.DocumentObjectModel.Tables
                 Return _rows(row).Cells(column)
             End Get
         End Property
-        Public Function AddColumn() As Column
-            Return AddColumn(Unit.FromCentimeter(2.5))
-        End Function
         Public Function AddColumn(width As Unit) As Column
             Dim c As New Column With {.Width = width, .Parent = _cols}
             _cols.Items.Add(c)
@@ -173,11 +161,6 @@ Namespace MigraDoc.DocumentObjectModel.Tables
     Public Class Column
         Inherits TableObject
         Public Property Width As Unit
-        Public ReadOnly Property Index As Integer
-            Get
-                Return DirectCast(Parent, Columns).Items.IndexOf(Me)
-            End Get
-        End Property
     End Class
 
     Public Class Rows
@@ -186,7 +169,6 @@ Namespace MigraDoc.DocumentObjectModel.Tables
         Friend _va As VerticalAlignment?
         Public Property Alignment As RowAlignment
         Public Property Height As Unit
-        Public Property LeftIndent As Unit
         Public Property VerticalAlignment As VerticalAlignment
             Get
                 Return _va.GetValueOrDefault
@@ -214,7 +196,6 @@ Namespace MigraDoc.DocumentObjectModel.Tables
         Inherits TableObject
         Friend _cells As New Cells
         Public Property Height As Unit
-        Public Property HeadingFormat As Boolean
         Public ReadOnly Property Cells As Cells
             Get
                 Return _cells
@@ -223,11 +204,6 @@ Namespace MigraDoc.DocumentObjectModel.Tables
         Default Public ReadOnly Property Item(i As Integer) As Cell
             Get
                 Return _cells(i)
-            End Get
-        End Property
-        Public ReadOnly Property Index As Integer
-            Get
-                Return DirectCast(Parent, Rows).Items.IndexOf(Me)
             End Get
         End Property
         Friend Overrides Function CloneObject() As DocumentObject
@@ -264,15 +240,9 @@ Namespace MigraDoc.DocumentObjectModel.Tables
         Inherits TableObject
         Public Property MergeRight As Integer
         Public Property MergeDown As Integer
-        Public ReadOnly Property Row As Row
+        Friend ReadOnly Property Row As Row
             Get
                 Return DirectCast(Parent.Parent, Row)
-            End Get
-        End Property
-        Public ReadOnly Property Column As Column
-            Get
-                Dim t = DirectCast(Row.Parent.Parent, Table)
-                Return t.Columns(DirectCast(Parent, Cells).Items.IndexOf(Me))
             End Get
         End Property
     End Class
@@ -315,17 +285,11 @@ Namespace MigraDoc.DocumentObjectModel.Shapes
         Public Property Color As Color
     End Class
 
-    ''' <summary>A horizontal position: a fixed ShapePosition or a distance.</summary>
+    ''' <summary>A horizontal position given as a ShapePosition.</summary>
     Public Structure LeftPosition
-        Public Position As Unit, ShapePosition As ShapePosition
+        Friend ShapePosition As ShapePosition
         Public Shared Widening Operator CType(p As ShapePosition) As LeftPosition
             Return New LeftPosition With {.ShapePosition = p}
-        End Operator
-        Public Shared Widening Operator CType(u As Unit) As LeftPosition
-            Return New LeftPosition With {.Position = u}
-        End Operator
-        Public Shared Widening Operator CType(s As String) As LeftPosition
-            Return New LeftPosition With {.Position = s}
         End Operator
     End Structure
 
@@ -359,8 +323,6 @@ Namespace MigraDoc.DocumentObjectModel.Shapes
     Public Class Image
         Inherits Shape
         Public Property Name As String
-        Public Property ScaleWidth As Double = 1
-        Public Property ScaleHeight As Double = 1
         Public Sub New(name As String)
             Me.Name = name
         End Sub
@@ -368,8 +330,6 @@ Namespace MigraDoc.DocumentObjectModel.Shapes
 
     Public Class TextFrame
         Inherits Shape
-        Public Property MarginLeft As Unit
-        Public Property MarginTop As Unit
     End Class
 
 End Namespace
