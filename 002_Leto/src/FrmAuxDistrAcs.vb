@@ -161,7 +161,7 @@ Public Class FrmAuxDistrAcs
         Me.aux.IndGen = Me.cboGen.SelectedIndex + 1
         ' Copies the twelve monthly outputs of the chosen generator; IndGen is 1-based.
         For i As Integer = 1 To 12
-            Me.aux.Q(i) = Prog.edif.impAcs(indImp - 1).generazione.generatori(Me.aux.IndGen - 1).Qout(i)
+            Me.aux.Qout(i) = Prog.edif.impAcs(indImp - 1).generazione.generatori(Me.aux.IndGen - 1).Qout(i)
         Next
     End Sub
 End Class

@@ -1,5 +1,9 @@
 Public Class FrmBin
     Private bServizio As Byte   '0=riscaldamento - 1=acqua calda
+    Private Enum RS_AC As Byte
+        Riscaldamento = 0
+        AcquaCalda = 1
+    End Enum
     Private Sub FrmBin_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ScriviBin()
     End Sub

@@ -78,15 +78,15 @@ Partial Public Class FrmCald
             ttpDim.Active = False
             For k = 1 To 12
                 .Rows(k - 1).Cells(0).Value = cald.Qout(k).ToString("0.0")
-                .Rows(k - 1).Cells(1).Value = cald.Qgn1(k).ToString("0.00")
+                .Rows(k - 1).Cells(1).Value = cald.FC(k).ToString("0.00")
                 .Rows(k - 1).Cells(1).Style.ForeColor = Color.Black
-                If cald.Qgn1(1) < 0.1 Then
+                If cald.FC(1) < 0.1 Then
                     .Rows(k - 1).Cells(1).Style.ForeColor = Color.Red
                     txtPhiPn.ForeColor = Color.Red
                     ttpDim.Active = True
                 End If
-                ' A month whose Qgn1 exceeds 1 is shown in red, and the warning is enabled.
-                If cald.Qgn1(k) > 1D Then
+                ' A month whose FC exceeds 1 is shown in red, and the warning is enabled.
+                If cald.FC(k) > 1D Then
                     .Rows(k - 1).Cells(1).Style.ForeColor = Color.Red
                     txtPhiPn.ForeColor = Color.Red
                     ttpDim.Active = True
@@ -204,7 +204,7 @@ Partial Public Class FrmCald
             End If
         End With
         ScriviPnPintP0()
-        Aggen2()
+        AggGen2()
     End Sub
 
     Private Sub ScriviPnPintP0()
@@ -248,8 +248,8 @@ Partial Public Class FrmCald
         With grdQgn2
             For k = 1 To 12
                 .Rows(k - 1).Cells(0).Value = cald.Qout(k).ToString("0.0")
-                .Rows(k - 1).Cells(1).Value = cald.Qgn1(k).ToString("0.00")
-                .Rows(k - 1).Cells(2).Value = cald.Qgn1(k).ToString("0.00")
+                .Rows(k - 1).Cells(1).Value = cald.FC(k).ToString("0.00")
+                .Rows(k - 1).Cells(2).Value = cald.FC(k).ToString("0.00")
                 .Rows(k - 1).Cells(3).Value = cald.PhiL(k).ToString("0.0")
                 .Rows(k - 1).Cells(4).Value = cald.Ql(k).ToString("0.0")
                 .Rows(k - 1).Cells(5).Value = cald.WauxPx(k).ToString("0.0")
@@ -281,8 +281,7 @@ Partial Public Class FrmCald
         ' This runs on TextChanged, unlike the KeyUp handlers, so it also fires when code assigns
         ' the text. Loading the form therefore already runs a recalculation.
         cald.PhiPint = Val(VirgPunto(txtPhiPint.Text))
-        ' VB identifiers are case-insensitive, so Aggen2 calls AggGen2.
-        Aggen2()
+        AggGen2()
     End Sub
 
     Private Sub TxtWaux_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtWauxP0.KeyPress, txtWauxPint.KeyPress, txtWauxPn.KeyPress
@@ -297,7 +296,7 @@ Partial Public Class FrmCald
         Else
             cald.TipoGen = cboGener2.SelectedIndex + 1
             ScriviPnPintP0()
-            Aggen2()
+            AggGen2()
         End If
     End Sub
 
@@ -311,7 +310,7 @@ Partial Public Class FrmCald
                 Case 100 : cald.EtaPn = Val(VirgPunto(.Text))
             End Select
         End With
-        Aggen2()
+        AggGen2()
     End Sub
 
     Private Sub TxtWaux_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtWauxP0.KeyUp, txtWauxPint.KeyUp, txtWauxPn.KeyUp
@@ -322,7 +321,7 @@ Partial Public Class FrmCald
                 Case 100 : cald.WauxPn = Val(VirgPunto(.Text))
             End Select
         End With
-        Aggen2()
+        AggGen2()
     End Sub
 
     Private Sub AggGen3()
@@ -378,16 +377,16 @@ Partial Public Class FrmCald
                     .Rows(k - 1).Cells(1).Value = cald.PchOn(k).ToString("0.0")
                     .Rows(k - 1).Cells(2).Value = cald.PchOff(k).ToString("0.0")
                     .Rows(k - 1).Cells(3).Value = cald.PgnEnv(k).ToString("0.0")
-                    .Rows(k - 1).Cells(4).Value = cald.Qgn1(k).ToString("0.00")
+                    .Rows(k - 1).Cells(4).Value = cald.FC(k).ToString("0.00")
                     .Rows(k - 1).Cells(4).Style.ForeColor = Color.Black
-                    If cald.Qgn1(1) < 0.1 Then
+                    If cald.FC(1) < 0.1 Then
                         .Rows(k - 1).Cells(4).Style.ForeColor = Color.Red
                         txtPhiPn.ForeColor = Color.Red
                         ttpDim.Active = True
                     End If
                     ' This check applies only with a single generator. With multiple generators,
                     ' the check below compares each month's PhiCnAvg with PhiPn.
-                    If cald.Bmult = 0 AndAlso cald.Qgn1(k) > 1D Then
+                    If cald.Bmult = 0 AndAlso cald.FC(k) > 1D Then
                         .Rows(k - 1).Cells(4).Style.ForeColor = Color.Red
                         txtPhiPn.ForeColor = Color.Red
                         ttpDim.Active = True

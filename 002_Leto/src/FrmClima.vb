@@ -234,6 +234,23 @@ Public Class FrmClima
 
     End Sub
 
+    Private Sub CboComune_SelectedIndexChanged(sender As Object, e As EventArgs)
+        If cboComune.SelectedIndex < 0 Then Exit Sub
+        Prog.Clima.ID = CType(cboComune.SelectedItem, ClsCboItem).indice
+        ScriviCoord()
+        grdCli.Refresh()
+    End Sub
+
+    Private Sub CboLoc_SelectedIndexChanged(sender As Object, e As EventArgs)
+        If cboLoc.SelectedIndex < 0 OrElse CType(cboLoc.SelectedItem, ClsCboItem).indice < 0 Then Exit Sub
+        ' An empty Sigla makes the ID setter read the location from the user archive.
+        Prog.Clima.Sigla = ""
+        Prog.Clima.ID = CType(cboLoc.SelectedItem, ClsCboItem).indice
+        grdCli.ReadOnly = False
+        ScriviCoord()
+        grdCli.Refresh()
+    End Sub
+
     Private Sub CboProv2_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cboProv2.SelectedIndexChanged
         ' The index is -1 after the list is cleared, and there is nothing to update then.
         If cboProv2.SelectedIndex < 0 Then Exit Sub

@@ -257,6 +257,12 @@ Public Class FrmDatiApeConv
         XML(Prog.edif.certConv, 2)
     End Sub
 
+    Private Sub BtnCert_Click(sender As Object, e As EventArgs)
+        Dim f As New FrmRtfRep
+        f.Mostra(CreaAPE(-1))
+        f.Show()
+    End Sub
+
     Private Sub DtpSopralluogo_ValueChanged(sender As Object, e As EventArgs) Handles dtpSopralluogo.ValueChanged
         dc.dataSoprall = dtpSopralluogo.Value
     End Sub

@@ -29,6 +29,18 @@ Partial Public Class FrmDatiAttDM
         End If
     End Sub
 
+    Private Sub BtnAPE_Click(sender As Object, e As EventArgs) Handles btnAPE.Click
+        Dim f As New FrmRtfRep
+        f.Mostra(CreaAPE(IDcert))
+        f.Show()
+    End Sub
+
+    Private Sub BtnAQE_Click(sender As Object, e As EventArgs) Handles btnAQE.Click
+        Dim f As New FrmRtfRep
+        f.Mostra(CreaAQE(IDcert))
+        f.Show()
+    End Sub
+
     Private Sub DtpSopralluogo_ValueChanged(sender As Object, e As EventArgs) Handles dtpSopralluogo.ValueChanged
         If IDcert = 0 Then
             For Each c As ClsCertificato In Prog.edif.UnitImm

@@ -118,6 +118,12 @@ Partial Public Class FrmDatiRelDM
         datiRel.dichIscr = txbDichIscr.Text
     End Sub
 
+    Private Sub BtnRel_Click(sender As Object, e As EventArgs) Handles btnRel.Click
+        Dim f As New FrmRtfRep
+        f.Mostra(RelLegge10DM(nrAll, IDui))
+        f.Show()
+    End Sub
+
     ''' <summary>
     ''' Calcola is repeated until EPtot moves by no more than 0.0001 between passes. For example,
     ''' 120.5, then 120.52, then 120.52003 stops on the third pass.

@@ -261,8 +261,8 @@ Public Class FrmFotovolt
                 For i As Integer = 1 To 12
                     ' Group p owns columns 2p-1 (Epv) and 2p (Eel,pv). Rows 0–11 hold months 1–12
                     ' and row 12 holds the yearly total, so the grid needs those 13 rows.
-                    .Rows(i - 1).Cells(2 * p - 1).Value = pan.EpvNetta(i).ToString("0.0")
-                    .Rows(i - 1).Cells(2 * p).Value = pan.EelPvMese(i).ToString("0.0")
+                    .Rows(i - 1).Cells(2 * p - 1).Value = pan.Q(i).ToString("0.0")
+                    .Rows(i - 1).Cells(2 * p).Value = pan.EelPv(i).ToString("0.0")
                 Next
                 .Rows(12).Cells(2 * p - 1).Value = pan.Qtot.ToString("0.0")
                 .Rows(12).Cells(2 * p).Value = pan.EelPvTot.ToString("0.0")
@@ -316,10 +316,10 @@ Public Class FrmFotovolt
     Private Sub VerFV()
         With GrdFV
             For i As Integer = 0 To 2
-                .Rows(i).Cells(0).Value = FV.FV(i).ToString("0.00")
+                .Rows(i).Cells(0).Value = FV.WpvLim(i).ToString("0.00")
                 ' A row turns green when the installed peak power reaches that period's minimum,
                 ' and red otherwise.
-                If FV.Wpv >= FV.FV(i) Then
+                If FV.Wpv >= FV.WpvLim(i) Then
                     .Rows(i).Cells(0).Style.BackColor = Color.Green
                 Else
                     .Rows(i).Cells(0).Style.BackColor = Color.Red

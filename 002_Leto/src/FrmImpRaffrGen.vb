@@ -2,7 +2,7 @@ Imports torvemex.base
 Public Class FrmImpRaffrGen
     Public indImp As Integer
 
-    Private raffr As ClsImpianto = New ClsImpianto(DPR412Anno.UNI_TS_11300_2019_H)
+    Private raffr As ClsImpianto = New ClsImpianto(3)
     Private bAria As Byte
     Private indGen As Integer ' indice del generatore che viene modificato
 
@@ -116,7 +116,7 @@ Public Class FrmImpRaffrGen
         With grdThetaWgen
             ' The monthly values are indexed 1 to 12 and map to grid rows 0 to 11.
             For i = 1 To 12
-                .Rows(i - 1).Cells(0).Value = raffr.generazione.ThetaWs(i).ToString("0.0")
+                .Rows(i - 1).Cells(0).Value = raffr.generazione.ThetaWf(i).ToString("0.0")
                 .Rows(i - 1).Cells(1).Value = raffr.generazione.ThetaWr(i).ToString("0.0")
                 .Rows(i - 1).Cells(2).Value = raffr.generazione.Vavg(i).ToString("0.0")
             Next

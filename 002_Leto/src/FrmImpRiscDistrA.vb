@@ -12,6 +12,10 @@ Public Class FrmImpRiscDistrA
     Dim risc As New ClsImpianto(0)
     Dim circA As ClsCircuito
     Dim IDcircA As Integer
+    ' distrA.TipoDistr: the four ClsDistribuzione of ClsImpianto (distrUtenza 1 ... distrGener 4).
+    Private Enum TipTerminale As Byte
+        UTENZA = 1 : COMUNE = 2 : PRIMARIA = 3 : GENERAZIONE = 4
+    End Enum
 
     Public Sub New()
         InitializeComponent()
@@ -180,7 +184,7 @@ Public Class FrmImpRiscDistrA
 
         With FrmUtubiAria
 
-            .tubo = New ClsTubo(TipologiaTubo.premente, 0)
+            .tubo = New ClsTubo(1, 0)
             .IDimp = indImp
 
             .ShowDialog()

@@ -565,6 +565,12 @@ Public Class FrmIndici
         AddHandler btnStampa.Click, AddressOf BtnStampa_Click
     End Sub
 
+    Private Sub BtnStampa_Click(sender As Object, e As EventArgs)
+        Dim f As New FrmRtfRep
+        f.Mostra(CreaStampaIndici(cert))
+        f.Show()
+    End Sub
+
     Private Sub BtnCert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCert.Click
 
         FrmZone.Show()

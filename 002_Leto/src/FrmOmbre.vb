@@ -1,4 +1,4 @@
-Imports torvemex.base.anitutil
+Imports torvemex.base.ZenvozoUtil
 
 Public Class FrmOmbre
 

@@ -27,7 +27,7 @@ Partial Public Class FrmPompaC
                 ' 0-based.
                 For i = 1 To 12
                     .Rows(i - 1).Cells(0).Value = pdc.Qout(i).ToString("0.00")
-                    .Rows(i - 1).Cells(1).Value = pdc.Qgn(i).ToString("0.00")
+                    .Rows(i - 1).Cells(1).Value = pdc.FC(i).ToString("0.00")
                     .Rows(i - 1).Cells(2).Value = pdc.EER(i).ToString("0.00")
                     .Rows(i - 1).Cells(3).Value = pdc.COP(i).ToString("0.00")
                     .Rows(i - 1).Cells(4).Value = pdc.Qaux(i).ToString("0.00")

@@ -104,7 +104,7 @@ Partial Public Class FrmPompaC
                             chkC = chkEta7AcAc
                             txtE = txtEta7AcAc
                     End Select
-                    If pdc.Eta(i) = 1 Then
+                    If pdc.BcorrEta(i) = 1 Then
                         chkC.Checked = True
                         If pdc.ValEta(i) = 0 Then
                             pdc.ValEta(i) = Val(VirgPunto(txtE.Text))
@@ -143,7 +143,7 @@ Partial Public Class FrmPompaC
                             chkC = chkEta7AcAr
                             txtE = txtEta7AcAr
                     End Select
-                    If pdc.Eta(i) = 1 Then
+                    If pdc.BcorrEta(i) = 1 Then
                         chkC.Checked = True
                         If pdc.ValEta(i) = 0 Then
                             pdc.ValEta(i) = Val(VirgPunto(txtE.Text))
@@ -188,7 +188,7 @@ Partial Public Class FrmPompaC
                             chkC = chkEta5ArAc
                             txtE = txtEta6ArAc
                     End Select
-                    If pdc.Eta(i) = 1 Then
+                    If pdc.BcorrEta(i) = 1 Then
                         chkC.Checked = True
                         If pdc.ValEta(i) = 0 Then
                             pdc.ValEta(i) = Val(VirgPunto(txtE.Text))
@@ -227,7 +227,7 @@ Partial Public Class FrmPompaC
                             chkC = chkEta5ArAr
                             txtE = txtEta5ArAr
                     End Select
-                    If pdc.Eta(i) = 1 Then
+                    If pdc.BcorrEta(i) = 1 Then
                         chkC.Checked = True
                         If pdc.ValEta(i) = 0 Then
                             pdc.ValEta(i) = Val(VirgPunto(txtE.Text))
@@ -261,16 +261,16 @@ Partial Public Class FrmPompaC
         ' Tags up to 7 name a single eta, and 56 stands for eta 5 and 6 together.
         If iEta <= 7 Then
             If chkB.Checked = True Then
-                pdc.Eta(iEta) = 1
-            Else : pdc.Eta(iEta) = 0
+                pdc.BcorrEta(iEta) = 1
+            Else : pdc.BcorrEta(iEta) = 0
             End If
         ElseIf iEta = 56 Then ' eta 5 e 6
             If chkB.Checked = True Then
-                pdc.Eta(5) = 1
-                pdc.Eta(6) = 1
+                pdc.BcorrEta(5) = 1
+                pdc.BcorrEta(6) = 1
             Else
-                pdc.Eta(5) = 0
-                pdc.Eta(6) = 0
+                pdc.BcorrEta(5) = 0
+                pdc.BcorrEta(6) = 0
             End If
 
         End If

@@ -137,7 +137,7 @@ Partial Public Class FrmRisImp
                 .Rows(cont - 1).Cells(4).Value = (Prog.edif.impTrasp.QpRen(cont) + Prog.edif.impTrasp.QpNren(cont)).ToString("0.0")
                 ' The ratio is scaled by 100 to show a percentage. For example, 0.85 appears as
                 ' 85.0.
-                .Rows(cont - 1).Cells(5).Value = (Prog.edif.impTrasp.Eta(cont) * 100).ToString("0.0")
+                .Rows(cont - 1).Cells(5).Value = (Prog.edif.impTrasp.QR(cont) * 100).ToString("0.0")
                 .Rows(cont - 1).Cells(6).Value = (Prog.edif.impTrasp.CO2(cont)).ToString("0.0")
             Next
             .Rows(12).Cells(0).Value = Prog.edif.impTrasp.QinTot.ToString("0.0")
@@ -145,8 +145,6 @@ Partial Public Class FrmRisImp
             .Rows(12).Cells(2).Value = Prog.edif.impTrasp.QpNrenTot.ToString("0.0")
             .Rows(12).Cells(3).Value = Prog.edif.impTrasp.QpRenTot.ToString("0.0")
             .Rows(12).Cells(4).Value = (Prog.edif.impTrasp.QpRenTot + Prog.edif.impTrasp.QpNrenTot).ToString("0.0")
-            ' The yearly column 5 reads QRtot, while the monthly cells above it read Eta. Both are
-            ' scaled by 100.
             .Rows(12).Cells(5).Value = (Prog.edif.impTrasp.QRtot * 100).ToString("0.0")
             .Rows(12).Cells(6).Value = Prog.edif.impTrasp.CO2tot.ToString("0.0")
         End With
@@ -182,7 +180,7 @@ Partial Public Class FrmRisImp
                 .Rows(cont - 1).Cells(2).Value = (Prog.edif.impIll.QpNren(cont)).ToString("0.0")
                 .Rows(cont - 1).Cells(3).Value = (Prog.edif.impIll.QpRen(cont)).ToString("0.0")
                 .Rows(cont - 1).Cells(4).Value = (Prog.edif.impIll.QpRen(cont) + Prog.edif.impIll.QpNren(cont)).ToString("0.0")
-                .Rows(cont - 1).Cells(5).Value = (Prog.edif.impIll.Eta(cont) * 100).ToString("0.0")
+                .Rows(cont - 1).Cells(5).Value = (Prog.edif.impIll.QR(cont) * 100).ToString("0.0")
                 .Rows(cont - 1).Cells(6).Value = (Prog.edif.impIll.CO2(cont)).ToString("0.0")
             Next
             .Rows(12).Cells(0).Value = Prog.edif.impIll.QinTot.ToString("0.0")
@@ -224,7 +222,7 @@ Partial Public Class FrmRisImp
                 .Rows(cont - 1).Cells(2).Value = (Prog.edif.impVent.QpNren(cont)).ToString("0.0")
                 .Rows(cont - 1).Cells(3).Value = (Prog.edif.impVent.QpRen(cont)).ToString("0.0")
                 .Rows(cont - 1).Cells(4).Value = (Prog.edif.impVent.QpRen(cont) + Prog.edif.impVent.QpNren(cont)).ToString("0.0")
-                .Rows(cont - 1).Cells(5).Value = (Prog.edif.impVent.Eta(cont) * 100).ToString("0.0")
+                .Rows(cont - 1).Cells(5).Value = (Prog.edif.impVent.QR(cont) * 100).ToString("0.0")
                 .Rows(cont - 1).Cells(6).Value = (Prog.edif.impVent.CO2(cont)).ToString("0.0")
             Next
             .Rows(12).Cells(0).Value = Prog.edif.impVent.QinTot.ToString("0.0")

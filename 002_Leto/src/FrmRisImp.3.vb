@@ -358,7 +358,7 @@ exit_:
 
     End Sub
 
-    Private Sub Cbo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Cbo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CboRisc.SelectedIndexChanged, CboAcs.SelectedIndexChanged, CboRaffr.SelectedIndexChanged
 
         Dim cbo As ComboBox = sender
         ' SelectedIndex is -1 when nothing is selected, and in that case nothing is redrawn.
@@ -411,7 +411,7 @@ exit_:
     End Sub
 
 
-    Private Sub CboElettr_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CboElettr_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CboElettr.SelectedIndexChanged
         If CboElettr.SelectedIndex >= 0 Then
             ' Indices from 0 to Fotovolt.Count are passed through unchanged, and any higher index
             ' becomes -1. For example, with 2 photovoltaic entries, indices 0, 1 and 2 are passed

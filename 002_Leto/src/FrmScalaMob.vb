@@ -245,7 +245,7 @@ Public Class FrmScalaMob
             ' Dmese, Q, QpRen and QpNren are indexed 1 to 12, so month i is shown in row i-1.
             For i = 1 To 12
                 .Rows(i - 1).Cells(0).Value = trsp.Dmese(i).ToString("0")
-                .Rows(i - 1).Cells(1).Value = trsp.Q(i).ToString("0.0")
+                .Rows(i - 1).Cells(1).Value = trsp.Qel(i).ToString("0.0")
                 .Rows(i - 1).Cells(2).Value = trsp.QpRen(i).ToString("0.0")
                 .Rows(i - 1).Cells(3).Value = trsp.QpNren(i).ToString("0.0")
             Next

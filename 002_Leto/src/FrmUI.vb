@@ -138,7 +138,7 @@ Public Class FrmUI
 
     End Sub
     Private Sub CreaLsv()
-        Dim nCert = Prog.edif.certificati.Count
+        Dim nCert = Prog.edif.UnitImm.Count
 
         ' The outer loop guarantees the panel ends empty whatever a single pass leaves.
         While pnlCert.Controls.Count > 0
@@ -192,7 +192,7 @@ Public Class FrmUI
             txt.Tag = i
 
             Try
-                txt.Text = Prog.edif.certificati(i - 1).descr
+                txt.Text = Prog.edif.UnitImm(i - 1).descr
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
             End Try
@@ -203,13 +203,13 @@ Public Class FrmUI
         DistribZone()
     End Sub
     Private Sub AggCtx()
-        Dim nCert = Prog.edif.certificati.Count
+        Dim nCert = Prog.edif.UnitImm.Count
         Dim testo As String
 
         With ctxZone
             .Items.Clear()
             For i = 1 To nCert
-                testo = Prog.edif.certificati(i - 1).descr
+                testo = Prog.edif.UnitImm(i - 1).descr
                 Dim tspi As New System.Windows.Forms.ToolStripMenuItem
                 tspi.Text = "Sposta in UI " & testo
                 tspi.Tag = i
@@ -220,7 +220,7 @@ Public Class FrmUI
         With ctxCertif
             .Items.Clear()
             For i = 1 To nCert
-                testo = Prog.edif.certificati(i - 1).descr
+                testo = Prog.edif.UnitImm(i - 1).descr
                 Dim tspi As New System.Windows.Forms.ToolStripMenuItem
                 tspi.Text = "Sposta in UI " & testo
                 tspi.Tag = i
@@ -252,7 +252,7 @@ Public Class FrmUI
     Private Sub Txt_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
         Dim t = DirectCast(sender, TextBox)
         ' The description is stored trimmed, and the menus are rebuilt so their labels follow.
-        Prog.edif.certificati(CInt(t.Tag) - 1).descr = t.Text.Trim
+        Prog.edif.UnitImm(CInt(t.Tag) - 1).descr = t.Text.Trim
 
         AggCtx()
     End Sub
@@ -272,28 +272,28 @@ Public Class FrmUI
         For Each z In Prog.edif.zoneH
             z.IDcert = 0
         Next
-        Prog.edif.certificati.Clear()
+        Prog.edif.UnitImm.Clear()
         Prog.edif.AggiornaCert()
         CreaLsv()
     End Sub
 
     Private Sub BtnZonaCert_Click(sender As Object, e As EventArgs) Handles btnZonaCert.Click
         ' Resizes the unit list to exactly one unit per zone, removing surplus from the end.
-        If Prog.edif.certificati.Count < Prog.edif.zoneH.Count Then
-            For i As Integer = Prog.edif.certificati.Count + 1 To Prog.edif.zoneH.Count
-                Prog.edif.certificati.Add(New ClsCertificato)
+        If Prog.edif.UnitImm.Count < Prog.edif.zoneH.Count Then
+            For i As Integer = Prog.edif.UnitImm.Count + 1 To Prog.edif.zoneH.Count
+                Prog.edif.UnitImm.Add(New ClsCertificato)
             Next
         End If
 
-        If Prog.edif.certificati.Count > Prog.edif.zoneH.Count Then
-            For i As Integer = Prog.edif.certificati.Count To Prog.edif.zoneH.Count + 1 Step -1
-                Prog.edif.certificati.RemoveAt(i - 1)
+        If Prog.edif.UnitImm.Count > Prog.edif.zoneH.Count Then
+            For i As Integer = Prog.edif.UnitImm.Count To Prog.edif.zoneH.Count + 1 Step -1
+                Prog.edif.UnitImm.RemoveAt(i - 1)
             Next
         End If
 
         For i As Integer = 1 To Prog.edif.zoneH.Count
             Prog.edif.zoneH(i - 1).IDcert = i
-            Prog.edif.certificati(i - 1).descr = Prog.edif.zoneH(i - 1).descr
+            Prog.edif.UnitImm(i - 1).descr = Prog.edif.zoneH(i - 1).descr
         Next
 
         Prog.edif.AggiornaCert()
@@ -303,8 +303,8 @@ Public Class FrmUI
     Private Sub BtnAggUI_Click(sender As Object, e As EventArgs) Handles BtnAggUI.Click
         Dim crt As New ClsCertificato
         ' Example: with 2 units the new one is named "Unità immobiliare 3".
-        crt.descr = "Unità immobiliare " & Prog.edif.certificati.Count + 1
-        Prog.edif.certificati.Add(crt)
+        crt.descr = "Unità immobiliare " & Prog.edif.UnitImm.Count + 1
+        Prog.edif.UnitImm.Add(crt)
         CreaLsv()
     End Sub
 

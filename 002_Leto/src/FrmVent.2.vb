@@ -7,6 +7,24 @@ Imports torvemex.base
 Partial Public Class FrmVent
     Inherits System.Windows.Forms.Form
 
+    ' Codes of ClsVent.TipoVent (0 natural), ClsVent.DestUso (1 and 18 keep one sub-zone),
+    ' ClsVent.Perm/Scherm (radio tags 1-3) and ClsEdificio.TipoValA (3 = A3, values set by the user).
+    Private Enum e_TipoVent As Byte
+        FreeCooling = 0
+    End Enum
+    Private Enum e_DestUso As Byte
+        Ufficio = 1
+        Generica = 18
+    End Enum
+    Private Enum e_Livello As Byte
+        alto = 1
+        medio = 2
+        minimo = 3
+    End Enum
+    Private Enum e_TipoValAer As Byte
+        valoreimposto = 3
+    End Enum
+
 
 #Region "finestra"
 

@@ -17,8 +17,8 @@ Partial Public Class FrmVent
     ''' </summary>
     Private Sub Aggiorna()
         'mette tutto a 0
-        Prog.edif.CalcQHnd(indZona - 1)
-        Prog.edif.CalcQCnd(indZona - 1)
+        Prog.edif.CalcQHnd(indZona - 1, 0)
+        Prog.edif.CalcQCnd(indZona - 1, 0)
         Prog.edif.CalcQHnd(indZona - 1, 1)
         Prog.edif.CalcQCnd(indZona - 1, 1)
         zona.CalcHV()

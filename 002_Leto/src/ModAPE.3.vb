@@ -7,6 +7,11 @@ Imports MigraDoc.DocumentObjectModel.Tables
 Imports MigraDoc.DocumentObjectModel.Fields
 
 Partial Module ModAPE
+    Private Enum TipoCertificatore As Byte
+        EnteOrgPubb = 1
+        TecnicoAbilitato = 2
+        OrganismSociet = 3
+    End Enum
 
     'Riferimento del colore verde (permette di cambiare il colore direttamente dal modulo)
 

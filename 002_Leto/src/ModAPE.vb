@@ -39,7 +39,7 @@ Partial Module ModAPE
             ' Get the stream containing content returned by the server.
             ' The using block ensures the stream is automatically closed.
             Using m_stream = response.GetResponseStream()
-                Dim reader As New IO.StreamReader(m_stream)
+                Dim reader As New System.IO.StreamReader(m_stream)
                 responseFromServer = reader.ReadToEnd()
             End Using
             'Entrare nella variabile "datainfo" e ne estrae il suo array "progetti"

@@ -651,7 +651,7 @@ Partial Module ModRel
             For Each gen As ClsGeneratore In impA.generazione.generatori
                 ' Option Strict Off lets this narrow a ClsGeneratore to ClsSolTerm at run time. A
                 ' Solare generator of any other class raises InvalidCastException here.
-                If gen.CatGen = TipoGenHVAC.Solare Then solTerm.Add(gen)
+                If gen.CatGen = ClsGeneratore.EnumCatGen.SolTerm Then solTerm.Add(gen)
             Next
         Next
 

@@ -4,6 +4,13 @@ Imports MigraDoc.DocumentObjectModel
 Imports MigraDoc.DocumentObjectModel.Tables
 
 Partial Module ModRel
+    ' IrrGiorno index: 0 horizontal, then S, SE, E, NE, N, NO, O, SO
+    Private Enum GradTilt
+        Oriz = 0
+        Sud = 1
+        VertNord = 5
+        VertOvest = 7
+    End Enum
 
 #Region "ScriviDocAll"
     ''' <summary>

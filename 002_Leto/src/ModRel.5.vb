@@ -8,6 +8,13 @@ Imports Newtonsoft.Json
 
 
 Partial Module ModRel
+    Private Enum eCatGen
+        caldaia = 1
+        pompaH = 2
+        piComplessa = 3
+        cogen = 4
+        teleris = 5
+    End Enum
 
     Private Sub ScriviIndici(ByRef sec As Section, bDM As Byte, Optional ByRef cert As ClsCertificato = Nothing)
         sec.AddParagraph("INDICI DI PRESTAZIONE ENERGETICA").Format.Font.Bold = True
@@ -458,7 +465,7 @@ Partial Module ModRel
         Dim i As Integer = 0
         For Each imp In Prog.edif.impRisc
             sec.AddParagraph()
-            For Each g In imp.generazione.generatori
+            For Each g As ClsGeneratore In imp.generazione.generatori
                 Select Case g.CatGen
                     Case eCatGen.caldaia, eCatGen.piComplessa
                         Scrivi5cald(sec, CType(g, ClsCaldaia), i)
@@ -475,7 +482,7 @@ Partial Module ModRel
         i = 0
         For k = 1 To Prog.edif.impAcs.Count
             With Prog.edif.impAcs(k - 1)
-                For Each g In .generazione.generatori
+                For Each g As ClsGeneratore In .generazione.generatori
                     Select Case g.CatGen
                         Case eCatGen.caldaia, eCatGen.piComplessa
                             Scrivi5cald(sec, CType(g, ClsCaldaia), 1)
@@ -492,7 +499,7 @@ Partial Module ModRel
         Next
         For k = 1 To Prog.edif.impRaffr.Count
             With Prog.edif.impRaffr(k - 1)
-                For Each g In .generazione.generatori
+                For Each g As ClsGeneratore In .generazione.generatori
                     Scrivi5pompaC(sec, CType(g, ClsPompaC))
                 Next
             End With

@@ -93,7 +93,7 @@ Public Class FrmImpRiscUta
                     ' Rows 0 to 11 are the months and row 12 holds the totals, so the grid needs
                     ' at least 13 rows.
                     .Rows(n - 1).Cells(0).Value = Q.ToString("0.0")
-                    .Rows(n - 1).Cells(1).Value = risc.uta.thetaIn(n).ToString("0.0")
+                    .Rows(n - 1).Cells(1).Value = risc.uta.ThetaExt(n).ToString("0.0")
                     .Rows(n - 1).Cells(2).Value = prog.Clima.Mesi(n).Te.ToString("0.0")
                     .Rows(n - 1).Cells(3).Value = risc.uta.ThetaOutRe(n).ToString("0.0")
                     .Rows(n - 1).Cells(4).Value = risc.uta.ThetaImm(n).ToString("0.0")
@@ -108,7 +108,7 @@ Public Class FrmImpRiscUta
                 For n = 1 To 12
                     .Rows(n - 1).Cells(0).Value = risc.uta.QhumEl(n).ToString("0.0")
                     .Rows(n - 1).Cells(1).Value = (risc.uta.QhumPren(n) + risc.uta.QhumPnRen(n)).ToString("0.0")
-                    .Rows(n - 1).Cells(2).Value = risc.uta.QauxEl(n).ToString("0.0")
+                    .Rows(n - 1).Cells(2).Value = risc.uta.Qaux(n).ToString("0.0")
                     .Rows(n - 1).Cells(3).Value = (risc.uta.QauxPren(n) + risc.uta.QauxPnRen(n)).ToString("0.0")
                 Next
                 .Rows(12).Cells(0).Value = risc.uta.QhumElTot.ToString("0.0")

@@ -177,7 +177,7 @@ Partial Module modXML
             ' Every generator in category pompaH must be a ClsPompaH, otherwise the cast throws
             ' InvalidCastException. Only the electricity of these generators is summed into
             ' Qintegrazione.
-            If (genImp.CatGen = Cgen.pompaH) Then
+            If (genImp.CatGen = ClsGeneratore.EnumCatGen.PompaCalore) Then
                 If (Index = 0) Then
                     SommaElQint += CType(genImp, ClsPompaH).QelettrTot
                 Else
@@ -590,7 +590,7 @@ Partial Module modXML
             'per ora pompe di calore e geotermiche  
             Dim SommaElQint As Double = 0.0#
             For Each genImp As Leto.ClsGeneratore In ImpTot.generazione.generatori
-                If (genImp.CatGen = Cgen.pompaH) Then
+                If (genImp.CatGen = ClsGeneratore.EnumCatGen.PompaCalore) Then
                     If (Index = 0) Then
                         SommaElQint += CType(genImp, ClsPompaH).QelettrTot
                     Else

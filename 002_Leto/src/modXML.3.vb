@@ -480,7 +480,7 @@ Partial Module modXML
         If bER = 1 Then
             Dim ThetaSup As Double
             For i As Integer = 1 To 12
-                ThetaSup += z.vent.get_ThetaSup(i)
+                ThetaSup += z.vent.ThetaSup(i)
             Next
             ' bER = 1 writes one mean of the twelve monthly supply temperatures instead of a
             ' monthly list. Six months at 20 and six at 22 give 21.
@@ -491,7 +491,7 @@ Partial Module modXML
             ' Element 0 stays unused; months fill indices 1 to 12.
             Dim tupleBis(12) As Double
             For i As Integer = 1 To 12
-                tupleBis(i) = z.vent.get_ThetaSup(i)
+                tupleBis(i) = z.vent.ThetaSup(i)
             Next
             TagValoriMensili(f, tupleBis)
             f.WriteLine("</temperaturaImmissione>")

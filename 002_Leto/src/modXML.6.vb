@@ -429,7 +429,7 @@ Partial Module modXML
             End If
 
             solare += zo.PhiSol(i) * ZenvozoUtil.giorniMese(i) * 0.024
-            interni += (zo.struttEst.PhiEx(i) + zo.struttEst.PhiExW(i)) * 0.024 * ZenvozoUtil.giorniMese(i)
+            interni += (zo.struttEst.PhiExOp(i) + zo.struttEst.PhiExW(i)) * 0.024 * ZenvozoUtil.giorniMese(i)
         Next
         ' modifica per comprendere diagramma dei flussi direzionali
         Tag(f, "extraFlusso", interni, "0.0000000000000000")
@@ -462,7 +462,7 @@ Partial Module modXML
             ' Mean power times days times 0.024 (24 hours over 1000) gives the month total: 100
             ' over 30 days gives 72.
             Tag(f, "apportiSolari", zo.PhiSol(i) * ZenvozoUtil.giorniMese(i) * 0.024, "0.0000000000000000")
-            Tag(f, "extraFlusso", (zo.struttEst.PhiEx(i) + zo.struttEst.PhiExW(i)) * 0.024 * ZenvozoUtil.giorniMese(i), "0.0000000000000000")
+            Tag(f, "extraFlusso", (zo.struttEst.PhiExOp(i) + zo.struttEst.PhiExW(i)) * 0.024 * ZenvozoUtil.giorniMese(i), "0.0000000000000000")
             Tag(f, "apportiInterniSensibili", zo.PhiInt * ZenvozoUtil.giorniMese(i) * 0.024, "0.0000000000000000")
             f.WriteLine("</mese>")
         Next

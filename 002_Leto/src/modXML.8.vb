@@ -349,53 +349,53 @@ Partial Module modXML
         ' NaN or Infinity rather than an error.
         Dim k As Double = cert.QPtot / Prog.edif.QPtot
 
-        If Prog.edif.FabbQ_M_P(0) > 0 Then
-            TagCombustibile(f, cert, "energiaElettricaRete", k * Prog.edif.FabbQ_M_P(0), "kWh")
+        If Prog.edif.UsoCombust(0) > 0 Then
+            TagCombustibile(f, cert, "energiaElettricaRete", k * Prog.edif.UsoCombust(0), "kWh")
         End If
 
-        If Prog.edif.FabbQ_M_P(1) > 0 Then
-            TagCombustibile(f, cert, "gasNaturale", k * Prog.edif.FabbQ_M_P(1), "Sm³")
+        If Prog.edif.UsoCombust(1) > 0 Then
+            TagCombustibile(f, cert, "gasNaturale", k * Prog.edif.UsoCombust(1), "Sm³")
         End If
 
-        If Prog.edif.FabbQ_M_P(2) > 0 Then
-            TagCombustibile(f, cert, "gpl", k * Prog.edif.FabbQ_M_P(2), "Sm³")
+        If Prog.edif.UsoCombust(2) > 0 Then
+            TagCombustibile(f, cert, "gpl", k * Prog.edif.UsoCombust(2), "Sm³")
         End If
 
-        ' Elements are written in this sequence, not in FabbQ_M_P index order (5 comes before 3
+        ' Elements are written in this sequence, not in UsoCombust index order (5 comes before 3
         ' and 4).
-        If Prog.edif.FabbQ_M_P(5) > 0 Then
-            TagCombustibile(f, cert, "carbone", k * Prog.edif.FabbQ_M_P(5), "kg")
+        If Prog.edif.UsoCombust(5) > 0 Then
+            TagCombustibile(f, cert, "carbone", k * Prog.edif.UsoCombust(5), "kg")
         End If
 
-        If Prog.edif.FabbQ_M_P(3) > 0 Then
-            TagCombustibile(f, cert, "gasolio", k * Prog.edif.FabbQ_M_P(3), "kg")
+        If Prog.edif.UsoCombust(3) > 0 Then
+            TagCombustibile(f, cert, "gasolio", k * Prog.edif.UsoCombust(3), "kg")
         End If
 
-        If Prog.edif.FabbQ_M_P(4) > 0 Then
-            TagCombustibile(f, cert, "olioCombustibile", k * Prog.edif.FabbQ_M_P(4), "kg")
+        If Prog.edif.UsoCombust(4) > 0 Then
+            TagCombustibile(f, cert, "olioCombustibile", k * Prog.edif.UsoCombust(4), "kg")
         End If
 
-        If Prog.edif.FabbQ_M_P(6) > 0 Then
-            TagCombustibile(f, cert, "biomasseSolide", k * Prog.edif.FabbQ_M_P(6), "kg")
+        If Prog.edif.UsoCombust(6) > 0 Then
+            TagCombustibile(f, cert, "biomasseSolide", k * Prog.edif.UsoCombust(6), "kg")
         End If
 
-        If Prog.edif.FabbQ_M_P(7) > 0 Then
+        If Prog.edif.UsoCombust(7) > 0 Then
             ' The index 7 quantity is split evenly between liquid and gaseous biomass. For
             ' example, 800 kg with k=1 is written as 400 and 400.
-            TagCombustibile(f, cert, "biomasseLiquide", 0.5 * k * Prog.edif.FabbQ_M_P(7), "kg")
-            TagCombustibile(f, cert, "biomasseGassose", 0.5 * k * Prog.edif.FabbQ_M_P(7), "kg")
+            TagCombustibile(f, cert, "biomasseLiquide", 0.5 * k * Prog.edif.UsoCombust(7), "kg")
+            TagCombustibile(f, cert, "biomasseGassose", 0.5 * k * Prog.edif.UsoCombust(7), "kg")
         End If
 
-        If Prog.edif.FabbQ_M_P(11) > 0 Then
-            TagCombustibile(f, cert, "solareFotovoltaico", k * Prog.edif.FabbQ_M_P(11), "kWh")
+        If Prog.edif.UsoCombust(11) > 0 Then
+            TagCombustibile(f, cert, "solareFotovoltaico", k * Prog.edif.UsoCombust(11), "kWh")
         End If
 
-        If Prog.edif.FabbQ_M_P(12) > 0 Then
-            TagCombustibile(f, cert, "solareTermico", k * Prog.edif.FabbQ_M_P(12), "kWh")
+        If Prog.edif.UsoCombust(12) > 0 Then
+            TagCombustibile(f, cert, "solareTermico", k * Prog.edif.UsoCombust(12), "kWh")
         End If
 
-        If Prog.edif.FabbQ_M_P(9) > 0 Then
-            TagCombustibile(f, cert, "teleriscaldamento", k * Prog.edif.FabbQ_M_P(9), "kWh")
+        If Prog.edif.UsoCombust(9) > 0 Then
+            TagCombustibile(f, cert, "teleriscaldamento", k * Prog.edif.UsoCombust(9), "kWh")
         End If
         If Prog.Clima.Regione = "PIEMONTE" Then
             Tag(f, "epglnren", EPnrenPiemonte, "0.00")
@@ -546,7 +546,7 @@ Partial Module modXML
         Dim Pn As Double
         ' Nominal power is the sum over all rooms of the zone. No descrizioneImpianto element is
         ' written for lighting.
-        For Each Loc In illum.locali
+        For Each Loc As ClsLocIllum In illum.locali
             Pn += Loc.Pn
         Next
         Tag(f, "potenzaNominale", Pn, "0.00")

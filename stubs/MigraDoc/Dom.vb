@@ -352,10 +352,6 @@ Namespace MigraDoc.DocumentObjectModel
                 Return _r
             End Get
         End Property
-        Public Sub Clear()
-            _width = Unit.Empty : _color = Nothing : _visible = False
-            _t.Clear() : _b.Clear() : _l.Clear() : _r.Clear()
-        End Sub
         Friend Function Clone() As Borders
             Dim c = DirectCast(MemberwiseClone(), Borders)
             c._t = _t.Copy : c._b = _b.Copy : c._l = _l.Copy : c._r = _r.Copy
@@ -649,7 +645,7 @@ Namespace MigraDoc.DocumentObjectModel
     ''' <summary>The content of a section, header, footer, cell or text frame.</summary>
     Public Class DocumentElements
         Inherits DocumentObject
-        Friend ReadOnly Items As New List(Of DocumentObject)
+        Friend Items As New List(Of DocumentObject)
         Friend Sub Add(o As DocumentObject)
             o.Parent = Me
             Items.Add(o)
@@ -678,9 +674,8 @@ Namespace MigraDoc.DocumentObjectModel
         End Function
         Friend Function Clone() As DocumentElements
             Dim c = DirectCast(MemberwiseClone(), DocumentElements)
-            Dim f = GetType(DocumentElements).GetField("Items", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             Dim l As New List(Of DocumentObject)
-            f.SetValue(c, l)
+            c.Items = l
             For Each o In Items
                 Dim k = o.CloneObject
                 k.Parent = c
@@ -737,7 +732,7 @@ Namespace MigraDoc.DocumentObjectModel
         Inherits DocumentObject
         Public Property UseCmykColor As Boolean
         Public ReadOnly Property Styles As New Styles
-        Public Property DefaultPageSetup As PageSetup = PageSetup.CreateDefault
+        Public ReadOnly Property DefaultPageSetup As PageSetup = PageSetup.CreateDefault
         Public ReadOnly Property Sections As New Sections With {.Parent = Me}
         Public Function AddSection() As Section
             Return Sections.AddSection()
@@ -769,79 +764,59 @@ Namespace MigraDoc.DocumentObjectModel
     End Class
 
     ''' <summary>A page break inside a section's elements.</summary>
-    Public Class PageBreak
+    Friend Class PageBreak
         Inherits DocumentObject
     End Class
 
     Public Class Section
         Inherits ElementContainer
         Friend _pageSetup As PageSetup
-        Public Property PageSetup As PageSetup
+        Public ReadOnly Property PageSetup As PageSetup
             Get
                 If _pageSetup Is Nothing Then _pageSetup = New PageSetup
                 Return _pageSetup
             End Get
-            Set(v As PageSetup)
-                _pageSetup = v
-            End Set
         End Property
         Public ReadOnly Property Headers As New HeadersFooters(Me, True)
         Public ReadOnly Property Footers As New HeadersFooters(Me, False)
         Public Sub AddPageBreak()
             Elements.Add(New PageBreak)
         End Sub
-        Friend Overrides Function CloneObject() As DocumentObject
-            Dim c = DirectCast(MyBase.CloneObject(), Section)
-            If _pageSetup IsNot Nothing Then c._pageSetup = _pageSetup.Clone
-            c._Headers = Headers.Clone(c) : c._Footers = Footers.Clone(c)
-            Return c
-        End Function
     End Class
 
     Public Class HeadersFooters
         Inherits DocumentObject
         Friend ReadOnly IsHeader As Boolean
-        Public Sub New(parent As DocumentObject, isHeader As Boolean)
+        Friend Sub New(parent As DocumentObject, isHeader As Boolean)
             Me.Parent = parent : Me.IsHeader = isHeader
             Primary = New HeaderFooter With {.Parent = Me}
             EvenPage = New HeaderFooter With {.Parent = Me}
         End Sub
         Public ReadOnly Property Primary As HeaderFooter
         Public ReadOnly Property EvenPage As HeaderFooter
-        Friend Function Clone(parent As DocumentObject) As HeadersFooters
-            Dim c As New HeadersFooters(parent, IsHeader)
-            c._Primary = DirectCast(Primary.CloneObject, HeaderFooter) : c._Primary.Parent = c
-            c._EvenPage = DirectCast(EvenPage.CloneObject, HeaderFooter) : c._EvenPage.Parent = c
-            Return c
-        End Function
     End Class
 
     Public Class HeaderFooter
         Inherits ElementContainer
-        Public Property Format As New ParagraphFormat
+        Public ReadOnly Property Format As New ParagraphFormat
         Friend ReadOnly Property IsHeader As Boolean
             Get
                 Return DirectCast(Parent, HeadersFooters).IsHeader
             End Get
         End Property
-        Friend Overrides Function CloneObject() As DocumentObject
-            Dim c = DirectCast(MyBase.CloneObject(), HeaderFooter)
-            c.Format = Format.Clone
-            Return c
-        End Function
     End Class
 
     ''' <summary>Plain text inside a paragraph or formatted text.</summary>
     Public Class Text
         Inherits DocumentObject
-        Public Property Content As String
-        Public Sub New(content As String)
+        Friend ReadOnly Content As String
+        Friend Sub New(content As String)
             Me.Content = content
         End Sub
     End Class
 
     ''' <summary>A tab or a line break inside a paragraph.</summary>
-    Public Class Character
+    Friend Class Character
         Inherits DocumentObject
         Public ReadOnly Property IsTab As Boolean
         Public Sub New(isTab As Boolean)

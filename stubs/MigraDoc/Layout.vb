@@ -498,7 +498,7 @@ Namespace MigraDoc.Rendering
         End Function
 
         Private Shared Sub AddImageOps(ops As List(Of Op), name As String, x As Double, y As Double, w As Double, h As Double)
-            If ImageSource.Load(name) IsNot Nothing Then
+            If ImageSource.NaturalSize(name).HasValue Then
                 ops.Add(New Op With {.Kind = OpKind.Image, .Source = name, .X = x, .Y = y, .X2 = w, .Y2 = h})
             Else
                 ' A missing picture leaves a light frame of its size, as MigraDoc marks images not found.

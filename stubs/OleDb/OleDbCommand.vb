@@ -141,7 +141,7 @@ Partial Public Module OleDb
 
         ''' <summary>Each ? or @name marker becomes @p1, @p2, … in order (Jet binds by position); a string
         ''' literal or text parameter after a comparison gets COLLATE NOCASE; CREATE TABLE and ALTER
-        ''' TABLE … ADD give text columns COLLATE NOCASE, and ADD a …, b … becomes one ALTER per column.</summary>
+        ''' TABLE … ADD go through ColumnDef, and ADD a …, b … becomes one ALTER per column.</summary>
         Friend Shared Function Translate(sql As String, params As OleDbParameterCollection, ByRef count As Integer) As String
             count = 0
             Dim ddl = Regex.IsMatch(sql, "^\s*(CREATE|ALTER|DROP)\b", Opt)
@@ -179,10 +179,10 @@ Partial Public Module OleDb
             Dim m = Regex.Match(s, "^\s*ALTER\s+TABLE\s+(\S+)\s+ADD\s+(?:COLUMN\s+)?(.*?)[\s;]*$", Opt)
             If m.Success Then
                 Return String.Join("; ", SplitTop(m.Groups(2).Value).Select(
-                    Function(d) $"ALTER TABLE {m.Groups(1).Value} ADD COLUMN {NoCase(Regex.Replace(d, "^\s*COLUMN\s+", "", Opt))}"))
+                    Function(d) $"ALTER TABLE {m.Groups(1).Value} ADD COLUMN {ColumnDef(Regex.Replace(d, "^\s*COLUMN\s+", "", Opt))}"))
             End If
             m = Regex.Match(s, "^(\s*CREATE\s+TABLE\s+[^(]+\()(.*)\)[\s;]*$", Opt)
-            If m.Success Then Return m.Groups(1).Value & String.Join(",", SplitTop(m.Groups(2).Value).Select(AddressOf NoCase)) & ")"
+            If m.Success Then Return m.Groups(1).Value & String.Join(",", SplitTop(m.Groups(2).Value).Select(AddressOf ColumnDef)) & ")"
             Return s
         End Function
 
@@ -196,9 +196,12 @@ Partial Public Module OleDb
             If text AndAlso j >= 0 AndAlso "=<>".IndexOf(sb(j)) >= 0 Then sb.Append(" COLLATE NOCASE")
         End Sub
 
-        Private Shared Function NoCase(def As String) As String
+        ''' <summary>A column definition: text gets COLLATE NOCASE; a yes/no column DEFAULT 0 (Jet's are never Null).</summary>
+        Private Shared Function ColumnDef(def As String) As String
             If Regex.IsMatch(def, "^\s*(\[[^\]]*\]|\w+)\s+(TEXT|VARCHAR|CHAR|MEMO|LONGTEXT|STRING)\b", Opt) AndAlso
                Not Regex.IsMatch(def, "\bCOLLATE\b", Opt) Then Return def.TrimEnd() & " COLLATE NOCASE"
+            If Regex.IsMatch(def, "^\s*(\[[^\]]*\]|\w+)\s+(BOOLEAN|BIT|YESNO|LOGICAL)\b", Opt) AndAlso
+               Not Regex.IsMatch(def, "\bDEFAULT\b", Opt) Then Return def.TrimEnd() & " DEFAULT 0"
             Return def
         End Function
 

@@ -45,7 +45,7 @@ Partial Public Module OleDb
         Public Overrides Function GetValue(ordinal As Integer) As Object
             Dim raw As Object
             Select Case r.GetFieldAffinity(ordinal)
-                Case TypeAffinity.Null : Return DBNull.Value
+                Case TypeAffinity.Null : Return If(ColType(ordinal) Is GetType(Boolean), CObj(False), DBNull.Value)
                 Case TypeAffinity.Int64 : raw = r.GetInt64(ordinal)
                 Case TypeAffinity.Double : raw = r.GetDouble(ordinal)
                 Case TypeAffinity.Text : raw = r.GetString(ordinal)
@@ -164,7 +164,7 @@ Partial Public Module OleDb
         End Function
 
         Public Overrides Function IsDBNull(ordinal As Integer) As Boolean
-            Return r.IsDBNull(ordinal)
+            Return GetValue(ordinal) Is DBNull.Value
         End Function
 
         Public Overrides Function GetBoolean(ordinal As Integer) As Boolean

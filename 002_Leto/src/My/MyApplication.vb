@@ -20,7 +20,7 @@ Namespace My
         Protected Overrides Function OnStartup(eventArgs As StartupEventArgs) As Boolean
             ZenvozoIO.ImpostaDB()
             ' Leto's reference database (efficiencies, emitters, regulation...) beside the program.
-            modIO.connLeto = New System.Data.OleDb.OleDbConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.OleDb, ZenvozoIO.percorsoAppl & "\DATI\leto.mdb"))
+            modIO.connLeto = New OleDb.OleDbConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.OleDb, ZenvozoIO.percorsoAppl & "\DATI\leto.mdb"))
             Try
                 modIO.connLeto.Open()
             Catch ex As Exception
