@@ -455,8 +455,8 @@ Public Class ClsFinestra
         If Trasp(1).epsInt <= 0.8 Then nBasso += 1
         For i As Integer = 2 To Trasp.NrVetri
             If i = Trasp.NrVetri Then
-                If Trasp(1).epsEst <= 0.8 Then nBasso += 1
-            ElseIf Trasp(1).epsInt <= 0.8 Or Trasp(1).epsEst <= 0.8 Then
+                If Trasp(i).epsEst <= 0.8 Then nBasso += 1
+            ElseIf Trasp(i).epsInt <= 0.8 Or Trasp(i).epsEst <= 0.8 Then
                 nBasso += 1
             End If
         Next
@@ -752,7 +752,7 @@ Public Class ClsFinestra
             ZenvozoForm.SendMessage(grdImp.Handle, ZenvozoForm.WM_SETREDRAW, True, 0)
             grdImp.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.DisplayedCellsExceptHeaders
             grdImp.RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.EnableResizing
-            grdImp.AutoResizeRowHeadersWidth(DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders)
+            If grdImp.Rows.Count > 0 Then grdImp.AutoResizeRowHeadersWidth(DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders) ' Mono throws on an empty grid
             grdImp.Refresh()
             grdImp.CurrentCell = Nothing
             ' The connection is kept in Tag for later use by the grid.

@@ -94,7 +94,7 @@ Public Class ClsGiunto
             ZenvozoForm.SendMessage(grdImp.Handle, 11, 1&, 0&)
             grdImp.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.DisplayedCellsExceptHeaders
             grdImp.RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.EnableResizing
-            grdImp.AutoResizeRowHeadersWidth(DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders)
+            If grdImp.Rows.Count > 0 Then grdImp.AutoResizeRowHeadersWidth(DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders) ' Mono throws on an empty grid
             grdImp.Refresh()
             grdImp.CurrentCell = Nothing
         End Try

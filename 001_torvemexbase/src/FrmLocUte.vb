@@ -50,7 +50,7 @@ Public Class FrmLocUte
                 GrdLoc.RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.EnableResizing
 
 
-                GrdLoc.AutoResizeRowHeadersWidth(DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders)
+                If GrdLoc.Rows.Count > 0 Then GrdLoc.AutoResizeRowHeadersWidth(DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders) ' Mono throws on an empty grid
 
                 GrdLoc.Refresh()
                 GrdLoc.CurrentCell = Nothing

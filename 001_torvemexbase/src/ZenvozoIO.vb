@@ -599,7 +599,7 @@ Public Module ZenvozoIO
             ' Auto-sizing is off during the bind and restored here, once all rows are loaded.
             grd.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.DisplayedCellsExceptHeaders
             grd.RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.EnableResizing
-            grd.AutoResizeRowHeadersWidth(DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders)
+            If grd.Rows.Count > 0 Then grd.AutoResizeRowHeadersWidth(DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders) ' Mono throws on an empty grid
             grd.Refresh()
             ' Leaves no cell selected after a reload.
             grd.CurrentCell = Nothing
@@ -676,7 +676,7 @@ Public Module ZenvozoIO
             ZenvozoForm.SendMessage(grd.Handle, 11, True, 0)
             grd.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.DisplayedCellsExceptHeaders
             grd.RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.EnableResizing
-            grd.AutoResizeRowHeadersWidth(DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders)
+            If grd.Rows.Count > 0 Then grd.AutoResizeRowHeadersWidth(DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders) ' Mono throws on an empty grid
             grd.Refresh()
             grd.CurrentCell = Nothing
         End Try
@@ -765,7 +765,7 @@ Public Module ZenvozoIO
             ZenvozoForm.SendMessage(grd.Handle, 11, True, 0)
             grd.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.DisplayedCellsExceptHeaders
             grd.RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.EnableResizing
-            grd.AutoResizeRowHeadersWidth(DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders)
+            If grd.Rows.Count > 0 Then grd.AutoResizeRowHeadersWidth(DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders) ' Mono throws on an empty grid
             grd.Refresh()
             grd.CurrentCell = Nothing
         End Try

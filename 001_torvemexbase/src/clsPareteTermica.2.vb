@@ -296,7 +296,7 @@ Public Class ClsPareteTermica
                 ZenvozoForm.SendMessage(.Handle, 11, True, 0)
                 .AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.DisplayedCellsExceptHeaders
                 .RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.EnableResizing
-                .AutoResizeRowHeadersWidth(DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders)
+                If .Rows.Count > 0 Then .AutoResizeRowHeadersWidth(DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders) ' Mono throws on an empty grid
 
                 .Refresh()
                 .CurrentCell = Nothing

@@ -56,6 +56,25 @@ Public Class FrmBve
         e.KeyChar = ZenvozoUtil.Reali(e.KeyChar)
     End Sub
 
+    ' The cell editor is a TextBox reused by the grid, so its KeyPress is re-joined each time it shows.
+    Private Sub GrdThetaSup_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles grdThetaSup.EditingControlShowing
+        RemoveHandler e.Control.KeyPress, AddressOf Txt_KeyPress
+        AddHandler e.Control.KeyPress, AddressOf Txt_KeyPress
+    End Sub
+
+    ''' <summary>
+    ''' A typed supply temperature is the pre-heated air of that month (BpreRisc = 1); with the other
+    ''' choices CalcThetaSupVent recomputes the column.
+    ''' </summary>
+    Private Sub GrdThetaSup_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles grdThetaSup.CellEndEdit
+        With grdThetaSup.Rows(e.RowIndex).Cells(e.ColumnIndex)
+            ZenvozoForm.ValCella(.Value)
+            vent(e.RowIndex + 1) = ZenvozoUtil.Val(ZenvozoUtil.VirgPunto(.Value.ToString))
+        End With
+        Prog.edif.CalcThetaSupVent(indZona)
+        Aggiorna()
+    End Sub
+
     Private Sub BtnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
         Me.Close()
     End Sub

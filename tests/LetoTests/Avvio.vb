@@ -1,0 +1,20 @@
+Imports torvemex.base
+
+''' <summary>
+''' What the program does at its start, once per test run: the databases (ZenvozoIO.ImpostaDB) in a
+''' fresh user folder, then the licence check; every test runs behind it, as a new installation in
+''' its demo days.
+''' </summary>
+Friend Module Avvio
+    Private giorni As Integer = -1
+    Friend ReadOnly Cartella As String = IO.Path.Combine(IO.Path.GetTempPath(), "letotest-" & Process.GetCurrentProcess().Id)
+
+    Friend Sub Avvia()
+        If giorni > 0 Then Return
+        IO.Directory.CreateDirectory(Cartella)
+        Environment.SetEnvironmentVariable("HOME", Cartella)
+        ZenvozoIO.ImpostaDB()
+        giorni = ZenvozoAttiv.VerifAttiv()
+        If giorni <= 0 Then Throw New InvalidOperationException("licence check refused: " & giorni)
+    End Sub
+End Module
