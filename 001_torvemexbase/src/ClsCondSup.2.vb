@@ -341,9 +341,7 @@ Public Class ClsCondSup
         'Prima le temperature interne
         If mTipoCalcSup = 1 OrElse mClima.IndNorma < 0 Then 'Calcolo alla Smith su tutto l'anno, non c'è intermittenza
             For I As Integer = 1 To 12
-                ' mTe here still holds the values of the previous calculation, or zeros on the
-                ' first run, since Te is set further down.
-                mTi(I) = Math.Max(mTint, mTe(I))
+                mTi(I) = Math.Max(mTint, mClima.Mesi(I).Te)
             Next
         Else   '18°C o 20°C in funzione della stagione di riscaldamento
             For I As Integer = 1 To 12

@@ -839,6 +839,8 @@ Public Class ClsPareteTermica
         ZenvozoIO.UpdateCampo(cnn, tabella, "Yie", "DOUBLE", 0, Yie, ID, "IDpar", IDpar)
         ZenvozoIO.UpdateCampo(cnn, tabella, "chi", "DOUBLE", 0, Chi, ID, "IDpar", IDpar)
         ZenvozoIO.UpdateCampo(cnn, tabella, "bInt", "BYTE", 0, Bint, ID, "IDpar", IDpar)
+        ZenvozoIO.UpdateCampo(cnn, tabella, "Rse", "DOUBLE", 0, Rse, ID, "IDpar", IDpar)
+        ZenvozoIO.UpdateCampo(cnn, tabella, "Rsi", "DOUBLE", 0, Rsi, ID, "IDpar", IDpar)
         SupEst.Salva(cnn, tabella, ID, IDpar, 1)
     End Sub
 

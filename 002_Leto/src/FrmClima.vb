@@ -553,6 +553,8 @@ Public Class FrmClima
             grdCli.Rows(0).Visible = False
         Catch ex As Exception
             grdCli.CurrentCell = Nothing
+            ' Mono leaves the currency manager on row 0 after that, so it is moved to January.
+            grdCli.BindingContext(grdCli.DataSource).Position = 1
             grdCli.Rows(0).Visible = False
         End Try
 

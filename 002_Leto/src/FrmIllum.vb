@@ -70,8 +70,9 @@ Public Class FrmIllum
             btnAggiungi.Enabled = False
         End If
 
-        ' The heated-zone assignment grid is shown only when DestUso is 0.
-        If illum.DestUso = 0 Then
+        ' The heated-zone assignment grid is shown only for unheated zones (DestUso 0); a heated zone
+        ' whose use is not chosen yet has DestUso 0 too but no share per heated zone.
+        If illum.DestUso = 0 AndAlso indZona > Prog.edif.zoneH.Count Then
             GrdZone.Visible = True
             With GrdZone
                 .Rows.Clear()

@@ -259,8 +259,7 @@ Partial Class FrmMainLeto
         '
         'FrmMainLeto
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(1184, 761)
         Me.IsMdiContainer = True
         Me.Controls.Add(Me.trvProg)
@@ -270,7 +269,6 @@ Partial Class FrmMainLeto
         Me.Name = "FrmMainLeto"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "LETO 6"
-        Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
         Me.MenuStrip1.ResumeLayout(False)
         Me.MenuStrip1.PerformLayout()
         Me.pnlTempo.ResumeLayout(False)

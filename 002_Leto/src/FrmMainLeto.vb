@@ -311,7 +311,7 @@ Public Class FrmMainLeto
         Try
             Mostra(FormNodo(e.Node))
         Catch ex As Exception
-            MessageBox.Show(ex.Message, e.Node.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Console.Error.WriteLine("DIAG " & ex.ToString) : MessageBox.Show(ex.Message, e.Node.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

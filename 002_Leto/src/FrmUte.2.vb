@@ -106,6 +106,7 @@ Partial Public Class FrmUte
     ''' Monthly internal gains: over the plant's active days (bMese = 0) or the whole month (1).
     ''' </summary>
     Private Sub AggQint()
+        If zona Is Nothing Then Exit Sub
         With zona
             For m As Integer = 1 To 12
                 grdQsens.Rows(m - 1).Cells(0).Value = If(bMese = 1, .QHintMese(m), .QHint(m)).ToString("0")

@@ -170,8 +170,7 @@ Partial Class frmRec
         'frmRec
         '
         Me.AcceptButton = Me.btnOK
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(450, 415)
         Me.Controls.Add(Me.rbtBdati1)
         Me.Controls.Add(Me.rbtBdati0)

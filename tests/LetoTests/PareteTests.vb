@@ -3,7 +3,7 @@ Imports Xunit
 
 ''' <summary>Walls of the library: thermal transmittance and periodic (dynamic) behaviour.</summary>
 Public Class PareteTests
-    Private Shared Function Strato(cat As String, spess As Double, lambda As Double, rho As Double, c As Double) As ClsMateriale
+    Friend Shared Function Strato(cat As String, spess As Double, lambda As Double, rho As Double, c As Double) As ClsMateriale
         Dim m As New ClsMateriale With {.cat = cat}
         m.Spess = spess
         m.Lambda = lambda
@@ -12,7 +12,7 @@ Public Class PareteTests
         Return m
     End Function
 
-    Private Shared Function Muro() As ClsPareteTermica
+    Friend Shared Function Muro() As ClsPareteTermica
         Dim p As New ClsPareteTermica
         p.materiali.Add(Strato("INT", 0.015, 0.9, 1800, 1000))
         p.materiali.Add(Strato("MUR", 0.3, 0.5, 1200, 840))
