@@ -251,6 +251,7 @@ Public Class FrmZone
         ' Heated zone order changes the zone numbers shown in the unit grid, so that grid is
         ' rebuilt here. Unheated moves do not need this.
         CaricaUI()
+        FrmMainLeto.CaricaProg() ' the zone nodes follow the new order
     End Sub
 
     Private Sub BtnGiuH_Click(sender As System.Object, e As System.EventArgs) Handles BtnGiuH.Click
@@ -262,6 +263,7 @@ Public Class FrmZone
         GrdZoneH.Rows(n + 1).Cells(0).Selected = True
         GrdZoneH.CurrentRow.Selected = True
         CaricaUI()
+        FrmMainLeto.CaricaProg() ' the zone nodes follow the new order
     End Sub
 
     Private Sub BtnSuU_Click(sender As Object, e As System.EventArgs) Handles BtnSuU.Click
@@ -272,6 +274,7 @@ Public Class FrmZone
         GrdZoneU.Rows(n - 1).Cells(0).Selected = True
         GrdZoneU.CurrentRow.Selected = True
 
+        FrmMainLeto.CaricaProg() ' the zone nodes follow the new order
     End Sub
 
     Private Sub BtnGiuU_Click(sender As System.Object, e As System.EventArgs) Handles BtnGiuU.Click
@@ -282,6 +285,7 @@ Public Class FrmZone
         GrdZoneU.Rows(n + 1).Cells(0).Selected = True
         GrdZoneU.CurrentRow.Selected = True
 
+        FrmMainLeto.CaricaProg() ' the zone nodes follow the new order
     End Sub
 
     Private Sub BtnAddU_Click(sender As System.Object, e As System.EventArgs) Handles BtnAddU.Click
