@@ -7,6 +7,8 @@ pkgs=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 runner="$pkgs/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 out=tests/LetoTests/bin/Debug/net48
 export MONO_IOMAP=all
+# a fresh user folder (Documents) for each run: a new installation in its demo days
+export HOME=$(mktemp -d)
 set +e
 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$out/LetoTests.dll" -noshadow -parallel none -xml "$out/results.xml"
 rc=$?

@@ -282,11 +282,11 @@ Public Class ClsCondSup
         End Get
     End Property
     ''' <summary>
-    ''' URe as a percentage (ClsProg prints it with format "0").
+    ''' Indoor vapour pressure the report prints in its p_i [Pa] column (ClsProg.ScriviClimaInt).
     ''' </summary>
     Public ReadOnly Property Urel(Index As Integer) As Double
         Get
-            Return 100 * mURe(Index)
+            Return mPi(Index)
         End Get
     End Property
     Public ReadOnly Property Psat80(Index As Integer) As Double

@@ -1099,8 +1099,8 @@ Module ModXML_ER
         f.WriteLine("</TecnicoQualificato>")
     End Sub
     ''' <summary>
-    ''' IDDatiCatastali counts from 1. Only the first subalterno is written, so the list must be
-    ''' non-empty. Unlike IDcatast, sezione has no fallback if CInt fails.
+    ''' IDDatiCatastali counts from 1. Only the first subalterno (slot 1) is written; a
+    ''' non-numeric sezione is written as 0.
     ''' </summary>
     Private Sub TagDatoCatastale(f As IO.StreamWriter, cert As ClsCertificato)
 
@@ -1111,8 +1111,8 @@ Module ModXML_ER
             Tag(f, "IDDatiCatastali", CInt(j))
             Tag(f, "Foglio", dato.foglio)
             Tag(f, "Mappatura", dato.particella)
-            Tag(f, "SubMappatura", dato.subalterni(0))
-            Tag(f, "IDSezione", CInt(dato.sezione))
+            Tag(f, "SubMappatura", dato.subalterni(1))
+            Tag(f, "IDSezione", CInt(ZenvozoUtil.Val(dato.sezione)))
             f.WriteLine("</DatoCatastale>")
         Next
     End Sub

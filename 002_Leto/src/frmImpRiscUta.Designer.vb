@@ -464,7 +464,6 @@ Partial Class FrmImpRiscUta
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.AutoScroll = True
-        Me.AutoSize = True
         Me.BackColor = System.Drawing.Color.White
         Me.ClientSize = New System.Drawing.Size(1276, 1006)
         Me.ControlBox = False

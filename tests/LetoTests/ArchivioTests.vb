@@ -40,8 +40,8 @@ Public Class ArchivioTests
         Assert.Equal(ZenvozoIO.Salva.Sì, salva)
 
         Dim q As New ClsPareteLeto
-        q.Apri(ZenvozoIO.connUte, "pareti", "paretiMat", 0, IDpar("Muro a cappotto").Single)
-        Assert.Equal("Muro a cappotto", q.Descr)
+        q.Apri(ZenvozoIO.connUte, "pareti", "paretiMat", 0, IDpar(p.Descr).Single)
+        Assert.Equal(p.Descr, q.Descr)
         Assert.Equal(p.materiali.Select(Function(m) (m.cat, m.Spess, m.Lambda, m.Rho, m.C)),
                      q.materiali.Select(Function(m) (m.cat, m.Spess, m.Lambda, m.Rho, m.C)))
         Assert.Equal(p.U, q.U, 6)

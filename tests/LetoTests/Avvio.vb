@@ -14,6 +14,10 @@ Friend Module Avvio
         IO.Directory.CreateDirectory(Cartella)
         Environment.SetEnvironmentVariable("HOME", Cartella)
         ZenvozoIO.ImpostaDB()
+        ' Mono takes the home folder once, at start: the user archive is opened again in Cartella
+        ZenvozoIO.connUte.Close()
+        ZenvozoIO.percorsoDb = Cartella
+        ZenvozoIO.ApriConnUte()
         giorni = ZenvozoAttiv.VerifAttiv()
         If giorni <= 0 Then Throw New InvalidOperationException("licence check refused: " & giorni)
     End Sub

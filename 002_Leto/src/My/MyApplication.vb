@@ -19,14 +19,7 @@ Namespace My
 
         Protected Overrides Function OnStartup(eventArgs As StartupEventArgs) As Boolean
             ZenvozoIO.ImpostaDB()
-            ' Leto's reference database (efficiencies, emitters, regulation...) beside the program.
-            modIO.connLeto = New OleDb.OleDbConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.OleDb, ZenvozoIO.percorsoAppl & "\DATI\leto.mdb"))
-            Try
-                modIO.connLeto.Open()
-            Catch ex As Exception
-                MessageBox.Show("leto.mdb: " & ex.Message)
-            End Try
-            Prog = New ClsProgLeto
+            ApriDati()
             Dim avvia As Boolean = False
             Dim giorni As Integer = ZenvozoAttiv.VerifAttiv()
             ' CallMain runs only when the check lets the program start; it closes the licence dialog.
@@ -38,6 +31,18 @@ Namespace My
                                                End Sub)
             Return avvia AndAlso MyBase.OnStartup(eventArgs)
         End Function
+
+        ''' <summary>After ImpostaDB: Leto's reference database and a new project.</summary>
+        Friend Shared Sub ApriDati()
+            ' Leto's reference database (efficiencies, emitters, regulation...) beside the program.
+            modIO.connLeto = New OleDb.OleDbConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.OleDb, ZenvozoIO.percorsoAppl & "\DATI\leto.mdb"))
+            Try
+                modIO.connLeto.Open()
+            Catch ex As Exception
+                MessageBox.Show("leto.mdb: " & ex.Message)
+            End Try
+            Prog = New ClsProgLeto
+        End Sub
 
         Protected Overrides Sub OnCreateMainForm()
             MainForm = Global.Leto.FrmMainLeto
