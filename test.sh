@@ -2,7 +2,7 @@
 # Builds everything (Leto.sln) and runs the tests under Mono, on a virtual display.
 set -eo pipefail
 cd "$(dirname "$0")"
-dotnet build Leto.sln -nologo -v q -clp:NoSummary
+dotnet build Leto.sln -nologo -v q -clp:NoSummary\;ErrorsOnly
 pkgs=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 runner="$pkgs/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 out=tests/LetoTests/bin/Debug/net48

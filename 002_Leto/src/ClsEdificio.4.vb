@@ -39,8 +39,8 @@ Partial Public Class ClsEdificio
             End If
             'mese è l'indice corretto in quanto la matrice Irr è organizzata da 0 a 8
             Dim meseIrr As Integer = mese
-            ' Snapshot of the month's 9 orientation irradiances, indices 0 to 8.
-            Dim irrMese As Double() = Enumerable.Range(0, 9).Select(Function(indR) Prog.Clima.Mesi(meseIrr).Irr(indR)).ToArray()
+            ' Snapshot of the month's 9 daily orientation irradiances (as IrrH gives the heating need), indices 0 to 8.
+            Dim irrMese As Double() = Enumerable.Range(0, 9).Select(Function(indR) IrrH(indR, meseIrr)).ToArray()
             QsolW = CalcQsolW(Index, mese, irrMese, GiorniMese(mese))
             QsolOp = CalcQsolOp(Index, mese, irrMese, GiorniMese(mese))
             Qint = CalcQint(Index, GiorniMese(mese))
@@ -147,7 +147,7 @@ Partial Public Class ClsEdificio
                     Qve = zona.CalcQve(mese, zona.TintE, Prog.Clima.Mesi(mese).Te, nGiorni, 1)
                 End If
                 Dim meseIrr As Integer = mese
-                Dim irrMese As Double() = Enumerable.Range(0, 9).Select(Function(indR) Prog.Clima.Mesi(meseIrr).Irr(indR)).ToArray()
+                Dim irrMese As Double() = Enumerable.Range(0, 9).Select(Function(indR) IrrH(indR, meseIrr)).ToArray()
                 QsolW = CalcQsolW(Index, mese, irrMese, nGiorni)
                 QsolOp = CalcQsolOp(Index, mese, irrMese, nGiorni)
             End If

@@ -55,8 +55,8 @@ Partial Public Class FrmCald
   Public bServizio As Byte
   ''' <summary>
   ''' Dim at class level declares a Private field, so imp, cald, caldV and bSalva are visible only
-  ''' inside FrmCald, including its other partial files. The reference fields start as Nothing, and
-  ''' any use before assignment raises a NullReferenceException.
+  ''' inside FrmCald, including its other partial files. cald starts as a blank boiler, so the
+  ''' designer's text and check events, raised before Activated loads the generator, have one to set.
   ''' </summary>
   Dim imp As ClsImpianto
   ''' <summary>
@@ -64,7 +64,7 @@ Partial Public Class FrmCald
   ''' if distinct instances are assigned to them. While both point to the same object, a change made
   ''' through one is seen through the other.
   ''' </summary>
-  Dim cald As ClsCaldaia
+  Dim cald As New ClsCaldaia(0)
   Dim caldV As ClsCaldaia
   ''' <summary>
   ''' bSalva is declared Integer, not Boolean, so it can hold more than two values. It starts at 0

@@ -35,7 +35,7 @@ Public Class FrmIndici
     ''' Upper bound 3 gives four slots, matching the four labels in x_199.
     ''' </summary>
     Dim qr_y_nren(3) As String
-    Dim qr_y_ren(3) As String
+    Dim qr_y_ren() As String = {"0", "0", "0", "0"} ' no renewable share is shown for this building
 
     ''' <summary>
     ''' Series 0 (EPren) takes the first colour and series 1 (EPnren) the second. This works because

@@ -1008,7 +1008,8 @@ Public Class FrmCarico
         ' The start index is IndexOf + 1 and the length is Length - 6 - IndexOf, so everything up
         ' to the first backslash and the last five characters are dropped. "C:\Dati\casa.abcd"
         ' becomes "Dati\casa".
-        sNewFile = sFile.Substring(sFile.IndexOf("\") + 1, sFile.Length - 6 - sFile.IndexOf("\"))
+        ' A project not saved yet has no name (sFile ""), so the box starts empty.
+        sNewFile = If(sFile.Length < 6, "", sFile.Substring(sFile.IndexOf("\") + 1, sFile.Length - 6 - sFile.IndexOf("\")))
 
         Dim sNewFile2 As String = sFile
         ' The remaining folders are stripped one backslash at a time. With no backslash left,

@@ -43,3 +43,5 @@ INSERT INTO vetri (ID, descr, spess, lambda, tau, rho, epsEst, epsInt, provDato)
  (2, 'Vetro float chiaro 6 mm', 0.006, 1.0, 0.80, 0.07, 0.837, 0.837, 'UNI'),
  (3, 'Vetro basso emissivo 4 mm (faccia interna)', 0.004, 1.0, 0.60, 0.25, 0.837, 0.10, 'UNI'),
  (4, 'Vetro stratificato 33.1', 0.0068, 1.0, 0.78, 0.07, 0.837, 0.837, 'UNI');
+-- the certifier's record (one row, filled in FrmDatiAttDM)
+INSERT INTO certificatore DEFAULT VALUES;
