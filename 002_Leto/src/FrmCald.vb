@@ -55,10 +55,10 @@ Partial Public Class FrmCald
   Public bServizio As Byte
   ''' <summary>
   ''' Dim at class level declares a Private field, so imp, cald, caldV and bSalva are visible only
-  ''' inside FrmCald, including its other partial files. cald starts as a blank boiler, so the
+  ''' inside FrmCald, including its other partial files. imp and cald start as a blank plant and boiler, so the
   ''' designer's text and check events, raised before Activated loads the generator, have one to set.
   ''' </summary>
-  Dim imp As ClsImpianto
+  Dim imp As New ClsImpianto(0)
   ''' <summary>
   ''' cald and caldV are two separate references of the same type. They hold distinct objects only
   ''' if distinct instances are assigned to them. While both point to the same object, a change made

@@ -944,6 +944,10 @@ Public Class FrmCarico
             Prog.edif.CalcQzona(i)
         Next
         Prog.edif.certEdif.Calcola()
+        ' The view already chosen is rebuilt, so its table shows the values just computed.
+        For Each r As RadioButton In {RbtCaricoZona, RbtCaricoBE, RbtCaricoEdif}
+            If r.Checked Then RbtCarico_CheckedChanged(r, EventArgs.Empty)
+        Next
     End Sub
 
     Private Sub GrdZone_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles GrdZone.CellClick
@@ -1009,7 +1013,7 @@ Public Class FrmCarico
         ' to the first backslash and the last five characters are dropped. "C:\Dati\casa.abcd"
         ' becomes "Dati\casa".
         ' A project not saved yet has no name (sFile ""), so the box starts empty.
-        sNewFile = If(sFile.Length < 6, "", sFile.Substring(sFile.IndexOf("\") + 1, sFile.Length - 6 - sFile.IndexOf("\")))
+        sNewFile = If(Len(sFile) < 6, "", sFile.Substring(sFile.IndexOf("\") + 1, sFile.Length - 6 - sFile.IndexOf("\")))
 
         Dim sNewFile2 As String = sFile
         ' The remaining folders are stripped one backslash at a time. With no backslash left,

@@ -233,8 +233,8 @@ Namespace MigraDoc.Rendering
         End Sub
 
         ''' <summary>Lays elements into a box of the given width, at 0,0, without page breaks.</summary>
-        Private Function LayBox(els As DocumentElements, width As Double, style As String, formats As IList(Of ParagraphFormat), Optional page As Integer = 0) As Flow
-            Dim f As New Flow With {.Width = width, .Bottom = Double.MaxValue, .Page = If(page = 0, body.Page, page)}
+        Private Function LayBox(els As DocumentElements, width As Double, style As String, formats As IList(Of ParagraphFormat), page As Integer) As Flow
+            Dim f As New Flow With {.Width = width, .Bottom = Double.MaxValue, .Page = page}
             LayElements(els, f, style, formats)
             Return f
         End Function
@@ -427,7 +427,7 @@ Namespace MigraDoc.Rendering
                     If atoms(j).Space OrElse j + 1 >= atoms.Count OrElse atoms(j + 1).Tab OrElse atoms(j + 1).Break OrElse atoms(j + 1).Img IsNot Nothing OrElse atoms(j).Img IsNot Nothing Then Exit Do
                     j += 1
                 Loop
-                If x + w > avail AndAlso ln.Atoms.Count > 0 AndAlso Not ln.Atoms.All(Function(k) k.Tab) Then finish() : Continue While
+                If x + w > avail AndAlso ln.Atoms.Count > 0 AndAlso (w <= avail OrElse Not ln.Atoms.All(Function(k) k.Tab)) Then finish() : Continue While
                 If x + w > avail AndAlso a.Text IsNot Nothing AndAlso a.Text.Length > 1 AndAlso i = j Then
                     ' A single word longer than the line: cut it where it fits.
                     Dim n = a.Text.Length - 1
@@ -516,7 +516,7 @@ Namespace MigraDoc.Rendering
 
         Private Sub LayFrame(tf As TextFrame, f As Flow)
             Dim w = If(tf.Width.IsEmpty, f.Width, tf.Width.Point)
-            Dim inner = LayBox(tf.Elements, w, "Normal", Nothing)
+            Dim inner = LayBox(tf.Elements, w, "Normal", Nothing, f.Page)
             Dim h = If(tf.Height.IsEmpty, inner.MaxY, tf.Height.Point)
             If Not f.Fits(h) Then f.BreakPage()
             Dim x = f.Left + If(tf.Left.ShapePosition = ShapePosition.Right, f.Width - w, If(tf.Left.ShapePosition = ShapePosition.Center, (f.Width - w) / 2, 0))
@@ -584,7 +584,7 @@ Namespace MigraDoc.Rendering
                     Dim lp = Pad(cell._lp, row._lp, col._lp, t._lp, Unit.FromMillimeter(1.2).Point), rp = Pad(cell._rp, row._rp, col._rp, t._rp, Unit.FromMillimeter(1.2).Point)
                     Dim tp = Pad(cell._tp, row._tp, col._tp, t._tp, 0), bp = Pad(cell._bp, row._bp, col._bp, t._bp, 0)
                     Dim style = If(cell.Style, If(row.Style, If(col.Style, If(t.Style, "Normal"))))
-                    cb.Box = LayBox(cell.Elements, xs(cb.ColEnd + 1) - xs(c) - lp - rp, style, {t.Format, col.Format, row.Format, cell.Format})
+                    cb.Box = LayBox(cell.Elements, xs(cb.ColEnd + 1) - xs(c) - lp - rp, style, {t.Format, col.Format, row.Format, cell.Format}, f.Page)
                     For Each o In cb.Box.Ops
                         o.X += lp : o.Y += tp
                         If o.Kind = OpKind.Line Then o.X2 += lp : o.Y2 += tp

@@ -140,7 +140,7 @@ Namespace MigraDoc.RtfRendering
                 ElseIf TypeOf o Is Character Then
                     sb.Append(If(DirectCast(o, Character).IsTab, "\tab ", "\line "))
                 ElseIf TypeOf o Is Fields.PageField Then
-                    Run(sb, f, "{\field{\*\fldinst PAGE}{\fldrslt 1}}")
+                    Run(sb, f, "\chpgn ")
                 ElseIf TypeOf o Is Shapes.Image Then
                     Picture(sb, DirectCast(o, Shapes.Image))
                 End If

@@ -12,7 +12,7 @@ Friend Module Avvio
     Friend Sub Avvia()
         If giorni > 0 Then Return
         IO.Directory.CreateDirectory(Cartella)
-        Environment.SetEnvironmentVariable("HOME", Cartella)
+        Leto.My.MyApplication.ImpostaCultura()
         ZenvozoIO.ImpostaDB()
         ' Mono takes the home folder once, at start: the user archive is opened again in Cartella
         ZenvozoIO.connUte.Close()

@@ -36,6 +36,15 @@ Friend Module Progetto
         Return p
     End Function
 
+    ''' <summary>Calcola repeated until EPtot settles, as InputTab and ApriProgLeto do (the first pass starts from no recovered losses).</summary>
+    Friend Sub Calcola(p As ClsProgLeto)
+        Dim ep As Double
+        Do
+            ep = p.edif.EPtot
+            p.edif.Calcola()
+        Loop While Math.Abs(p.edif.EPtot - ep) > 0.0001
+    End Sub
+
     ''' <summary>
     ''' New project (FrmMainLeto mnuNuovo), climate (FrmClima), one heated zone (FrmZone, FrmUte) with walls,
     ''' a window and a bridge, a heating plant with a boiler (FrmImpianto, FrmAssocZone, FrmImpRiscGen, FrmCald)
@@ -173,7 +182,7 @@ Public Class ProgettoTests
     <Fact>
     Public Sub ProgettoCalcolaFabbisogniEIndici()
         Dim p = Progetto.Nuovo()
-        p.edif.Calcola()
+        Progetto.Calcola(p)
         Dim z = p.edif.zoneH(0)
         Dim risc = p.edif.impRisc(0), acs = p.edif.impAcs(0)
         Assert.InRange(z.QHndFabbTot, 1000, 10000)
@@ -191,10 +200,10 @@ Public Class ProgettoTests
     <Fact>
     Public Sub PiuIsolamentoAbbassaIlFabbisogno()
         Dim poco = Progetto.Nuovo(isol:=0.04)
-        poco.edif.Calcola()
+        Progetto.Calcola(poco)
         Dim ht = poco.edif.zoneH(0).HT, qh = poco.edif.zoneH(0).QHndFabbTot, qw = poco.edif.zoneH(0).QhwTot, ep = poco.edif.EPtot
         Dim molto = Progetto.Nuovo(isol:=0.12)
-        molto.edif.Calcola()
+        Progetto.Calcola(molto)
         Assert.True(molto.edif.zoneH(0).HT < ht)
         Assert.True(molto.edif.zoneH(0).QHndFabbTot < qh)
         Assert.True(molto.edif.EPtot < ep)
@@ -204,10 +213,10 @@ Public Class ProgettoTests
     <Fact>
     Public Sub CaldaiaMiglioreAbbassaEP()
         Dim std = Progetto.Nuovo(tipoGen:=1)
-        std.edif.Calcola()
+        Progetto.Calcola(std)
         Dim qh = std.edif.zoneH(0).QHndFabbTot, eta = std.edif.impRisc(0).generazione.generatori(0).Eta, ep = std.edif.EPnren
         Dim cond = Progetto.Nuovo(tipoGen:=3)
-        cond.edif.Calcola()
+        Progetto.Calcola(cond)
         Assert.Equal(qh, cond.edif.zoneH(0).QHndFabbTot, 6)
         Assert.True(cond.edif.impRisc(0).generazione.generatori(0).Eta > eta)
         Assert.True(cond.edif.EPnren < ep)
@@ -216,7 +225,7 @@ Public Class ProgettoTests
     <Fact>
     Public Sub SalvatoERiapertoConGliStessiValori()
         Dim p = Progetto.Nuovo()
-        p.edif.Calcola()
+        Progetto.Calcola(p)
         Dim prima = Valori(p)
         modIO.sFile = IO.Path.Combine(Avvio.Cartella, "prova.leto")
         Using d As New Dialoghi

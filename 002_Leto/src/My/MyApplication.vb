@@ -18,6 +18,7 @@ Namespace My
         End Sub
 
         Protected Overrides Function OnStartup(eventArgs As StartupEventArgs) As Boolean
+            ImpostaCultura()
             ZenvozoIO.ImpostaDB()
             ApriDati()
             Dim avvia As Boolean = False
@@ -31,6 +32,18 @@ Namespace My
                                                End Sub)
             Return avvia AndAlso MyBase.OnStartup(eventArgs)
         End Function
+
+        ''' <summary>
+        ''' The program reads and writes numbers, dates and month names (table columns such as
+        ''' thetaAGen) in Italian, on every thread (saves run in Task.Run).
+        ''' </summary>
+        Friend Shared Sub ImpostaCultura()
+            Dim it As New Globalization.CultureInfo("it-IT")
+            Globalization.CultureInfo.DefaultThreadCurrentCulture = it
+            Globalization.CultureInfo.DefaultThreadCurrentUICulture = it
+            Threading.Thread.CurrentThread.CurrentCulture = it
+            Threading.Thread.CurrentThread.CurrentUICulture = it
+        End Sub
 
         ''' <summary>After ImpostaDB: Leto's reference database and a new project.</summary>
         Friend Shared Sub ApriDati()
