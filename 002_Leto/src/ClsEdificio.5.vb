@@ -361,16 +361,17 @@ Partial Public Class ClsEdificio
             Next
             CalcQw()
             impRisc(n - 1).CalcQgnOut()
-            ' Generator outputs are cleared after CalcQgnOut, and the hot-water loads of linked
-            ' generators are added to them below.
+            ' Generators' hot-water outputs (QWout) are cleared after CalcQgnOut, and the hot-water
+            ' loads of linked generators are added to them below.
             For Each G As ClsGeneratore In impRisc(n - 1).generazione.generatori
                 For j As Integer = 1 To 12
-                    G.Qout(j) = 0
+                    G.QWout(j) = 0
                 Next
             Next
             ' Hot-water systems are worked out inside the loop over each heating system. Their
-            ' CatGen 0 generators then add their output and volume to heating generator IndGenH of
-            ' system n, before impRisc(n - 1).CalcQin runs on that load.
+            ' CatGen 0 generators then add their output (as QWout, which ImpostaCombi adds to the
+            ' heating load) and volume to heating generator IndGenH of system n, before
+            ' impRisc(n - 1).CalcQin runs on that load.
             For Each ia As ClsImpianto In impAcs
                 ia.CalcQgnOut()
                 ia.CalcQin()
@@ -389,7 +390,7 @@ Partial Public Class ClsEdificio
                             If G.IndGenH <= impRisc(n - 1).generazione.generatori.Count Then
                                 With impRisc(n - 1).generazione.generatori(G.IndGenH - 1)
                                     For i As Integer = 1 To 12
-                                        .Qout(i) += G.Qout(i)
+                                        .QWout(i) += G.Qout(i)
                                         .Vavg(i) += G.Vavg(i)
                                         ' A heating generator with no mean water temperature for
                                         ' the month gets its flow, return and mean temperatures

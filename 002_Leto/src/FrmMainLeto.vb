@@ -170,7 +170,13 @@ Public Class FrmMainLeto
                                  For Each imp As ClsImpianto In impianti
                                      Dim p As TreeNode = nn.Add(nome, imp.descr)
                                      For s As Integer = 0 To sotto.Length - 1 Step 2
-                                         p.Nodes.Add(sotto(s), sotto(s + 1))
+                                         Dim d As TreeNode = p.Nodes.Add(sotto(s), sotto(s + 1))
+                                         ' The distribution forms edit one level (ClsDistribuzione.TipoDistr 1-4) at a time.
+                                         If sotto(s) Like "nd*Distr[WA]" Then
+                                             For Each liv In {"Utenza", "Comune", "Primaria", "Generazione"}
+                                                 d.Nodes.Add(sotto(s), liv)
+                                             Next
+                                         End If
                                      Next
                                  Next
                              End Sub)
@@ -389,8 +395,8 @@ Public Class FrmMainLeto
             Case "ndRaffrErogZ" : FrmImpRaffrErog.indImp = k : FrmImpRaffrErog.indZona = nd.Tag : Return FrmImpRaffrErog
             Case "ndRiscReg", "ndRaffrReg"
                 FrmImpRegolazione.bServizio = If(nd.Name = "ndRaffrReg", 3, 0) : FrmImpRegolazione.indImp = k : Return FrmImpRegolazione
-            Case "ndRiscDistrW" : FrmImpRiscDistrW.indImp = k : Return FrmImpRiscDistrW
-            Case "ndRiscDistrA" : FrmImpRiscDistrA.indImp = k : Return FrmImpRiscDistrA
+            Case "ndRiscDistrW" : FrmImpRiscDistrW.indImp = k : FrmImpRiscDistrW.distrW = Livello(Prog.edif.impRisc(k - 1), nd) : Return FrmImpRiscDistrW
+            Case "ndRiscDistrA" : FrmImpRiscDistrA.indImp = k : FrmImpRiscDistrA.distrA = Livello(Prog.edif.impRisc(k - 1), nd) : Return FrmImpRiscDistrA
             Case "ndRiscUta" : frmImpRiscUta.indImp = k : Return frmImpRiscUta
             Case "ndRiscAcc" : FrmImpRiscAcc.indImp = k : Return FrmImpRiscAcc
             Case "ndSerbRisc" : FrmSerbRisc.indImp = k : FrmSerbRisc.indSerb = nd.Index + 1 : Return FrmSerbRisc
@@ -398,8 +404,8 @@ Public Class FrmMainLeto
             Case "ndGenRisc" : Return FormGen(Prog.edif.impRisc(k - 1).generazione.generatori(nd.Index).CatGen, 0, k, nd.Index + 1)
             Case "ndAcsGenerazione" : FrmImpAcsGen.indImp = k : Return FrmImpAcsGen
             Case "ndGenAcs" : Return FormGen(Prog.edif.impAcs(k - 1).generazione.generatori(nd.Index).CatGen, 1, k, nd.Index + 1)
-            Case "ndRaffrDistrW" : FrmImpRaffrDistrW.indImp = k : Return FrmImpRaffrDistrW
-            Case "ndRaffrDistrA" : FrmImpRaffrDistrA.indImp = k : Return FrmImpRaffrDistrA
+            Case "ndRaffrDistrW" : FrmImpRaffrDistrW.indImp = k : FrmImpRaffrDistrW.distrW = Livello(Prog.edif.impRaffr(k - 1), nd) : Return FrmImpRaffrDistrW
+            Case "ndRaffrDistrA" : FrmImpRaffrDistrA.indImp = k : FrmImpRaffrDistrA.distrA = Livello(Prog.edif.impRaffr(k - 1), nd) : Return FrmImpRaffrDistrA
             Case "ndRaffrAcc" : FrmImpRaffrAcc.indImp = k : Return FrmImpRaffrAcc
             Case "ndSerbRaffr" : FrmSerbRaffr.indImp = k : FrmSerbRaffr.indSerb = nd.Index + 1 : Return FrmSerbRaffr
             Case "ndRaffrGenerazione" : FrmImpRaffrGen.indImp = k : Return FrmImpRaffrGen
@@ -416,6 +422,12 @@ Public Class FrmMainLeto
             Case "ndCarico" : Return FrmCarico
         End Select
         Return Nothing
+    End Function
+
+    ' Distribution level of node nd: its level children pick one, the distribution node itself the user level.
+    Private Shared Function Livello(imp As ClsImpianto, nd As TreeNode) As ClsDistribuzione
+        If nd.Parent.Name <> nd.Name Then Return imp.distrUtenza
+        Return {imp.distrUtenza, imp.distrComune, imp.distrPrim, imp.distrGener}(nd.Index)
     End Function
 
     ''' <summary>

@@ -56,6 +56,10 @@ Public Class FrmCarico
                 ' In whole-building mode IDcalc stays 0. Its single row has no header number, and
                 ' the chart is drawn directly because the Grafico column is hidden.
                 IDcalc = 0
+                ' The building covers every heated zone, as in ClsEdificio.Calcola, which a project
+                ' computing only the loads never runs.
+                Prog.edif.certEdif.indZone.Clear()
+                Prog.edif.certEdif.indZone.AddRange(Enumerable.Range(1, Prog.edif.zoneH.Count))
                 Prog.edif.CalcCaricoUI(0)
                 GrdZone.Columns("ColZona").Visible = False
                 GrdZone.Columns("ColDett").Visible = False

@@ -146,6 +146,8 @@ Module modIO
                 If Not String.IsNullOrWhiteSpace(tipo) Then
                     Zo = New ClsZona
                     Zo.Descr = str
+                    ' The type goes first: an unheated zone's air changes (HV) follow from it when the volume is set.
+                    If tipo = "ZNR" Then Zo.Tipo = 1
                     Zo.Alt = ZenvozoUtil.Val(ZenvozoUtil.VirgPunto(Ws.Cell(i, 4).GetValue(Of String)))
                     Zo.AreaN = ZenvozoUtil.Val(ZenvozoUtil.VirgPunto(Ws.Cell(i, 5).GetValue(Of String)))
                     Zo.VolN = ZenvozoUtil.Val(ZenvozoUtil.VirgPunto(Ws.Cell(i, 6).GetValue(Of String)))
@@ -154,7 +156,6 @@ Module modIO
                     ' Any non-blank type other than "ZNR" makes a heated zone. A blank type skips
                     ' the row without ending the sheet.
                     If tipo = "ZNR" Then
-                        Zo.Tipo = 1
                         modLeto.Prog.edif.zoneU.Add(Zo)
                     Else
                         modLeto.Prog.edif.zoneH.Add(Zo)

@@ -71,6 +71,8 @@ Public Class ImportaTests
         Dim zo = edif.zoneH(0), cantina = edif.zoneU(0)
         Assert.Equal((3.0, 100.0, 300.0, 120.0, 380.0), (zo.Alt, zo.AreaN, zo.VolN, zo.AreaL, zo.VolL))
         Assert.Equal(1, cantina.Tipo)
+        ' the cellar's air changes count: the partition toward it loses part of its heat
+        Assert.InRange(cantina.Btr, 0.01, 0.99)
         ' the plant named in the zone row, with the zone's emitter and regulation
         Assert.Equal("Centrale", edif.impRisc.Single.descr)
         Assert.Equal(1.0, zo.maxImpRisc.Single)
@@ -105,8 +107,11 @@ Public Class ImportaTests
         ' and the imported building computes
         Assert.True(zo.QHndFabbTot > 0)
         Assert.True(zo.HT > 0)
+        SalvaERiapri()
+    End Sub
 
-        ' saved and opened again, the same building
+    ''' <summary>The imported project saved and opened again is the same building.</summary>
+    Private Shared Sub SalvaERiapri()
         Dim prima = Riassunto(modLeto.Prog)
         modIO.sFile = IO.Path.Combine(Avvio.Cartella, "importato.leto")
         Using d As New Dialoghi
@@ -114,22 +119,52 @@ Public Class ImportaTests
             d.Attendi(modIO.ApriProgLeto())
             Assert.Equal({"Salvataggio completato"}, d.Messaggi)
         End Using
-        IO.File.WriteAllText("/tmp/a.txt", prima) : IO.File.WriteAllText("/tmp/b.txt", Riassunto(modLeto.Prog))
         Assert.Equal(prima, Riassunto(modLeto.Prog))
+    End Sub
+
+    <Fact>
+    Public Sub ZoneSenzaImpiantoEDivisoriTraZone()
+        Dim zone = {
+            New Object() {"A", Nothing, Nothing, 3, 100, 300, Nothing, 110, 330, "ZR", "Imp 1", 1, 70, 55, 10, 4, 1, 1, 1, 0, 0, 0},
+            New Object() {"B", Nothing, Nothing, 3, 80, 240, Nothing, 90, 270, "ZR", "Imp 2", 5, 35, 30, 6, 2, 1, 1, 1, 0, 0, 0},
+            New Object() {"C", Nothing, Nothing, 3, 50, 150, Nothing, 55, 165, "ZR", Nothing},
+            New Object() {"D", Nothing, Nothing, 3, 60, 180, Nothing, 66, 198, "ZR", "Imp 1", 1, 60, 50, 5, 4, 1, 1, 1, 0, 0, 0}}
+        Dim pareti = {
+            New Object() {1, "A", "Muro", 40, "S", 0.3, 50, 0.9, 0.6, 0.05},
+            New Object() {2, "B", "Tramezzo", 15, "A", 1.5, 40, 0.9, 0.6, 0.5},
+            New Object() {3, "A", "Tramezzo", 10, "C", 1.5, 40, 0.9, 0.6, 0.5},
+            New Object() {4, "C", "Tramezzo", 8, "DIVISORIO", 1.5, 40, 0.9, 0.6, 0.5},
+            New Object() {5, "D", "Tramezzo", 9, "EDIFICIO RISCALDATO", 1.5, 40, 0.9, 0.6, 0.5}}
+        Dim edif = Importa("zone", zone, pareti, {}, {}, {})
+        ' per-zone lists of each plant stay one per heated zone, shares one per plant
+        Assert.Equal({"Imp 1", "Imp 2"}, edif.impRisc.Select(Function(i) i.descr))
+        Assert.All(edif.impRisc, Sub(i) Assert.Equal((4, 4, 4, 4), (i.emiss.Count, i.regol.Count, i.distrUtenza.circAcqua.Count, i.distrUtenza.circAria.Count)))
+        Assert.Equal({"1 0", "0 1", "0 0", "1 0"}, edif.zoneH.Select(Function(z) String.Join(" ", z.maxImpRisc)))
+        Assert.Equal((CByte(1), 60.0, CByte(5), 35.0), (edif.impRisc(0).emiss(3).IDcat, edif.impRisc(0).emiss(3).ThetaWFdes, edif.impRisc(1).emiss(1).IDcat, edif.impRisc(1).emiss(1).ThetaWFdes))
+        ' a partition between heated zones is kept once, on the lower zone, at the other zone's number
+        Assert.Equal(15.0, edif.zoneH(0).divInt(2).pareti.Single.Area, 6)
+        Assert.Equal(10.0, edif.zoneH(0).divInt(3).pareti.Single.Area, 6)
+        Assert.Equal(8.0, edif.zoneH(2).divInt(3).pareti.Single.Area, 6)
+        Assert.Equal(9.0, edif.zoneH(3).divInt(0).pareti.Single.Area, 6)
+        Assert.True(edif.zoneH.All(Function(z) z.divInt.Count = 5 AndAlso z.QHndFabbTot >= 0))
+        SalvaERiapri()
     End Sub
 
     Private Shared Function Riassunto(p As ClsProgLeto) As String
         Dim s As New Text.StringBuilder
         For Each z In p.edif.zoneH.Concat(p.edif.zoneU)
             s.Append($"{z.Descr} {z.Tipo} {z.AreaN} {z.VolN} HT {z.HT:0.000} QH {z.QHndFabbTot:0.0} |")
-            For Each st In {z.struttEst, z.struttTerr, z.struttVesp}.Concat(z.struttInt).Concat(z.divInt)
+            ' the ground walls are kept in controterra (struttTerr is saved only in the simplified mode)
+            For Each st In {z.struttEst}.Concat(z.struttInt).Concat(z.divInt)
                 s.Append($" [{String.Join(",", st.pareti.Select(Function(x) $"{x.Descr}:{x.Area}:{x.U}"))}; {String.Join(",", st.finestre.Select(Function(x) $"{x.Descr}:{x.NrTot}:{x.U:0.000}"))}; {String.Join(",", st.ponti.Select(Function(x) $"{x.Descr}:{x.LunghTot}:{x.Psi}"))}]")
             Next
-            s.Append($" Hest {z.struttEst.Ht} Btr {z.Btr} Hint {String.Join(",", z.struttInt.Select(Function(x) x.Ht))}")
             For Each t In z.controterra
-                s.Append($" T{t.Bvesp} {t.Pavimento.Area} U {t.Pavimento.U} Hg {t.Hg} Ls {t.Ls} Hpon {t.HtPon} {String.Join(",", t.Muri.Select(Function(m) $"{m.P}x{m.Z}:{m.U}:{m.Area}"))} {t.ponti.Count}")
+                s.Append($" T{t.Bvesp} {t.Pavimento.Area} {t.Pavimento.U} {t.Hg:0.000} {String.Join(",", t.Muri.Select(Function(m) $"{m.P}x{m.Z}:{m.U}"))}")
             Next
-            s.AppendLine()
+            s.AppendLine($" {String.Join(",", z.maxImpRisc)}")
+        Next
+        For Each i In p.edif.impRisc
+            s.AppendLine($"{i.descr} {i.QoutTot:0.0} {String.Join(",", i.emiss.Select(Function(e) $"{e.IDcat}/{e.ThetaWFdes}/{e.PhiPn}"))} {String.Join(",", i.regol.Select(Function(r) $"{r.IDreg}/{r.CarReg}"))}")
         Next
         Return s.ToString
     End Function

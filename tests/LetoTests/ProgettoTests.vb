@@ -50,7 +50,7 @@ Friend Module Progetto
     ''' a window and a bridge, a heating plant with a boiler (FrmImpianto, FrmAssocZone, FrmImpRiscGen, FrmCald)
     ''' and a hot-water plant with its own boiler (FrmImpAcsGen).
     ''' </summary>
-    Friend Function Nuovo(Optional isol As Double = 0.08, Optional tipoGen As Byte = 1) As ClsProgLeto
+    Friend Function Nuovo(Optional isol As Double = 0.08, Optional tipoGen As Byte = 1, Optional acsDaCaldaia As Boolean = False) As ClsProgLeto
         modLeto.Prog = New ClsProgLeto
         modLeto.Prog.Clima.Sigla = "TO"
         modLeto.Prog.Clima.ID = 2
@@ -111,12 +111,18 @@ Friend Module Progetto
 
             .AggNuovoImp(1)
             z.IDimpAcs = 1
-            Dim ca As New ClsCaldaia(1) With {.descr = "Caldaia acs"}
-            .impAcs(0).generazione.generatori.Add(ca)
-            ca.TipoCalc = 1
-            ca.TipoGen = tipoGen
-            ca.IndCombust = 1
-            ca.PhiPn = 24
+            If acsDaCaldaia Then
+                ' FrmImpAcsGen: the heating boiler picked from the list serves hot water too
+                .impAcs(0).generazione.generatori.Add(New ClsGeneratore(1) With {.IndImpH = 1, .IndGenH = 1})
+                cald.Bservizio = 2
+            Else
+                Dim ca As New ClsCaldaia(1) With {.descr = "Caldaia acs"}
+                .impAcs(0).generazione.generatori.Add(ca)
+                ca.TipoCalc = 1
+                ca.TipoGen = tipoGen
+                ca.IndCombust = 1
+                ca.PhiPn = 24
+            End If
         End With
         Return modLeto.Prog
     End Function
@@ -238,6 +244,57 @@ Public Class ProgettoTests
         End Using
         Assert.NotSame(p, modLeto.Prog)
         Assert.Equal(prima, Valori(modLeto.Prog))
+    End Sub
+
+    <Fact>
+    Public Sub AcquaCaldaDallaCaldaiaDiRiscaldamento()
+        Dim separata = Progetto.Nuovo()
+        Progetto.Calcola(separata)
+        Dim ep = separata.edif.EPnren
+        Dim p = Progetto.Nuovo(acsDaCaldaia:=True)
+        Progetto.Calcola(p)
+        ' the boiler's hot-water share is what the hot-water plant takes, as from a like boiler of its own
+        Dim cald = p.edif.impRisc(0).generazione.generatori(0), acs = p.edif.impAcs(0)
+        Assert.Equal(p.edif.zoneH(0).QhwTot, cald.QWoutTot, 6)
+        Assert.Equal(cald.QWinTot, acs.generazione.QinTot, 6)
+        Assert.Equal(cald.QWpNrenTot, acs.QpNrenTot, 6)
+        Assert.Equal(ep, p.edif.EPnren, 6)
+        Dim prima = Valori(p)
+        modIO.sFile = IO.Path.Combine(Avvio.Cartella, "combinata.leto")
+        Using d As New Dialoghi
+            d.Attendi(modIO.SalvaProgLeto())
+            d.Attendi(modIO.ApriProgLeto())
+            Assert.Single(d.Messaggi)
+        End Using
+        Assert.Equal(prima, Valori(modLeto.Prog))
+    End Sub
+
+    <Fact>
+    Public Sub SenzaFileIlSalvataggioChiedeIlNome()
+        Dim p = Progetto.Nuovo()
+        Dim nome = IO.Path.Combine(Avvio.Cartella, "scelto.leto")
+        modIO.sFile = ""
+        Using d As New Dialoghi
+            d.Attendi(modIO.SalvaProgLeto())
+            Assert.Equal("", modIO.sFile)
+            d.File = nome
+            d.Attendi(modIO.SalvaProgLeto())
+            Assert.Equal({"Salvataggio completato"}, d.Messaggi)
+        End Using
+        Assert.Equal(nome, modIO.sFile)
+        Assert.True(IO.File.Exists(nome))
+        Assert.Equal("LETO 6 - " & nome, Global.Leto.My.MyProject.Forms.FrmMainLeto.Text)
+    End Sub
+
+    <Fact>
+    Public Sub FileMancanteLasciaUnProgettoVuoto()
+        Progetto.Nuovo()
+        modIO.sFile = IO.Path.Combine(Avvio.Cartella, "non-esiste.leto")
+        Using d As New Dialoghi
+            d.Attendi(modIO.ApriProgLeto())
+            Assert.Contains("non-esiste.leto", d.Messaggi.Single)
+        End Using
+        Assert.Empty(modLeto.Prog.edif.zoneH)
     End Sub
 
     Private Shared Function Valori(p As ClsProgLeto) As String

@@ -1,0 +1,117 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports torvemex.base
+Imports Xunit
+Imports Leto
+
+''' <summary>
+''' Issue 13: behind the start, the main window opens every form of Leto and of the library, with a project of a
+''' heated and an unheated zone and a plant of each service: through each node of its tree and its menus, the rest
+''' as their callers open them (index fields at 1, the project's objects). No form may throw or show an error.
+''' </summary>
+Public Class FormeTests
+    Private ReadOnly errori As New List(Of String)
+    Private corrente As String
+
+    Public Sub New()
+        Progetto.Avvia()
+    End Sub
+
+    Private Sub Errore(sender As Object, e As Threading.ThreadExceptionEventArgs)
+        errori.Add(corrente & ": " & e.Exception.ToString)
+    End Sub
+
+    ' Runs apri, lets Load and Activated run, and keeps what failed: an exception or a message box (the tree shows its errors so).
+    Private Sub Apri(d As Dialoghi, nome As String, apri As Action)
+        corrente = nome
+        Dim n = d.Messaggi.Count
+        Try
+            apri()
+            For i = 1 To 3 : Application.DoEvents() : Next
+        Catch ex As Exception
+            errori.Add(nome & ": " & ex.ToString)
+        End Try
+        errori.AddRange(d.Messaggi.Skip(n).Select(Function(m) nome & ": message box " & m))
+    End Sub
+
+    ' Index paths of every node, so a node is found again after the forms rebuild the tree.
+    Private Shared Function Percorsi(nn As TreeNodeCollection, pre As Integer()) As IEnumerable(Of Integer())
+        Return nn.Cast(Of TreeNode).SelectMany(Function(nd) {pre.Append(nd.Index).ToArray}.Concat(Percorsi(nd.Nodes, pre.Append(nd.Index).ToArray)))
+    End Function
+
+    ' The form as its callers have it: Leto's default instance, index fields at 1, objects of the project by type.
+    Private Shared Function Istanza(t As Type, oggetti As List(Of Object)) As Form
+        Dim def = GetType(Global.Leto.My.MyProject.MyForms).GetProperty(t.Name)
+        Dim f = CType(If(def IsNot Nothing, def.GetValue(Global.Leto.My.MyProject.Forms), Activator.CreateInstance(t)), Form)
+        For Each c In t.GetFields(BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).Where(Function(x) x.IsPublic OrElse x.IsAssembly)
+            If (c.FieldType Is GetType(Integer) OrElse c.FieldType Is GetType(Byte)) AndAlso (c.Name Like "ind*" OrElse c.Name Like "ID*") Then
+                c.SetValue(f, Convert.ChangeType(1, c.FieldType))
+            ElseIf c.FieldType.IsClass AndAlso c.GetValue(f) Is Nothing AndAlso Not GetType([Delegate]).IsAssignableFrom(c.FieldType) Then
+                Dim o = oggetti.FirstOrDefault(Function(x) c.FieldType.IsInstanceOfType(x))
+                If o Is Nothing AndAlso c.FieldType.GetConstructor(Type.EmptyTypes) IsNot Nothing Then o = Activator.CreateInstance(c.FieldType)
+                c.SetValue(f, o)
+            End If
+        Next
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub OgniFormSiApre()
+        Dim p = Progetto.Nuovo()
+        Dim oggetti As New List(Of Object)
+        With p.edif
+            .BcalcCarichi = 1
+            .AddZonaU()
+            Dim risc = .impRisc(0)
+            For Each g As ClsGeneratore In {New ClsPompaH(0), New ClsCogeneratore(0), New ClsTelerisc(0), New ClsSolTerm(0), New ClsEmissDir}
+                g.descr = g.GetType.Name
+                risc.generazione.generatori.Add(g)
+            Next
+            .impAcs(0).generazione.generatori.Add(New ClsScaldaAcqua With {.descr = "Scaldaacqua"})
+            risc.accumulo.serbatoi.Add(New ClsSerbatoio(0))
+            .AggNuovoImp(3)
+            .zoneH(0).IDimpRaffr = 1
+            .impRaffr(0).generazione.generatori.Add(New ClsPompaC With {.descr = "Pompa di calore"})
+            .impRaffr(0).accumulo.serbatoi.Add(New ClsSerbatoio(3))
+            .ventilatori.Add(New ClsVentilatore With {.descr = "Ventilatore"})
+            .Fotovolt.Add(New ClsFotovolt With {.descr = "Fotovoltaico"})
+            .trasporti.Add(New ClsTrasporto("A"))
+            For Each imp In .impRisc.Concat(.impAcs).Concat(.impRaffr)
+                oggetti.AddRange(imp.generazione.generatori)
+            Next
+            oggetti.AddRange({ .ParProg(0), .FinProg(0), .PonProg(0), p.Clima})
+        End With
+        Using d As New Dialoghi
+            AddHandler Application.ThreadException, AddressOf Errore
+            Try
+                Dim main = Global.Leto.My.MyProject.Forms.FrmMainLeto
+                Apri(d, "FrmMainLeto", AddressOf main.Show)
+                For Each perc In Percorsi(main.trvProg.Nodes, {}).ToList
+                    Dim nn = main.trvProg.Nodes, nd As TreeNode = Nothing
+                    For Each i In perc
+                        nd = If(i < nn.Count, nn(i), Nothing)
+                        If nd Is Nothing Then Exit For
+                        nn = nd.Nodes
+                    Next
+                    If nd IsNot Nothing Then Apri(d, nd.FullPath, Sub() main.trvProg.SelectedNode = nd)
+                Next
+                For Each m In main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem).Skip(1).SelectMany(Function(x) x.DropDownItems.OfType(Of ToolStripMenuItem)).ToList
+                    Apri(d, m.Text, AddressOf m.PerformClick)
+                Next
+                Dim aperte = Application.OpenForms.Cast(Of Form).Concat(main.MdiChildren).Select(Function(f) f.GetType).ToList
+                For Each t In {GetType(FrmMainLeto), GetType(FrmPW)}.SelectMany(Function(x) x.Assembly.GetTypes).Where(Function(x) GetType(Form).IsAssignableFrom(x) AndAlso Not x.IsAbstract AndAlso Not aperte.Contains(x))
+                    Dim f As Form = Nothing
+                    Apri(d, t.Name, Sub()
+                                        f = Istanza(t, oggetti)
+                                        f.Show()
+                                    End Sub)
+                    If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Close()
+                Next
+                main.Close()
+            Finally
+                RemoveHandler Application.ThreadException, AddressOf Errore
+            End Try
+        End Using
+        Assert.True(errori.Count = 0, errori.Count & " failed:" & vbLf & String.Join(vbLf, errori))
+    End Sub
+End Class

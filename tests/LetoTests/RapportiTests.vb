@@ -1,0 +1,160 @@
+Imports System.Globalization
+Imports System.Text.RegularExpressions
+Imports torvemex.base
+Imports Xunit
+Imports Leto
+
+''' <summary>The APE, the technical report and the XML exports of the made-up computed building, with the ENEA service running.</summary>
+<Collection("Servizi")>
+Public Class RapportiTests
+    Private Shared ReadOnly inv As CultureInfo = CultureInfo.InvariantCulture
+
+    Public Sub New(srv As Servizi)
+        Progetto.Avvia()
+    End Sub
+
+    ''' <summary>
+    ''' The building's certificate (0) with the data FrmDatiAttDM asks for (address, cadastre, a recommendation,
+    ''' inspection), or the conventional one (-1) as FrmApe sets it: every service and every zone.
+    ''' </summary>
+    Private Shared Function Certificato(idCert As Integer) As ClsCertificato
+        Dim edif = ServiziTests.Edificio().edif
+        Dim cert = edif.certEdif
+        If idCert = -1 Then
+            cert = edif.certConv
+            For s = 0 To 5
+                cert.BservAnte(s) = 1
+            Next
+            cert.indZone.Clear()
+            For z = 1 To edif.zoneH.Count
+                cert.indZone.Add(z)
+            Next
+            cert.Calcola()
+        Else
+            cert.datiCert.racc(1) = New ClsRaccom With {.intervento = "Cappotto", .anni = 10, .EP = 50, .classe = "A2"}
+        End If
+        With cert.datiCert
+            .indirEdif = "Via Roma"
+            .Catasto(0).foglio = "12"
+            .Catasto(0).particella = "345"
+            .bSoprall = 1
+            .dataSoprall = Now.AddDays(-1)
+        End With
+        Return cert
+    End Function
+
+    ''' <summary>The document rendered to PDF as the viewer's PDF button does, read back by pdftotext, blanks folded.</summary>
+    Private Shared Function Testo(doc As MigraDoc.DocumentObjectModel.Document, nome As String) As String
+        Dim r As New MigraDoc.Rendering.PdfDocumentRenderer(True) With {.Document = doc}
+        r.RenderDocument()
+        Dim pdf = IO.Path.Combine(Avvio.Cartella, nome & ".pdf")
+        r.PdfDocument.Save(pdf)
+        Using p = Process.Start(New ProcessStartInfo("pdftotext", $"""{pdf}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Return Regex.Replace(p.StandardOutput.ReadToEnd, "\s+", " ")
+        End Using
+    End Function
+
+    ''' <summary>The value of the first element down the path of local names.</summary>
+    Private Shared Function Tag(x As XDocument, ParamArray nomi As String()) As String
+        Dim e = x.Root
+        For Each n In nomi
+            e = e.Descendants.First(Function(d) d.Name.LocalName = n)
+        Next
+        Return e.Value
+    End Function
+
+    <Theory>
+    <InlineData(0)>
+    <InlineData(-1)>
+    Public Sub ApeConClasseEIndici(idCert As Integer)
+        Dim cert = Certificato(idCert)
+        Using d As New Dialoghi
+            Dim t = Testo(ModAPE.CreaAPE(idCert), $"ape{idCert}")
+            Assert.Empty(d.Messaggi)
+            Assert.Contains("Indirizzo: Via Roma", t)
+            Assert.Contains($"{cert.classe} EPgl,nren {cert.EPnren:0.0}", t)
+            If idCert = -1 Then
+                Assert.Contains("APE CONVENZIONALE", t) ' with no references to the reference building or to similar ones
+            Else
+                Assert.Contains($"Se nuovi: {cert.EPnrenRif:0.0} (EPgl,nren)", t)
+                Assert.Contains($"Se esistenti: {ModAPE.EPglNrenENEA(cert)} (EPgl,nren)", t)
+            End If
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RelazioneTecnicaConLeSezioni()
+        Dim cert = Certificato(0)
+        Dim t = Testo(ModRel.RelLegge10DM(1, 0), "relazione")
+        For Each atteso In {"1 INFORMAZIONI GENERALI", "2 FATTORI TIPOLOGICI DELL'EDIFICIO", "3 PARAMETRI CLIMATICI DELLA LOCALITA'",
+                            "4 DATI TECNICO-COSTRUTTIVI", "5 DATI RELATIVI AGLI IMPIANTI TERMICI", "6. PRINCIPALI RISULTATI DEI CALCOLI",
+                            "7. ELEMENTI SPECIFICI", "8. DOCUMENTAZIONE ALLEGATA", "9. DICHIARAZIONE DI RISPONDENZA", "MONCALIERI",
+                            $"(Energia primaria totale): {cert.EPtot:0.00} kWh/m²"}
+            Assert.Contains(atteso, t)
+        Next
+    End Sub
+
+    ''' <summary>The national XML: 0 extended and 1 reduced from FrmDatiAttDM, 2 (detrazioni) of the conventional APE from FrmDatiApeConv.</summary>
+    <Theory>
+    <InlineData(0)>
+    <InlineData(1)>
+    <InlineData(2)>
+    Public Sub XmlNazionaleConIValoriCalcolati(bRid As Byte)
+        Dim cert = Certificato(If(bRid = 2, -1, 0))
+        Dim file = IO.Path.Combine(Avvio.Cartella, $"ape{bRid}.xml")
+        Using d As New Dialoghi(file)
+            modXML.XML(cert, bRid)
+            Assert.Equal({"Esportazione completata"}, d.Messaggi)
+        End Using
+        Dim x = XDocument.Load(file)
+        Assert.Equal(cert.classe, Tag(x, "prestazioneEnergeticaGlobale", "classeEnergetica"))
+        Assert.Equal(cert.EPnren.ToString("0.00", inv), Tag(x, "prestazioneEnergeticaGlobale", "epglnren"))
+        Assert.Equal(cert.EPnrenRif.ToString("0.00", inv), Tag(x, "classificazioneNuovi", "epglnren"))
+        Assert.Equal(ModAPE.EPglNrenENEA(cert).ToString("0.00", inv), Tag(x, "classificazioneEsistenti", "epglnren"))
+        Assert.Equal("380.00", Tag(x, "volumeLordoRiscaldato"))
+    End Sub
+
+    <Fact>
+    Public Sub XmlEmiliaRomagnaConIValoriCalcolati()
+        Dim cert = Certificato(0)
+        Dim file = IO.Path.Combine(Avvio.Cartella, "apeER.xml")
+        Using d As New Dialoghi(file)
+            ModXML_ER.XML_ER(cert)
+            Assert.Equal({"Esportazione completata"}, d.Messaggi)
+        End Using
+        Dim x = XDocument.Load(file)
+        Assert.Equal("Via Roma", Tag(x, "Certificato", "Indirizzo"))
+        Assert.Equal(cert.EPtot, Double.Parse(Tag(x, "Certificato", "Eptot"), inv), 6)
+        Assert.Equal(cert.EPtotRif, Double.Parse(Tag(x, "Certificato", "Eptotlim"), inv), 6)
+        Assert.Equal(380, Double.Parse(Tag(x, "Certificato", "VolumeRiscaldato"), inv), 6)
+    End Sub
+
+    <Theory>
+    <InlineData("indirizzo", "Inserire l'indirizzo dell'edificio")>
+    <InlineData("catasto", "Inserire i dati catastali")>
+    <InlineData("raccomandazione", "Inserire almeno una raccomandazione")>
+    <InlineData("ritorno", "Il tempo di ritorno deve essere maggiore di zero")>
+    <InlineData("sopralluogo", "Non possono essere accettati APE per cui non è stato fatto il sopralluogo")>
+    <InlineData("data", "Inserire la data del sopralluogo")>
+    <InlineData("potenza", "Inserire la potenza di emissione dell'impianto Impianto di riscaldamento 1")>
+    Public Sub DatoMancanteFermaLEsportazione(campo As String, messaggio As String)
+        Dim cert = Certificato(0)
+        With cert.datiCert
+            Select Case campo
+                Case "indirizzo" : .indirEdif = ""
+                Case "catasto" : .Catasto(0).particella = ""
+                Case "raccomandazione" : .racc(1).intervento = ""
+                Case "ritorno" : .racc(1).anni = 0
+                Case "sopralluogo" : .bSoprall = 0
+                Case "data" : .dataSoprall = Nothing
+                Case "potenza" : modLeto.Prog.edif.impRisc(0).emiss(0).PhiPn = 0
+            End Select
+        End With
+        Dim file = IO.Path.Combine(Avvio.Cartella, $"manca-{campo}.xml")
+        Using d As New Dialoghi(file)
+            modXML.XML(cert, 0)
+            Assert.Equal({messaggio}, d.Messaggi)
+        End Using
+        Assert.False(IO.File.Exists(file))
+    End Sub
+End Class
