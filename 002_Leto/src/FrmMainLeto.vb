@@ -330,8 +330,15 @@ Public Class FrmMainLeto
             If c.Visible Then c.Hide()
         Next
         modCom.Inizializza(frm)
+        ' Mono raises Activated only when the active child changes, so a form shown again for
+        ' another node (other indexes) gets it raised here.
+        Dim attivato As Boolean
+        Dim h As EventHandler = Sub() attivato = True
+        AddHandler frm.Activated, h
         frm.Show()
         frm.Activate()
+        RemoveHandler frm.Activated, h
+        If Not attivato Then GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {EventArgs.Empty})
     End Sub
 
     ' 1-based index of the zone whose subtree holds nd, 0 outside zones.

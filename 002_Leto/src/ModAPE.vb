@@ -23,9 +23,6 @@ Partial Module ModAPE
         Dim request As WebRequest = WebRequest.Create(My.Settings.UrlEnea & "/api/edificisimili/request")
         request.Method = "POST"
         request.ContentType = "application/json; charset=utf-8"
-        ' The body is written here, outside the Try, so a failure while sending it reaches the
-        ' caller instead of the message box.
-        InsertBody(request, dt)
 
         Dim responseFromServer As String
         ' The caller receives 0 for every outcome except a successful reading, so 0 cannot tell an
@@ -33,6 +30,7 @@ Partial Module ModAPE
         Dim EPglN As Double = 0
         Dim strErrore As String = ""
         Try
+            InsertBody(request, dt)
             ' Get the original response.
             Dim response As WebResponse = request.GetResponse()
 

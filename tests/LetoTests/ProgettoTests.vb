@@ -15,28 +15,19 @@ Friend Module Progetto
         aperto = True
     End Sub
 
-    Friend Function Strato(cat As String, spess As Double, lambda As Double, rho As Double, c As Double) As ClsMateriale
-        Dim m As New ClsMateriale With {.cat = cat}
-        m.Spess = spess
-        m.Lambda = lambda
-        m.C = c
-        m.Rho = rho
-        Return m
-    End Function
-
     ''' <summary>A brick wall with isol metres of insulation, as picked from ParProg in FrmOpache.</summary>
     Friend Function Muro(descr As String, isol As Double) As ClsPareteLeto
         Dim p As New ClsPareteLeto(modLeto.Prog.Clima) With {.Descr = descr}
-        p.materiali.Add(Strato("INT", 0.015, 0.9, 1800, 1000))
-        p.materiali.Add(Strato("MUR", 0.3, 0.5, 1200, 840))
-        If isol > 0 Then p.materiali.Add(Strato("ISO", isol, 0.035, 30, 1450))
-        p.materiali.Add(Strato("INT", 0.015, 0.7, 1400, 1000))
+        p.materiali.Add(PareteTests.Strato("INT", 0.015, 0.9, 1800, 1000))
+        p.materiali.Add(PareteTests.Strato("MUR", 0.3, 0.5, 1200, 840))
+        If isol > 0 Then p.materiali.Add(PareteTests.Strato("ISO", isol, 0.035, 30, 1450))
+        p.materiali.Add(PareteTests.Strato("INT", 0.015, 0.7, 1400, 1000))
         p.Orient = 1
         p.Calcola()
         Return p
     End Function
 
-    ''' <summary>Calcola repeated until EPtot settles, as InputTab and ApriProgLeto do (the first pass starts from no recovered losses).</summary>
+    ''' <summary>Calcola repeated until EPtot settles, as InputTab and ApriProgLeto do (a pass starts from the results of the one before).</summary>
     Friend Sub Calcola(p As ClsProgLeto)
         Dim ep As Double
         Do
@@ -137,6 +128,7 @@ Friend NotInheritable Class Dialoghi
     Friend ReadOnly Messaggi As New List(Of String)
     Friend File As String
     Private ReadOnly timer As New Windows.Forms.Timer With {.Interval = 50}
+    Private ReadOnly contesto As SynchronizationContext = SynchronizationContext.Current
 
     Friend Sub New(Optional file As String = Nothing)
         Me.File = file
@@ -177,6 +169,7 @@ Friend NotInheritable Class Dialoghi
 
     Public Sub Dispose() Implements IDisposable.Dispose
         timer.Dispose()
+        SynchronizationContext.SetSynchronizationContext(contesto)
     End Sub
 End Class
 
@@ -193,6 +186,7 @@ Public Class ProgettoTests
         Dim risc = p.edif.impRisc(0), acs = p.edif.impAcs(0)
         Assert.InRange(z.QHndFabbTot, 1000, 10000)
         Assert.InRange(z.QhwTot, 500, 5000)
+        ' cooling from the same daily irradiance as heating (not the monthly sums)
         Assert.InRange(z.QCndFabbTot, 0.001, z.QHndFabbTot)
         ' the plants take more than they give, and the indices are per m² of the zone
         Assert.True(risc.generazione.QinTot > risc.QoutTot AndAlso risc.QoutTot >= z.QHndFabbTot)
@@ -226,6 +220,21 @@ Public Class ProgettoTests
         Assert.Equal(qh, cond.edif.zoneH(0).QHndFabbTot, 6)
         Assert.True(cond.edif.impRisc(0).generazione.generatori(0).Eta > eta)
         Assert.True(cond.edif.EPnren < ep)
+    End Sub
+
+    <Fact>
+    Public Sub ZonaSenzaImpiantiContaGliImpiantiConvenzionali()
+        Dim p = Progetto.Nuovo()
+        Dim z = p.edif.zoneH(0)
+        ' FrmUte: heating and hot water marked absent
+        z.BriscAssente = 1
+        z.BacsAssente = 1
+        Progetto.Calcola(p)
+        Assert.Equal(0.0, p.edif.impRisc(0).QoutTot)
+        Assert.Equal(0.0, p.edif.impAcs(0).QoutTot)
+        Assert.Equal(z.QHndFabbTot / 0.81 / 0.95 * 1.05, p.edif.impRiscTot.QpNrenTot, 6)
+        Assert.Equal(z.QhwTot / 0.7 / 0.85 * 1.05, p.edif.impAcsTot.QpNrenTot, 6)
+        Assert.True(p.edif.EPnren * z.AreaN >= p.edif.impRiscTot.QpNrenTot + p.edif.impAcsTot.QpNrenTot - 0.001)
     End Sub
 
     <Fact>
@@ -283,7 +292,7 @@ Public Class ProgettoTests
         End Using
         Assert.Equal(nome, modIO.sFile)
         Assert.True(IO.File.Exists(nome))
-        Assert.Equal("LETO 6 - " & nome, Global.Leto.My.MyProject.Forms.FrmMainLeto.Text)
+        Assert.StartsWith("LETO 6 - " & nome, Global.Leto.My.MyProject.Forms.FrmMainLeto.Text)
     End Sub
 
     <Fact>

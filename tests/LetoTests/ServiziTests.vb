@@ -6,7 +6,7 @@ Imports Leto
 ''' <summary>The local server stand-in (stubs/servizi) on a free port, with the program's server settings pointed at it.</summary>
 Public NotInheritable Class Servizi
     Implements IDisposable
-    Friend ReadOnly Cartella As String = IO.Path.GetFullPath(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Servizi).Assembly.Location), "..\..\..\..\..\stubs\servizi\bin\Debug\net48").Replace("\", IO.Path.DirectorySeparatorChar))
+    Friend ReadOnly Cartella As String = IO.Path.GetFullPath(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Servizi).Assembly.Location), "../../../../../stubs/servizi/bin/Debug/net48"))
     Private ReadOnly server As Process
 
     Public Sub New()
@@ -33,7 +33,7 @@ Public Class ServiziCollezione
     Implements ICollectionFixture(Of Servizi)
 End Class
 
-''' <summary>The ENEA "similar buildings" service and the licence server, reached through the settings.</summary>
+''' <summary>The ENEA "similar buildings" service, the licence and the sign-in servers, reached through the settings.</summary>
 <Collection("Servizi")>
 Public Class ServiziTests
     Private ReadOnly srv As Servizi
@@ -81,18 +81,38 @@ Public Class ServiziTests
     End Sub
 
     <Fact>
-    Public Sub AttivazioneDaFrmPWRifiutata()
+    Public Sub EPglNrenZeroSenzaServizio()
+        Dim cert = Edificio().edif.certEdif
+        Dim url = Global.Leto.My.MySettings.Default("UrlEnea")
+        Global.Leto.My.MySettings.Default("UrlEnea") = "http://127.0.0.1:1" ' nothing listens there
+        Try
+            Using d As New Dialoghi
+                Assert.Equal(0, ModAPE.EPglNrenENEA(cert))
+                Assert.Single(d.Messaggi)
+            End Using
+        Finally
+            Global.Leto.My.MySettings.Default("UrlEnea") = url
+        End Try
+    End Sub
+
+    ''' <summary>FrmPW's online activations (partner site: the licence server; association: the sign-in server) are refused and the program stays a demo.</summary>
+    <Theory>
+    <InlineData(True, "Attivazione rifiutata: nessuna licenza registrata per prova@example.com.")>
+    <InlineData(False, "(400) Bad Request")>
+    Public Sub AttivazioneDaFrmPWRifiutata(sito As Boolean, messaggio As String)
         Dim giorni = ZenvozoAttiv.VerifAttiv()
-        Using d As New Dialoghi, f As New FrmPW
+        Dim avviato = False
+        Using d As New Dialoghi, f As New FrmPW With {.CallMain = Sub() avviato = True}
             f.Show()
-            f.BtnTEP.PerformClick()
+            Call If(sito, f.BtnTEP, f.BtnSocio).PerformClick()
             f.txtUser.Text = "prova@example.com"
             f.txtPsw.Text = "segreta"
             f.ChkAccetto1.Checked = True
             f.ChkAccetto2.Checked = True
             f.BtnAttiv.PerformClick()
-            Assert.Equal({"Attivazione rifiutata: nessuna licenza registrata per prova@example.com."}, d.Messaggi)
+            Assert.Contains(messaggio, d.Messaggi.Single)
         End Using
+        Assert.False(avviato)
         Assert.Equal(ZenvozoAttiv.TipoAttiv.demo, ZenvozoAttiv.bTipoAttiv)
         Assert.Equal(giorni, ZenvozoAttiv.VerifAttiv())
     End Sub
