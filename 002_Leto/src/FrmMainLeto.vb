@@ -14,6 +14,9 @@ Public Class FrmMainLeto
     Private Sub FrmMainLeto_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Prog.ColForm(Me)
         BackColor = SystemColors.AppWorkspace
+        ' A maximised MDI child that also sizes itself to its content (AutoSize, set in some
+        ' designers) makes Mono's layout loop without end.
+        AddHandler Controls.OfType(Of MdiClient)().First().ControlAdded, Sub(s, ev) ev.Control.AutoSize = False
         CaricaProg()
     End Sub
 

@@ -24,6 +24,7 @@ Public Class FormeTests
     ' Runs apri, lets Load and Activated run, and keeps what failed: an exception or a message box (the tree shows its errors so).
     Private Sub Apri(d As Dialoghi, nome As String, apri As Action)
         corrente = nome
+        Console.Error.WriteLine(Now.ToString("HH:mm:ss ") & nome) 'TEMP
         Dim n = d.Messaggi.Count
         Try
             apri()
@@ -95,7 +96,7 @@ Public Class FormeTests
                     Next
                     If nd IsNot Nothing Then Apri(d, nd.FullPath, Sub() main.trvProg.SelectedNode = nd)
                 Next
-                For Each m In main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem).Skip(1).SelectMany(Function(x) x.DropDownItems.OfType(Of ToolStripMenuItem)).ToList
+                For Each m In main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem).Where(Function(x) x IsNot main.mnuFile).SelectMany(Function(x) If(x.HasDropDownItems, x.DropDownItems.OfType(Of ToolStripMenuItem), {x})).ToList
                     Apri(d, m.Text, AddressOf m.PerformClick)
                 Next
                 Dim aperte = Application.OpenForms.Cast(Of Form).Concat(main.MdiChildren).Select(Function(f) f.GetType).ToList

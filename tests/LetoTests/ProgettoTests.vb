@@ -296,6 +296,21 @@ Public Class ProgettoTests
     End Sub
 
     <Fact>
+    Public Sub SeLaCopiaFallisceIlProgettoSiRecuperaAccanto()
+        Progetto.Nuovo()
+        ' a folder where the file should go: the copy over it fails
+        modIO.sFile = IO.Path.Combine(Avvio.Cartella, "occupato.leto")
+        IO.Directory.CreateDirectory(modIO.sFile)
+        Using d As New Dialoghi
+            d.Attendi(modIO.SalvaProgLeto())
+            Assert.Equal(3, d.Messaggi.Count)
+            Assert.StartsWith("Problema di salvataggio: progetto recuperato nel file: " & IO.Path.Combine(Avvio.Cartella, "occupato_"), d.Messaggi(1))
+        End Using
+        Assert.EndsWith(".leto", modIO.sFile)
+        Assert.True(IO.File.Exists(modIO.sFile))
+    End Sub
+
+    <Fact>
     Public Sub FileMancanteLasciaUnProgettoVuoto()
         Progetto.Nuovo()
         modIO.sFile = IO.Path.Combine(Avvio.Cartella, "non-esiste.leto")
