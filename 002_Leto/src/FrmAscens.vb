@@ -9,7 +9,7 @@ Public Class FrmAscens
 
     Private trsp As ClsTrasporto
     ' True while the controls are loaded, so their handlers leave the transport alone.
-    Private bCarica As Boolean
+    Private bCarica As Boolean = True
 
     Public Sub New()
         InitializeComponent()

@@ -49,7 +49,7 @@ Partial Public Class FrmCald
             pnlCombustBio.Visible = True
             grdQgn1.Columns("colQren").Visible = True
             pnlBm.Visible = True
-            ' Biomass fuels start at IndCombust 7, which maps to item 0 of cboCombustBio.
+            ' Biomass fuels start at IndCombust 6, which maps to item 0 of cboCombustBio.
             If (cald.IndCombust - 6) <= cboCombustBio.Items.Count Then
                 cboCombustBio.SelectedIndex = cald.IndCombust - 6
             Else

@@ -106,7 +106,7 @@ Public Class FrmCogen
             imp.generazione.CalcQin()
         Else
 
-            If cog.descr = "" Or cog.Eta = 0 Or cog.EtaEl = 0 Or cog.PhiElNom = 0 Then
+            If cog.descr = "" Or cog.EtaTer = 0 Or cog.EtaEl = 0 Or cog.PhiElNom = 0 Then
                 rs = MessageBox.Show("Elemento non valido, salvare comunque?", "Salva", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 If rs = DialogResult.No Then
                     imp.generazione.generatori(indGen - 1) = cogV.Clone
@@ -384,7 +384,7 @@ Public Class FrmCogen
                 Exit Sub
             End If
 
-            If cog.Eta = 0 Then
+            If cog.EtaTer = 0 Then
                 MessageBox.Show("Inserire il rendimento termico")
                 txtEtaTer.Focus()
                 Exit Sub

@@ -147,7 +147,7 @@ Public Class FrmCogenProg
             txtDescr.Focus()
             Exit Sub
         End If
-        If cog.Eta = 0 Then
+        If cog.EtaTer = 0 Then
             MessageBox.Show("Inserire il rendimento termico")
             txtEtaTer.Focus()
             Exit Sub

@@ -14,9 +14,25 @@ Public Class FrmMainLeto
     Private Sub FrmMainLeto_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Prog.ColForm(Me)
         BackColor = SystemColors.AppWorkspace
-        ' A maximised MDI child that also sizes itself to its content (AutoSize, set in some
-        ' designers) makes Mono's layout loop without end.
-        AddHandler Controls.OfType(Of MdiClient)().First().ControlAdded, Sub(s, ev) ev.Control.AutoSize = False
+        ' Mono may not raise Activated for a child shown again (the forms reload in Activated, often
+        ' with other indexes): it is raised here once per showing when Mono did not.
+        AddHandler Controls.OfType(Of MdiClient)().First().ControlAdded,
+            Sub(s, ev)
+                Dim f As Form = TryCast(ev.Control, Form), attivato As Boolean
+                If f Is Nothing Then Exit Sub
+                AddHandler f.Activated, Sub() attivato = True
+                AddHandler f.VisibleChanged, Sub()
+                                                 attivato = False
+                                                 If f.Visible Then BeginInvoke(Sub() If f.Visible AndAlso Not attivato Then GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty}))
+                                             End Sub
+            End Sub
+        ' Mono leaves the windows disabled when a dialog shown with ShowDialog ends with Hide.
+        AddHandler Application.Idle, Sub()
+                                         If Enabled OrElse Application.OpenForms.Cast(Of Form).Any(Function(f) f.Modal AndAlso f.Visible) Then Exit Sub
+                                         For Each f As Form In Application.OpenForms
+                                             f.Enabled = True
+                                         Next
+                                     End Sub
         CaricaProg()
     End Sub
 
@@ -332,16 +348,12 @@ Public Class FrmMainLeto
         For Each c As Form In MdiChildren
             If c.Visible Then c.Hide()
         Next
+        ' A maximised child that also sizes itself to its content (AutoSize, set in some designers)
+        ' makes Mono's MDI layout loop without end.
+        frm.AutoSize = False
         modCom.Inizializza(frm)
-        ' Mono raises Activated only when the active child changes, so a form shown again for
-        ' another node (other indexes) gets it raised here.
-        Dim attivato As Boolean
-        Dim h As EventHandler = Sub() attivato = True
-        AddHandler frm.Activated, h
         frm.Show()
         frm.Activate()
-        RemoveHandler frm.Activated, h
-        If Not attivato Then GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {EventArgs.Empty})
     End Sub
 
     ' 1-based index of the zone whose subtree holds nd, 0 outside zones.

@@ -23,7 +23,9 @@ Public Class frmRec
         Next
     End Sub
 
-    Private Sub FrmRec_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    ' Loaded each time the dialog is shown (Activated needs a window manager under Mono).
+    Private Sub FrmRec_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+        If Not Visible Then Exit Sub
         rec = Prog.edif.impRisc(indImp - 1).uta.rec
         bCarica = True
         If rec.Bdati = 1 Then rbtBdati1.Checked = True Else rbtBdati0.Checked = True

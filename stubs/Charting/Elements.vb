@@ -244,7 +244,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         End Property
         ''' <summary>Text of a category given as X; such points are drawn at their index.</summary>
         Friend AxisLabel As String = ""
-        ''' <summary>Set by DataManipulator.Filter: kept in place, not drawn.</summary>
+        ''' <summary>Set by DataManipulator.Filter or by a NaN value (as the Chart does): kept in place, not drawn.</summary>
         Friend IsEmpty As Boolean
 
         Public Sub SetValueXY(xValue As Object, ParamArray yValue As Object())
@@ -255,6 +255,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 Me.XValue = ToDouble(xValue)
             End If
             YValues = yValue.Select(AddressOf ToDouble).ToArray()
+            IsEmpty = YValues.Any(AddressOf Double.IsNaN)
         End Sub
 
         Friend Shared Function ToDouble(v As Object) As Double

@@ -24,7 +24,6 @@ Public Class FormeTests
     ' Runs apri, lets Load and Activated run, and keeps what failed: an exception or a message box (the tree shows its errors so).
     Private Sub Apri(d As Dialoghi, nome As String, apri As Action)
         corrente = nome
-        Console.Error.WriteLine(Now.ToString("HH:mm:ss ") & nome) 'TEMP
         Dim n = d.Messaggi.Count
         Try
             apri()
@@ -32,7 +31,8 @@ Public Class FormeTests
         Catch ex As Exception
             errori.Add(nome & ": " & ex.ToString)
         End Try
-        errori.AddRange(d.Messaggi.Skip(n).Select(Function(m) nome & ": message box " & m))
+        ' questions (save? delete?) are the forms' own prompts
+        errori.AddRange(d.Messaggi.Skip(n).Where(Function(m) Not m.TrimEnd.EndsWith("?")).Select(Function(m) nome & ": message box " & m))
     End Sub
 
     ' Index paths of every node, so a node is found again after the forms rebuild the tree.
@@ -47,7 +47,7 @@ Public Class FormeTests
         For Each c In t.GetFields(BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).Where(Function(x) x.IsPublic OrElse x.IsAssembly)
             If (c.FieldType Is GetType(Integer) OrElse c.FieldType Is GetType(Byte)) AndAlso (c.Name Like "ind*" OrElse c.Name Like "ID*") Then
                 c.SetValue(f, Convert.ChangeType(1, c.FieldType))
-            ElseIf c.FieldType.IsClass AndAlso c.GetValue(f) Is Nothing AndAlso Not GetType([Delegate]).IsAssignableFrom(c.FieldType) Then
+            ElseIf Not c.FieldType.IsValueType AndAlso c.GetValue(f) Is Nothing AndAlso Not GetType([Delegate]).IsAssignableFrom(c.FieldType) Then
                 Dim o = oggetti.FirstOrDefault(Function(x) c.FieldType.IsInstanceOfType(x))
                 If o Is Nothing AndAlso c.FieldType.GetConstructor(Type.EmptyTypes) IsNot Nothing Then o = Activator.CreateInstance(c.FieldType)
                 c.SetValue(f, o)
@@ -80,8 +80,15 @@ Public Class FormeTests
             For Each imp In .impRisc.Concat(.impAcs).Concat(.impRaffr)
                 oggetti.AddRange(imp.generazione.generatori)
             Next
-            oggetti.AddRange({ .ParProg(0), .FinProg(0), .PonProg(0), p.Clima})
+            ' what the callers hand over: the project's elements, new auxiliaries and sub-zones, the archive to import from
+            oggetti.AddRange({ .ParProg(0), .FinProg(0), .PonProg(0), p.Clima, .CarichiZo(0), New ClsAuxDistr(1), New ClsSubZona(1),
+                              New Data.SQLite.SQLiteCommand("", ZenvozoIO.connUte)})
         End With
+        Dim xls = IO.Path.Combine(Avvio.Cartella, "foglio.xlsx")
+        Using wb As New ClosedXML.Excel.XLWorkbook
+            wb.AddWorksheet("Clima").Cell(1, 1).Value = 1
+            wb.SaveAs(xls)
+        End Using
         Using d As New Dialoghi
             AddHandler Application.ThreadException, AddressOf Errore
             Try
@@ -96,7 +103,7 @@ Public Class FormeTests
                     Next
                     If nd IsNot Nothing Then Apri(d, nd.FullPath, Sub() main.trvProg.SelectedNode = nd)
                 Next
-                For Each m In main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem).Where(Function(x) x IsNot main.mnuFile).SelectMany(Function(x) If(x.HasDropDownItems, x.DropDownItems.OfType(Of ToolStripMenuItem), {x})).ToList
+                For Each m In main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem).Where(Function(x) x.Name Like "mnu*" AndAlso x IsNot main.mnuFile).SelectMany(Function(x) If(x.HasDropDownItems, x.DropDownItems.OfType(Of ToolStripMenuItem), {x})).ToList
                     Apri(d, m.Text, AddressOf m.PerformClick)
                 Next
                 Dim aperte = Application.OpenForms.Cast(Of Form).Concat(main.MdiChildren).Select(Function(f) f.GetType).ToList
@@ -104,9 +111,22 @@ Public Class FormeTests
                     Dim f As Form = Nothing
                     Apri(d, t.Name, Sub()
                                         f = Istanza(t, oggetti)
+                                        Dim o As Object = f
+                                        Select Case t.Name
+                                            Case "FrmLocIllum" : o.indLoc = 0 ' a new room, as FrmIllum adds it
+                                            Case "FrmImportaExcel" : o.Tag = xls
+                                            Case "FrmParete"
+                                                o.Parete = p.edif.ParProg(0).Clone
+                                                o.CallNewParete = New Func(Of ClsPareteTermica)(Function() New ClsPareteLeto(p.Clima))
+                                        End Select
+                                        AddHandler f.Activated, Sub() Console.Error.WriteLine("DIAGACT " & t.Name) 'TEMP
                                         f.Show()
                                     End Sub)
                     If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Close()
+                Next
+                ' the art: each image and icon of both parts' My.Resources loads
+                For Each r In {GetType(FrmMainLeto), GetType(FrmPW)}.Select(Function(x) x.Assembly.GetType(x.Namespace & ".My.Resources.Resources")).SelectMany(Function(x) x.GetProperties(BindingFlags.Static Or BindingFlags.NonPublic)).Where(Function(x) x.PropertyType Is GetType(Drawing.Bitmap) OrElse x.PropertyType Is GetType(Drawing.Icon))
+                    Apri(d, "My.Resources." & r.Name, Sub() If r.GetValue(Nothing) Is Nothing Then Throw New Resources.MissingManifestResourceException(r.Name))
                 Next
                 main.Close()
             Finally

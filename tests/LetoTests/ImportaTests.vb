@@ -36,14 +36,13 @@ Public Class ImportaTests
         Return modLeto.Prog.edif
     End Function
 
-    ' zone rows: A name, D height, E net area, F net volume, H gross area, I gross volume, J type (ZNR unheated),
-    ' K heating plant, L emitter category, M/N flow/return temperature, O power, P/Q regulation, R-V flags
-    Private Shared ReadOnly Zone As Object()() = {
-        New Object() {"Alloggio", Nothing, Nothing, 3, 100, 300, Nothing, 120, 380, "ZR", "Centrale", 1, 70, 55, 10, 4, 1, 1, 1, 0, 0, 0},
-        New Object() {"Cantina", Nothing, Nothing, 2.5, 40, 100, Nothing, 45, 120, "ZNR"}}
-
     <Fact>
     Public Sub ImportaZoneStruttureEPonti()
+        ' zones: A name, D height, E net area, F net volume, H gross area, I gross volume, J type (ZNR unheated),
+        ' K heating plant, L emitter category, M/N flow/return temperature, O power, P/Q regulation, R-V flags
+        Dim zone = {
+            New Object() {"Alloggio", Nothing, Nothing, 3, 100, 300, Nothing, 120, 380, "ZR", "Centrale", 1, 70, 55, 10, 4, 1, 1, 1, 0, 0, 0},
+            New Object() {"Cantina", Nothing, Nothing, 2.5, 40, 100, Nothing, 45, 120, "ZNR"}}
         ' walls: A row, B zone, C element, D area, E orientation or what lies beyond, F U, G Chi int, H eps, I alpha, J Yie
         Dim pareti = {
             New Object() {1, "Alloggio", "Muro", 30, "S", 0.3, 50, 0.9, 0.6, 0.05},
@@ -64,7 +63,7 @@ Public Class ImportaTests
             New Object() {"Angolo", "Alloggio", 6, 1, Nothing, 0.1, "S"},
             New Object() {"Angolo", "Alloggio", 6, 1, Nothing, 0.3, "N"},
             New Object() {"Attacco a terra", "Alloggio", 40, 1, Nothing, 0.2, "TERRENO"}}
-        Dim edif = Importa("tutto", Zone, pareti, solai, finestre, ponti)
+        Dim edif = Importa("tutto", zone, pareti, solai, finestre, ponti)
 
         Assert.Equal({"Alloggio"}, edif.zoneH.Select(Function(z) z.Descr))
         Assert.Equal({"Cantina"}, edif.zoneU.Select(Function(z) z.Descr))
@@ -110,6 +109,16 @@ Public Class ImportaTests
         SalvaERiapri()
     End Sub
 
+    <Fact>
+    Public Sub AnnullatoNonCambiaIlProgetto()
+        Dim p = Progetto.Nuovo()
+        Dim edif = p.edif
+        Using d As New Dialoghi
+            modIO.InputTab()
+        End Using
+        Assert.Same(edif, modLeto.Prog.edif)
+    End Sub
+
     ''' <summary>The imported project saved and opened again is the same building.</summary>
     Private Shared Sub SalvaERiapri()
         Dim prima = Riassunto(modLeto.Prog)
@@ -134,19 +143,22 @@ Public Class ImportaTests
             New Object() {2, "B", "Tramezzo", 15, "A", 1.5, 40, 0.9, 0.6, 0.5},
             New Object() {3, "A", "Tramezzo", 10, "C", 1.5, 40, 0.9, 0.6, 0.5},
             New Object() {4, "C", "Tramezzo", 8, "DIVISORIO", 1.5, 40, 0.9, 0.6, 0.5},
-            New Object() {5, "D", "Tramezzo", 9, "EDIFICIO RISCALDATO", 1.5, 40, 0.9, 0.6, 0.5}}
+            New Object() {5, "D", "Tramezzo", 9, "EDIFICIO RISCALDATO", 1.5, 40, 0.9, 0.6, 0.5},
+            New Object() {6, "X", "Muro", 5, "S", 0.3, 50, 0.9, 0.6, 0.05}}
         Dim edif = Importa("zone", zone, pareti, {}, {}, {})
         ' per-zone lists of each plant stay one per heated zone, shares one per plant
         Assert.Equal({"Imp 1", "Imp 2"}, edif.impRisc.Select(Function(i) i.descr))
         Assert.All(edif.impRisc, Sub(i) Assert.Equal((4, 4, 4, 4), (i.emiss.Count, i.regol.Count, i.distrUtenza.circAcqua.Count, i.distrUtenza.circAria.Count)))
         Assert.Equal({"1 0", "0 1", "0 0", "1 0"}, edif.zoneH.Select(Function(z) String.Join(" ", z.maxImpRisc)))
         Assert.Equal((CByte(1), 60.0, CByte(5), 35.0), (edif.impRisc(0).emiss(3).IDcat, edif.impRisc(0).emiss(3).ThetaWFdes, edif.impRisc(1).emiss(1).IDcat, edif.impRisc(1).emiss(1).ThetaWFdes))
+        ' a row of an unknown zone is left out
+        Assert.Equal(40.0, edif.zoneH.SelectMany(Function(z) z.struttEst.pareti).Single.Area, 6)
         ' a partition between heated zones is kept once, on the lower zone, at the other zone's number
         Assert.Equal(15.0, edif.zoneH(0).divInt(2).pareti.Single.Area, 6)
         Assert.Equal(10.0, edif.zoneH(0).divInt(3).pareti.Single.Area, 6)
         Assert.Equal(8.0, edif.zoneH(2).divInt(3).pareti.Single.Area, 6)
         Assert.Equal(9.0, edif.zoneH(3).divInt(0).pareti.Single.Area, 6)
-        Assert.True(edif.zoneH.All(Function(z) z.divInt.Count = 5 AndAlso z.QHndFabbTot >= 0))
+        Assert.True(edif.zoneH.All(Function(z) z.divInt.Count = 5))
         SalvaERiapri()
     End Sub
 

@@ -73,7 +73,7 @@ Friend Module Progetto
             f.Trasp.U = 1.1
             f.Telaio.U = 1.8
             f.Trasp.Ggln = 0.6
-            Assert.True(f.U > 0) ' read as FrmArchFin lists it: a clone takes the U last worked out
+            Assert.True(f.U > 0) ' read as the project list shows it (FrmElementi): a clone takes the U last worked out
             .FinProg.Add(f)
             Dim fz = f.Clone()
             fz.Nr(1) = 4
@@ -240,6 +240,9 @@ Public Class ProgettoTests
     <Fact>
     Public Sub SalvatoERiapertoConGliStessiValori()
         Dim p = Progetto.Nuovo()
+        ' FrmFp: the project's own factor for the boiler's fuel
+        fPnr(1) = 1.2
+        modIO.VerGen(1)
         Progetto.Calcola(p)
         Dim prima = Valori(p)
         modIO.sFile = IO.Path.Combine(Avvio.Cartella, "prova.leto")
@@ -248,11 +251,13 @@ Public Class ProgettoTests
             Assert.Equal({"Salvataggio completato"}, d.Messaggi)
             Assert.StartsWith("JetSQLite", IO.File.ReadAllText(modIO.sFile))
             modLeto.Prog = New ClsProgLeto
+            fPnr(1) = FpStd(1)(0)
             d.Attendi(modIO.ApriProgLeto())
             Assert.Single(d.Messaggi)
         End Using
         Assert.NotSame(p, modLeto.Prog)
         Assert.Equal(prima, Valori(modLeto.Prog))
+        Assert.Equal(1.2, fPnr(1))
     End Sub
 
     <Fact>
