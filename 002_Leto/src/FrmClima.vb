@@ -243,10 +243,12 @@ Public Class FrmClima
 
     Private Sub CboLoc_SelectedIndexChanged(sender As Object, e As EventArgs)
         If cboLoc.SelectedIndex < 0 OrElse CType(cboLoc.SelectedItem, ClsCboItem).indice < 0 Then Exit Sub
-        ' An empty Sigla makes the ID setter read the location from the user archive.
+        grdCli.ReadOnly = False
+        ' An empty Sigla makes the ID setter read the location from the user archive; the location
+        ' already loaded keeps the monthly data typed in the grid.
+        If Prog.Clima.Sigla = "" AndAlso Prog.Clima.ID = CType(cboLoc.SelectedItem, ClsCboItem).indice Then Exit Sub
         Prog.Clima.Sigla = ""
         Prog.Clima.ID = CType(cboLoc.SelectedItem, ClsCboItem).indice
-        grdCli.ReadOnly = False
         ScriviCoord()
         grdCli.Refresh()
     End Sub

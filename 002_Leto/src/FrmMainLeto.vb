@@ -336,7 +336,7 @@ Public Class FrmMainLeto
         Try
             Mostra(FormNodo(e.Node))
         Catch ex As Exception
-            Console.Error.WriteLine("DIAG " & ex.ToString) : MessageBox.Show(ex.Message, e.Node.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, e.Node.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

@@ -107,6 +107,7 @@ Public Class frmVentilazione
         Prog.edif.ventilatori.Add(v)
         GrdVentilatori.Rows.Add()
         ScriviVent(Prog.edif.ventilatori.Count - 1, Prog.edif.ventilatori.Count - 1)
+        FrmMainLeto.InitNodiVent()
     End Sub
 
     Private Sub GrdVentilatori_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles GrdVentilatori.CellClick

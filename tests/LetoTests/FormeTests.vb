@@ -80,9 +80,9 @@ Public Class FormeTests
             For Each imp In .impRisc.Concat(.impAcs).Concat(.impRaffr)
                 oggetti.AddRange(imp.generazione.generatori)
             Next
-            ' what the callers hand over: the project's elements, new auxiliaries and sub-zones, the archive to import from
+            ' what the callers hand over: the project's elements, new auxiliaries, sub-zones and pipes, the archive to import from
             oggetti.AddRange({ .ParProg(0), .FinProg(0), .PonProg(0), p.Clima, .CarichiZo(0), New ClsAuxDistr(1), New ClsSubZona(1),
-                              New Data.SQLite.SQLiteCommand("", ZenvozoIO.connUte)})
+                              New ClsTubo(0, 0), New Data.SQLite.SQLiteCommand("", ZenvozoIO.connUte)})
         End With
         Dim xls = IO.Path.Combine(Avvio.Cartella, "foglio.xlsx")
         Using wb As New ClosedXML.Excel.XLWorkbook
@@ -115,12 +115,14 @@ Public Class FormeTests
                                         Select Case t.Name
                                             Case "FrmLocIllum" : o.indLoc = 0 ' a new room, as FrmIllum adds it
                                             Case "FrmImportaExcel" : o.Tag = xls
+                                            Case "FrmUtubiAria" : o.tubo = New ClsTubo(1, 0)
                                             Case "FrmParete"
                                                 o.Parete = p.edif.ParProg(0).Clone
                                                 o.CallNewParete = New Func(Of ClsPareteTermica)(Function() New ClsPareteLeto(p.Clima))
                                         End Select
-                                        AddHandler f.Activated, Sub() Console.Error.WriteLine("DIAGACT " & t.Name) 'TEMP
                                         f.Show()
+                                        ' no window manager activates a top-level window under Xvfb: Activated is raised as Windows would
+                                        If f.Visible AndAlso f.MdiParent Is Nothing Then GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {EventArgs.Empty})
                                     End Sub)
                     If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Close()
                 Next

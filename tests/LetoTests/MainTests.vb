@@ -1,0 +1,332 @@
+Imports System.Windows.Forms
+Imports torvemex.base
+Imports Xunit
+Imports Leto
+
+''' <summary>
+''' Issue 9, behind the start: the main window shown with a project of three heated zones, an unheated one, two
+''' heating plants, a hot-water plant, a PV system and a fan; its tree as CaricaProg builds it, as the forms change
+''' it through InitNodi*/NuovaZonaInTrv, and the form each node opens.
+''' </summary>
+Public Class MainTests
+    Implements IDisposable
+    Private ReadOnly d As Dialoghi
+    Private ReadOnly main As FrmMainLeto
+    Private ReadOnly errori As New List(Of String)
+
+    Public Sub New()
+        Progetto.Avvia()
+        With Progetto.Nuovo().edif
+            .BcalcCarichi = 1
+            .AddZonaH() : .AddZonaH() : .AddZonaU()
+            .zoneH(2).maxImpRisc(0) = 1
+            .AggNuovoImp(0)
+            .Fotovolt.Add(New ClsFotovolt With {.descr = "Fv"})
+            .ventilatori.Add(New ClsVentilatore With {.descr = "Vent"})
+        End With
+        d = New Dialoghi
+        AddHandler Application.ThreadException, AddressOf Errore
+        main = Global.Leto.My.MyProject.Forms.FrmMainLeto
+        main.Show()
+        Application.DoEvents()
+    End Sub
+
+    Private Sub Errore(sender As Object, e As Threading.ThreadExceptionEventArgs)
+        errori.Add(e.Exception.ToString)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        main.Close()
+        RemoveHandler Application.ThreadException, AddressOf Errore
+        d.Dispose()
+    End Sub
+
+    ''' <summary>The node at a path of keys and indexes under the root, e.g. "ndInv/ndZoneH/0".</summary>
+    Private Function Nodo(percorso As String) As TreeNode
+        Dim nd = main.trvProg.Nodes(0)
+        For Each p In percorso.Split("/"c)
+            nd = If(IsNumeric(p), nd.Nodes(CInt(p)), nd.Nodes(p))
+        Next
+        Return nd
+    End Function
+
+    Private Function Testi(percorso As String) As String()
+        Return Nodo(percorso).Nodes.Cast(Of TreeNode).Select(Function(x) x.Text).ToArray
+    End Function
+
+    Private Shared Function Forma(nn As TreeNodeCollection) As String
+        Return String.Join(",", nn.Cast(Of TreeNode).Select(Function(x) x.Name & ":" & x.Text & If(x.Name = "ndDispU", "", ":" & CStr(x.Tag)) &
+                                                            If(x.Nodes.Count = 0, "", "(" & Forma(x.Nodes) & ")")))
+    End Function
+
+    ''' <summary>The tree as the job left it is the one CaricaProg builds from the model (ndDispU's Tag, read by nothing, aside).</summary>
+    Private Sub ComeRicaricato()
+        Dim prima = Forma(main.trvProg.Nodes)
+        main.CaricaProg()
+        Assert.Equal(Forma(main.trvProg.Nodes), prima)
+    End Sub
+
+    <Fact>
+    Public Sub AlberoDelProgettoCaricato()
+        Dim e = Prog.edif
+        Assert.Equal("LETO 6 - " & modIO.sFile, main.Text)
+        Assert.Equal(e.zoneH.Select(Function(z) z.Descr), Testi("ndInv/ndZoneH"))
+        Assert.Equal({e.zoneH(0).Descr, e.zoneH(2).Descr}, Testi("ndInv/ndZoneH/1/ndDispH/ndZonaHH0"))
+        Assert.Equal({e.zoneU(0).Descr}, Testi("ndInv/ndZoneH/2/ndDispH/ndZonaHU0"))
+        Assert.Equal({e.zoneU(0).Descr}, Testi("ndInv/ndZoneU"))
+        Assert.Equal("ndDispU", Nodo("ndInv/ndZoneU/0/0").Name)
+        ' plants at Nodes(IDimp), after the project generators
+        Assert.Equal({"ndGenProg", "ndImpRisc", "ndImpRisc"}, Nodo("ndImp/ndRiscaldamento").Nodes.Cast(Of TreeNode).Select(Function(x) x.Name))
+        Assert.Equal(e.impRisc(1).descr, Nodo("ndImp/ndRiscaldamento/2").Text)
+        Assert.Equal({"Caldaia"}, Testi("ndImp/ndRiscaldamento/1/ndRiscGenerazione"))
+        Assert.Equal({e.zoneH(0).Descr, e.zoneH(2).Descr}, Testi("ndImp/ndRiscaldamento/1/ndRiscErog"))
+        Assert.Equal({1, 3}, Nodo("ndImp/ndRiscaldamento/1/ndRiscErog").Nodes.Cast(Of TreeNode).Select(Function(x) CInt(x.Tag)))
+        Assert.Empty(Testi("ndImp/ndRiscaldamento/2/ndRiscErog"))
+        Assert.Equal({"Caldaia acs"}, Testi("ndImp/ndAcquaCalda/1/ndAcsGenerazione"))
+        Assert.Equal({"Fv"}, Testi("ndImp/ndFv"))
+        Assert.Equal({"Vent"}, Testi("ndImp/ndVentilazione"))
+        Assert.NotNull(Nodo("ndRis/ndCarico"))
+    End Sub
+
+#Region "The jobs of the callers"
+    ''' <summary>FrmZone: a heated zone added (0), an unheated one (1), a heated one duplicated (2).</summary>
+    <Theory, InlineData(0), InlineData(1), InlineData(2)>
+    Public Sub NuovaZonaNellAlbero(caso As Integer)
+        Dim e = Prog.edif
+        Select Case caso
+            Case 0 : e.AddZonaH()
+            Case 1 : e.AddZonaU()
+            Case 2 : e.DuplZonaH(2)
+        End Select
+        main.NuovaZonaInTrv(If(caso = 1, 1, 0))
+        If caso = 1 Then
+            Assert.Equal(e.zoneU.Last.Descr, Nodo("ndInv/ndZoneU/1").Text)
+            Assert.Equal(e.zoneU.Last.Descr, Testi("ndInv/ndZoneH/0/ndDispH/ndZonaHU0").Last)
+        Else
+            Assert.Equal(e.zoneH.Last.Descr, Nodo("ndInv/ndZoneH/3").Text)
+            Assert.Equal(e.zoneH.Last.Descr, Testi("ndInv/ndZoneH/0/ndDispH/ndZonaHH0").Last)
+        End If
+        ComeRicaricato()
+    End Sub
+
+    ''' <summary>FrmZone: a heated (0) or unheated (1) zone deleted from the model, then from the tree as FrmZone does.</summary>
+    <Theory, InlineData(0, 0), InlineData(0, 1), InlineData(0, 2), InlineData(1, 0)>
+    Public Sub ZonaEliminata(bTipo As Byte, ind As Integer)
+        Dim zH = Nodo("ndInv/ndZoneH").Nodes
+        If bTipo = 0 Then
+            Prog.edif.RemoveZonaH(ind)
+            zH.RemoveAt(ind)
+            For i = 0 To ind - 1
+                zH(i).Nodes("ndDispH").Nodes("ndZonaHH0").Nodes.RemoveAt(ind - 1)
+            Next
+            For i = ind + 1 To Prog.edif.zoneH.Count
+                zH(i - 1).Nodes("ndDispH").Nodes("ndZonaHH0").Nodes.RemoveAt(ind)
+            Next
+        Else
+            Prog.edif.RemoveZonaU(ind)
+            Nodo("ndInv/ndZoneU").Nodes.RemoveAt(ind)
+            For Each nd As TreeNode In zH
+                nd.Nodes("ndDispH").Nodes("ndZonaHU0").Nodes.RemoveAt(ind)
+            Next
+        End If
+        Assert.Equal(Prog.edif.zoneH.Select(Function(z) z.Descr), Testi("ndInv/ndZoneH"))
+        ComeRicaricato()
+    End Sub
+
+    ''' <summary>FrmImpianto's Add: the new plant of service b at Nodes(count) with its subtree.</summary>
+    <Theory, InlineData(0), InlineData(1), InlineData(3)>
+    Public Sub NuovoImpianto(b As Byte)
+        Prog.edif.AggNuovoImp(b)
+        Select Case b
+            Case 1 : main.InitNodiAcs()
+            Case 3 : main.InitNodiRaffr()
+            Case Else : main.InitNodiRisc()
+        End Select
+        Dim imp = {Prog.edif.impRisc, Prog.edif.impAcs, Nothing, Prog.edif.impRaffr}(b)
+        Dim serv = {"ndRiscaldamento", "ndAcquaCalda", "", "ndRaffrescamento"}(b)
+        Assert.Equal(imp.Count + 1, Nodo("ndImp/" & serv).Nodes.Count)
+        Assert.Equal(imp.Last.descr, Nodo("ndImp/" & serv & "/" & imp.Count).Text)
+        ComeRicaricato()
+    End Sub
+
+    ''' <summary>FrmImpRiscGen, FrmImpAcsGen, FrmImpRaffrGen: a generator added, its branch rebuilt and expanded as FrmCald does.</summary>
+    <Theory, InlineData(0), InlineData(1), InlineData(3)>
+    Public Sub NuovoGeneratore(b As Byte)
+        Dim e = Prog.edif, percorso As String, atteso As String()
+        Select Case b
+            Case 0
+                ' a new generator has no description yet: its kind is shown
+                e.impRisc(0).generazione.generatori.Add(New ClsPompaH(0))
+                main.InitNodiRiscGen(1)
+                percorso = "ndImp/ndRiscaldamento/1/ndRiscGenerazione" : atteso = {"Caldaia", SnomeGen(2)}
+            Case 1
+                e.impAcs(0).generazione.generatori.Add(New ClsScaldaAcqua With {.descr = "Scaldaacqua"})
+                main.InitNodiAcsGen(1)
+                percorso = "ndImp/ndAcquaCalda/1/ndAcsGenerazione" : atteso = {"Caldaia acs", "Scaldaacqua"}
+            Case Else
+                e.AggNuovoImp(3)
+                main.InitNodiRaffr()
+                e.impRaffr(0).generazione.generatori.Add(New ClsPompaC With {.descr = "Pompa"})
+                main.InitNodiRaffrGen(1)
+                percorso = "ndImp/ndRaffrescamento/1/ndRaffrGenerazione" : atteso = {"Pompa"}
+        End Select
+        Nodo(percorso).Expand()
+        Assert.Equal(atteso, Testi(percorso))
+        ComeRicaricato()
+    End Sub
+
+    ''' <summary>FrmSerbRisc, FrmSerbRaffr: a tank added, the storage branch rebuilt.</summary>
+    <Fact>
+    Public Sub NuovoSerbatoio()
+        Prog.edif.impRisc(1).accumulo.serbatoi.Add(New ClsSerbatoio(0) With {.descr = "Puffer"})
+        main.InitNodiRiscAcc(2)
+        Nodo("ndImp/ndRiscaldamento/2/ndRiscAcc").Expand()
+        Assert.Equal({"Puffer"}, Testi("ndImp/ndRiscaldamento/2/ndRiscAcc"))
+        Prog.edif.AggNuovoImp(3)
+        main.InitNodiRaffr()
+        Prog.edif.impRaffr(0).accumulo.serbatoi.Add(New ClsSerbatoio(3) With {.descr = "Freddo"})
+        main.InitNodiRaffrAcc(1)
+        Assert.Equal({"Freddo"}, Testi("ndImp/ndRaffrescamento/1/ndRaffrAcc"))
+        ComeRicaricato()
+    End Sub
+
+    ''' <summary>FrmAssocZone: the zones a plant serves changed, its emission branch rebuilt.</summary>
+    <Fact>
+    Public Sub ZoneServiteDallImpianto()
+        Dim e = Prog.edif
+        e.zoneH(0).maxImpRisc(0) = 0
+        e.zoneH(1).maxImpRisc(1) = 0.5
+        main.InitNodiRiscErog(1)
+        main.InitNodiRiscErog(2)
+        Assert.Equal({e.zoneH(2).Descr}, Testi("ndImp/ndRiscaldamento/1/ndRiscErog"))
+        Assert.Equal(2, Nodo("ndImp/ndRiscaldamento/2/ndRiscErog/0").Tag)
+        e.AggNuovoImp(3)
+        main.InitNodiRaffr()
+        e.zoneH(1).IDimpRaffr = 1
+        main.InitNodiRaffrErog(1)
+        Assert.Equal(2, Nodo("ndImp/ndRaffrescamento/1/ndRaffrErog/0").Tag)
+        ComeRicaricato()
+    End Sub
+
+    ''' <summary>FrmImpFV: a system duplicated and one deleted, the list rebuilt each time.</summary>
+    <Fact>
+    Public Sub ImpiantiFotovoltaici()
+        Dim fv = Prog.edif.Fotovolt
+        fv.Add(fv(0).Clone)
+        fv(1).descr = "Fv 2"
+        main.InitNodiFv()
+        Assert.Equal({"Fv", "Fv 2"}, Testi("ndImp/ndFv"))
+        fv.RemoveAt(0)
+        main.InitNodiFv()
+        Assert.Equal({"Fv 2"}, Testi("ndImp/ndFv"))
+        ComeRicaricato()
+    End Sub
+
+    ''' <summary>frmVentilazione adds the node of a duplicated fan itself; FrmVent rebuilds the list.</summary>
+    <Fact>
+    Public Sub Ventilatori()
+        Dim v = Prog.edif.ventilatori
+        v.Add(v(0).Clone)
+        Nodo("ndImp/ndVentilazione").Nodes.Add(New TreeNode With {.Name = "ndVentilatore", .Text = v(1).descr})
+        ComeRicaricato()
+        v.Add(New ClsVentilatore With {.descr = "Altro"})
+        main.InitNodiVent()
+        Assert.Equal({"Vent", "Vent", "Altro"}, Testi("ndImp/ndVentilazione"))
+        ComeRicaricato()
+    End Sub
+
+    ''' <summary>FrmUteU: the heat-loss node goes with the simplified method and comes back, first, without it.</summary>
+    <Fact>
+    Public Sub DispersioniDellaZonaNonRiscaldata()
+        Dim nd = Nodo("ndInv/ndZoneU/0")
+        Prog.edif.zoneU(0).BsemplHU = 1
+        nd.Nodes(0).Remove()
+        ComeRicaricato()
+        nd = Nodo("ndInv/ndZoneU/0")
+        Prog.edif.zoneU(0).BsemplHU = 0
+        main.InitNodiDispU(nd, 1)
+        Assert.Equal({"ndDispU", "ndTerr", "ndVesp"}, {nd.Nodes(0).Name, nd.Nodes(0).Nodes(0).Name, nd.Nodes(0).Nodes(1).Name})
+        ComeRicaricato()
+    End Sub
+#End Region
+
+#Region "The branches they rest on"
+    <Fact>
+    Public Sub SenzaCalcoloDegliImpiantiNessunNodoDiImpianto()
+        Prog.edif.Bcalc11300 = 0
+        main.CaricaProg()
+        Assert.Null(Nodo("ndImp"))
+        Assert.Equal({"ndCarico"}, Nodo("ndRis").Nodes.Cast(Of TreeNode).Select(Function(x) x.Name))
+        ' the callers that don't look first find nothing to rebuild
+        main.InitNodiRisc() : main.InitNodiRiscGen(1) : main.InitNodiRiscErog(1) : main.InitNodiFv() : main.InitNodiVent()
+        Assert.Null(Nodo("ndImp"))
+    End Sub
+
+    <Fact>
+    Public Sub SenzaCarichiNessunElencoDelleAltreZone()
+        Prog.edif.BcalcCarichi = 0
+        main.CaricaProg()
+        Assert.Null(Nodo("ndInv/ndZoneH/0/ndDispH/ndZonaHH0"))
+        Prog.edif.AddZonaH()
+        main.NuovaZonaInTrv(0)
+        ComeRicaricato()
+    End Sub
+
+    <Fact>
+    Public Sub ImpiantoInesistenteNonCambiaLAlbero()
+        Dim prima = Forma(main.trvProg.Nodes)
+        main.InitNodiRiscGen(3) : main.InitNodiAcsGen(2) : main.InitNodiRiscAcc(0) : main.InitNodiRiscErog(3)
+        Assert.Equal(prima, Forma(main.trvProg.Nodes))
+    End Sub
+
+    ''' <summary>A rebuild keeps the selected position and opens no form again.</summary>
+    <Fact>
+    Public Sub LaRicostruzioneTieneLaSelezione()
+        main.trvProg.SelectedNode = Nodo("ndImp/ndRiscaldamento/1/ndRiscGenerazione/0")
+        Application.DoEvents()
+        Dim cald = Global.Leto.My.MyProject.Forms.FrmCald
+        cald.Hide()
+        Prog.edif.impRisc(0).generazione.generatori.Insert(0, New ClsPompaH(0) With {.descr = "Prima"})
+        main.InitNodiRiscGen(1)
+        Assert.Equal("Prima", main.trvProg.SelectedNode.Text)
+        Assert.Same(Nodo("ndImp/ndRiscaldamento/1/ndRiscGenerazione/0"), main.trvProg.SelectedNode)
+        main.CaricaProg()
+        Assert.Same(Nodo("ndImp/ndRiscaldamento/1/ndRiscGenerazione/0"), main.trvProg.SelectedNode)
+        Assert.False(cald.Visible)
+        Assert.Empty(main.MdiChildren.Where(Function(f) f.Visible))
+    End Sub
+#End Region
+
+    ''' <summary>A node selected after another: its form, an MDI child, is the only one shown, with its index fields set.</summary>
+    <Theory>
+    <InlineData("ndInv/ndZoneH/1", "FrmUte", "indZona=2")>
+    <InlineData("ndInv/ndZoneH/0/ndDispH/ndZonaHH0/1", "FrmUte", "indZona=3")>
+    <InlineData("ndInv/ndZoneH/2/ndDispH/ndZonaHH0/1", "FrmUte", "indZona=2")>
+    <InlineData("ndInv/ndZoneH/2/ndDispH/ndZonaHU0/0", "FrmUteU", "indZona=1")>
+    <InlineData("ndInv/ndZoneU/0", "FrmUteU", "indZona=1")>
+    <InlineData("ndInv/ndZoneU/0/ndDispU", "FrmPhiSol", "indZona=1 bU=1")>
+    <InlineData("ndInv/ndZoneH/1/ndDispH/ndVesp", "FrmStruttTerr", "indZona=2 bU=0 bVesp=1")>
+    <InlineData("ndInv/ndZoneH/2/ndVent", "FrmVent", "indZona=3")>
+    <InlineData("ndImp/ndRiscaldamento/2", "FrmAssocZone", "tipoAss=6 IDimp=2")>
+    <InlineData("ndImp/ndAcquaCalda/1", "FrmAssocZone", "tipoAss=0 IDimp=1")>
+    <InlineData("ndImp/ndRiscaldamento/1/ndRiscErog/1", "FrmImpRiscErog", "indImp=1 indZona=3")>
+    <InlineData("ndImp/ndRiscaldamento/2/ndRiscGenerazione", "FrmImpRiscGen", "indImp=2")>
+    <InlineData("ndImp/ndRiscaldamento/1/ndRiscGenerazione/0", "FrmCald", "bServizio=0 indImp=1 indGen=1")>
+    <InlineData("ndImp/ndAcquaCalda/1/ndAcsGenerazione/0", "FrmCald", "bServizio=1 indImp=1 indGen=1")>
+    <InlineData("ndImp/ndFv/0", "FrmFotovolt", "IDfv=1")>
+    <InlineData("ndImp/ndVentilazione/0", "FrmVentilatore", "indVent=1")>
+    Public Sub IlNodoApreLaSuaMaschera(percorso As String, maschera As String, campi As String)
+        main.trvProg.SelectedNode = Nodo("ndInv")
+        Application.DoEvents()
+        Dim prima = main.MdiChildren.Single(Function(f) f.Visible)
+        main.trvProg.SelectedNode = Nodo(percorso)
+        For i = 1 To 3 : Application.DoEvents() : Next
+        Dim f = main.MdiChildren.Single(Function(x) x.Visible)
+        Assert.Equal(maschera, f.GetType.Name)
+        Assert.False(prima.Visible)
+        Assert.Equal(campi, String.Join(" ", campi.Split(" "c).Select(Function(c) c.Split("="c)(0) & "=" & CStr(CallByName(f, c.Split("="c)(0), CallType.Get)))))
+        Assert.Equal(FormWindowState.Maximized, f.WindowState)
+        Assert.Empty(errori)
+        Assert.Empty(d.Messaggi)
+    End Sub
+End Class
