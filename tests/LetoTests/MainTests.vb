@@ -67,8 +67,17 @@ Public Class MainTests
     End Sub
 
     <Fact>
+    Public Sub Zz()
+        AddHandler main.FormClosing, Sub(s, e) Console.WriteLine("DBG closing cancel=" & e.Cancel & " " & e.CloseReason)
+        AddHandler main.FormClosed, Sub(s, e) Console.WriteLine("DBG closed")
+        Console.WriteLine("DBG children=" & main.MdiChildren.Length & " created=" & main.IsHandleCreated & " modal=" & String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(x) x.Name & x.Visible)))
+        main.Close()
+        Console.WriteLine("DBG disposed=" & main.IsDisposed & " visible=" & main.Visible & " same=" & (main Is Global.Leto.My.MyProject.Forms.FrmMainLeto))
+    End Sub
+
+    <Fact>
     Public Sub AlberoDelProgettoCaricato()
-        Dim e = Prog.edif
+        Dim e = modLeto.Prog.edif
         Assert.Equal("LETO 6 - " & modIO.sFile, main.Text)
         Assert.Equal(e.zoneH.Select(Function(z) z.Descr), Testi("ndInv/ndZoneH"))
         Assert.Equal({e.zoneH(0).Descr, e.zoneH(2).Descr}, Testi("ndInv/ndZoneH/1/ndDispH/ndZonaHH0"))
@@ -92,7 +101,7 @@ Public Class MainTests
     ''' <summary>FrmZone: a heated zone added (0), an unheated one (1), a heated one duplicated (2).</summary>
     <Theory, InlineData(0), InlineData(1), InlineData(2)>
     Public Sub NuovaZonaNellAlbero(caso As Integer)
-        Dim e = Prog.edif
+        Dim e = modLeto.Prog.edif
         Select Case caso
             Case 0 : e.AddZonaH()
             Case 1 : e.AddZonaU()
@@ -114,35 +123,35 @@ Public Class MainTests
     Public Sub ZonaEliminata(bTipo As Byte, ind As Integer)
         Dim zH = Nodo("ndInv/ndZoneH").Nodes
         If bTipo = 0 Then
-            Prog.edif.RemoveZonaH(ind)
+            modLeto.Prog.edif.RemoveZonaH(ind)
             zH.RemoveAt(ind)
             For i = 0 To ind - 1
                 zH(i).Nodes("ndDispH").Nodes("ndZonaHH0").Nodes.RemoveAt(ind - 1)
             Next
-            For i = ind + 1 To Prog.edif.zoneH.Count
+            For i = ind + 1 To modLeto.Prog.edif.zoneH.Count
                 zH(i - 1).Nodes("ndDispH").Nodes("ndZonaHH0").Nodes.RemoveAt(ind)
             Next
         Else
-            Prog.edif.RemoveZonaU(ind)
+            modLeto.Prog.edif.RemoveZonaU(ind)
             Nodo("ndInv/ndZoneU").Nodes.RemoveAt(ind)
             For Each nd As TreeNode In zH
                 nd.Nodes("ndDispH").Nodes("ndZonaHU0").Nodes.RemoveAt(ind)
             Next
         End If
-        Assert.Equal(Prog.edif.zoneH.Select(Function(z) z.Descr), Testi("ndInv/ndZoneH"))
+        Assert.Equal(modLeto.Prog.edif.zoneH.Select(Function(z) z.Descr), Testi("ndInv/ndZoneH"))
         ComeRicaricato()
     End Sub
 
     ''' <summary>FrmImpianto's Add: the new plant of service b at Nodes(count) with its subtree.</summary>
     <Theory, InlineData(0), InlineData(1), InlineData(3)>
     Public Sub NuovoImpianto(b As Byte)
-        Prog.edif.AggNuovoImp(b)
+        modLeto.Prog.edif.AggNuovoImp(b)
         Select Case b
             Case 1 : main.InitNodiAcs()
             Case 3 : main.InitNodiRaffr()
             Case Else : main.InitNodiRisc()
         End Select
-        Dim imp = {Prog.edif.impRisc, Prog.edif.impAcs, Nothing, Prog.edif.impRaffr}(b)
+        Dim imp = {modLeto.Prog.edif.impRisc, modLeto.Prog.edif.impAcs, Nothing, modLeto.Prog.edif.impRaffr}(b)
         Dim serv = {"ndRiscaldamento", "ndAcquaCalda", "", "ndRaffrescamento"}(b)
         Assert.Equal(imp.Count + 1, Nodo("ndImp/" & serv).Nodes.Count)
         Assert.Equal(imp.Last.descr, Nodo("ndImp/" & serv & "/" & imp.Count).Text)
@@ -152,7 +161,7 @@ Public Class MainTests
     ''' <summary>FrmImpRiscGen, FrmImpAcsGen, FrmImpRaffrGen: a generator added, its branch rebuilt and expanded as FrmCald does.</summary>
     <Theory, InlineData(0), InlineData(1), InlineData(3)>
     Public Sub NuovoGeneratore(b As Byte)
-        Dim e = Prog.edif, percorso As String, atteso As String()
+        Dim e = modLeto.Prog.edif, percorso As String, atteso As String()
         Select Case b
             Case 0
                 ' a new generator has no description yet: its kind is shown
@@ -178,13 +187,13 @@ Public Class MainTests
     ''' <summary>FrmSerbRisc, FrmSerbRaffr: a tank added, the storage branch rebuilt.</summary>
     <Fact>
     Public Sub NuovoSerbatoio()
-        Prog.edif.impRisc(1).accumulo.serbatoi.Add(New ClsSerbatoio(0) With {.descr = "Puffer"})
+        modLeto.Prog.edif.impRisc(1).accumulo.serbatoi.Add(New ClsSerbatoio(0) With {.descr = "Puffer"})
         main.InitNodiRiscAcc(2)
         Nodo("ndImp/ndRiscaldamento/2/ndRiscAcc").Expand()
         Assert.Equal({"Puffer"}, Testi("ndImp/ndRiscaldamento/2/ndRiscAcc"))
-        Prog.edif.AggNuovoImp(3)
+        modLeto.Prog.edif.AggNuovoImp(3)
         main.InitNodiRaffr()
-        Prog.edif.impRaffr(0).accumulo.serbatoi.Add(New ClsSerbatoio(3) With {.descr = "Freddo"})
+        modLeto.Prog.edif.impRaffr(0).accumulo.serbatoi.Add(New ClsSerbatoio(3) With {.descr = "Freddo"})
         main.InitNodiRaffrAcc(1)
         Assert.Equal({"Freddo"}, Testi("ndImp/ndRaffrescamento/1/ndRaffrAcc"))
         ComeRicaricato()
@@ -193,25 +202,25 @@ Public Class MainTests
     ''' <summary>FrmAssocZone: the zones a plant serves changed, its emission branch rebuilt.</summary>
     <Fact>
     Public Sub ZoneServiteDallImpianto()
-        Dim e = Prog.edif
+        Dim e = modLeto.Prog.edif
         e.zoneH(0).maxImpRisc(0) = 0
         e.zoneH(1).maxImpRisc(1) = 0.5
         main.InitNodiRiscErog(1)
         main.InitNodiRiscErog(2)
         Assert.Equal({e.zoneH(2).Descr}, Testi("ndImp/ndRiscaldamento/1/ndRiscErog"))
-        Assert.Equal(2, Nodo("ndImp/ndRiscaldamento/2/ndRiscErog/0").Tag)
+        Assert.Equal(2, CInt(Nodo("ndImp/ndRiscaldamento/2/ndRiscErog/0").Tag))
         e.AggNuovoImp(3)
         main.InitNodiRaffr()
         e.zoneH(1).IDimpRaffr = 1
         main.InitNodiRaffrErog(1)
-        Assert.Equal(2, Nodo("ndImp/ndRaffrescamento/1/ndRaffrErog/0").Tag)
+        Assert.Equal(2, CInt(Nodo("ndImp/ndRaffrescamento/1/ndRaffrErog/0").Tag))
         ComeRicaricato()
     End Sub
 
     ''' <summary>FrmImpFV: a system duplicated and one deleted, the list rebuilt each time.</summary>
     <Fact>
     Public Sub ImpiantiFotovoltaici()
-        Dim fv = Prog.edif.Fotovolt
+        Dim fv = modLeto.Prog.edif.Fotovolt
         fv.Add(fv(0).Clone)
         fv(1).descr = "Fv 2"
         main.InitNodiFv()
@@ -225,7 +234,7 @@ Public Class MainTests
     ''' <summary>frmVentilazione adds the node of a duplicated fan itself; FrmVent rebuilds the list.</summary>
     <Fact>
     Public Sub Ventilatori()
-        Dim v = Prog.edif.ventilatori
+        Dim v = modLeto.Prog.edif.ventilatori
         v.Add(v(0).Clone)
         Nodo("ndImp/ndVentilazione").Nodes.Add(New TreeNode With {.Name = "ndVentilatore", .Text = v(1).descr})
         ComeRicaricato()
@@ -239,11 +248,11 @@ Public Class MainTests
     <Fact>
     Public Sub DispersioniDellaZonaNonRiscaldata()
         Dim nd = Nodo("ndInv/ndZoneU/0")
-        Prog.edif.zoneU(0).BsemplHU = 1
+        modLeto.Prog.edif.zoneU(0).BsemplHU = 1
         nd.Nodes(0).Remove()
         ComeRicaricato()
         nd = Nodo("ndInv/ndZoneU/0")
-        Prog.edif.zoneU(0).BsemplHU = 0
+        modLeto.Prog.edif.zoneU(0).BsemplHU = 0
         main.InitNodiDispU(nd, 1)
         Assert.Equal({"ndDispU", "ndTerr", "ndVesp"}, {nd.Nodes(0).Name, nd.Nodes(0).Nodes(0).Name, nd.Nodes(0).Nodes(1).Name})
         ComeRicaricato()
@@ -253,7 +262,7 @@ Public Class MainTests
 #Region "The branches they rest on"
     <Fact>
     Public Sub SenzaCalcoloDegliImpiantiNessunNodoDiImpianto()
-        Prog.edif.Bcalc11300 = 0
+        modLeto.Prog.edif.Bcalc11300 = 0
         main.CaricaProg()
         Assert.Null(Nodo("ndImp"))
         Assert.Equal({"ndCarico"}, Nodo("ndRis").Nodes.Cast(Of TreeNode).Select(Function(x) x.Name))
@@ -264,10 +273,10 @@ Public Class MainTests
 
     <Fact>
     Public Sub SenzaCarichiNessunElencoDelleAltreZone()
-        Prog.edif.BcalcCarichi = 0
+        modLeto.Prog.edif.BcalcCarichi = 0
         main.CaricaProg()
         Assert.Null(Nodo("ndInv/ndZoneH/0/ndDispH/ndZonaHH0"))
-        Prog.edif.AddZonaH()
+        modLeto.Prog.edif.AddZonaH()
         main.NuovaZonaInTrv(0)
         ComeRicaricato()
     End Sub
@@ -286,7 +295,7 @@ Public Class MainTests
         Application.DoEvents()
         Dim cald = Global.Leto.My.MyProject.Forms.FrmCald
         cald.Hide()
-        Prog.edif.impRisc(0).generazione.generatori.Insert(0, New ClsPompaH(0) With {.descr = "Prima"})
+        modLeto.Prog.edif.impRisc(0).generazione.generatori.Insert(0, New ClsPompaH(0) With {.descr = "Prima"})
         main.InitNodiRiscGen(1)
         Assert.Equal("Prima", main.trvProg.SelectedNode.Text)
         Assert.Same(Nodo("ndImp/ndRiscaldamento/1/ndRiscGenerazione/0"), main.trvProg.SelectedNode)
@@ -318,7 +327,7 @@ Public Class MainTests
     Public Sub IlNodoApreLaSuaMaschera(percorso As String, maschera As String, campi As String)
         main.trvProg.SelectedNode = Nodo("ndInv")
         Application.DoEvents()
-        Dim prima = main.MdiChildren.Single(Function(f) f.Visible)
+        Dim prima = main.MdiChildren.Single(Function(x) x.Visible)
         main.trvProg.SelectedNode = Nodo(percorso)
         For i = 1 To 3 : Application.DoEvents() : Next
         Dim f = main.MdiChildren.Single(Function(x) x.Visible)
