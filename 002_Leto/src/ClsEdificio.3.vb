@@ -89,13 +89,14 @@ Partial Public Class ClsEdificio
 
         Dim Z As ClsZona = Me.zoneH(IndZona).Clone
         Z.Descr = ZenvozoStringhe.GetUniqueName(Me.zoneH.Union(Me.zoneU), Z.Descr)
-        ' Same divInt growth as in AddZonaH, appended after whatever divInt entries the clone
-        ' already holds.
-        Z.divInt.Add(New ClsStrutt)
+        ' The copy keeps divInt(0) and takes the source's own partitions at its own number; it
+        ' has none with the zones before it, and every zone gets an entry for it.
+        Dim S As ClsStrutt = Z.divInt(IndZona + 1)
         For k As Integer = 1 To Me.zoneH.Count
-            Z.divInt.Add(New ClsStrutt)
+            Z.divInt(k) = New ClsStrutt
             Me.zoneH(k - 1).divInt.Add(New ClsStrutt)
         Next
+        Z.divInt.Add(S)
         Me.zoneH.Add(Z)
         Dim CircA As ClsCircuito
         For Each imp As ClsImpianto In Me.impRisc
@@ -164,7 +165,8 @@ Partial Public Class ClsEdificio
         ' Same bounds rule as SpostaUI: the target IndZona + Npos must lie inside zoneH and Npos
         ' must be nonzero.
         If Npos = 0 OrElse Npos < -IndZona OrElse Npos >= Me.zoneH.Count - IndZona Then Exit Sub
-        Dim Z As ClsZona = Me.zoneH(IndZona).Clone
+        ' The zone itself moves (a copy would lack its lighting), so its load still points at it.
+        Dim Z As ClsZona = Me.zoneH(IndZona)
         Me.zoneH.RemoveAt(IndZona)
         Me.zoneH.Insert(IndZona + Npos, Z)
         Dim S As ClsStrutt
@@ -173,6 +175,11 @@ Partial Public Class ClsEdificio
             zH.divInt.RemoveAt(IndZona + 1)
             zH.divInt.Insert(IndZona + 1 + Npos, S)
         Next
+        ' FrmZone moves by one place: the partition between the two stays on the first of them.
+        Dim lo As Integer = Math.Min(IndZona, IndZona + Npos)
+        S = Me.zoneH(lo).divInt(lo + 2)
+        Me.zoneH(lo).divInt(lo + 2) = Me.zoneH(lo + 1).divInt(lo + 1)
+        Me.zoneH(lo + 1).divInt(lo + 1) = S
         Dim E As ClsEmissione
         Dim R As ClsRegolazione
         Dim CircA As ClsCircuito
@@ -229,9 +236,13 @@ Partial Public Class ClsEdificio
             tr.pPiano(IndZona + Npos) = T
         Next
 
-        Dim C As ClsCarico = Me.CarichiZo(IndZona).Clone(IndZona + 1)
+        Dim C As ClsCarico = Me.CarichiZo(IndZona)
         Me.CarichiZo.RemoveAt(IndZona)
         Me.CarichiZo.Insert(IndZona + Npos, C)
+        ' Each load is numbered by its zone's new place, as in RemoveZonaH.
+        For i As Integer = lo To Math.Max(IndZona, IndZona + Npos)
+            Me.CarichiZo(i) = Me.CarichiZo(i).Clone(i + 1)
+        Next
     End Sub
     ''' <summary>
     ''' sposta la posizione di una zona non riscaldata

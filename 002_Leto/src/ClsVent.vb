@@ -376,7 +376,7 @@ Public Class ClsVent
         Dim vv As New ClsVent
 
         For Each ss As ClsSubZona In subZone
-            ss.Clone()
+            vv.subZone.Add(ss.Clone())
 
         Next
 

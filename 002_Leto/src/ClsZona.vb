@@ -2181,6 +2181,7 @@ Public Class ClsZona
             For Each str As ClsStrutt In struttInt
                 .struttInt.Add(str.Clone)
             Next
+            .divInt.Clear() ' the constructor's entry: the copies take its place
             For Each str As ClsStrutt In divInt
                 .divInt.Add(str.Clone)
             Next

@@ -19,6 +19,8 @@ Public Class FrmImpRaffrAcc
 	Private Sub BtnAggSerb_Click(sender As Object, e As EventArgs) _
 			Handles btnAggSerb.Click
 		Dim serb As New ClsSerbatoio(3) 'conv. =2
+		' The tank form edits Ss, Ds and LambdaS, so Kboll is computed from them (mode 1).
+		serb.BcalcKboll = 1
 		For i As Integer = 1 To 12
 			serb.giorniAtt(i) = raffr.accumulo.GiorniAtt(i)
 		Next

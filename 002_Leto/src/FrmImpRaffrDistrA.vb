@@ -274,7 +274,7 @@ Public Class FrmImpRaffrDistrA
 
     Private Sub BtnAggCircA_Click(sender As Object, e As EventArgs) Handles BtnAggCircA.Click
         Dim circ As ClsCircuito = New ClsCircuito(1)
-        With FrmAssocZone
+        With New FrmAssocZone
             .tipoAss = 5
             .IDimp = indImp
             .IDcirc = distrA.circAria.Count + 1
@@ -301,7 +301,7 @@ Public Class FrmImpRaffrDistrA
             CboCircA.Focus()
             Exit Sub
         End If
-        With FrmAssocZone
+        With New FrmAssocZone
             .tipoAss = 5
             .IDimp = indImp
             .IDcirc = IDcircA

@@ -390,7 +390,7 @@ Public Class FrmImpRaffrDistrW
 
     Private Sub BtnAggCircW_Click(sender As Object, e As EventArgs) Handles btnAggCircW.Click
         Dim circ As New ClsCircuito(0)
-        With FrmAssocZone
+        With New FrmAssocZone
             .tipoAss = 4
             .IDimp = indImp
             ' The new circuit takes the next 1-based position.
@@ -417,7 +417,7 @@ Public Class FrmImpRaffrDistrW
             Exit Sub
         End If
 
-        With FrmAssocZone
+        With New FrmAssocZone
             .tipoAss = 4
             .IDimp = indImp
             .IDcirc = IDcircW

@@ -13,6 +13,8 @@ Public Class FrmImpRiscAcc
 
     Private Sub BtnAggSerb_Click(sender As Object, e As EventArgs) Handles btnAggSerb.Click
         Dim serb As New ClsSerbatoio(0)
+        ' The tank form edits Ss, Ds and LambdaS, so Kboll is computed from them (mode 1).
+        serb.BcalcKboll = 1
         For mm = 1 To 12
             serb.giorniAtt(mm) = risc.accumulo.GiorniAtt(mm)
         Next

@@ -295,7 +295,7 @@ Public Class FrmImpRiscDistrA
         ' description comes back.
         circA = New ClsCircuito(1)
 
-        With FrmAssocZone
+        With New FrmAssocZone
 
             .tipoAss = 2
             .IDimp = indImp
@@ -337,7 +337,7 @@ Public Class FrmImpRiscDistrA
 
         Else
 
-            With FrmAssocZone
+            With New FrmAssocZone
 
                 .tipoAss = 2
                 .IDimp = indImp

@@ -497,7 +497,7 @@ Public Class FrmImpRiscDistrW
 
     Private Sub BtnAggCirc_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAggCircAc.Click
         circW = New ClsCircuito(0)
-        With FrmAssocZone
+        With New FrmAssocZone
             .tipoAss = 1
             .IDimp = indImp
             .IDcirc = distrW.circAcqua.Count + 1
@@ -528,7 +528,7 @@ Public Class FrmImpRiscDistrW
             cboCirc.Focus()
             Exit Sub
         End If
-        With FrmAssocZone
+        With New FrmAssocZone
             .tipoAss = 1
             .IDimp = indImp
             .IDcirc = IDcircW
