@@ -228,6 +228,8 @@ Public Class FrmDatiEdif
     Private Sub TxtAnno_Validating(sender As Object, e As CancelEventArgs) Handles TxtAnno.Validating
         ' Validating runs before Validated; setting Cancel keeps focus in the box, so Anno is not
         ' stored until the year passes both checks.
+        ' A hidden box is no entry of the user's (Mono validates every child when the program closes).
+        If Not TxtAnno.Visible Then Exit Sub
         If Val(TxtAnno.Text) < 100 Then
             MsgBox("Inserire l'anno con 4 cifre")
             e.Cancel = True

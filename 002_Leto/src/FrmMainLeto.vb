@@ -15,15 +15,16 @@ Public Class FrmMainLeto
         Prog.ColForm(Me)
         BackColor = SystemColors.AppWorkspace
         ' Mono may not raise Activated for a child shown again (the forms reload in Activated, often
-        ' with other indexes): it is raised here once per showing when Mono did not.
+        ' with other indexes): it is raised here once per showing when Mono did not (a dialog open means
+        ' the child's own Activated is still running).
         AddHandler Controls.OfType(Of MdiClient)().First().ControlAdded,
             Sub(s, ev)
                 Dim f As Form = TryCast(ev.Control, Form), attivato As Boolean
                 If f Is Nothing Then Exit Sub
                 AddHandler f.Activated, Sub() attivato = True
                 AddHandler f.VisibleChanged, Sub()
-                                                 attivato = False
-                                                 If f.Visible Then BeginInvoke(Sub() If f.Visible AndAlso Not attivato Then GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty}))
+                                                 If Not f.Visible Then attivato = False
+                                                 If f.Visible Then BeginInvoke(Sub() If f.Visible AndAlso Not attivato AndAlso Not Application.OpenForms.Cast(Of Form).Any(Function(x) x.Modal) Then GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty}))
                                              End Sub
             End Sub
         ' Mono leaves the windows disabled when a dialog shown with ShowDialog ends with Hide.
@@ -152,6 +153,9 @@ Public Class FrmMainLeto
                     inv.Nodes("ndZoneH").Nodes(i).Nodes("ndDispH").Nodes("ndZonaHH0").Nodes.Add("ndZonaHH", Prog.edif.zoneH(n).Descr)
                 Next
             End If
+            ' A duplicated zone is served by the plants of its original.
+            For k As Integer = 1 To Prog.edif.impRisc.Count : InitNodiRiscErog(k) : Next
+            For k As Integer = 1 To Prog.edif.impRaffr.Count : InitNodiRaffrErog(k) : Next
         Else
             Dim z As ClsZona = Prog.edif.zoneU(Prog.edif.zoneU.Count - 1)
             inv.Nodes("ndZoneU").Nodes.Add(NodoZonaU(Prog.edif.zoneU.Count - 1))

@@ -109,6 +109,8 @@ Public Class FrmZone
                             FrmMainLeto.trvProg.Nodes(0).Nodes("ndInv").Nodes("ndZoneH").Nodes(i - 1).Nodes("ndDispH").Nodes("ndZonaHH0").Nodes.RemoveAt(e.RowIndex)
                         Next
                     End If
+                    ' The plants' emission nodes list the zones they serve by number.
+                    FrmMainLeto.InitNodiRisc() : FrmMainLeto.InitNodiRaffr()
                 End If
         End Select
     End Sub

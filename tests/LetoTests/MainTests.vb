@@ -36,7 +36,7 @@ Public Class MainTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        main.Close()
+        If Not main.IsDisposed Then main.Close()
         RemoveHandler Application.ThreadException, AddressOf Errore
         d.Dispose()
     End Sub
