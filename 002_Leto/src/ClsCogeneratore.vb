@@ -604,9 +604,8 @@ Public Class ClsCogeneratore
 
         ' Share of the fuel input charged to electricity, weighing each efficiency against its
         ' reference (0.413 electric, 0.9 thermal). Example: etaEl 0.3 and etaTer 0.6 give 0.726 /
-        ' (0.726 + 0.667) ≈ 0.521, so AlphaQ ≈ 0.479. With both efficiencies at 0 the ratio is 0/0
-        ' and yields NaN.
-        mAlphaW = (mEtaEl / mEtaElRef) / (mEtaEl / mEtaElRef + mEtaTer / mEtaTerRef)
+        ' (0.726 + 0.667) ≈ 0.521, so AlphaQ ≈ 0.479. With both efficiencies at 0 there is no fuel to share.
+        mAlphaW = If(mEtaEl + mEtaTer = 0, 0, (mEtaEl / mEtaElRef) / (mEtaEl / mEtaElRef + mEtaTer / mEtaTerRef))
         mAlphaQ = 1 - mAlphaW
         If mQcgInTot = 0 Then
             mFpNrenExp = 0

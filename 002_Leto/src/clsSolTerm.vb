@@ -657,9 +657,8 @@ Public Class ClsSolTerm
                 sttSistH.Qin(fi) = 0
                 sttSistW.Qin(fi) = 0
             Next
-            Exit Sub
         End If
-        ' Loss factor used for X. mArea is nonzero here because of the check above. Example:
+        ' Loss factor used for X, read only where mArea is nonzero. Example:
         ' A1=1.8, A2=0.008, area 10 gives 1.8 + 0.32 + 0.5 + 0.5 = 3.12.
         fact = mA1 + 40 * mA2 + 5 / mArea + 0.5
         For fi = 1 To 12

@@ -1,0 +1,297 @@
+Imports torvemex.base
+Imports Xunit
+Imports Leto
+
+''' <summary>
+''' Issue 11: the rules the plant forms rest on, through the model classes. Each job is added to the project of
+''' Progetto.Nuovo (a zone, a heating plant with a boiler, a hot-water plant with its own) as its form adds it.
+''' </summary>
+Public Class ImpiantiTests
+    Public Sub New()
+        Progetto.Avvia()
+    End Sub
+
+    ''' <summary>The project with job applied, calculated; also the project without it (EPnren, heating and hot-water QpNren).</summary>
+    Private Shared Function ConEsenza(job As Action(Of ClsProgLeto), ByRef base As Double()) As ClsProgLeto
+        Dim b = Progetto.Nuovo()
+        Progetto.Calcola(b)
+        base = {b.edif.EPnren, b.edif.impRisc(0).QpNrenTot, b.edif.impAcs(0).QpNrenTot}
+        Dim p = Progetto.Nuovo()
+        job(p)
+        Progetto.Calcola(p)
+        Assert.False(Double.IsNaN(p.edif.EPtot), "EPtot NaN")
+        Return p
+    End Function
+
+    Private Shared Function Somma(f As Func(Of Integer, Double)) As Double
+        Return Enumerable.Range(1, 12).Sum(f)
+    End Function
+
+    ''' <summary>FrmPompaH: an air/water pump ahead of the boiler; a small one leaves the rest to the boiler (bivalence).</summary>
+    <Theory>
+    <InlineData(4.0)>
+    <InlineData(0.5)>
+    Public Sub PompaDiCaloreAbbassaEPnrenEAggiungeElettricita(phi As Double)
+        Dim pdc As New ClsPompaH(0) With {.descr = "PdC"}
+        Dim base As Double() = Nothing
+        Dim p = ConEsenza(Sub(x)
+                              pdc.TipoGen = 1
+                              pdc.Bmod = 1
+                              pdc.IndElemIn = 1 ' air: -7, 2, 7, 12 °C
+                              pdc.IndElemOut = 2 ' water: 45, 55 °C
+                              For f = 1 To pdc.DimFrif
+                                  For c = 1 To pdc.DimCrif
+                                      pdc.PhiRif(f, c) = phi
+                                      pdc.COPrif(f, c) = 3
+                                  Next
+                              Next
+                              pdc.PhiPn = phi
+                              For m = 1 To 12 : pdc.ThetaOut(m) = 45 : Next ' flow temperature as typed; the source's from the climate
+                              x.edif.impRisc(0).generazione.generatori.Insert(0, pdc)
+                          End Sub, base)
+        Dim cald = p.edif.impRisc(0).generazione.generatori(1)
+        Assert.Equal(4, pdc.DimFrif)
+        Assert.True(pdc.QinTot > 0 AndAlso pdc.COPm > 1 AndAlso pdc.COPm < 6, "COPm " & pdc.COPm)
+        Assert.Equal(Somma(Function(m) pdc.Qin(m) * fPnr(0) + (pdc.Qaux(m) + pdc.Qelettr(m)) * fPnr(0)), pdc.QpNrenTot, 6)
+        ' what the pump leaves the boiler takes
+        Assert.Equal(pdc.QresTot, cald.QoutTot, 6)
+        If phi > 1 Then
+            Assert.True(cald.QoutTot < 0.01 * pdc.QoutTot, "caldaia " & cald.QoutTot)
+        Else
+            Assert.True(cald.QoutTot > 0 AndAlso cald.QoutTot < pdc.QoutTot)
+        End If
+        Assert.True(p.edif.EPnren < base(0), p.edif.EPnren & " vs " & base(0))
+    End Sub
+
+    ''' <summary>FrmCogen: a gas engine ahead of the boiler; its heat is charged only the thermal share of the fuel, the boiler takes the rest.</summary>
+    <Fact>
+    Public Sub CogeneratoreProduceElettricitaEAbbassaEPnren()
+        Dim cg As New ClsCogeneratore(0) With {.descr = "CHP"}
+        Dim base As Double() = Nothing
+        Dim p = ConEsenza(Sub(x)
+                              x.edif.impRisc(0).generazione.generatori.Insert(0, cg)
+                              cg.TipoGen = 1
+                              cg.IndCombust = 1
+                              cg.NrUnit = 1
+                              cg.EtaTer = 0.55
+                              cg.EtaEl = 0.3
+                              cg.PhiElNom = 1
+                          End Sub, base)
+        Dim cald = p.edif.impRisc(0).generazione.generatori(1)
+        Assert.Equal(1 / 0.3 * 0.55, cg.PhiPn, 6)
+        Assert.True(cg.QelTot > 0 AndAlso cg.QterTot > 0, "Qel " & cg.QelTot)
+        Assert.Equal((0.55 / 0.9) / (0.3 / 0.413 + 0.55 / 0.9), cg.AlphaQ, 3)
+        Assert.Equal(Somma(Function(m) cg.QcgIn(m) * cg.AlphaQ), cg.QinTot, 6)
+        Assert.Equal(cg.QresTot, cald.QoutTot, 6)
+        Assert.True(p.edif.EPnren < base(0), p.edif.EPnren & " vs " & base(0))
+        ' unfilled (no efficiencies) it takes no share instead of making the results NaN
+        Dim vuoto = Progetto.Nuovo()
+        vuoto.edif.impRisc(0).generazione.generatori.Insert(0, New ClsCogeneratore(0))
+        Progetto.Calcola(vuoto)
+        Assert.Equal(base(0), vuoto.edif.EPnren, 6)
+    End Sub
+
+    ''' <summary>FrmTeleRisc: district heating takes its network's own primary-energy factors.</summary>
+    <Fact>
+    Public Sub TeleriscaldamentoUsaISuoiFattori()
+        Dim ep As New List(Of Double)
+        For Each fp In {0.5, 1.5}
+            Dim tr As New ClsTelerisc(0) With {.descr = "Rete"}
+            Dim base As Double() = Nothing
+            Dim p = ConEsenza(Sub(x)
+                                  x.edif.impRisc(0).generazione.generatori(0) = tr
+                                  tr.PhiPn = 20
+                                  tr.PhiPnTot = 1000
+                                  tr.FpNren = fp
+                                  tr.FpRen = 0.1
+                              End Sub, base)
+            Assert.Equal(0.0, tr.QresTot, 6)
+            Assert.True(tr.QinTot >= tr.QoutTot)
+            Assert.Equal(tr.QinTot * fp, tr.QpNrenTot, 6)
+            Assert.Equal(tr.QinTot * 0.1, tr.QpRenTot, 6)
+            ep.Add(p.edif.EPnren)
+            If fp < 1 Then Assert.True(p.edif.EPnren < base(0))
+        Next
+        Assert.True(ep(1) > ep(0))
+    End Sub
+
+    ''' <summary>FrmSolTerm: collectors ahead of the hot-water boiler cover part of the need (Fsol); with no area they cover none.</summary>
+    <Fact>
+    Public Sub SolareTermicoCopreParteDellAcquaCalda()
+        Dim st As New ClsSolTerm(1) With {.descr = "Solare"}
+        Dim base As Double() = Nothing
+        Dim p = ConEsenza(Sub(x)
+                              x.edif.impAcs(0).generazione.generatori.Insert(0, st)
+                              st.TipoColl = 1
+                              st.Eta0 = 0.78 : st.A1 = 3.5 : st.A2 = 0.015 : st.IAM = 0.94
+                              st.EtaLoop = 0.9
+                              st.pannello.Beta = 45 : st.pannello.Gamma = 0
+                              st.Area = 4
+                          End Sub, base)
+        Dim cald = p.edif.impAcs(0).generazione.generatori(1)
+        Assert.InRange(st.FsolTot, 0.1, 0.99)
+        Assert.Equal((st.QoutTot - st.QresTot) / st.QoutTot, st.FsolTot, 6)
+        Assert.Equal(st.QresTot, cald.QoutTot, 6)
+        Assert.Equal(0.0, st.QpNrenTot, 6)
+        Assert.True(p.edif.impAcs(0).QpNrenTot < base(2) AndAlso p.edif.EPnren < base(0))
+        ' unfilled (no area): the boiler takes all the need
+        Dim vuoto = Progetto.Nuovo()
+        vuoto.edif.impRisc(0).generazione.generatori.Insert(0, New ClsSolTerm(0))
+        Progetto.Calcola(vuoto)
+        Assert.Equal(base(0), vuoto.edif.EPnren, 6)
+    End Sub
+
+    ''' <summary>FrmEmissDir and frmScaldaAcqua: no network; the fuel's factors over the efficiency of the kind and version picked.</summary>
+    <Fact>
+    Public Sub EmissioneDirettaEScaldaacqua()
+        Dim ed As New ClsEmissDir With {.descr = "Stufa"}
+        Dim sa As New ClsScaldaAcqua With {.descr = "Scaldaacqua"}
+        Dim base As Double() = Nothing
+        Dim p = ConEsenza(Sub(x)
+                              x.edif.impRisc(0).generazione.generatori(0) = ed
+                              ed.IndCombust = 1
+                              x.edif.impAcs(0).generazione.generatori(0) = sa
+                              sa.TipoGen = 1
+                              sa.Versione = 3
+                              sa.IndCombust = 1
+                          End Sub, base)
+        Assert.Equal(1.0, ed.Eta)
+        Assert.Equal(ed.QoutTot, ed.QinTot, 6)
+        Assert.Equal(ed.QinTot * fPnr(1), ed.QpNrenTot, 6)
+        Assert.True(p.edif.impRisc(0).QpNrenTot < base(1))
+        Assert.Equal(0.8, sa.Eta, 6)
+        Assert.Equal(sa.QoutTot / 0.8, sa.QinTot, 6)
+        Dim acs = p.edif.impAcs(0).QpNrenTot
+        sa.Versione = 1 ' 0.45
+        Progetto.Calcola(p)
+        Assert.Equal(0.45, sa.Eta, 6)
+        Assert.True(p.edif.impAcs(0).QpNrenTot > acs)
+    End Sub
+
+    ''' <summary>FrmImpRaffrGen, FrmPompaC, FrmSerbRaffr: a cooling plant with a chiller and a tank gives a cooling EP, lower for a better EER.</summary>
+    <Fact>
+    Public Sub RaffrescamentoConPompaESerbatoio()
+        Dim ep As New List(Of Double)
+        For Each eer In {2.5, 4.0}
+            Dim pc As New ClsPompaC With {.descr = "Chiller"}
+            Dim base As Double() = Nothing
+            Dim p = ConEsenza(Sub(x)
+                                  x.edif.AggNuovoImp(3)
+                                  x.edif.zoneH(0).IDimpRaffr = 1
+                                  x.edif.impRaffr(0).generazione.generatori.Add(pc)
+                                  x.edif.impRaffr(0).emiss(0).IDcat = 1
+                                  x.edif.impRaffr(0).regol(0).IDreg = 2
+                                  x.edif.impRaffr(0).regol(0).CarReg = 2
+                                  x.edif.impRaffr(0).accumulo.serbatoi.Add(New ClsSerbatoio(3) With {.descr = "Serbatoio"})
+                                  pc.TipoGen = 1
+                                  pc.IndElemIn = 1
+                                  pc.IndElemOut = 2
+                                  For i = 1 To 4 : pc.EERrif(i) = eer : Next
+                                  pc.PhiPn = 5
+                              End Sub, base)
+            Dim raffr = p.edif.impRaffr(0)
+            Assert.True(p.edif.zoneH(0).QCndFabbTot > 0)
+            Assert.True(pc.QoutTot > 0 AndAlso pc.QinTot > 0, "Qout " & pc.QoutTot & " Qin " & pc.QinTot & " regolazione " & raffr.regol(0).Eta)
+            Assert.Equal(Somma(Function(m) If(pc.COP(m) = 0, 0, pc.Qout(m) / pc.COP(m))), pc.QinTot, 6)
+            Assert.True(p.edif.impRaffrTot.QpNrenTot > 0 AndAlso p.edif.EPnren > base(0), "raffr " & p.edif.impRaffrTot.QpNrenTot)
+            ep.Add(p.edif.EPnren)
+        Next
+        Assert.True(ep(1) < ep(0))
+    End Sub
+
+    ''' <summary>FrmVentilatore, FrmTrasporto, FrmScalaMob: fans, a lift and an escalator add electricity to EP.</summary>
+    <Fact>
+    Public Sub VentilatoriETrasportiAggiungonoElettricita()
+        Dim v As New ClsVentilatore With {.descr = "Ventilatore"}
+        Dim base As Double() = Nothing
+        Dim p = ConEsenza(Sub(x)
+                              For m = 1 To 12 : v.Wel(m) = 50 : Next
+                              x.edif.ventilatori.Add(v)
+                          End Sub, base)
+        Assert.Equal(Somma(Function(m) 50 * 0.024 * ZenvozoUtil.GiorniMese(m)), v.QelTot, 6)
+        Assert.Equal(v.QelTot * fPnr(0), v.QpNrenTot, 6)
+        Assert.Equal(base(0) + v.QpNrenTot / p.edif.zoneH(0).AreaN, p.edif.EPnren, 3)
+        Dim ep = p.edif.EPnren
+        Dim asc As New ClsTrasporto("A") With {.descr = "Ascensore"}
+        asc.NrImp = 1 : asc.TipoImp = 1 : asc.IndFreq = 1 : asc.IndQuadro = 1 : asc.P = 630 : asc.H = 12 : asc.NrFerm = 5
+        Dim sc As New ClsTrasporto("S") With {.descr = "Scala mobile"}
+        sc.H = 4 : sc.L = 10 : sc.Tattesa = 4 : sc.Tav = 8
+        p.edif.trasporti.Add(asc)
+        p.edif.trasporti.Add(sc)
+        Progetto.Calcola(p)
+        Assert.True(asc.QelTot > 0 AndAlso sc.QelTot > 0, asc.QelTot & " " & sc.QelTot)
+        Assert.Equal(Somma(Function(m) asc.Ed * asc.Dmese(m)), asc.QelTot, 6)
+        Assert.Equal(ep + (asc.QpNrenTot + sc.QpNrenTot) / p.edif.zoneH(0).AreaN, p.edif.EPnren, 3)
+    End Sub
+
+    ''' <summary>FrmImpFV, FrmFotovolt: the modules' output covers the building's electricity and lowers EPnren.</summary>
+    <Fact>
+    Public Sub FotovoltaicoAbbassaEPnren()
+        Dim fv As New ClsFotovolt With {.descr = "FV"}
+        Dim base As Double() = Nothing
+        Dim p = ConEsenza(Sub(x)
+                              Dim v As New ClsVentilatore With {.descr = "Ventilatore"}
+                              For m = 1 To 12 : v.Wel(m) = 50 : Next
+                              x.edif.ventilatori.Add(v)
+                          End Sub, base)
+        Dim ep = p.edif.EPnren
+        Dim pan As New ClsPannelloFV
+        pan.TipoMod = 1 : pan.TipoVent = 2 : pan.BcalcWpv = 1 : pan.Area = 10 : pan.Beta = 30 : pan.Gamma = 0
+        fv.pannelli.Add(pan)
+        p.edif.impVent.IDimpFV = 1 ' FrmImpFV: the fans are served by this plant
+        p.edif.Fotovolt.Add(fv)
+        Progetto.Calcola(p)
+        Assert.True(pan.Wpv > 0 AndAlso fv.EelPvTot > 0, "Wpv " & pan.Wpv & " E " & fv.EelPvTot)
+        Assert.Equal(Somma(Function(m) pan(m)), fv.EelPvTot, 6)
+        Assert.True(p.edif.EPnren < ep, p.edif.EPnren & " vs " & ep)
+    End Sub
+
+    ''' <summary>frmUtubiAcqua: a pipe's loss grows with its length and drops with insulation.</summary>
+    <Fact>
+    Public Sub TubiPerditeConLunghezzaEIsolamento()
+        Dim t As New ClsTubo(0, 0)
+        t.Bubic = ClsTubo.Ubicazione.Non_riscaldato
+        t.Bisol = 0
+        t.D = 0.02
+        Assert.Equal(51.83627878423159 * 0.02, t.Psi, 9)
+        Dim nudo = t.Psi
+        t.Qve = 100
+        Dim uscita = Function(l As Double)
+                         t.L = l
+                         t.ThetaIn(1) = 60
+                         t.ThetaA(1) = 10
+                         t.CalcThetaOut(1)
+                         Return t.ThetaOut(1)
+                     End Function
+        Dim corto = uscita(5), lungo = uscita(20)
+        Assert.Equal(60 * Math.Exp(-nudo * 20 / 34) + 10 * (1 - Math.Exp(-nudo * 20 / 34)), lungo, 9)
+        Assert.True(lungo < corto AndAlso corto < 60)
+        t.Bisol = 1
+        t.D = 0.021
+        Assert.Equal(0.143 + 0.0018 * 21, t.Psi, 9)
+        Assert.True(t.Psi < nudo)
+        Assert.True(uscita(20) > lungo)
+    End Sub
+
+    ''' <summary>FrmImpEmissione, FrmImpRegolazione: the emitters' and the control's efficiencies from leto.mdb move the heating EP the other way.</summary>
+    <Fact>
+    Public Sub EmissioneERegolazioneCambianoEPRisc()
+        Dim p = Progetto.Nuovo()
+        Progetto.Calcola(p)
+        Dim imp = p.edif.impRisc(0)
+        Dim qh = p.edif.zoneH(0).QHndFabbTot
+        Dim prima = {imp.emiss(0).Eta, imp.regol(0).Eta, imp.QpNrenTot}
+        Assert.InRange(prima(0), 0.8, 1)
+        Assert.InRange(prima(1), 0.8, 1)
+        imp.regol(0).IDreg = 1 ' manual only
+        Progetto.Calcola(p)
+        Assert.True(imp.regol(0).Eta < prima(1), imp.regol(0).Eta & " vs " & prima(1))
+        Assert.True(imp.QpNrenTot > prima(2))
+        Dim reg = {imp.regol(0).Eta, imp.QpNrenTot}
+        imp.emiss(0).Btipo = 1
+        Progetto.Calcola(p)
+        Assert.NotEqual(prima(0), imp.emiss(0).Eta)
+        Assert.Equal(imp.emiss(0).Eta < prima(0), imp.QpNrenTot > reg(1))
+        Assert.Equal(qh, p.edif.zoneH(0).QHndFabbTot, 6)
+    End Sub
+End Class
