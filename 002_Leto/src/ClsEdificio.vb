@@ -223,7 +223,7 @@ Partial Public Class ClsEdificio
     '------------------------------------------------------------------------------------------------------------
     ' HANDLERS
     '------------------------------------------------------------------------------------------------------------
-    Public Sub ParProg_CollectionChanged(ByVal sender As Object, ByVal e As System.Collections.Specialized.NotifyCollectionChangedEventArgs)
+    Public Sub ParProg_CollectionChanged(ByVal sender As Object, ByVal e As System.Collections.Specialized.NotifyCollectionChangedEventArgs) Handles ParProg.CollectionChanged
 
         ' Any exception is swallowed, leaving the collection as changed.
         Try
