@@ -101,7 +101,6 @@ Public Class FrmAssocTubiAria
 
     Private Sub BtnAnnulla_Click(sender As Object, e As EventArgs) Handles btnAnnulla.Click
         Me.Close()
-        Dispose()
     End Sub
     Private Sub BtnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
         Dim tb As New ClsTubo(1, 0)
@@ -130,6 +129,5 @@ Public Class FrmAssocTubiAria
             End If
         Next
         Me.Close()
-        Dispose()
     End Sub
 End Class

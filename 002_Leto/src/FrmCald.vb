@@ -55,8 +55,9 @@ Partial Public Class FrmCald
   Public bServizio As Byte
   ''' <summary>
   ''' Dim at class level declares a Private field, so imp, cald, caldV and bSalva are visible only
-  ''' inside FrmCald, including its other partial files. imp and cald start as a blank plant and boiler, so the
-  ''' designer's text and check events, raised before Activated loads the generator, have one to set.
+  ''' inside FrmCald, including its other partial files. imp and cald start as a blank plant and
+  ''' boiler, so the designer's text and check events, raised before Activated loads the
+  ''' generator, have one to set.
   ''' </summary>
   Dim imp As New ClsImpianto(0)
   ''' <summary>

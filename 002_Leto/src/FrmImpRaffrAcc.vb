@@ -74,6 +74,7 @@ Public Class FrmImpRaffrAcc
 				With FrmSerbRaffr
 					.indImp = indImp
 					.indSerb = iSerb
+					Me.Hide()
 					.Show()
 				End With
 			Case 3

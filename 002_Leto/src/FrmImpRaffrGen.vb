@@ -160,6 +160,7 @@ Public Class FrmImpRaffrGen
                     ' modifica generatore
                     FrmPompaC.indImp = indImp
                     FrmPompaC.indGen = indGen
+                    Me.Hide()
                     FrmPompaC.Show()
                 Case 9
                     ' duplica generatore
@@ -321,6 +322,7 @@ Public Class FrmImpRaffrGen
             FrmPompaC.indImp = indImp
             ' After Add, Count is the 1-based position of the new heat pump.
             FrmPompaC.indGen = raffr.generazione.generatori.Count
+            Me.Hide()
             FrmPompaC.Show()
         Else
             ' generatore tabellato

@@ -356,8 +356,15 @@ Public Class FrmMainLeto
         ' makes Mono's MDI layout loop without end.
         frm.AutoSize = False
         modCom.Inizializza(frm)
+        ' A maximised child hidden and shown again gets no Activated from Mono, and its VisibleChanged
+        ' on hiding still reads Visible = True, so the handler above misses it: it is raised here.
+        Dim attivato As Boolean
+        Dim h As EventHandler = Sub() attivato = True
+        AddHandler frm.Activated, h
         frm.Show()
         frm.Activate()
+        RemoveHandler frm.Activated, h
+        If Not attivato Then GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {EventArgs.Empty})
     End Sub
 
     ' 1-based index of the zone whose subtree holds nd, 0 outside zones.

@@ -145,7 +145,7 @@ Partial Public Class FrmPompaC
             Exit Sub  'Si esce
         ElseIf pdc.descr = "" Or pdc.TipoGen = 0 Or pdc.IndElemIn = 0 Or pdc.IndElemOut = 0 Then
             dlgres = MessageBox.Show("Elemento non valido, salvare comunque?", "Salva", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
-            If dlgres = Windows.Forms.DialogResult.Yes Then
+            If dlgres = Windows.Forms.DialogResult.No Then
                 Prog.edif.impRaffr(indImp - 1).generazione.generatori(indGen - 1) = pdcV.Clone
                 Prog.edif.impRaffr(indImp - 1).generazione.generatori(indGen - 1).CalcQin()
             End If
