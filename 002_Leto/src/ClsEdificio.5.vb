@@ -94,12 +94,6 @@ Partial Public Class ClsEdificio
             Return mUsoCombust(Index)
         End Get
     End Property
-    ''' <summary>Same quantities as UsoCombust (slot layout of CalcUsoCombust), as the XML export names them.</summary>
-    Public ReadOnly Property FabbQ_M_P(ByVal Index As Integer) As Double
-        Get
-            Return mUsoCombust(Index)
-        End Get
-    End Property
 
 
     ''' <summary>
