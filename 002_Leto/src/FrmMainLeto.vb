@@ -498,6 +498,8 @@ Public Class FrmMainLeto
     Private Sub MnuNuovo_Click(sender As Object, e As EventArgs) Handles mnuNuovo.Click
         ChiudiFigli()
         Prog = New ClsProgLeto
+        ' Not the factors of the project opened before: the standard ones, as at the program's start.
+        For i = 0 To 10 : fPnr(i) = FpStd(i)(0) : fPr(i) = FpStd(i)(1) : Next
         modIO.sFile = ""
         Riapri()
     End Sub

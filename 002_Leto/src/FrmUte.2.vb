@@ -170,7 +170,10 @@ Partial Public Class FrmUte
                 Case Else : .fabbAcs.Nu = v ' beds, covers, showers, pupils or guests
             End Select
         End With
+        ' Aggiorna writes the zone's values back into the boxes: the one being typed in keeps its text and caret.
+        Dim t As TextBox = CType(sender, TextBox), s As String = t.Text, i As Integer = t.SelectionStart
         Aggiorna()
+        bLoad = True : t.Text = s : t.SelectionStart = i : bLoad = False
     End Sub
 
     Private Sub Chk_CheckedChanged(sender As Object, e As EventArgs) Handles chkVolN.CheckedChanged, chkAreaN.CheckedChanged, ChkSemplC.CheckedChanged,

@@ -55,6 +55,8 @@ Namespace My
                 MessageBox.Show("leto.mdb: " & ex.Message)
             End Try
             Prog = New ClsProgLeto
+            ' A new project takes the standard primary-energy factors, as ApriFp and FrmFp do for a zero pair.
+            For i = 0 To 10 : fPnr(i) = FpStd(i)(0) : fPr(i) = FpStd(i)(1) : Next
         End Sub
 
         Protected Overrides Sub OnCreateMainForm()
