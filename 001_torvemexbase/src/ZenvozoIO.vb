@@ -754,7 +754,7 @@ Public Module ZenvozoIO
             grd.AutoGenerateColumns = False
             grd.Columns("colDescr").DataPropertyName = "descr"
             ' The category column shows the catDescr text rather than the raw cat code.
-            grd.Columns("colcat").DataPropertyName = "catDescr"
+            grd.Columns("colCat").DataPropertyName = "catDescr"
             grd.Columns("colPsiI").DataPropertyName = "PsiInt"
             grd.Columns("colPsiE").DataPropertyName = "PsiEst"
             grd.DataSource = dt

@@ -7,6 +7,7 @@ Public Class FrmApe
     End Sub
 
     Private IDcert As Integer
+    Private idUI As New List(Of Integer) ' the unit's number (IDcert) of each CboUI entry, 0 the whole building
     Private cert As ClsCertificato = New ClsCertificato
 
     ''' <summary>
@@ -31,11 +32,13 @@ Public Class FrmApe
         With CboUI.Items
             .Clear()
             .Add("Intero edificio")
+            idUI = New List(Of Integer) From {0}
 
             For Z = 0 To Prog.edif.UnitImm.Count - 1
                 If Prog.edif.UnitImm(Z).indZone.Count > 0 Then
-                    ' Units without zones get no entry; the fallback label numbers units by their
-                    ' position in UnitImm, starting at 1.
+                    ' Units without zones get no entry; idUI keeps the unit's number, its
+                    ' position in UnitImm starting at 1, which the fallback label shows too.
+                    idUI.Add(Z + 1)
                     If Prog.edif.UnitImm(Z).Descr = "" Then
                         .Add("Certificato " & (Z + 1).ToString)
                     Else
@@ -44,10 +47,10 @@ Public Class FrmApe
                 End If
             Next
             ' Clear leaves SelectedIndex at -1, so setting it always raises SelectedIndexChanged,
-            ' which recalculates the chosen certificate. If the stored index is now out of range,
+            ' which recalculates the chosen certificate. If the stored unit is no longer listed,
             ' nothing is selected.
-            If IDcert < CboUI.Items.Count Then
-                CboUI.SelectedIndex = IDcert
+            If idUI.Contains(IDcert) Then
+                CboUI.SelectedIndex = idUI.IndexOf(IDcert)
             End If
         End With
         ' *** Vettore per i servizi ANTE
@@ -422,9 +425,9 @@ Public Class FrmApe
 
     Private Sub CboUI_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CboUI.SelectedIndexChanged
         If CboUI.SelectedIndex >= 0 Then
-            ' Index 0 is the whole building (certEdif); higher indices are taken as UnitImm(IDcert
-            ' - 1). The value is kept so re-activation and BtnApe reuse it.
-            IDcert = CboUI.SelectedIndex
+            ' Index 0 is the whole building (certEdif); the others give the unit's number, and
+            ' IDcert reads UnitImm(IDcert - 1). The value is kept so re-activation and BtnApe reuse it.
+            IDcert = idUI(CboUI.SelectedIndex)
             If IDcert > 0 Then
                 cert = Prog.edif.UnitImm(IDcert - 1)
             Else

@@ -502,10 +502,10 @@ Public Class FrmFotovolt
                         grd.Rows(e.RowIndex).Cells(3).Value = IDfv
                     End If
                 Case 4
-                    ' Rows 0, 1 and 2 are mapped to ventilation, lighting and transport in that
-                    ' order.
-                    Select Case e.RowIndex
-                        Case 0
+                    ' CaricaImp adds a row only for a service above zero, so each row is mapped
+                    ' by its own name in the first cell.
+                    Select Case grd.Rows(e.RowIndex).Cells(0).Value
+                        Case "Ventilazione"
                             If CBool(grd.Rows(e.RowIndex).Cells(1).Value) Then
                                 Prog.edif.impVent.IDimpFV = 0
                                 grd.Rows(e.RowIndex).Cells(3).Value = "-"
@@ -513,7 +513,7 @@ Public Class FrmFotovolt
                                 Prog.edif.impVent.IDimpFV = IDfv
                                 grd.Rows(e.RowIndex).Cells(3).Value = IDfv
                             End If
-                        Case 1
+                        Case "Illuminazione"
                             If CBool(grd.Rows(e.RowIndex).Cells(1).Value) Then
                                 Prog.edif.impIll.IDimpFV = 0
                                 grd.Rows(e.RowIndex).Cells(3).Value = "-"
@@ -521,7 +521,7 @@ Public Class FrmFotovolt
                                 Prog.edif.impIll.IDimpFV = IDfv
                                 grd.Rows(e.RowIndex).Cells(3).Value = IDfv
                             End If
-                        Case 2
+                        Case "Trasporto"
                             If CBool(grd.Rows(e.RowIndex).Cells(1).Value) Then
                                 Prog.edif.impTrasp.IDimpFV = 0
                                 grd.Rows(e.RowIndex).Cells(3).Value = "-"

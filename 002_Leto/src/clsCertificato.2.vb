@@ -997,9 +997,11 @@ Public Class ClsCertificato
                 'Calcolo % del trasporto assegnato alla zona
                 For Each i As Integer In indZone
                     With Prog.edif.zoneH(i - 1)
-                        ' A building with a single zone takes the full transport totals. Otherwise
-                        ' the share averages pMill and pPiano for the zone: 0.2 and 0.4 give 0.3.
+                        ' A building with a single zone takes the full transport totals, once (with
+                        ' the first item). Otherwise the share averages pMill and pPiano for the
+                        ' zone: 0.2 and 0.4 give 0.3.
                         If Prog.edif.zoneH.Count = 1 Then
+                            If trasp IsNot Prog.edif.trasporti(0) Then Exit For
                             ' se edificio monozona prendo tutti i trasporti
                             mQPTnren += Prog.edif.impTrasp.QpNrenTot
                             mQPTren += Prog.edif.impTrasp.QpRenTot

@@ -1,0 +1,87 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports torvemex.base
+Imports Xunit
+Imports Leto
+
+''' <summary>Issues 20 and 21: the precalculated bridges' list, transport EP per item, the PV's other services, the APE's unit list.</summary>
+Public Class CalcoliTests
+    Public Sub New()
+        Progetto.Avvia()
+    End Sub
+
+    ''' <summary>Raises a control's protected On&lt;nome&gt; as the user's action would.</summary>
+    Private Shared Sub Evento(c As Object, nome As String, e As EventArgs)
+        c.GetType.GetMethod("On" & nome, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {e.GetType}, Nothing).Invoke(c, {e})
+    End Sub
+
+    ''' <summary>The lift of ImpiantiTests, as FrmAscens fills it in.</summary>
+    Private Shared Function Ascensore() As ClsTrasporto
+        Dim asc As New ClsTrasporto("A") With {.descr = "Ascensore"}
+        asc.NrImp = 1 : asc.TipoImp = 1 : asc.IndFreq = 1 : asc.IndQuadro = 1 : asc.P = 630 : asc.H = 12 : asc.NrFerm = 5
+        Return asc
+    End Function
+
+    ''' <summary>FrmArchPon, "Ponte termico precalcolato": category B lists the archive's two balconies (ZenvozoIO.CaricaPonti).</summary>
+    <Fact>
+    Public Sub PontiPrecalcolatiDellaCategoria()
+        Progetto.Nuovo()
+        Using f As New FrmArchPon
+            f.cboCat.SelectedItem = "B - Balcone"
+            Assert.Equal(2, f.grdPon.Rows.Count)
+        End Using
+    End Sub
+
+    ''' <summary>Impianti > Trasporto, one zone: two empty items beside the lift leave EPt as the lift alone gives it.</summary>
+    <Fact>
+    Public Sub TrasportoContatoUnaVolta()
+        Dim p = Progetto.Nuovo()
+        p.edif.trasporti.Add(Ascensore())
+        Progetto.Calcola(p)
+        Dim solo = p.edif.certEdif.EPTnren
+        p.edif.trasporti.Add(New ClsTrasporto("M"))
+        p.edif.trasporti.Add(New ClsTrasporto("S"))
+        Progetto.Calcola(p)
+        Assert.True(solo > 0)
+        Assert.Equal(solo, p.edif.certEdif.EPTnren, 6)
+    End Sub
+
+    ''' <summary>FrmFotovolt, "Altri impianti" with only transport above zero: ticking its row gives the field to transport.</summary>
+    <Fact>
+    Public Sub CampoFvAlTrasporto()
+        Dim p = Progetto.Nuovo()
+        p.edif.trasporti.Add(Ascensore())
+        p.edif.Fotovolt.Add(New ClsFotovolt With {.descr = "FV"})
+        Progetto.Calcola(p)
+        Using d As New Dialoghi
+            Dim main = Global.Leto.My.MyProject.Forms.FrmMainLeto
+            main.Show() ' its tree holds the field's node
+            Dim f As New FrmFotovolt With {.IDfv = 1}
+            f.Show()
+            Evento(f, "Activated", EventArgs.Empty)
+            Assert.Equal("Trasporto", f.GrdAltri.Rows(0).Cells(0).Value)
+            Evento(f.GrdAltri, "CellMouseUp", New DataGridViewCellMouseEventArgs(1, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+            main.Close()
+        End Using
+        Assert.Equal({1, 0}, {p.edif.impTrasp.IDimpFV, p.edif.impVent.IDimpFV})
+    End Sub
+
+    ''' <summary>FrmApe with an empty unit before "Alloggio": picking "Alloggio" hands Alloggio's number to the APE (FrmDatiAttDM).</summary>
+    <Fact>
+    Public Sub ApeDellUnitaScelta()
+        Dim p = Progetto.Nuovo()
+        p.edif.UnitImm.Add(New ClsCertificato With {.Descr = "Vuota"})
+        p.edif.UnitImm.Add(New ClsCertificato With {.Descr = "Alloggio"})
+        p.edif.zoneH(0).IDcert = 2
+        p.edif.AggiornaCert()
+        Using d As New Dialoghi, f As New FrmApe
+            f.Show()
+            Evento(f, "Activated", EventArgs.Empty)
+            f.CboUI.SelectedItem = "Alloggio"
+            Evento(f.BtnApe, "Click", EventArgs.Empty) ' the MDI child of a hidden main window
+            Dim dati = Global.Leto.My.MyProject.Forms.FrmDatiAttDM
+            dati.Close()
+            Assert.Equal(2, dati.IDcert)
+        End Using
+    End Sub
+End Class
