@@ -9,6 +9,7 @@ Public Class FrmIndici
     ''' is selected again after the list is rebuilt.
     ''' </summary>
     Dim IDcert As Integer
+    Dim idUI As New List(Of Integer) ' the unit's number (IDcert) of each cboCertif entry, 0 the whole building
 
     ''' <summary>
     ''' Placeholder until a combo selection replaces it with the whole building or one unit.
@@ -64,9 +65,11 @@ Public Class FrmIndici
         With cboCertif.Items
             .Clear()
             .Add("Intero edificio")
+            idUI = New List(Of Integer) From {0}
             Dim i As Integer
             For i = 0 To Prog.edif.UnitImm.Count - 1
                 If Prog.edif.UnitImm(i).indZone.Count > 0 Then  ' aggiunto per non mostrare le unità immobiliari senza zone, che quindi non fanno parte dell'edificio
+                    idUI.Add(i + 1)
                     If Prog.edif.UnitImm(i).Descr = "" Then
                         .Add("Certificato " & (i + 1).ToString)
                     Else
@@ -74,13 +77,13 @@ Public Class FrmIndici
                     End If
                 End If
             Next
-            ' Units without zones are skipped, so the list can be shorter than before. The guard
-            ' keeps IDcert from pointing past the last item. Setting SelectedIndex on the freshly
+            ' Units without zones are skipped: idUI keeps each entry's unit, and the guard keeps a
+            ' unit no longer listed from being chosen. Setting SelectedIndex on the freshly
             ' cleared list raises SelectedIndexChanged, which reloads cert and runs Carica before
             ' the call below runs it again.
-            If IDcert < cboCertif.Items.Count Then
+            If idUI.Contains(IDcert) Then
                 Try
-                    cboCertif.SelectedIndex = IDcert
+                    cboCertif.SelectedIndex = idUI.IndexOf(IDcert)
                 Catch ex As Exception
 
                 End Try
@@ -579,12 +582,14 @@ Public Class FrmIndici
             .Clear()
             .Add("Intero edificio")
         End With
+        idUI = New List(Of Integer) From {0}
 
         Dim i As Integer
         ' Same filter as in FrmIndici_Activated. The list is cleared, so no item is selected
         ' afterwards, and Carica redraws the certificate already held in cert.
         For i = 0 To Prog.edif.UnitImm.Count - 1
             If Prog.edif.UnitImm(i).indZone.Count > 0 Then ' aggiunto per non mostrare le unità immobiliari senza zone, che quindi non fanno parte dell'edificio
+                idUI.Add(i + 1)
                 If Prog.edif.UnitImm(i).Descr = "" Then
                     cboCertif.Items.Add("Certificato " & (i + 1).ToString)
                 Else
@@ -600,10 +605,10 @@ Public Class FrmIndici
     Private Sub CboCertif_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboCertif.SelectedIndexChanged
         ' Clearing the list raises this event with index -1; that case is ignored.
         If cboCertif.SelectedIndex >= 0 Then
-            IDcert = cboCertif.SelectedIndex
+            IDcert = idUI(cboCertif.SelectedIndex)
             If IDcert > 0 Then
-                ' Item 0 is the whole building, so any other index is shifted down by one to
-                ' address UnitImm.
+                ' Item 0 is the whole building; the others give the unit's number, counted from 1,
+                ' shifted down by one to address UnitImm.
                 cert = Prog.edif.UnitImm(IDcert - 1)
             Else
                 cert = Prog.edif.certEdif

@@ -1,6 +1,7 @@
 Partial Public Class FrmSelRel
     Dim nrAll As Byte
     Dim IDui As Byte
+    Dim idUnita As New List(Of Integer) ' the unit's number (IDui) of each CboUI entry, 0 the whole building
 
     Private Sub FrmSelRel_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
         If Prog.Clima.Regione = "LOMBARDIA" Then
@@ -10,12 +11,14 @@ Partial Public Class FrmSelRel
         End If
 
         ' The list is rebuilt on each activation to pick up renamed units. Units without zones are
-        ' left out, so an index above 0 is not always the unit's position plus one.
+        ' left out, so idUnita keeps each entry's unit number.
         With CboUI.Items
             .Clear()
             .Add("Intero edificio")
+            idUnita = New List(Of Integer) From {0}
             For i = 0 To Prog.edif.UnitImm.Count - 1
                 If Prog.edif.UnitImm(i).indZone.Count > 0 Then
+                    idUnita.Add(i + 1)
                     If Prog.edif.UnitImm(i).Descr = "" Then
                         .Add("Unità immobiliare " & (i + 1).ToString)
                     Else
@@ -25,7 +28,7 @@ Partial Public Class FrmSelRel
             Next
             ' This restores the earlier choice after the clear. IDui starts at 0, the whole
             ' building.
-            CboUI.SelectedIndex = IDui
+            CboUI.SelectedIndex = idUnita.IndexOf(IDui)
         End With
     End Sub
 
@@ -62,7 +65,7 @@ Partial Public Class FrmSelRel
 
     Private Sub CboUI_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CboUI.SelectedIndexChanged
         ' The guard ignores -1, so a cleared list does not overwrite the stored choice.
-        If CboUI.SelectedIndex >= 0 Then IDui = CboUI.SelectedIndex
+        If CboUI.SelectedIndex >= 0 Then IDui = idUnita(CboUI.SelectedIndex)
     End Sub
 
     Private Sub FrmSelRel_Load(sender As Object, e As EventArgs) Handles MyBase.Load

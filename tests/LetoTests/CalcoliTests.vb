@@ -84,4 +84,27 @@ Public Class CalcoliTests
             Assert.Equal(2, dati.IDcert)
         End Using
     End Sub
+
+    ''' <summary>Risultati > Indici and the technical report's unit choice, with an empty unit before "Alloggio": picking "Alloggio" takes Alloggio.</summary>
+    <Fact>
+    Public Sub IndiciERelazioneDellUnitaScelta()
+        Dim p = Progetto.Nuovo()
+        p.edif.UnitImm.Add(New ClsCertificato With {.Descr = "Vuota"})
+        p.edif.UnitImm.Add(New ClsCertificato With {.Descr = "Alloggio"})
+        p.edif.zoneH(0).IDcert = 2
+        p.edif.AggiornaCert()
+        Using d As New Dialoghi, f As New FrmIndici, s As New FrmSelRel
+            f.Show()
+            Evento(f, "Activated", EventArgs.Empty)
+            f.cboCertif.SelectedItem = "Alloggio"
+            Assert.Same(p.edif.UnitImm(1), GetType(FrmIndici).GetField("cert", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f))
+            s.Show()
+            Evento(s, "Activated", EventArgs.Empty)
+            s.CboUI.SelectedItem = "Alloggio"
+            Evento(s.btnAvanti, "Click", EventArgs.Empty)
+            Dim dati = Global.Leto.My.MyProject.Forms.FrmDatiRelDM
+            dati.Close()
+            Assert.Equal(2, dati.IDui)
+        End Using
+    End Sub
 End Class
