@@ -11,4 +11,4 @@ mono "$srv" "$port" "$out/Leto.exe" & srvpid=$!
 trap 'kill $srvpid 2>/dev/null' EXIT
 sed -i "s#<value>https\?://[^<]*</value>#<value>http://127.0.0.1:$port</value>#" "$out/Leto.exe.config"
 export MONO_IOMAP=all
-if [ -n "$DISPLAY" ]; then mono "$out/Leto.exe"; else xvfb-run -a -s "-screen 0 1280x1024x24" mono "$out/Leto.exe"; fi
+if [ -n "$DISPLAY" ]; then mono "$out/Leto.exe"; else xvfb-run -a -s "-screen 0 1920x1200x24" mono "$out/Leto.exe"; fi

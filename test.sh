@@ -10,7 +10,7 @@ export MONO_IOMAP=all
 # a fresh user folder (Documents) for each run: a new installation in its demo days
 export HOME=$(mktemp -d)
 set +e
-xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$out/LetoTests.dll" -noshadow -parallel none -xml "$out/results.xml"
+xvfb-run -a -s "-screen 0 1920x1200x24" mono "$runner" "$out/LetoTests.dll" -noshadow -parallel none -xml "$out/results.xml"
 rc=$?
 set -e
 python3 - "$out/results.xml" <<'PY'

@@ -233,9 +233,10 @@ Public Class FrmParete
 
     Private Sub FrmParete_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Dim frames = New StackTrace().GetFrames
-        ' Only a close that goes through a method named exactly Close, as from BtnOK_Click, keeps
-        ' its DialogResult; any other close becomes Cancel and disposes the form.
-        If Not frames.Any(Function(x) x.GetMethod.Name.Equals("Close")) Then
+        ' Only a close that goes through a method named exactly Close, as from BtnOK_Click, or through
+        ' the DialogResult setter (Mono raises FormClosing there for a dialog) keeps its DialogResult;
+        ' any other close becomes Cancel and disposes the form.
+        If Not frames.Any(Function(x) x.GetMethod.Name.Equals("Close") OrElse x.GetMethod.Name.Equals("set_DialogResult")) Then
             DialogResult = DialogResult.Cancel
             MyBase.Dispose()
         End If

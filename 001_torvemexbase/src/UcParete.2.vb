@@ -317,7 +317,8 @@ Public Class UcParete
         Dim cell = grdStrati.Rows(e.RowIndex).Cells(e.ColumnIndex)
         ValCella(cell.Value, 0, 1000, 0)
         parete.materiali(e.RowIndex - 1).Spess = ZenvozoUtil.Val(grdStrati.Rows(e.RowIndex).Cells(2).Value.ToString)
-        AggiornaDati()
+        ' The grid is rebuilt once the edit has ended: Mono's DataGridView reads its current cell after this event.
+        BeginInvoke(New MethodInvoker(AddressOf AggiornaDati))
     End Sub
 
     Private Sub GrdStrati_DragEnter(sender As Object, e As DragEventArgs) Handles grdStrati.DragEnter

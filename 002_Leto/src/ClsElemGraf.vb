@@ -12,13 +12,13 @@ Public Class ClsElemGraf 'utilizzata per i diagrammi del sistema di laterizio ar
 	Public ponteH As New ClsGiunto 'ponte termico orizzzontale
 	Public ponteV1 As New ClsGiunto 'ponte termico verticale
 	Public ponteH1 As New ClsGiunto 'ponte termico orizzzontale
-	Public Sub New(ByRef par As ClsPareteLeto)
+	Public Sub New(ByVal par As ClsPareteLeto)
 		Descr = par.Descr
 		U = par.U
 		Spess = par.Spess
 		Colore = par.Colore
 	End Sub
-	Public Sub New(ByRef fin As ClsFinestra)
+	Public Sub New(ByVal fin As ClsFinestra)
 		bTrasp = 1
 		Descr = fin.Descr
 		U = fin.U

@@ -352,7 +352,7 @@ Public Class ClsZonaGraf
             If Muri.Count < 4 Then
                 Dim m As ClsStruttGraf
                 For i As Integer = Muri.Count + 1 To 4
-                    m = New ClsStruttGraf(1)
+                    m = New ClsStruttGraf(i)
                     m.W(0) = Math.Sqrt(AL)
                     m.H(0) = mH
                     Muri.Add(m)

@@ -564,7 +564,8 @@ Public Class FrmGraf
       stru.Wtot = ZenvozoUtil.Val(ZenvozoUtil.VirgPunto(GrdSpessOrizz.Rows(0).Cells(stru.N).Value.ToString))
     End If
 
-    VisualizzaStruttura()
+    ' Redrawn once the edit has ended: Mono's DataGridView reads its current cell after this event.
+    BeginInvoke(New MethodInvoker(AddressOf VisualizzaStruttura))
   End Sub
 
   Private Sub RbtElem_CheckedChanged(sender As Object, e As EventArgs) Handles RbtElemOpaV.CheckedChanged, RbtElemOpaO.CheckedChanged, RbtElemTrasp.CheckedChanged, RbtElemPonti.CheckedChanged
@@ -595,7 +596,8 @@ Public Class FrmGraf
       stru.Htot = ZenvozoUtil.Val(ZenvozoUtil.VirgPunto(GrdSpessVert.Rows(stru.M).Cells(0).Value.ToString))
     End If
 
-    VisualizzaStruttura()
+    ' Redrawn once the edit has ended: Mono's DataGridView reads its current cell after this event.
+    BeginInvoke(New MethodInvoker(AddressOf VisualizzaStruttura))
 
   End Sub
 
