@@ -10,25 +10,23 @@ Public Class FrmMainLeto
     ' While above 0 the tree is being rebuilt and selections open nothing.
     Private nInit As Integer
     Private percSel As List(Of Integer)
+    ' The form Attiva brought in front last, and whether it is at work.
+    Private attivo As Form, attivando As Boolean
 
     Private Sub FrmMainLeto_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Prog.ColForm(Me)
         BackColor = SystemColors.AppWorkspace
-        ' Mono may not raise Activated for a child shown again (the forms reload in Activated, often
-        ' with other indexes): it is raised here once per showing when Mono did not (a dialog open means
-        ' the child's own Activated is still running).
-        AddHandler Controls.OfType(Of MdiClient)().First().ControlAdded,
-            Sub(s, ev)
-                Dim f As Form = TryCast(ev.Control, Form), attivato As Boolean
-                If f Is Nothing Then Exit Sub
-                AddHandler f.Activated, Sub() attivato = True
-                AddHandler f.VisibleChanged, Sub()
-                                                 If Not f.Visible Then attivato = False
-                                                 If f.Visible Then BeginInvoke(Sub() If f.Visible AndAlso Not attivato AndAlso Not Application.OpenForms.Cast(Of Form).Any(Function(x) x.Modal) Then GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty}))
-                                             End Sub
-            End Sub
-        ' Mono leaves the windows disabled when a dialog shown with ShowDialog ends with Hide.
+        ' Mono on a display with no window manager raises no Activated for a window shown with Show or
+        ' ShowDialog, and for a child not always Deactivate when it is left nor Activated when it is
+        ' shown again (the forms load in Activated, some save in Deactivate): the form in front is
+        ' followed here (Attiva) when the loop is idle, when a node is selected and when Mostra shows a child.
         AddHandler Application.Idle, Sub()
+                                         Try
+                                             Attiva(Davanti())
+                                         Catch ex As Exception
+                                             Application.OnThreadException(ex)
+                                         End Try
+                                         ' Mono leaves the windows disabled when a dialog shown with ShowDialog ends with Hide.
                                          If Enabled OrElse Application.OpenForms.Cast(Of Form).Any(Function(f) f.Modal AndAlso f.Visible) Then Exit Sub
                                          For Each f As Form In Application.OpenForms
                                              f.Enabled = True
@@ -338,7 +336,10 @@ Public Class FrmMainLeto
     Private Sub TrvProg_AfterSelect(sender As Object, e As TreeViewEventArgs) Handles trvProg.AfterSelect
         If nInit > 0 OrElse e.Node Is Nothing Then Exit Sub
         Try
-            Mostra(FormNodo(e.Node))
+            ' The child is left before FormNodo sets the indexes of the next (FrmAssocZone saves its plant
+            ' in Deactivate); a tree rebuilt there has the node selected again.
+            Attiva(Nothing)
+            Mostra(FormNodo(trvProg.SelectedNode))
         Catch ex As Exception
             MessageBox.Show(ex.Message, e.Node.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -352,19 +353,42 @@ Public Class FrmMainLeto
         For Each c As Form In MdiChildren
             If c.Visible Then c.Hide()
         Next
+        Attiva(Nothing)
         ' A maximised child that also sizes itself to its content (AutoSize, set in some designers)
         ' makes Mono's MDI layout loop without end.
         frm.AutoSize = False
         modCom.Inizializza(frm)
-        ' A maximised child hidden and shown again gets no Activated from Mono, and its VisibleChanged
-        ' on hiding still reads Visible = True, so the handler above misses it: it is raised here.
-        Dim attivato As Boolean
-        Dim h As EventHandler = Sub() attivato = True
-        AddHandler frm.Activated, h
         frm.Show()
         frm.Activate()
-        RemoveHandler frm.Activated, h
-        If Not attivato Then GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {EventArgs.Empty})
+        Attiva(frm)
+    End Sub
+
+    ' The form in front: the program's last dialog open, else its window that has the focus, else the
+    ' child shown (a message box or a dialog of Mono's leaves the form under it in front).
+    Private Function Davanti() As Form
+        Dim ff = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible AndAlso Not f.IsMdiChild AndAlso f IsNot Me AndAlso f.GetType.Assembly IsNot GetType(Form).Assembly).ToList
+        Return If(If(ff.LastOrDefault(Function(f) f.Modal), ff.FirstOrDefault(Function(f) f.ContainsFocus)), ActiveMdiChild)
+    End Function
+
+    ' Deactivate on the forms left and Activated on d through Mono's own switches (a child's window
+    ' manager, a window's IsActive), which raise each only where Mono did not; not again inside one,
+    ' nor once the main window is closed.
+    Private Sub Attiva(d As Form)
+        If attivando OrElse IsDisposed Then Exit Sub
+        attivando = True
+        Dim bf = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Try
+            For Each f As Form In Application.OpenForms.Cast(Of Form).Append(attivo).Append(d).Distinct.Where(Function(x) x IsNot Nothing AndAlso x IsNot Me AndAlso Not x.IsDisposed).OrderBy(Function(x) x Is d).ToList
+                If f.IsMdiChild Then
+                    CallByName(GetType(Form).GetField("window_manager", bf).GetValue(f), If(f Is d, "RaiseActivated", "RaiseDeactivate"), CallType.Method)
+                Else
+                    GetType(Form).GetProperty("IsActive", bf).SetValue(f, f Is d)
+                End If
+            Next
+            attivo = d
+        Finally
+            attivando = False
+        End Try
     End Sub
 
     ' 1-based index of the zone whose subtree holds nd, 0 outside zones.
