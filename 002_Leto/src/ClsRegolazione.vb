@@ -320,6 +320,7 @@ Public Class ClsRegolazione : Inherits ClsSistema
 	Public Sub New(ByVal bs As Byte)
 
 		MyBase.New(bs)
+		CalcEta() ' IDreg 0 is a category too (heating: manual only), as Apri computes it
 
 	End Sub
 

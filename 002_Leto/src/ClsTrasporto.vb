@@ -132,9 +132,9 @@ Public Class ClsTrasporto
 
     End Sub
     ''' <summary>
-    ''' Fields are read straight into the backing variables, bypassing the setters. Only the listed
-    ''' Calc routines run afterwards, so derived values such as mGamma, mChi or mHm come from them
-    ''' and not from the setters.
+    ''' Fields are read straight into the backing variables, bypassing the setters, but for P and
+    ''' BmassaBil, whose setters derive mGamma and the motor's mChi, mZperc, mCrs, mCrd (the stored
+    ''' K and Espc read after them win). mHm comes from CalcHm at the end.
     ''' </summary>
     Public Sub Apri(ByRef DR As OleDb.OleDbDataReader)
         descr = DR("descr").ToString
@@ -173,10 +173,10 @@ Public Class ClsTrasporto
         Else
             mNrFerm = DR("nrFerm")
             mH = DR("h")
-            mP = DR("P")
+            P = DR("P")
             mTipoImp = DR("tipoImp")
             mTipoArg = DR("tipoArg")
-            mBmassaBil = DR("bMassaBil")
+            BmassaBil = DR("bMassaBil")
             mK = DR("k")
             mEspc = DR("Espc")
             mIndQuadro = DR("indQuadro")
@@ -545,6 +545,7 @@ Public Class ClsTrasporto
                 CalcNrPass()
             Else
                 CalcCd()
+                CalcHm()
             End If
 
         End Set

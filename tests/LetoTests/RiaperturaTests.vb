@@ -1,0 +1,50 @@
+Imports torvemex.base
+Imports Xunit
+Imports Leto
+
+''' <summary>A project built as the forms build it gives the same results once saved and opened again (File > Salva, Apri).</summary>
+Public Class RiaperturaTests
+    Public Sub New()
+        Progetto.Avvia()
+    End Sub
+
+    Private Shared Function Riapri(nome As String) As ClsProgLeto
+        modIO.sFile = IO.Path.Combine(Avvio.Cartella, nome)
+        Using d As New Dialoghi
+            d.Attendi(modIO.SalvaProgLeto())
+            d.Attendi(modIO.ApriProgLeto())
+        End Using
+        Return modLeto.Prog
+    End Function
+
+    ''' <summary>FrmAscens, box by box (the category of use after stops and height); then load and manoeuvre typed again once opened.</summary>
+    <Fact>
+    Public Sub AscensoreRiapertoConLoStessoFabbisogno()
+        Dim p = Progetto.Nuovo()
+        Dim asc As New ClsTrasporto("A") With {.descr = "Ascensore"}
+        asc.TipoImp = 1 : asc.TipoArg = 2 : asc.P = 630 : asc.NrFerm = 4 : asc.H = 12 : asc.IndFreq = 3 : asc.IndQuadro = 1 : asc.TipoIll = 3
+        p.edif.trasporti.Add(asc)
+        p.edif.trasporti.Add(asc.Clone())
+        Progetto.Calcola(p)
+        Dim ed = asc.Ed, espc = asc.Espc
+        Assert.True(ed > asc.Eapp + asc.Eill, "the trips count: " & ed)
+        Dim t = Riapri("ascensore.leto").edif.trasporti
+        Assert.Equal(ed, t(0).Ed, 9)
+        t(0).P = 630
+        t(1).TipoArg = 2
+        Assert.Equal(espc, t(0).Espc, 9)
+        Assert.Equal(espc, t(1).Espc, 9)
+    End Sub
+
+    ''' <summary>A heating plant whose emission and regulation are left as made (0: regulation "Manuale").</summary>
+    <Fact>
+    Public Sub RegolazioneLasciataAZeroRiapertaUguale()
+        Dim p = Progetto.Nuovo()
+        p.edif.impRisc(0).emiss(0) = New ClsEmissione(0)
+        p.edif.impRisc(0).regol(0) = New ClsRegolazione(0)
+        Progetto.Calcola(p)
+        Dim ep = p.edif.EPtot
+        Assert.True(p.edif.impRisc(0).regol(0).QlTot > 0)
+        Assert.Equal(ep, Riapri("regolazione.leto").edif.EPtot, 6)
+    End Sub
+End Class
