@@ -16,6 +16,8 @@ Public Class FrmMainLeto
     Private Sub FrmMainLeto_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Prog.ColForm(Me)
         BackColor = SystemColors.AppWorkspace
+        ' The window takes the screen, as maximised (Mono maximises none on a display with no window manager).
+        Bounds = Screen.PrimaryScreen.WorkingArea
         ' Mono on a display with no window manager raises no Activated for a window shown with Show or
         ' ShowDialog, and for a child not always Deactivate when it is left nor Activated when it is
         ' shown again (the forms load in Activated, some save in Deactivate): the form in front is

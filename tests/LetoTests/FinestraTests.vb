@@ -1,0 +1,29 @@
+Imports System.Drawing
+Imports System.Windows.Forms
+Imports Xunit
+Imports Leto
+
+''' <summary>
+''' Issue 22 (3): on a display with no window manager Mono maximises no window; the main window takes the
+''' screen, so the graphic input (1161 px wide beside the tree) shows its vertical sizes grid.
+''' </summary>
+Public Class FinestraTests
+    Public Sub New()
+        Progetto.Avvia()
+    End Sub
+
+    <Fact>
+    Public Sub LaGraficaStaNellaFinestra()
+        Progetto.Nuovo()
+        Using d As New Dialoghi
+            Dim main = Global.Leto.My.MyProject.Forms.FrmMainLeto
+            main.Show()
+            main.trvProg.SelectedNode = main.trvProg.Nodes(0).Nodes("ndInv").Nodes("ndZoneH").Nodes(0).Nodes("ndGraf")
+            For i = 1 To 3 : Application.DoEvents() : Next
+            Dim g = main.MdiChildren.OfType(Of FrmGraf).Single.GrdSpessVert
+            Dim destra = main.PointToClient(g.PointToScreen(New Point(g.Width, 0))).X
+            Assert.True(destra <= main.ClientSize.Width, $"{destra} > {main.ClientSize.Width}")
+            main.Close()
+        End Using
+    End Sub
+End Class
