@@ -518,6 +518,8 @@ Public Class FrmMainLeto
 
     Private Sub Riapri()
         CaricaProg()
+        ' CaricaProg keeps the node selected before: cleared first, the first node opens its form again.
+        trvProg.SelectedNode = Nothing
         trvProg.SelectedNode = trvProg.Nodes(0)
     End Sub
 
