@@ -561,6 +561,9 @@ Public Class FrmMainLeto
 
     Private Sub MnuForm_Click(sender As Object, e As EventArgs) Handles mnuClima.Click, mnuDatiEdif.Click, mnuUI.Click, mnuZone.Click,
         mnuFp.Click, mnuElementi.Click, mnuImpElem.Click, mnuApe.Click, mnuIndici.Click, mnuVerLegge.Click, mnuRisImp.Click, mnuCarico.Click, mnuRelazione.Click
+        ' The child is left before the next form is made, as from the tree: a new child's MdiParent has Mono
+        ' raise Deactivate outside Attiva, where FrmGraf's question let the idle loop raise Activated again.
+        Attiva(Nothing)
         Dim f As Form = Nothing
         Select Case True
             Case sender Is mnuClima : f = FrmClima

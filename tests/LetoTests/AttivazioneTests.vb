@@ -64,4 +64,27 @@ Public Class AttivazioneTests
             main.Close()
         End Using
     End Sub
+
+    ''' <summary>Grafica (FrmGraf) left through the menu for a form not made yet: "Aggiornare le tabelle?" asked once, as through the tree.</summary>
+    <Fact>
+    Public Sub GraficaLasciataDalMenuChiedeUnaVolta()
+        Progetto.Nuovo()
+        Dim main = Global.Leto.My.MyProject.Forms.FrmMainLeto
+        main.Show()
+        main.trvProg.SelectedNode = Nodo(main, "ndInv/ndZoneH", 0).Nodes("ndGraf")
+        Application.DoEvents()
+        ' the user answers once the program's loop is idle
+        Dim domande = 0
+        Dim rispondi As EventHandler = Sub()
+                                           For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList
+                                               If f.Text = "Grafico -> Tabelle" Then domande += 1
+                                               f.Close()
+                                           Next
+                                       End Sub
+        AddHandler Application.Idle, rispondi
+        main.mnuClima.PerformClick()
+        RemoveHandler Application.Idle, rispondi
+        main.Close()
+        Assert.Equal(1, domande)
+    End Sub
 End Class
