@@ -696,10 +696,10 @@ Public Class ClsStruttGraf
     End Sub
 
     Public Sub InsFin(ByVal IndElem As Integer, ByVal IndW As Integer, ByVal IndH As Integer)
-        Dim f As ClsFinestra = Prog.edif.FinProg(IndElem - 1)
+        Dim f As ClsFinestra = Prog.edif.FinProg(IndElem - 1).Clone
         ' A window without sizes is drawn as a square of the same area: area 2.25 gives 1.5 x 1.5.
         If f.Lw * f.Hw = 0 Then
-            f.Lw = Math.Sqrt(f.Area) : f.Hw = Math.Sqrt(f.Area)
+            Dim l As Double = Math.Sqrt(f.Area) : f.Lw = l : f.Hw = l
         End If
 
 

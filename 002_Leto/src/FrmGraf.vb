@@ -1053,7 +1053,8 @@ Public Class FrmGraf
         End Try
     End Select
 
-
+    ' The new element is drawn and the areas and volumes recomputed once the edit has ended.
+    BeginInvoke(New MethodInvoker(AddressOf Disegna))
   End Sub
 
   Private Sub BtnTab_Click(sender As Object, e As EventArgs) Handles BtnTab.Click
