@@ -167,11 +167,8 @@ Public Class FrmGraf
 
   Private Sub CaricaStrutture()
 
-    ' GrdStrutt has floor and ceiling plus one row per wall. When the count already matches, the
-    ' rows are left as they are and not reloaded.
-    If GrdStrutt.Rows.Count = graf.Muri.Count + 2 Then
-      Exit Sub
-    End If
+    ' GrdStrutt has floor and ceiling plus one row per wall: rows are added or removed to match, and
+    ' all are reloaded (the form may show another zone, the project other elements).
     Dim no As Integer = GrdStrutt.Rows.Count - 2
     If no < graf.Muri.Count Then
       For iP As Integer = no + 1 To graf.Muri.Count

@@ -51,4 +51,20 @@ Public Class GraficaFinestreTests
             Assert.Equal(300.0, p.edif.zoneH(0).VolN, 9)
         End Using
     End Sub
+
+    ''' <summary>Grafica of a second zone after the first's: the structures grid shows the second zone's floor, not the first's.</summary>
+    <Fact>
+    Public Sub StruttureDellaSecondaZona()
+        Dim p = Progetto.Nuovo()
+        p.edif.DuplZonaH(0)
+        p.edif.zoneH(0).Graf.Pavimento.ElemPrinc = New ClsElemGraf(p.edif.ParProg.First(Function(x) x.Orient <= 0))
+        Using d As New Dialoghi, f As New FrmGraf
+            f.Show()
+            For Each z In {1, 2}
+                f.IDzona = z
+                GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {EventArgs.Empty})
+            Next
+            Assert.Equal(p.edif.zoneH(1).Graf.Pavimento.ElemPrinc.Descr, f.GrdStrutt.Rows(0).Cells("ColElemPrinc").Value)
+        End Using
+    End Sub
 End Class
