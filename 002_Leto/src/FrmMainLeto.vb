@@ -374,13 +374,14 @@ Public Class FrmMainLeto
 
     ' Deactivate on the forms left and Activated on d through Mono's own switches (a child's window
     ' manager, a window's IsActive), which raise each only where Mono did not; not again inside one,
-    ' nor once the main window is closed.
+    ' nor once the main window is closed. A child is left only for another child or for none (tree, menu):
+    ' a dialog or window in front of it leaves it active, as Windows does.
     Private Sub Attiva(d As Form)
         If attivando OrElse IsDisposed Then Exit Sub
         attivando = True
         Dim bf = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
         Try
-            For Each f As Form In Application.OpenForms.Cast(Of Form).Append(attivo).Append(d).Distinct.Where(Function(x) x IsNot Nothing AndAlso x IsNot Me AndAlso Not x.IsDisposed).OrderBy(Function(x) x Is d).ToList
+            For Each f As Form In Application.OpenForms.Cast(Of Form).Append(attivo).Append(d).Distinct.Where(Function(x) x IsNot Nothing AndAlso x IsNot Me AndAlso Not x.IsDisposed AndAlso Not (x.IsMdiChild AndAlso d IsNot Nothing AndAlso Not d.IsMdiChild)).OrderBy(Function(x) x Is d).ToList
                 If f.IsMdiChild Then
                     CallByName(GetType(Form).GetField("window_manager", bf).GetValue(f), If(f Is d, "RaiseActivated", "RaiseDeactivate"), CallType.Method)
                 Else

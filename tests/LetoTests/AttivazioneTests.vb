@@ -87,4 +87,33 @@ Public Class AttivazioneTests
         main.Close()
         Assert.Equal(1, domande)
     End Sub
+
+    ''' <summary>A dialog opened from a child (FrmAssocZone) and closed: the child is neither left nor shown again, as Windows does for MDI children.</summary>
+    <Fact>
+    Public Sub DialogoDaUnFiglioNonLoLascia()
+        Dim p = Progetto.Nuovo()
+        p.edif.AggNuovoImp(3)
+        Dim main = Global.Leto.My.MyProject.Forms.FrmMainLeto
+        main.Show()
+        main.trvProg.SelectedNode = Nodo(main, "ndImp/ndRaffrescamento", 1)
+        Application.DoEvents()
+        Dim figlio = Global.Leto.My.MyProject.Forms.FrmAssocZone, eventi = 0
+        AddHandler figlio.Deactivate, Sub() eventi += 1
+        AddHandler figlio.Activated, Sub() eventi += 1
+        ' the user closes the dialog once the program's loop is idle
+        Dim chiudi As EventHandler = Sub()
+                                         For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList
+                                             f.Close()
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, chiudi
+        Using dlg As New FrmFcop
+            dlg.ShowDialog(figlio)
+        End Using
+        RemoveHandler Application.Idle, chiudi
+        Application.RaiseIdle(EventArgs.Empty)
+        Dim n = eventi
+        main.Close()
+        Assert.Equal(0, n)
+    End Sub
 End Class
