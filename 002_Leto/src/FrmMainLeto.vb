@@ -581,7 +581,12 @@ Public Class FrmMainLeto
             Case sender Is mnuCarico : f = FrmCarico
             Case sender Is mnuRelazione : f = FrmSelRel
         End Select
-        Mostra(f)
+        ' As from the tree: an error of the form's loading is shown, not left to end the program.
+        Try
+            Mostra(f)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, CType(sender, ToolStripItem).Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
     End Sub
 
     Private Sub MnuManuale_Click(sender As Object, e As EventArgs) Handles mnuManuale.Click
