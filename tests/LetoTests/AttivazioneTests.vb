@@ -100,20 +100,24 @@ Public Class AttivazioneTests
         Dim figlio = Global.Leto.My.MyProject.Forms.FrmAssocZone, eventi = 0
         AddHandler figlio.Deactivate, Sub() eventi += 1
         AddHandler figlio.Activated, Sub() eventi += 1
-        ' the user closes the dialog once the program's loop is idle
+        ' the user closes the dialog (and any message a form left open by another test shows) once the loop is idle
         Dim chiudi As EventHandler = Sub()
                                          For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList
                                              f.Close()
                                          Next
                                      End Sub
         AddHandler Application.Idle, chiudi
-        Using dlg As New FrmFcop
-            dlg.ShowDialog(figlio)
-        End Using
-        RemoveHandler Application.Idle, chiudi
-        Application.RaiseIdle(EventArgs.Empty)
-        Dim n = eventi
-        main.Close()
+        Dim n As Integer
+        Try
+            Using dlg As New FrmFcop
+                dlg.ShowDialog(figlio)
+            End Using
+            Application.RaiseIdle(EventArgs.Empty)
+            n = eventi
+            main.Close()
+        Finally
+            RemoveHandler Application.Idle, chiudi
+        End Try
         Assert.Equal(0, n)
     End Sub
 End Class
