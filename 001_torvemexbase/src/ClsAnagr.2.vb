@@ -31,8 +31,13 @@ Public Class ClsAnagr
             .AddWithValue("@commento", commento)
         End With
 
-        cmd.ExecuteNonQuery()
-        tr.Commit()
+        Try
+            cmd.ExecuteNonQuery()
+            tr.Commit()
+        Catch
+            tr.Rollback()
+            Throw
+        End Try
     End Sub
 
     ''' <summary>
@@ -43,12 +48,13 @@ Public Class ClsAnagr
         Dim cmd As New OleDbCommand("SELECT * FROM anagr", cnn)
         Try
 
-            Dim dr = cmd.ExecuteReader
-            If dr.HasRows Then
-                dr.Read()
-                Apri(dr)
-                dr.Close()
-            End If
+            Using dr = cmd.ExecuteReader
+                If dr.HasRows Then
+                    dr.Read()
+                    Apri(dr)
+                    dr.Close()
+                End If
+            End Using
         Catch
 
         End Try
@@ -58,12 +64,13 @@ Public Class ClsAnagr
         Dim cmd As New SQLiteCommand("SELECT * FROM anagr", cnn)
         Try
 
-            Dim dr = cmd.ExecuteReader
-            If dr.HasRows Then
-                dr.Read()
-                Apri(dr)
-                dr.Close()
-            End If
+            Using dr = cmd.ExecuteReader
+                If dr.HasRows Then
+                    dr.Read()
+                    Apri(dr)
+                    dr.Close()
+                End If
+            End Using
         Catch
 
         End Try
