@@ -17,7 +17,7 @@ Public Class ClsAnagr
     ''' in its own transaction, which is committed right after it.
     ''' </summary>
     Sub Salva(cnn As OleDbConnection)
-        Dim trans As OleDbTransaction = cnn.BeginTransaction
+        Using trans As OleDbTransaction = cnn.BeginTransaction
         Dim myComm As OleDbCommand
         myComm = New OleDbCommand("", cnn, trans)
         myComm.CommandText = "INSERT INTO anagr (committente, indirizzo, telefono, email, esecutore, commento) VALUES (@committente, @indirizzo, @telefono, @email, @esecutore, @commento)"
@@ -36,6 +36,7 @@ Public Class ClsAnagr
 
         myComm.ExecuteNonQuery()
         trans.Commit()
+        End Using
     End Sub
 
     ''' <summary>
