@@ -186,23 +186,26 @@ Public Class ClsCarDina
             LambdaMis.Apri(cnn, ID, IDpar, nr, 5)
             LambdaMis.Apri(cnn, ID, IDpar, nr, 6)
             Sd.Apri(cnn, ID, IDpar, nr, 10)
+            mLambdaD = LambdaMis.VxRif
+            mLambdaP = LambdaMis.V(mTprog, Wmis.V(mURprog))
         End If
     End Sub
     Sub Salva(ByVal cnn As OleDbConnection, ByVal ID As Integer, ByVal IDpar As Integer, ByVal nr As Integer)
         Dim comm As New OleDbCommand("", cnn)
-        ' The row is created with its keys only. The other columns are filled by an UPDATE that
-        ' matches the same keys.
-        comm.CommandText = "INSERT INTO carDina (ID, IDpar, nr) VALUES (" & ID & "," & IDpar & "," & nr & ")"
+        ' The row is created with its keys, the model and the design conditions. The other columns
+        ' are filled by an UPDATE that matches the same keys.
+        comm.CommandText = "INSERT INTO carDina (ID, IDpar, nr, bDina, Tprog, URprog) VALUES (" & ID & "," & IDpar & "," & nr & ",?,?,?)"
+        comm.Parameters.AddWithValue("@bDina", Bdina) : comm.Parameters.AddWithValue("@Tprog", mTprog) : comm.Parameters.AddWithValue("@URprog", mURprog)
         With comm
             .ExecuteNonQuery()
+            .Parameters.Clear()
             If Bdina = 1 Then
                 .CommandText = "UPDATE carDina SET tipo=" & mTipo & ", tipoUM=" & mTipoUM & ", lambdaD=" & VirgPunto(mLambdaD.ToString) & ", Ft=" & VirgPunto(mFt.ToString) & ", Fw=" & VirgPunto(mFw.ToString) & ", W100=" & VirgPunto(mW100.ToString) & ", Wrif=" & VirgPunto(mWrif.ToString) & ", URrif=" & VirgPunto(mURrif.ToString) _
                     & ", Tprog=" & VirgPunto(mTprog.ToString) & ", URprog=" & VirgPunto(mURprog.ToString) _
                     & " WHERE ID=" & ID & " AND IDpar=" & IDpar & " AND nr=" & nr
                 .ExecuteNonQuery()
             ElseIf Bdina = 2 Then
-                ' For model 2 the carDina row holds only the keys, and the data sets go to their
-                ' own storage.
+                ' For model 2 the data sets go to their own storage.
                 Wmis.Salva(cnn, ID, IDpar, nr, 1)
                 Dws.Salva(cnn, ID, IDpar, nr, 2)
                 Dww.Salva(cnn, ID, IDpar, nr, 3)
@@ -223,7 +226,8 @@ Public Class ClsCarDina
             ' table.
             If ex.Message Like "**" Then CreaTabella(cnn)
         End Try
-        comm.CommandText = "INSERT INTO carDina (ID, IDpar, nr) VALUES (" & ID & "," & IDpar & "," & nr & ")"
+        comm.CommandText = "INSERT INTO carDina (ID, IDpar, nr, bDina, Tprog, URprog) VALUES (" & ID & "," & IDpar & "," & nr & ",@bDina,@Tprog,@URprog)"
+        comm.Parameters.AddWithValue("@bDina", Bdina) : comm.Parameters.AddWithValue("@Tprog", mTprog) : comm.Parameters.AddWithValue("@URprog", mURprog)
         comm.ExecuteNonQuery()
         If Bdina = 1 Then
             comm.CommandText = "UPDATE carDina SET tipo=" & mTipo & ", tipoUM=" & mTipoUM & ", lambdaD=" & VirgPunto(mLambdaD.ToString) & ", Ft=" & VirgPunto(mFt.ToString) & ", Fw=" & VirgPunto(mFw.ToString) & ", W100=" & VirgPunto(mW100.ToString) & ", Wrif=" & VirgPunto(mWrif.ToString) & ", URrif=" & VirgPunto(mURrif.ToString) _
@@ -403,7 +407,10 @@ Public Class ClsCarDina
                 mFt = ftv(1)
             Else
                 For n As Integer = 2 To i
-                    mFt = Interp(mLambdaD, lambda(n - 1), lambda(n), ftv(n - 1), ftv(n))
+                    If mLambdaD <= lambda(n) Then
+                        mFt = Interp(mLambdaD, lambda(n - 1), lambda(n), ftv(n - 1), ftv(n))
+                        Exit For
+                    End If
                 Next
             End If
         End If
