@@ -328,6 +328,7 @@ Public Class ClsCarDinaMat
 				mFw = rs!fw
 			End If
 		Loop
+		rs.Close()
 		' This returns before Ft is set, so Ft keeps its earlier value.
 		If mTipo = 13 Then
 			'classe materiale
