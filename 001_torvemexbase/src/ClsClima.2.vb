@@ -98,6 +98,8 @@ Public Class ClsClima
     Private mLatProv2 As Double
     Private mImsProv1 As Double
     Private mImsProv2 As Double
+    Private ReadOnly mIrrDiffProv1(0 To 12) As Double
+    Private ReadOnly mIrrDiffProv2(0 To 12) As Double
     Private mIrrProv1 As Double()() = Enumerable.Range(0, 13).Select(Function(_x) New Double(8) {}).ToArray
     Private mIrrProv2 As Double()() = Enumerable.Range(0, 13).Select(Function(_x) New Double(8) {}).ToArray
     Private mTmaxRif As Double
@@ -389,8 +391,8 @@ Public Class ClsClima
 
     ''' <summary>
     ''' dati(i) pairs with act(i), so dati must list exactly fifteen entries in this order:
-    ''' temperature, beam, diffuse, Irr 0 to 8, pressure, humidity, wind. Humidity of 1 or more is
-    ''' divided by 100: 65 becomes 0.65, while 0.65 is kept.
+    ''' temperature, beam, diffuse, Irr 0 to 8, pressure, humidity, wind. Humidity below 1 is taken
+    ''' as a fraction and multiplied by 100: 0.65 becomes 65, while 65 is kept.
     ''' </summary>
     Public Overridable Sub Importa(dt As DataTable, importIni As Integer, dati As (bSel As Boolean, col As Integer)(), ByRef prg As ProgressBar, ByRef lbl As Label)
         Application.UseWaitCursor = True
@@ -408,7 +410,7 @@ Public Class ClsClima
             Sub(k, v) Mesi(k)(7) = v,
             Sub(k, v) Mesi(k)(8) = v,
             Sub(k, v) mPressRif(k) = v,
-            Sub(k, v) Mesi(k).Urel = If(v < 1, v, v / 100),
+            Sub(k, v) Mesi(k).Urel = If(v < 1, v * 100, v),
             Sub(k, v) mVvent(k) = v
         }
         Dim act_col_bSel = dati.Select(Function(d, idx) New With {.col = d.col, .act = act(idx), .bSel = d.bSel})
@@ -456,10 +458,10 @@ Public Class ClsClima
     Public Overridable Sub CalcolaDatiImport(bDato() As Boolean)
         CalcLat()
         CalcLong()
-        ' When entry 13 or 14 was not imported, one of pressure and humidity is derived from the
-        ' other; entry 13 chooses which.
-        If Not bDato(13) OrElse Not bDato(14) Then
-            CalcPressUR(bDato(13))
+        ' When entry 12 or 13 was not imported, one of pressure and humidity is derived from the
+        ' other; entry 12 chooses which.
+        If Not bDato(12) OrElse Not bDato(13) Then
+            CalcPressUR(bDato(12))
         End If
     End Sub
 
@@ -500,6 +502,9 @@ Public Class ClsClima
             mID = CInt(cmd.ExecuteScalar()) + 1
             mComune = s
             SalvaUte(ConnCliUte)
+            cmd.CommandText = "SELECT COUNT(*) FROM localita WHERE IDloc=@IDloc"
+            cmd.Parameters.AddWithValue("@IDloc", mID)
+            If CInt(cmd.ExecuteScalar()) = 0 Then Exit Sub
             prg.Value = 0
             prg.Maximum = 12
             ' Only moves the progress bar; the writes are already done.
@@ -641,7 +646,7 @@ Public Class ClsClima
 
     ''' <summary>
     ''' Interpolates irradiation between provinces 1 and 2 by latitude and scales the daily value by
-    ''' the days of the month; index 6 of the province arrays also gives the diffuse part. Called
+    ''' the days of the month; the diffuse part uses the daily values kept per province. Called
     ''' with a month, only that month and orientation are recomputed.
     ''' </summary>
     Private Sub CalcIrr(Optional indMese As Integer = 0, Optional indOrient As Integer = 0)
@@ -651,7 +656,7 @@ Public Class ClsClima
                 For ior = 0 To 8
                     Mesi(im)(ior) = ZenvozoUtil.GiorniMese(im) * ZenvozoUtil.Interp(mLat, mLatProv1, mLatProv2, mIrrProv1(im)(ior), mIrrProv2(im)(ior))
                 Next
-                Mesi(im).IrrDiff = ZenvozoUtil.GiorniMese(im) * ZenvozoUtil.Interp(mLat, mLatProv1, mLatProv2, mIrrProv1(im)(6), mIrrProv2(im)(6))
+                Mesi(im).IrrDiff = ZenvozoUtil.GiorniMese(im) * ZenvozoUtil.Interp(mLat, mLatProv1, mLatProv2, mIrrDiffProv1(im), mIrrDiffProv2(im))
             Next
         Else
             Mesi(indMese)(indOrient) = ZenvozoUtil.GiorniMese(indMese) * ZenvozoUtil.Interp(mLat, mLatProv1, mLatProv2, mIrrProv1(indMese)(indOrient), mIrrProv2(indMese)(indOrient))
@@ -890,6 +895,7 @@ Public Class ClsClima
             Dim F As Double = dr("F")
             If _FD.ContainsKey(tipo) Then _FD(tipo).Invoke(angolo, F)
         Loop
+        dr.Close()
     End Sub
 
     Public ReadOnly Property Fov(index1 As Integer, index2 As Integer, index3 As Integer) As Double
@@ -1155,7 +1161,7 @@ Public Class ClsClima
             Loop
             Dim CmdC As New OleDbCommand("SELECT ID,sigla FROM comuni WHERE istat=@istat", ConnCli)
             CmdC.Parameters.AddWithValue("@istat", Value)
-            Dim drC As OleDbDataReader
+            Dim drC As OleDbDataReader = Nothing
             Try
                 ' Without a match the Item read throws and is caught, leaving the location
                 ' unchanged. mSigla is set directly, so the Sigla setter's reloads do not run.
@@ -1166,6 +1172,8 @@ Public Class ClsClima
                 mID = drC.Item("ID")
                 SelComune()
             Catch
+            Finally
+                drC?.Close()
             End Try
         End Set
     End Property
@@ -1254,6 +1262,9 @@ Public Class ClsClima
             dr.Close()
 
             LeggiIrr(IDp, mIrrProv2)
+            For m = 1 To 12
+                mIrrDiffProv2(m) = Mesi(m).IrrDiff / ZenvozoUtil.GiorniMese(m)
+            Next
             CalcIrr()
         End If
     End Sub
@@ -1506,6 +1517,9 @@ Public Class ClsClima
         LeggiTempPress(ID)
         If mIndNorma = 0 Then
             LeggiIrr(ID, mIrrProv1)
+            For m = 1 To 12
+                mIrrDiffProv1(m) = Mesi(m).IrrDiff / ZenvozoUtil.GiorniMese(m)
+            Next
         Else
             ' Seeded with the current daily values, so orientations the table does not supply keep
             ' them.
@@ -1590,7 +1604,7 @@ Public Class ClsClima
                         Next
                     Case 10   'orizzontale
                         For m = 1 To 12
-                            Mesi(m).IrrDiff = dr(m + 1) / ZenvozoUtil.GiorniMese(m)
+                            Mesi(m).IrrDiff = dr(m + 1) * ZenvozoUtil.GiorniMese(m)
                         Next
                     Case Else
                         For m = 1 To 12
@@ -1952,7 +1966,7 @@ Public Class ClsClima
         ElseIf mRisc(M) = ZenvozoUtil.GiorniMese(M) Then
             Return 1
         End If
-        Dim Gm As Integer = Index - (nh - ZenvozoUtil.GiorniMese(M))
+        Dim Gm As Integer = (Index - (nh - 24 * ZenvozoUtil.GiorniMese(M)) + 23) \ 24
         If M < 6 Then
             Return Convert.ToByte(If(Gm > mRisc(M), 0, 1))
         End If
@@ -2246,7 +2260,7 @@ Public Class ClsClima
                 Return _Urel * 100
             End Get
             Set
-                If _Urel / 100 = Value / 100 Then Exit Property
+                If _Urel = Value / 100 Then Exit Property
                 _Urel = Value / 100
                 Notify("Urel")
             End Set
@@ -2336,7 +2350,7 @@ Public Class ClsClima
                 Return _Irr(index) * _giorniMese
             End Get
             Set
-                If _Irr(index) / _giorniMese = Value / _giorniMese Then Exit Property
+                If _Irr(index) = Value / _giorniMese Then Exit Property
                 _Irr(index) = Value / _giorniMese
                 Notify($"Irr{index}")
             End Set
@@ -2353,7 +2367,7 @@ Public Class ClsClima
                 Return _IrrDir * _giorniMese
             End Get
             Set
-                If _IrrDir / _giorniMese = Value / _giorniMese Then Exit Property
+                If _IrrDir = Value / _giorniMese Then Exit Property
                 _IrrDir = Value / _giorniMese
                 Notify("IrrDir")
             End Set
@@ -2364,7 +2378,7 @@ Public Class ClsClima
                 Return _IrrDiff * _giorniMese
             End Get
             Set
-                If _IrrDiff / _giorniMese = Value / _giorniMese Then Exit Property
+                If _IrrDiff = Value / _giorniMese Then Exit Property
                 _IrrDiff = Value / _giorniMese
                 Notify("IrrDiff")
             End Set
