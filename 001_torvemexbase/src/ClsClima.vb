@@ -95,6 +95,7 @@ Public Class ClsClima
 
     Private mConnCli As OleDbConnection
     Private mConnCliUte As OleDbConnection
+    Private mSalvaUteOk As Boolean = True
     Public Event ApriClima As Action(Of Boolean)
     'Variabili per il calcolo
     Private mLatGrProv1 As Integer
@@ -107,6 +108,8 @@ Public Class ClsClima
     Private mLatProv2 As Double
     Private mImsProv1 As Double  'Irrad media semestre invernale provincia 1
     Private mImsProv2 As Double
+    Private ReadOnly mIrrDiffProv1(12) As Double  'Irrad diffusa giornaliera provincia 1
+    Private ReadOnly mIrrDiffProv2(12) As Double
     Private mIrrProv1 As Double()() = {New Double(8) {}, New Double(8) {}, New Double(8) {}, New Double(8) {}, New Double(8) {}, New Double(8) {}, New Double(8) {}, New Double(8) {}, New Double(8) {}, New Double(8) {}, New Double(8) {}, New Double(8) {}, New Double(8) {}}   'Indice mese,N,E,S,O,N-E,S-E,S-O,N-O
     Private mIrrProv2 As Double()() = {New Double(8) {}, New Double(8) {}, New Double(8) {}, New Double(8) {}, New Double(8) {}, New Double(8) {}, New Double(8) {}, New Double(8) {}, New Double(8) {}, New Double(8) {}, New Double(8) {}, New Double(8) {}, New Double(8) {}}    'Indice mese,N,E,S,O,N-E,S-E,S-O,N-O
 
@@ -321,7 +324,10 @@ Public Class ClsClima
         ' orientations 0–8, 12 pressure, 13 relative humidity, 14 wind speed. dati therefore
         ' cannot have more than 15 entries.
         Dim distribActions As Action(Of Integer, Double)() = {
-            Sub(i, v) mTeRif(i) = v,
+            Sub(i, v)
+                mTeRif(i) = v
+                Mesi(i).Te = v
+            End Sub,
             Sub(i, v) Mesi(i).IrrDir = v,
             Sub(i, v) Mesi(i).IrrDiff = v,
             Sub(i, v) Mesi(i)(0) = v,
@@ -333,8 +339,11 @@ Public Class ClsClima
             Sub(i, v) Mesi(i)(6) = v,
             Sub(i, v) Mesi(i)(7) = v,
             Sub(i, v) Mesi(i)(8) = v,
-            Sub(i, v) mPressRif(i) = v,
-            Sub(i, v) Mesi(i).Urel = If(v < 1, v, v / 100),
+            Sub(i, v)
+                mPressRif(i) = v
+                Mesi(i).Press = v
+            End Sub,
+            Sub(i, v) Mesi(i).Urel = If(v < 1, v * 100, v),
             Sub(i, v) mVvent(i) = v
             }
         'Prepara le azioni di import
@@ -385,8 +394,8 @@ Public Class ClsClima
     Public Overridable Sub CalcolaDatiImport(bDato() As Boolean)
         CalcLat()
         CalcLong()
-        If Not bDato(13) OrElse Not bDato(14) Then
-            CalcPressUR(bDato(13))
+        If Not bDato(12) OrElse Not bDato(13) Then
+            CalcPressUR(bDato(12))
         End If
     End Sub
 
@@ -404,6 +413,7 @@ Public Class ClsClima
         Else
             calcUR = Sub(i)
                          mPressRif(i) = Mesi(i).Urel / 100 * PressSat(mTeRif(i), 0)
+                         Mesi(i).Press = mPressRif(i)
                      End Sub
 
         End If
@@ -436,7 +446,9 @@ Public Class ClsClima
             cmd.CommandText = "SELECT IIF(MAX(IDloc) IS NULL, 0, MAX(IDloc)) FROM localita"
             mID = CInt(cmd.ExecuteScalar) + 1
             mComune = nomeDaImportare
+            mSalvaUteOk = True
             SalvaUte(ConnCliUte)
+            If Not mSalvaUteOk Then Exit Sub
             'Salvataggio
             prg.Value = 0
             prg.Maximum = 12
@@ -455,6 +467,7 @@ Public Class ClsClima
         ' The locality and its twelve months are committed together. An error in any insert rolls
         ' all of them back.
         Dim trans As OleDbTransaction = cnn.BeginTransaction
+        Try
         Dim cmd As New OleDbCommand("", cnn, trans)
 
         ' Verifica comunque se ci sono colonne ausiliarie
@@ -481,13 +494,12 @@ Public Class ClsClima
         End If
 
         ' Verifica Tsky
-        dtSch = ConnCliUte.GetOleDbSchemaTable(OleDbSchemaGuid.Columns, New Object() {Nothing, Nothing, "datiMensili", "tSky"})
+        dtSch = cnn.GetOleDbSchemaTable(OleDbSchemaGuid.Columns, New Object() {Nothing, Nothing, "datiMensili", "tSky"})
         If dtSch Is Nothing OrElse dtSch.Rows.Count = 0 Then
             cmd.CommandText = "ALTER TABLE datiMensili ADD COLUMN tSky DOUBLE DEFAULT 0"
             cmd.ExecuteNonQuery()
         End If
 
-        Try
             cmd.CommandText = "INSERT INTO localita (IDloc, nome, latGr, latMin, latSec, longGr, longMin, longSec, alt, fuso, zc) " +
             "VALUES (@IDloc, @nome, @latGr, @latMin, @latSec, @longGr, @longMin, @longSec, @alt, @fuso, @zc)"
             ' Positional binding again: this order must follow the column list of the INSERT.
@@ -534,6 +546,7 @@ Public Class ClsClima
             trans.Commit()
         Catch ex As Exception
             trans.Rollback()
+            mSalvaUteOk = False
             MessageBox.Show(String.Format("Errore nel salvataggio dati: {0}", ex.Message), "!", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -612,7 +625,7 @@ Public Class ClsClima
                 Mesi(i)(k) = GiorniMese(i) * Interp(mLat, mLatProv1, mLatProv2,
                         mIrrProv1(i)(k), mIrrProv2(i)(k))
             Next
-            Mesi(i).IrrDiff = GiorniMese(i) * Interp(mLat, mLatProv1, mLatProv2, mIrrProv1(i)(6), mIrrProv2(i)(6))
+            Mesi(i).IrrDiff = GiorniMese(i) * Interp(mLat, mLatProv1, mLatProv2, mIrrDiffProv1(i), mIrrDiffProv2(i))
         Next
     End Sub
     Private Sub CalcIrrOra()
@@ -854,6 +867,7 @@ Public Class ClsClima
                 vInd(t).Invoke(ang, f)
             End If
         End While
+        dr.Close()
     End Sub
     Public Overloads ReadOnly Property Fov(indMese As Integer, indOrient As Integer, indTipo As Integer) As Double
         Get
@@ -1065,12 +1079,13 @@ Public Class ClsClima
             Dim cmd As New OleDbCommand("SELECT ID,sigla FROM comuni WHERE istat=?", ConnCli)
             cmd.Parameters.AddWithValue("@istat", value)
             Try
-                Dim dr As OleDbDataReader = cmd.ExecuteReader
-                dr.Read()
-                mSigla = dr("sigla").ToString
-                SelSigla()
-                mID = dr("ID")
-                SelComune()
+                Using dr As OleDbDataReader = cmd.ExecuteReader
+                    dr.Read()
+                    mSigla = dr("sigla").ToString
+                    SelSigla()
+                    mID = dr("ID")
+                    SelComune()
+                End Using
             Catch
             End Try
         End Set
@@ -1169,6 +1184,9 @@ Public Class ClsClima
 
             If mIndNorma = 0 Then
                 LeggiIrr(IDprov, mIrrProv1)
+                For m = 1 To 12
+                    mIrrDiffProv1(m) = Mesi(m).IrrDiff / GiorniMese(m)
+                Next m
             Else
                 ' The current daily values seed the array so that LeggiIrr can overwrite them.
                 ' They are then turned back into monthly totals.
@@ -1293,6 +1311,9 @@ Public Class ClsClima
                 mImsProv2 = dr("irradianza")
                 dr.Close()
                 LeggiIrr(IDprov, mIrrProv2)
+                For m = 1 To 12
+                    mIrrDiffProv2(m) = Mesi(m).IrrDiff / GiorniMese(m)
+                Next m
                 CalcIrr()
             End If
         End If
@@ -1551,7 +1572,7 @@ Public Class ClsClima
                     Case 10 'Solo diffuso 
                         For k = 1 To 12
                             Mesi(k).IrrDiff =
-                                        dr(k + 1) / GiorniMese(k)
+                                        dr(k + 1) * GiorniMese(k)
                         Next
                     Case Else
                         For k = 1 To 12
@@ -1864,7 +1885,7 @@ Public Class ClsClima
         ElseIf mRisc(m) = GiorniMese(m) Then
             Return 1
         End If
-        d = Index - (h - GiorniMese(m))
+        d = (Index - (h - 24 * GiorniMese(m)) - 1) \ 24 + 1
         ' Before June, heating days count from the start of the month. From June on they count
         ' back from the month end. Months with no heating days, or with heating every day, skip
         ' the count.
@@ -2306,7 +2327,7 @@ Public Class ClsClima
                 Return mIrr(indOrient) * mGiorniMese
             End Get
             Set(value As Double)
-                If mIrr(indOrient) / mGiorniMese <> value / mGiorniMese Then
+                If mIrr(indOrient) <> value / mGiorniMese Then
                     mIrr(indOrient) = value / mGiorniMese
                     Notify($"Irr{indOrient}")
                 End If
