@@ -718,7 +718,7 @@ Public Class ClsClimaOra
 		Dim k As Double
 		Dim b(5) As Double
 		Dim alfa, betaC As Double
-		Dim Rb As Double = 1.014
+		Dim Rb As Double = 1.041
 		Dim Kc, Zs As Double
 		Dim Az As Double = 1370
 		Dim Dc As Double
@@ -730,7 +730,7 @@ Public Class ClsClimaOra
 				' With no diffuse radiation, 999 selects the last brightness bin.
 				k = 999
 			Else
-				k = ((mRadDiffHora(Index) + mRadDirBora(Index)) / mRadDiffHora(Index) + Rb * (mAlphaS(Index) ^ 3)) / (1 + Rb * (mAlphaS(Index) ^ 3))
+				k = ((mRadDiffHora(Index) + mRadDirBora(Index)) / mRadDiffHora(Index) + Rb * ((Math.PI / 2 - mAlphaS(Index)) ^ 3)) / (1 + Rb * ((Math.PI / 2 - mAlphaS(Index)) ^ 3))
 			End If
 
 			b = Bright(k)
@@ -763,7 +763,7 @@ Public Class ClsClimaOra
 		Dim CosZen, Dc As Double
 		Dim b(5) As Double
 		Dim alfa, k As Double
-		Dim Rb As Double = 1.014
+		Dim Rb As Double = 1.041
 		Dim Kc, Zs As Double
 		Dim Az As Double = 1370
 
@@ -777,7 +777,7 @@ Public Class ClsClimaOra
 			If mRadDiffHora(Index) = 0 Then
 				k = 999
 			Else
-				k = ((mRadDiffHora(Index) + mRadDirBora(Index)) / mRadDiffHora(Index) + Rb * (mAlphaS(Index) ^ 3)) / (1 + Rb * (mAlphaS(Index) ^ 3))
+				k = ((mRadDiffHora(Index) + mRadDirBora(Index)) / mRadDiffHora(Index) + Rb * ((Math.PI / 2 - mAlphaS(Index)) ^ 3)) / (1 + Rb * ((Math.PI / 2 - mAlphaS(Index)) ^ 3))
 			End If
 
 			b = Bright(k)
@@ -1063,8 +1063,8 @@ Public Class ClsClimaOra
 		tRadTram = tRadTramRif + 12 * t0 / Math.PI
 
 		' Istanti di sorgere e tramontare in ora legale
-		OmegaAlba = tRadAlba - mEt(giorno) - (mLong - 15) / 15
-		TauTram = tRadTram - mEt(giorno) - (mLong - 15) / 15
+		OmegaAlba = tRadAlba - mEt(giorno) - (mLong - 15 * mFusoOrario) / 15
+		TauTram = tRadTram - mEt(giorno) - (mLong - 15 * mFusoOrario) / 15
 
 		' Azimut all'alba
 		gammaAlba = GamSole(giorno, (tRadAlbaRif - tRadAlba) * Math.PI / 12, 0)
@@ -1246,7 +1246,7 @@ Public Class ClsClimaOra
 
 		' 18 slots match the setters in Importa; the +1 turns zero-based header positions into the
 		' 1-based columns Importa expects.
-		Dim datiMappati = Enumerable.Range(0, 18).Select(Function(i) If(wacMapping.ContainsKey(i), (True, wacMapping(i) + 1), (False, 0))).ToArray
+		Dim datiMappati = Enumerable.Range(0, 18).Select(Function(i) If(wacMapping.ContainsKey(i) AndAlso wacMapping(i) >= 0, (True, wacMapping(i) + 1), (False, 0))).ToArray
 
 		' Throwaway progress controls because this import has no form; importIni 1 is the first
 		' data row.
@@ -1305,7 +1305,7 @@ Public Class ClsClimaOra
 		{15, tkcol.IndexOf("WS10m")}, 	  ' Velocità vento
 		{16, tkcol.IndexOf("WD10m")}	  ' Direzione vento
 	}
-		Dim datiMappati = Enumerable.Range(0, 18).Select(Function(i) If(pvgisMapping.ContainsKey(i), (True, pvgisMapping(i) + 1), (False, 0))).ToArray
+		Dim datiMappati = Enumerable.Range(0, 18).Select(Function(i) If(pvgisMapping.ContainsKey(i) AndAlso pvgisMapping(i) >= 0, (True, pvgisMapping(i) + 1), (False, 0))).ToArray
 
 		Importa(dt, 1, datiMappati, New ProgressBar(), New Label())
 	End Sub
@@ -1392,6 +1392,7 @@ Public Class ClsClimaOra
 
 		CalcPosSole()
 		If Not bDato(3) AndAlso bDato(4) Then	'Ho letta la diffusa
+			If Not bDato(2) Then CalcRadDiff()
 			CalcRadDiffDir(bDato(2))	'se è letta la irradianza diretta su superficie orizzontale la uso altrimenti la calcolo
 		End If
 		If Not bDato(2) Then
@@ -1458,6 +1459,11 @@ Public Class ClsClimaOra
 			mComune = UniqueName
 
 			SalvaUte(ConnCliUte)
+			cmd.CommandText = "SELECT COUNT(*) FROM localita WHERE IDloc=?"
+			cmd.Parameters.AddWithValue("@IDloc", mID)
+			If CInt(cmd.ExecuteScalar) = 0 Then
+				Exit Sub
+			End If
 
 			prg.Value = 0
 			prg.Maximum = 8760
@@ -1662,9 +1668,9 @@ Public Class ClsClimaOra
 			mPressOra(IndRecOra) = CDbl(_Read("press"))
 			mUrOra(IndRecOra) = CDbl(_Read("urel")) / 100
 			mVventOra(IndRecOra) = CDbl(_Read("vVent"))
-			' Present in every row here because SalvaUte adds these columns before writing.
-			mOrientVentOra(IndRecOra) = CDbl(_Read("orientVent"))
-			mPioggiaOra(IndRecOra) = CDbl(_Read("pioggia"))
+			' Older databases may lack these columns or hold empty values, which are read as 0.
+			mOrientVentOra(IndRecOra) = LeggiDoppio(_Read, "orientVent")
+			mPioggiaOra(IndRecOra) = LeggiDoppio(_Read, "pioggia")
 			IndRecOra += 1
 		Loop
 		_Read.Close()
@@ -1675,6 +1681,15 @@ Public Class ClsClimaOra
 		' value.
 		CalcPressUR(mPressOra(1) > 0)
 	End Sub
+
+	Private Shared Function LeggiDoppio(rd As OleDbDataReader, nome As String) As Double
+		For c = 0 To rd.FieldCount - 1
+			If String.Equals(rd.GetName(c), nome, StringComparison.OrdinalIgnoreCase) Then
+				Return If(rd.IsDBNull(c), 0, CDbl(rd.GetValue(c)))
+			End If
+		Next
+		Return 0
+	End Function
 
 	Public Overrides Function Importa() As Boolean
 		Dim openFileDialog As New OpenFileDialog()
