@@ -161,9 +161,9 @@ Public Class ClsClimaOra
     ''' total before the orientations read the beam normal. Orientation 0 keeps its stored total.
     ''' </summary>
     Public Sub CalcRadOrientamenti()
-        mRadDiffVora = CalcRadDiff(Math.PI / 2)
         CalcRadDiffDir(False)
         CalcRadDirBH(False)
+        mRadDiffVora = CalcRadDiff(Math.PI / 2)
         For i As Integer = 1 To 8
             CalcRadOrientamento(i)
         Next
@@ -178,7 +178,8 @@ Public Class ClsClimaOra
         If indOrient = 0 Then
             tRad = CalcRadDir(0, 0)
             For i As Integer = 0 To 8760
-                tRad(i) += mRadDiffHora(i)
+                ' The horizontal diffuse already holds the circumsolar part added by CalcRadDir.
+                tRad(i) += mRadDiffHora(i) - If(mBnormaRad = 1, RadCircum(0, 0, i), 0)
             Next
         Else
             Dim Gamma As Double
@@ -357,7 +358,9 @@ Public Class ClsClimaOra
             ' Rows must arrive in calendar order, because the slot index is simply the row count.
             Dim cmdSigla As New OleDbCommand("", cnn) With {.CommandText = "SELECT * FROM datiOrari WHERE sigla=? ORDER BY mese,giorno,ora"}
             cmdSigla.Parameters.AddWithValue("@sigla", Me.Sigla)
-            Dim rd As OleDbDataReader = cmdSigla.ExecuteReader
+            Dim rd As OleDbDataReader = Nothing
+            Try
+                rd = cmdSigla.ExecuteReader
             Dim i As Integer
             With rd
                 While .Read
@@ -387,7 +390,10 @@ Public Class ClsClimaOra
                 End While
                 .Close()
             End With
-            cnn.Close()
+            Finally
+                If rd IsNot Nothing Then rd.Close()
+                cnn.Close()
+            End Try
             ' Sun angles come first because every radiation step reads them.
             CalcPosSole()
             If IndNorma >= 0 Then
@@ -1088,7 +1094,8 @@ Public Class ClsClimaOra
                 mDeclinazione(i) = (0.33281 - 22.984 * Math.Cos(FaiD) + 3.7872 * Math.Sin(FaiD) - 0.3499 * Math.Cos(2 * FaiD) + 0.03205 * Math.Sin(2 * FaiD) - 0.1398 * Math.Cos(3 * FaiD) + 0.07187 * Math.Sin(3 * FaiD)) * 2 * Math.PI / 360
                 Select Case i
                     Case 1 To 20
-                        ' Piecewise equation of time in minutes, converted to hours below.
+                        ' Piecewise equation of time in minutes with opposite sign, converted below
+                        ' to hours with the sign used by the other series.
                         mEt(i) = 2.6 + 0.44 * i
                     Case 21 To 135
                         mEt(i) = 5.2 + 9 * Math.Cos((i - 43) * 0.0357)
@@ -1099,7 +1106,7 @@ Public Class ClsClimaOra
                     Case 336 To 365
                         mEt(i) = 0.45 * (i - 359)
                 End Select
-                mEt(i) /= 60
+                mEt(i) /= -60
             Next
         Else
             'si adotta la formula di SPENCER, J.W.,1971. Fourier series representation of the POSITION OF THE SUN. Search. 2: 172.
@@ -1161,10 +1168,10 @@ Public Class ClsClimaOra
         ' E.g. ωs = π/2 gives 6 and 18 solar hours.
         Dim salba As Double = 12 * (1 - om / PI)
         Dim stramonto As Double = 12 * (1 + om / PI)
-        ' Converts solar to clock time with the equation of time and a fixed 15° reference
+        ' Converts solar to clock time with the equation of time and the time zone's reference
         ' meridian.
-        Dim sTa As Double = salba - mEt(giorno) - (mLong - 15) / 15
-        Dim sTt As Double = stramonto - mEt(giorno) - (mLong - 15) / 15
+        Dim sTa As Double = salba - mEt(giorno) - (mLong - 15 * mFusoOrario) / 15
+        Dim sTt As Double = stramonto - mEt(giorno) - (mLong - 15 * mFusoOrario) / 15
         Dim omegaE As Double = (12 - salba) * PI / 12
         Dim omegaU As Double = (12 - stramonto) * PI / 12
         ' Altitude 0 is passed, so GamSole divides by cos 0 = 1.
@@ -1283,8 +1290,13 @@ Public Class ClsClimaOra
             .AddWithValue("@longMin", LongMin)
             .AddWithValue("@fuso", FusoOrario)
         End With
-        cmd.ExecuteNonQuery()
-        Trans.Commit()
+        Try
+            cmd.ExecuteNonQuery()
+            Trans.Commit()
+        Catch
+            Trans.Rollback()
+            Throw
+        End Try
         If IndNorma < 0 Then
             SalvaUte(cnn)
         End If
@@ -1496,10 +1508,12 @@ Public Class ClsClimaOra
     ''' </summary>
     Public Overrides Sub CalcolaDatiImport(ByVal bDato() As Boolean)
         CalcPosSole()
-        ' Diffuse missing but total given: diffuse = total − direct when direct is known,
-        ' otherwise direct = total − diffuse.
+        ' Diffuse missing but total given: diffuse = total − direct when direct (or the beam
+        ' normal) is known, otherwise it is estimated from the total and direct = total − diffuse.
         If bDato(3) = False AndAlso bDato(4) = True Then
-            CalcRadDiffDir(bDato(2))
+            If bDato(2) = False AndAlso bDato(1) = False Then CalcRadDiff()
+            If bDato(2) = False AndAlso bDato(1) Then CalcRadDirBH(True)
+            CalcRadDiffDir(bDato(2) OrElse bDato(1))
         End If
         ' Direct horizontal missing: taken from the beam normal if known, else from total −
         ' diffuse.
@@ -1572,6 +1586,10 @@ Public Class ClsClimaOra
             mComune = univoName
 
             SalvaUte(ConnCliUte)
+            ' SalvaUte reports its own error; a rolled-back location ends the import here.
+            cmd.CommandText = "SELECT COUNT(*) FROM localita WHERE IDloc=?"
+            cmd.Parameters.AddWithValue("@IDloc", mID)
+            If CInt(cmd.ExecuteScalar()) = 0 Then Exit Sub
 
             prg.Value = 0
             prg.Maximum = 8760
