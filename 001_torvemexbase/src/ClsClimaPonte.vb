@@ -40,6 +40,7 @@ Public Class ClsClimaPonte
                 .mBint(i) = mBint(i)
                 .BambNrisc(i) = BambNrisc(i)
                 .mBtr(i) = mBtr(i)
+                .mPress(i) = mPress(i)
             Next
             .mLambdaTerra = mLambdaTerra
         End With
@@ -95,7 +96,7 @@ Public Class ClsClimaPonte
         End If
         DR.Close()
 
-        cmd.CommandText = "SELECT * FROM Contorno WHERE ID = " & ID & " ORDER BY nr"
+        cmd.CommandText = "SELECT * FROM condContorno WHERE ID = " & ID & " ORDER BY nr"
         ' If the boundary table cannot be queried, the values loaded so far are kept.
         Try
             DR = cmd.ExecuteReader
