@@ -13,6 +13,10 @@ Public Class ClsCondInt
     Private mRicAria As Double = 0.3 'Ricambi aria (volume totale al secondo uscente e rientrante)
     Private mVol As Double = 0 'Volume ambiente
 
+    Public Sub New()
+        IndClass = mIndClass
+    End Sub
+
     Public Property Tfix() As Double
         Get
             Return mTfix
