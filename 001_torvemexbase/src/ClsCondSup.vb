@@ -360,7 +360,7 @@ Public Class ClsCondSup
         Dim i As Integer
         If (mTipoCalcSup = 1 OrElse Clima.IndNorma < 0) Then
             For i = 1 To 12
-                mTi(i) = Math.Max(mTint, mTe(i))
+                mTi(i) = Math.Max(mTint, Clima.Mesi(i).Te)
             Next
         Else
             ' Heated months (Risc > 0) use 20; other months use the outdoor temperature, but not
@@ -771,6 +771,7 @@ Public Class ClsCondSup
         ' Ground data is loaded only for outer side 2 or 3, matching what Salva writes.
         If mBsupE = 2 OrElse mBsupE = 3 Then
             controTerra.Apri(cnn, ID, 0)
+            CalcFattTemp()
         End If
     End Sub
 
@@ -801,6 +802,7 @@ Public Class ClsCondSup
 
         If mBsupE = 2 OrElse mBsupE = 3 Then
             controTerra.Apri(cnn, ID, 0)
+            CalcFattTemp()
         End If
     End Sub
 
