@@ -169,7 +169,7 @@ Public Class ClsDatoDina
                         dr = cmd.ExecuteReader
                         Do While dr.Read
                             i += 1
-                            ReDim Preserve X(i), Vx(i)
+                            ReDim Preserve X(i - 1), Vx(i - 1)
                             X(i - 1) = CDbl(dr("ur")) / 100
                             Vx(i - 1) = dr("sd")
                         Loop
@@ -276,7 +276,9 @@ Public Class ClsDatoDina
         If Y Is Nothing Then
             V = 0
         Else
-            If yy < Y(0) Then
+            If Y.Length = 1 Then
+                V = Vy(0)
+            ElseIf yy < Y(0) Then
                 V = ZenvozoUtil.Interp(yy, Y(0), Y(1), Vy(0), Vy(1))
             ElseIf yy >= Y.Last Then
                 V = ZenvozoUtil.Interp(yy, Y(Y.Length - 2), Y(Y.Length - 1),
