@@ -59,6 +59,7 @@ Public Class ClsElemTerra
         Dim tr As OleDbTransaction
 
         tr = cnn.BeginTransaction()
+        Try
         cmd.Connection = cnn
         cmd.Transaction = tr
         cmd.CommandText = "INSERT INTO terraElem (ID, IDterr, tipoPar, descr, spess, chi, U, area, alpha) VALUES (@ID, @IDterr, @tipoPar, @descr, @spess, @chi, @U, @area, @alpha)"
@@ -68,7 +69,7 @@ Public Class ClsElemTerra
             .AddWithValue("@ID", ID)
             .AddWithValue("@IDterr", IDterr)
             .AddWithValue("@tipoPar", tipoPar)
-            .AddWithValue("@descr", ZenvozoUtil.Apo2(mDescr))
+            .AddWithValue("@descr", mDescr)
             .AddWithValue("@spess", Spess)
             .AddWithValue("@chi", ChiInt)
             .AddWithValue("@U", U)
@@ -89,6 +90,10 @@ Public Class ClsElemTerra
             cmd.ExecuteNonQuery()
         End If
         tr.Commit()
+        Catch
+            tr.Rollback()
+            Throw
+        End Try
     End Sub
     Public Overloads Sub Salva(ByVal cnn As SQLiteConnection, ByVal ID As Integer, ByVal IDterr As Integer, ByVal tipoPar As Integer)
         Dim cmd As New SQLiteCommand("")
@@ -118,7 +123,7 @@ Public Class ClsElemTerra
 
     Public Overloads Sub Apri(ByVal cnn As OleDb.OleDbConnection, ByVal ID As Integer, ByVal IDterr As Integer, ByVal tipoPar As Integer)
         Dim cmd As New OleDbCommand(String.Format("SELECT * FROM terraElem WHERE ID={0} AND IDterr={1} AND tipoPar={2}", ID, IDterr, tipoPar), cnn)
-        Dim DR As OleDbDataReader
+        Dim DR As OleDbDataReader = Nothing
 
         ' Any failure, including no matching row, is swallowed. U stays 0, fields read before the
         ' error take new values, and the rest keep their old ones.
@@ -127,23 +132,25 @@ Public Class ClsElemTerra
             DR = cmd.ExecuteReader()
             DR.Read()
             Apri(DR)
-            DR.Close()
         Catch
 
+        Finally
+            If DR IsNot Nothing Then DR.Close()
         End Try
     End Sub
     Public Overloads Sub Apri(ByVal cnn As SQLiteConnection, ByVal ID As Integer, ByVal IDterr As Integer, ByVal tipoPar As Integer)
         Dim cmd As New SQLiteCommand(String.Format("SELECT * FROM terraElem WHERE ID={0} AND IDterr={1} AND tipoPar={2}", ID, IDterr, tipoPar), cnn)
-        Dim DR As SQLiteDataReader
+        Dim DR As SQLiteDataReader = Nothing
 
         U = 0
         Try
             DR = cmd.ExecuteReader()
             DR.Read()
             Apri(DR)
-            DR.Close()
         Catch
 
+        Finally
+            If DR IsNot Nothing Then DR.Close()
         End Try
     End Sub
     ''' <summary>
