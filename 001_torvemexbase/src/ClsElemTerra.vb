@@ -58,10 +58,11 @@ Public Class ClsElemTerra
         ' 0 before the read, and read errors are ignored.
         CType(Me, ClsPareteTermica).U = 0
         Try
-            Dim DR As OleDbDataReader = dc.ExecuteReader
-            DR.Read()
-            Apri(DR)
-            DR.Close()
+            Using DR As OleDbDataReader = dc.ExecuteReader
+                DR.Read()
+                Apri(DR)
+                DR.Close()
+            End Using
         Catch
         End Try
     End Sub
@@ -70,10 +71,11 @@ Public Class ClsElemTerra
         Dim dc As New SQLiteCommand(String.Format("SELECT * FROM terraElem WHERE ID={0} AND IDterr={1} AND tipoPar={2}", ID, IDterr, tipoPar), cnn)
         CType(Me, ClsPareteTermica).U = 0
         Try
-            Dim DR As SQLiteDataReader = dc.ExecuteReader
-            DR.Read()
-            Apri(DR)
-            DR.Close()
+            Using DR As SQLiteDataReader = dc.ExecuteReader
+                DR.Read()
+                Apri(DR)
+                DR.Close()
+            End Using
         Catch
         End Try
     End Sub
