@@ -544,9 +544,9 @@ Partial Public Class ClsFinestra
             If Trasp(1).epsInt <= 0.8 Then rivest += 1
             For j As Integer = 2 To Trasp.NrVetri
                 If j = Trasp.NrVetri Then
-                    If Trasp(1).epsEst <= 0.8 Then rivest += 1
+                    If Trasp(j).epsEst <= 0.8 Then rivest += 1
                 Else
-                    If Trasp(1).epsInt <= 0.8 Or Trasp(1).epsEst <= 0.8 Then rivest += 1
+                    If Trasp(j).epsInt <= 0.8 Or Trasp(j).epsEst <= 0.8 Then rivest += 1
                 End If
             Next
             ' BMiglio True always picks the lower value of each pair, and Telaio.IndMat selects
@@ -842,6 +842,8 @@ Partial Public Class ClsFinestra
             End If
             Oscur.Apri(cnn, ID)
             Scherm.Apri(cnn, ID)
+        Else
+            DR.Close()
         End If
     End Sub
 
@@ -874,6 +876,8 @@ Partial Public Class ClsFinestra
             End If
             Oscur.Apri(cnn, ID)
             Scherm.Apri(cnn, ID)
+        Else
+            DR.Close()
         End If
     End Sub
 
@@ -952,6 +956,7 @@ Partial Public Class ClsFinestra
                     bSalva = frmSalva.DR
                     frmSalva = Nothing
                     If bSalva < 0 Then
+                        dr.Close()
                         Exit Sub
                     End If
 
@@ -1055,6 +1060,14 @@ Partial Public Class ClsFinestra
             cmdB.CommandText = String.Format("UPDATE finestre SET indQ={0} WHERE ID={1}", IndQ, ID)
             cmdB.ExecuteNonQuery()
         End Try
+        Try
+            cmdB.CommandText = "UPDATE finestre SET Q=@Q WHERE ID=@ID"
+            cmdB.Parameters.AddWithValue("@Q", Q)
+            cmdB.Parameters.AddWithValue("@ID", ID)
+            cmdB.ExecuteNonQuery()
+        Catch
+        End Try
+        cmdB.Parameters.Clear()
 
 
         cmdB.CommandText = String.Format("UPDATE finestre SET tipo={0},opa={1},Lw={2},Hw={3},Lg={4},Hg={5},Hg2={6} WHERE ID={7}", Tipo, BOpa, ZenvozoUtil.VirgPunto(Lw.ToString), ZenvozoUtil.VirgPunto(Hw.ToString), ZenvozoUtil.VirgPunto(Lg.ToString), ZenvozoUtil.VirgPunto(Hg.ToString), ZenvozoUtil.VirgPunto(Hg2.ToString), ID)
@@ -1114,7 +1127,12 @@ Partial Public Class ClsFinestra
             .AddWithValue("@Hg", Hg)
             .AddWithValue("@Hg2", Hg2)
         End With
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Catch
+            trn.Rollback()
+            Throw
+        End Try
         ' The transaction covers only this row; the component saves run after the commit, outside
         ' it.
         trn.Commit()
@@ -1233,7 +1251,7 @@ Partial Public Class ClsFinestra
         ' Q must not be 0 here; the IndQ list has no zero.
         Dim ggldir As Double = 1 - 0.25 / Q * a * a
         If a > 0 Then
-            ggldir = ggldir - 8 * Math.Exp((5.2 + 0.7 * Q) * Math.Log(a)) + (7 + 0.25 / Q) * Math.Exp((5.26 + 0.06 * Trasp.NrVetri + (0.73 + 0.04 * Trasp.NrVetri)) * Q * Math.Log(a))
+            ggldir = ggldir - 8 * Math.Exp((5.2 + 0.7 * Q) * Math.Log(a)) + (7 + 0.25 / Q) * Math.Exp((5.26 + 0.06 * Trasp.NrVetri + (0.73 + 0.04 * Trasp.NrVetri) * Q) * Math.Log(a))
         End If
         ' The directional factor is clamped at zero but not above.
         If ggldir < 0 Then ggldir = 0
