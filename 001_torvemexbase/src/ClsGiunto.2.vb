@@ -343,19 +343,22 @@ Public Class ClsGiunto
             ' The first query failing is taken to mean an older table whose key column is IDpon
             ' (junctions) or IDfin (typed rows); the query is retried with that name.
             If ti = 0 Then
-                cmd.CommandText = cmdText.Replace("ID", "IDpon")
+                cmd.CommandText = cmdText.Replace("WHERE ID=", "WHERE IDpon=")
             Else
-                cmd.CommandText = cmdText.Replace("ID", "IDfin")
+                cmd.CommandText = cmdText.Replace("WHERE ID=", "WHERE IDfin=")
             End If
 
             dr = cmd.ExecuteReader
         End Try
         ' With no matching row the object keeps its current values.
-        If dr.HasRows Then
-            dr.Read()
-            Apri(dr)
+        Try
+            If dr.HasRows Then
+                dr.Read()
+                Apri(dr)
+            End If
+        Finally
             dr.Close()
-        End If
+        End Try
     End Sub
 
     Public Overloads Sub Apri(cnn As SQLiteConnection, ID As Integer, ti As Byte, sTab As String)
@@ -378,11 +381,14 @@ Public Class ClsGiunto
 
             dr = cmd.ExecuteReader
         End Try
-        If dr.HasRows Then
-            dr.Read()
-            Apri(dr)
+        Try
+            If dr.HasRows Then
+                dr.Read()
+                Apri(dr)
+            End If
+        Finally
             dr.Close()
-        End If
+        End Try
     End Sub
 
     Public Overrides Sub Apri(DR As IDataReader)
@@ -531,6 +537,9 @@ Public Class ClsGiunto
             Try
                 cmd.CommandText = String.Format("UPDATE {0} SET cat=@cat WHERE ID={1} AND tipo=0",
                                                 sTab, ID)
+                If IDpar > 0 Then
+                    cmd.CommandText &= String.Format(" AND IDpar={0}", IDpar)
+                End If
                 cmd.Parameters.AddWithValue("@cat", If(Cat, ""))
                 cmd.ExecuteNonQuery()
 
@@ -620,6 +629,7 @@ Public Class ClsGiunto
             ' A missing table is created here.
             If ex.Message Like "*no such table*" Then
                 CreaTabella(cnn, sTab)
+                cmd.ExecuteNonQuery()
             Else
                 Try
                     If ti = 0 Then
@@ -752,7 +762,7 @@ Public Class ClsGiunto
         bPosIso INTEGER DEFAULT 0,
         psi DOUBLE DEFAULT 0,
         lungh DOUBLE DEFAULT 0,
-        perc DOUBLE DEFAULT 0,
+        perc DOUBLE DEFAULT 1,
         bMiglio BYTE DEFAULT 0,
         R byte DEFAULT 0,
         G byte DEFAULT 0,
