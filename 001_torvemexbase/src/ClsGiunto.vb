@@ -337,18 +337,21 @@ Public Class ClsGiunto : Inherits ClsInvolucro : Implements ClsInvolucro.IPon, C
             dr = cmd.ExecuteReader
         Catch
             If mTipo = 0 Then
-                cmd.CommandText = str.Replace("ID", "IDpon")
+                cmd.CommandText = str.Replace(chIndice, "IDpon")
             Else
                 cmd.CommandText = str.Replace("ID", "IDfin")
             End If
             dr = cmd.ExecuteReader
         End Try
         ' With no matching row the object keeps its current values.
-        If dr.HasRows Then
-            dr.Read()
-            Apri(dr)
+        Try
+            If dr.HasRows Then
+                dr.Read()
+                Apri(dr)
+            End If
+        Finally
             dr.Close()
-        End If
+        End Try
     End Sub
 
     Public Overrides Sub Apri(cnn As SQLiteConnection, ID As Integer)
@@ -368,17 +371,20 @@ Public Class ClsGiunto : Inherits ClsInvolucro : Implements ClsInvolucro.IPon, C
             dr = cmd.ExecuteReader
         Catch
             If mTipo = 0 Then
-                cmd.CommandText = str.Replace("ID", "IDpon")
+                cmd.CommandText = str.Replace(chIndice, "IDpon")
             Else
                 cmd.CommandText = str.Replace("ID", "IDfin")
             End If
             dr = cmd.ExecuteReader
         End Try
-        If dr.HasRows Then
-            dr.Read()
-            Apri(dr)
+        Try
+            If dr.HasRows Then
+                dr.Read()
+                Apri(dr)
+            End If
+        Finally
             dr.Close()
-        End If
+        End Try
     End Sub
 
     Public Overrides Sub Apri(DR As IDataReader)
@@ -491,6 +497,7 @@ Public Class ClsGiunto : Inherits ClsInvolucro : Implements ClsInvolucro.IPon, C
 
             Try
                 .CommandText = $"UPDATE {sTab} SET cat=? WHERE ID={ID} AND tipo=0"
+                If IDpar > 0 Then .CommandText &= $" AND IDpar={IDpar}"
                 .Parameters.AddWithValue("@cat", If(Cat, ""))
                 .ExecuteNonQuery()
             Catch
@@ -552,6 +559,7 @@ Public Class ClsGiunto : Inherits ClsInvolucro : Implements ClsInvolucro.IPon, C
                 ' the insert, ignoring a further failure.
                 If ex.Message Like "*no such table*" Then
                     CreaTabella(cnn, sTab)
+                    .ExecuteNonQuery()
                 Else
                     Try
                         If ti = 0 Then
@@ -642,7 +650,7 @@ Public Class ClsGiunto : Inherits ClsInvolucro : Implements ClsInvolucro.IPon, C
         bPosIso INTEGER DEFAULT 0,
         psi DOUBLE DEFAULT 0,
         lungh DOUBLE DEFAULT 0,
-        perc DOUBLE DEFAULT 0,
+        perc DOUBLE DEFAULT 1,
         bMiglio BYTE DEFAULT 0,
         R byte DEFAULT 0,
         G byte DEFAULT 0,
