@@ -28,8 +28,15 @@ Public Class ClsIntercGas
             .AddWithValue("@spess", Spess)
             .AddWithValue("@R", R)
         End With
-        Cmd.ExecuteNonQuery()
-        Tr.Commit()
+        Try
+            Cmd.ExecuteNonQuery()
+            Tr.Commit()
+        Catch
+            Tr.Rollback()
+            Throw
+        Finally
+            Tr.Dispose()
+        End Try
     End Sub
     Public Sub Salva(cnn As SQLiteConnection, ID As Integer, nr As Integer)
         Dim Cmd As New SQLiteCommand("", cnn)
@@ -46,7 +53,7 @@ Public Class ClsIntercGas
         Catch ex As Exception
             ' A missing table is created and the insert retried. Any other error is taken to mean
             ' the older IDfin key column; it is renamed and the insert retried. A further failure
-            ' is swallowed, so the row may go unsaved without notice.
+            ' is passed on to the caller.
             If ex.Message Like "*no such table*" Then
                 CreaTabella(cnn)
                 Cmd.ExecuteNonQuery()
@@ -56,6 +63,7 @@ Public Class ClsIntercGas
                     CmdUpd.ExecuteNonQuery()
                     Cmd.ExecuteNonQuery()
                 Catch
+                    Throw
                 End Try
             End If
         End Try
@@ -87,8 +95,8 @@ Public Class ClsIntercGas
         If DR.HasRows Then
             DR.Read()
             Apri(DR)
-            DR.Close()
         End If
+        DR.Close()
 
     End Sub
     Public Sub Apri(cnn As SQLiteConnection, ID As Integer, nr As Integer)
@@ -106,8 +114,8 @@ Public Class ClsIntercGas
         If DR.HasRows Then
             DR.Read()
             Apri(DR)
-            DR.Close()
         End If
+        DR.Close()
     End Sub
 
     ''' <summary>
@@ -127,6 +135,7 @@ Public Class ClsIntercGas
                     CmdUpd.ExecuteNonQuery()
                     Cmd.ExecuteNonQuery()
                 Catch
+                    Throw
                 End Try
             End If
         End Try
@@ -154,7 +163,7 @@ Public Class ClsIntercGas
     End Sub
 
     Public Function Clone() As ClsIntercGas
-        Return New ClsIntercGas() With {.IDgas = IDgas, .Spess = Spess, .R = R}
+        Return New ClsIntercGas() With {.IDgas = IDgas, .Spess = Spess, .R = R, .Descr = Descr}
     End Function
     Public Property IDgas As Integer
         Get
