@@ -30,6 +30,7 @@ Public Class ClsIntercGas
 
         Dim tr As OleDb.OleDbTransaction = cnn.BeginTransaction
         Dim cmd = New OleDb.OleDbCommand("", cnn, tr)
+        Try
         With cmd
             .CommandText = "INSERT INTO finInterc (ID, nr, IDgas, spess, R) VALUES (@ID, @nr, @IDgas, @spess, @R)"
 
@@ -45,12 +46,18 @@ Public Class ClsIntercGas
             .ExecuteNonQuery()
         End With
         tr.Commit()
+        Catch
+            tr.Rollback()
+            Throw
+        Finally
+            tr.Dispose()
+        End Try
     End Sub
 
     ''' <summary>
-    ''' Runs without a transaction. When the table is missing, it is created. Any other failure
-    ''' leads to renaming column IDfin to ID and one retry of the insert, and errors in that step
-    ''' are swallowed.
+    ''' Runs without a transaction. When the table is missing, it is created and the insert is
+    ''' retried. Any other failure leads to renaming column IDfin to ID and one retry of the insert,
+    ''' and errors in that step propagate.
     ''' </summary>
     Sub Salva(cnn As SQLite.SQLiteConnection, ID As Integer, nr As Integer)
         Dim cmd = New SQLite.SQLiteCommand("", cnn)
@@ -69,12 +76,14 @@ Public Class ClsIntercGas
             Catch ex As Exception
                 If ex.Message Like "*no such table*" Then
                     CreaTabella(cnn)
+                    .ExecuteNonQuery()
                 Else
                     Try
                         Dim cmd2 = New SQLite.SQLiteCommand("ALTER TABLE finInterc RENAME COLUMN IDfin TO ID", cnn)
                         cmd2.ExecuteNonQuery()
                         cmd.ExecuteNonQuery()
                     Catch
+                        Throw
 
                     End Try
 
@@ -120,8 +129,8 @@ Public Class ClsIntercGas
         If DR.HasRows Then
             DR.Read()
             Apri(DR)
-            DR.Close()
         End If
+        DR.Close()
 
     End Sub
 
@@ -143,8 +152,8 @@ Public Class ClsIntercGas
         If DR.HasRows Then
             DR.Read()
             Apri(DR)
-            DR.Close()
         End If
+        DR.Close()
 
     End Sub
 
@@ -166,6 +175,7 @@ Public Class ClsIntercGas
                     cmd2.ExecuteNonQuery()
                     cmd.ExecuteNonQuery()
                 Catch
+                    Throw
 
                 End Try
 
