@@ -162,6 +162,8 @@ Public Class ClsMatSost
         While oDR.Read
             Apri(oDR)
         End While
+        oDR.Close()
+        oCmd.Dispose()
 
     End Sub
 
@@ -185,6 +187,8 @@ Public Class ClsMatSost
         While oDR.Read
             Apri(oDR)
         End While
+        oDR.Close()
+        oCmd.Dispose()
 
     End Sub
 
@@ -240,7 +244,7 @@ Public Class ClsMatSost
                     If Bmoduli(j) = 1 Then
                         ' Module names such as A1-3 contain a hyphen, so the column name is
                         ' quoted.
-                        sSQL = String.Format("UPDATE matSost SET '{0}'={1} WHERE ID={2} AND IDpar={3} AND  nr={4} AND  IDind={5}", Moduli(j).idModulo, ZenvozoUtil.VirgPunto(Valori(i, j).ToString), ID, IDpar, nr, i)
+                        sSQL = String.Format("UPDATE matSost SET [{0}]={1} WHERE ID={2} AND IDpar={3} AND  nr={4} AND  IDind={5}", Moduli(j).idModulo, ZenvozoUtil.VirgPunto(Valori(i, j).ToString), ID, IDpar, nr, i)
                         cmd.CommandText = sSQL
                         cmd.ExecuteNonQuery()
                     End If
@@ -298,9 +302,9 @@ Public Class ClsMatSost
         IDind INT DEFAULT 0,"
 
         For j = 0 To 17
-            sSQL = sSQL & String.Format("'{0}' DOUBLE DEFAULT -1,", Moduli(j).idModulo)
+            sSQL = sSQL & String.Format("[{0}] DOUBLE DEFAULT -1,", Moduli(j).idModulo)
         Next
-        sSQL = sSQL & String.Format("'{0}' DOUBLE DEFAULT -1)", Moduli(18).idModulo)
+        sSQL = sSQL & String.Format("[{0}] DOUBLE DEFAULT -1)", Moduli(18).idModulo)
 
         cmd = New OleDbCommand(sSQL, cnn)
         cmd.ExecuteNonQuery()
