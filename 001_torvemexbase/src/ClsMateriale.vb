@@ -528,7 +528,10 @@ Public Class ClsMateriale
         If Not String.IsNullOrEmpty(norma) Then CMD.Parameters.AddWithValue("@norma", norma)
         If Not String.IsNullOrEmpty(cat) Then CMD.Parameters.AddWithValue("@cat", cat)
         Dim DR As OleDb.OleDbDataReader = CMD.ExecuteReader()
-        DR.Read()
+        If Not DR.Read() Then
+            DR.Close()
+            Exit Sub
+        End If
         Me.Apri(DR)
         If Me.CarDina.Bdina > 0 Then Me.CarDina.Apri(cnn, ID, IDpar, nr)
         If Me.DatiSost.TipoUnitDich > 0 Then Me.DatiSost.Apri(cnn, ID, IDpar, nr)
@@ -550,6 +553,7 @@ Public Class ClsMateriale
         ' When no row matches, the user is told and the object keeps its previous values.
         If Not DR.HasRows Then
             MessageBox.Show("Materiale non trovato")
+            DR.Close()
             Exit Sub
 
         End If
@@ -569,6 +573,7 @@ Public Class ClsMateriale
             Me.descrMulti = DR("descrMulti").ToString()
         End If
         Me.mSpess = If(headers.Contains("spess"), DR("spess"), 0)
+        If headers.Contains("b") AndAlso Not IsDBNull(DR("b")) Then Me.mB = CDbl(DR("b"))
         Me.mRho = DR("rho")
         Me.mC = DR("C")
         ' Same scaling as the C setter. The stored column holds C / 4184.
@@ -687,7 +692,12 @@ Public Class ClsMateriale
                 OCMD.CommandText = String.Format("UPDATE {0} SET bUte={1} WHERE ID={2} AND IDpar={3} AND nr={4} AND cat='{5}'", tabella, bUte, ID, IDpar, nr, ZenvozoUtil.Apo2(cat))
                 OCMD.ExecuteNonQuery()
             Catch
-
+                Try
+                    OCMD.CommandText = String.Format("ALTER TABLE {0} ADD bUte BYTE DEFAULT 0", tabella) : OCMD.ExecuteNonQuery()
+                    OCMD.CommandText = String.Format("UPDATE {0} SET bUte={1} WHERE ID={2} AND IDpar={3} AND nr={4} AND cat='{5}'", tabella, bUte, ID, IDpar, nr, ZenvozoUtil.Apo2(cat))
+                    OCMD.ExecuteNonQuery()
+                Catch
+                End Try
             End Try
         End If
         If Not String.IsNullOrEmpty(Me.azienda) Then
@@ -935,6 +945,19 @@ conta:
         End Try
 
         If String.IsNullOrEmpty(Me.azienda) AndAlso Me.bUte = 1 Then Me.azienda = "UTE"
+        If Me.bUte = 1 Then
+            Try
+                Occmd.Parameters.AddWithValue("@bUte", Me.bUte)
+                Occmd.CommandText = String.Format("UPDATE {0} SET bUte=@bUte WHERE ID=@ID AND IDpar=@IDpar AND cat=@cat AND nr=@nr", tabella) : Occmd.ExecuteNonQuery()
+            Catch
+                Try
+                    Dim OC As New SQLite.SQLiteCommand(String.Format("ALTER TABLE {0} ADD bUte BYTE DEFAULT 0", tabella), cnn)
+                    OC.ExecuteNonQuery()
+                    Occmd.ExecuteNonQuery()
+                Catch
+                End Try
+            End Try
+        End If
         If Not String.IsNullOrEmpty(Me.azienda) Then
             Try
                 ' Occmd still holds the @cat parameter bound for the INSERT, so every later UPDATE
@@ -1103,8 +1126,10 @@ conta:
                 ' bSalva is ByRef, so the dialog's answer is passed back to the caller and can be
                 ' reused for the next material. A negative answer cancels this save.
                 Fsalva.ShowDialog() : bSalva = Fsalva.DR
+                Fsalva.Dispose()
                 Fsalva = Nothing
                 If bSalva < 0 Then
+                    reader.Close()
                     Exit Sub
                 End If
             ElseIf bSalva = ZenvozoIO.Salva.Chiedi Then
