@@ -20,6 +20,7 @@ Public Class ClsNodo
         Dim a As New ClsNodo
         a.M = mM
         a.N = mN
+        If a.mat Is Nothing Then Return a
         For m As Integer = 0 To mM + 4
             For n As Integer = 0 To mN + 4
                 a.mat(m, n) = mat(m, n).Clone
@@ -44,6 +45,15 @@ Public Class ClsNodo
                         Next n
                     Next m
                     Exit Property
+                End If
+                oldm = mat.GetUpperBound(0) - 4
+                If mat.GetUpperBound(1) <> mN + 4 Then
+                    Dim newn As Integer = mN
+                    Dim newm As Integer = mM
+                    mN = mat.GetUpperBound(1) - 4
+                    mM = oldm
+                    Me.N = newn
+                    mM = newm
                 End If
                 ' Rows 0 to min(old,new)-1 stay in place and the last five rows move with the
                 ' edge; rows opened in between are blank. Example oldm=3, M=5: rows 0-2 kept, 3-4
@@ -101,6 +111,15 @@ Public Class ClsNodo
                         Next n
                     Next m
                     Exit Property
+                End If
+                oldn = mat.GetUpperBound(1) - 4
+                If mat.GetUpperBound(0) <> mM + 4 Then
+                    Dim newm As Integer = mM
+                    Dim newn As Integer = mN
+                    mM = mat.GetUpperBound(0) - 4
+                    mN = oldn
+                    Me.M = newm
+                    mN = newn
                 End If
                 nmax = mN + 4
                 Dim temp(mM + 4, oldn + 4) As ClsMateriale
