@@ -443,9 +443,11 @@ Public Class ClsOmbre
                 mFov(n, m) = 1
                 mFshWith(n, m) = 1
                 mFshGl(n, m) = 1
+                mFshGlRif(n, m) = 1
                 mFfin(n, m) = 1
                 mFsh(n, m) = 1
             Next
+            mFshAnno(n) = 1
             mFhorD(n) = 1
             mFovD(n) = 1
             mFfinD(n) = 1
