@@ -9,17 +9,23 @@ Public Class ClsOscur
     Public Fshut As Double = 0.6
 
     Public Sub Salva(cnn As OleDbConnection, ID As Integer)
-        Dim Tr As OleDbTransaction = cnn.BeginTransaction
-        Dim Cmd As New OleDbCommand("", cnn, Tr)
-        Cmd.CommandText = "INSERT INTO finOsc (ID, tipoTapp, perm, deltaR) VALUES (@ID, @tipoTapp, @perm, @deltaR)"
-        With Cmd.Parameters
-            .AddWithValue("@ID", ID)
-            .AddWithValue("@tipoTapp", TipoTapp)
-            .AddWithValue("@perm", Perm)
-            .AddWithValue("@deltaR", DeltaR)
-        End With
-        Cmd.ExecuteNonQuery()
-        Tr.Commit()
+        Using Tr As OleDbTransaction = cnn.BeginTransaction
+            Try
+                Dim Cmd As New OleDbCommand("", cnn, Tr)
+                Cmd.CommandText = "INSERT INTO finOsc (ID, tipoTapp, perm, deltaR) VALUES (@ID, @tipoTapp, @perm, @deltaR)"
+                With Cmd.Parameters
+                    .AddWithValue("@ID", ID)
+                    .AddWithValue("@tipoTapp", TipoTapp)
+                    .AddWithValue("@perm", Perm)
+                    .AddWithValue("@deltaR", DeltaR)
+                End With
+                Cmd.ExecuteNonQuery()
+                Tr.Commit()
+            Catch
+                Tr.Rollback()
+                Throw
+            End Try
+        End Using
     End Sub
 
     Public Sub Salva(cnn As SQLiteConnection, ID As Integer)
@@ -39,6 +45,7 @@ Public Class ClsOscur
                     CmdUpd.ExecuteNonQuery()
                     Cmd.ExecuteNonQuery()
                 Catch
+                    Throw ex
                 End Try
             End If
         End Try
@@ -103,6 +110,7 @@ Public Class ClsOscur
                     CmdUpd.ExecuteNonQuery()
                     Cmd.ExecuteNonQuery()
                 Catch
+                    Throw ex
                 End Try
             End If
         End Try
@@ -122,7 +130,7 @@ Public Class ClsOscur
     Public Function Clone() As ClsOscur
         ' Copies the fields directly so an explicit DeltaR survives. Going through the setters
         ' would reset it.
-        Return New ClsOscur() With {.mTipoTapp = mTipoTapp, .mPerm = mPerm, .mDeltaR = mDeltaR}
+        Return New ClsOscur() With {.mTipoTapp = mTipoTapp, .mPerm = mPerm, .mDeltaR = mDeltaR, .Fshut = Fshut}
     End Function
     Public Property Perm As Byte
         Get
