@@ -25,7 +25,8 @@ Public Class ClsOscur
     ''' </summary>
     Sub Salva(cnn As OleDb.OleDbConnection, ID As Integer)
 
-        Dim tr As OleDb.OleDbTransaction = cnn.BeginTransaction
+        Using tr As OleDb.OleDbTransaction = cnn.BeginTransaction
+        Try
         Dim cmd = New OleDb.OleDbCommand("", cnn, tr)
         With cmd
             .CommandText = "INSERT INTO finOsc (ID, tipoTapp, perm, deltaR) VALUES (@ID, @tipoTapp, @perm, @deltaR)"
@@ -39,6 +40,11 @@ Public Class ClsOscur
             .ExecuteNonQuery()
         End With
         tr.Commit()
+        Catch
+            tr.Rollback()
+            Throw
+        End Try
+        End Using
     End Sub
 
     Sub Salva(cnn As SQLite.SQLiteConnection, ID As Integer)
@@ -53,13 +59,14 @@ Public Class ClsOscur
         Catch ex As Exception
             If ex.Message Like "*no such table*" Then
                 CreaTabella(cnn)
+                cmd.ExecuteNonQuery()
             Else
                 Try
                     Dim cmd2 = New SQLite.SQLiteCommand("ALTER TABLE finOsc RENAME COLUMN IDfin TO ID", cnn)
                     cmd2.ExecuteNonQuery()
                     cmd.ExecuteNonQuery()
                 Catch
-
+                    Throw
                 End Try
 
             End If
@@ -146,7 +153,7 @@ Public Class ClsOscur
                     cmd2.ExecuteNonQuery()
                     cmd.ExecuteNonQuery()
                 Catch
-
+                    Throw
                 End Try
 
             End If
