@@ -16,6 +16,8 @@ Public Class ClsPareteBase
     ''' change.
     ''' </summary>
     Public stratiBounds As New List(Of RectangleF)
+    ' Orientation actually used by the last Grafico call to lay out stratiBounds.
+    Friend mOrientGraf As Integer = 1
     ''' <summary>
     ''' Orientation defaults to 1, which Grafico draws as layers side by side.
     ''' </summary>
@@ -142,6 +144,8 @@ Public Class ClsPareteBase
             End If
             If xSpess > 0 Then mSpess = xSpess
             If xMassaSup > 0 Then mMassaSup = xMassaSup
+        Else
+            DR.Close()
         End If
     End Sub
     Public Overrides Sub Apri(ByVal cnn As Data.SQLite.SQLiteConnection, ByVal tabella As String, ByVal tabellaMat As String, ByVal ID As Integer, ByVal IDpar As Integer, Optional ct As String = "")
@@ -181,6 +185,8 @@ Public Class ClsPareteBase
             End If
             If xSpess > 0 Then mSpess = xSpess
             If xMassaSup > 0 Then mMassaSup = xMassaSup
+        Else
+            DR.Close()
         End If
 
     End Sub
@@ -501,6 +507,7 @@ Public Class ClsPareteBase
             orientGraf = 1
             maggiori = False
         End If
+        mOrientGraf = orientGraf
 
         Dim retimg As New Bitmap(L, H)
         Using g As Graphics = Graphics.FromImage(retimg)
@@ -572,6 +579,7 @@ Public Class ClsPareteBase
                 stratiBounds.Add(New RectangleF(xs, ys, lar, altStrato))
                 idx += 1
             Next
+            StrDisp.Dispose()
             g.Flush()
         End Using
         If pic IsNot Nothing Then
@@ -631,10 +639,10 @@ Public Class ClsPareteBase
                     Using clrPen As New Pen(Color.White)
                         Dim L2 As Single = L - 20
                         Dim H2 As Single = H - 20
-                        If Orient <= 0 OrElse rect.X <= 11 Then g.DrawLine(clrPen, rect.X, rect.Y, rect.X, rect.Bottom)
-                        If Orient <= 0 OrElse rect.Right >= L2 - 1 Then g.DrawLine(clrPen, rect.Right, rect.Y, rect.Right, rect.Bottom)
-                        If Orient > 0 OrElse rect.Y <= 11 Then g.DrawLine(clrPen, rect.X, rect.Y, rect.Right, rect.Y)
-                        If Orient > 0 OrElse rect.Bottom >= H2 - 1 Then g.DrawLine(clrPen, rect.X, rect.Bottom, rect.Right, rect.Bottom)
+                        If mOrientGraf <= 0 OrElse rect.X <= 11 Then g.DrawLine(clrPen, rect.X, rect.Y, rect.X, rect.Bottom)
+                        If mOrientGraf <= 0 OrElse rect.Right >= L2 - 1 Then g.DrawLine(clrPen, rect.Right, rect.Y, rect.Right, rect.Bottom)
+                        If mOrientGraf > 0 OrElse rect.Y <= 11 Then g.DrawLine(clrPen, rect.X, rect.Y, rect.Right, rect.Y)
+                        If mOrientGraf > 0 OrElse rect.Bottom >= H2 - 1 Then g.DrawLine(clrPen, rect.X, rect.Bottom, rect.Right, rect.Bottom)
                     End Using
                 Else
                     DisegnaMateriale(g, rect.X, rect.Y, rect.Width, rect.Height, materiali(i))
@@ -652,7 +660,7 @@ Public Class ClsPareteBase
         If Not stratiBounds.Any Then Return 0
         For i As Integer = 0 To stratiBounds.Count - 1
             Dim rect = stratiBounds(i)
-            If Orient > 0 Then
+            If mOrientGraf > 0 Then
                 'asse incrementa  verso sx
                 If pt.X >= rect.Left AndAlso pt.X <= rect.Right Then
                     If pt.X < rect.Left + rect.Width / 2 Then
@@ -663,7 +671,7 @@ Public Class ClsPareteBase
                 End If
             Else
                 If pt.Y >= rect.Top AndAlso pt.Y <= rect.Bottom Then
-                    If pt.Y < rect.Top + rect.Height / 2 Then
+                    If (pt.Y < rect.Top + rect.Height / 2) Xor (mOrientGraf = -1) Then
                         Return i
                     Else
                         Return i + 1
@@ -671,14 +679,14 @@ Public Class ClsPareteBase
                 End If
             End If
         Next
-        If Orient > 0 Then
+        If mOrientGraf > 0 Then
             If pt.X < stratiBounds.First.Left Then
                 Return 0
             Else
                 Return stratiBounds.Count
             End If
         Else
-            If pt.Y < stratiBounds.First.Top Then
+            If If(mOrientGraf = -1, pt.Y > stratiBounds.First.Bottom, pt.Y < stratiBounds.First.Top) Then
                 Return 0
             Else
                 Return stratiBounds.Count
