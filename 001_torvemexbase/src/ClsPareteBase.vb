@@ -33,6 +33,7 @@ Inherits ClsInvolucro
     ''' by Grafico.
     ''' </summary>
     Public stratiBounds As New List(Of RectangleF)
+    Private mOrientGraf As Integer = 1
 
     ''' <summary>
     ''' After the base copy, every layer is cloned into the copy's list. The stored totals are then
@@ -170,6 +171,8 @@ Inherits ClsInvolucro
             If massaSupPrec > 0 Then
                 mMassaSup = massaSupPrec
             End If
+        Else
+            DR.Close()
         End If
     End Sub
 
@@ -212,6 +215,8 @@ Inherits ClsInvolucro
             If massaSupPrec > 0 Then
                 mMassaSup = massaSupPrec
             End If
+        Else
+            DR.Close()
         End If
     End Sub
 
@@ -461,8 +466,12 @@ Inherits ClsInvolucro
                     fr.lblSalva.Text = String.Format("Elemento '{0}' già presente, sovrascrivere?", Descr)
                     fr.ShowDialog()
                     bSalva = fr.DR
+                    fr.Dispose()
                     fr = Nothing
-                    If bSalva < 0 Then Exit Sub
+                    If bSalva < 0 Then
+                        dr.Close()
+                        Exit Sub
+                    End If
                 ElseIf bSalva = 0 Then
                     Dim risp As MsgBoxResult = MessageBox.Show(String.Format("Elemento '{0}' già presente, sovrascrivere?", Descr), "Salva", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                     If risp = vbNo Then
@@ -561,6 +570,7 @@ Inherits ClsInvolucro
             ' Bounds are cleared before the early return, so an empty wall gives no hit-test
             ' rectangles.
             stratiBounds.Clear()
+            mOrientGraf = orientGraf
             g.Clear(Color.White)
             If Not materiali.Any Then
                 If pic IsNot Nothing Then pic.Image = bmp
@@ -620,6 +630,7 @@ Inherits ClsInvolucro
                 stratiBounds.Add(New RectangleF(posX, posY, lar, alt))
                 i += 1
             Next
+            ft.Dispose()
             g.Flush()
         End Using
         If pic IsNot Nothing Then pic.Image = bmp
@@ -704,21 +715,21 @@ Inherits ClsInvolucro
         Else
             For i As Integer = 0 To stratiBounds.Count - 1
                 Dim r As RectangleF = stratiBounds(i)
-                If Orient > 0 Then
+                If mOrientGraf > 0 Then
                     If pt.X >= r.Left AndAlso pt.X <= r.Right Then
                         Return If((pt.X < r.Left + r.Width / 2), i, i + 1) ' <= L sinistra, > L destra
                     End If
                 Else
                     If pt.Y >= r.Top AndAlso pt.Y <= r.Bottom Then
-                        Return If((pt.Y < r.Top + r.Height / 2), i, i + 1) ' <= t sopra, > t sotto
+                        Return If((pt.Y < r.Top + r.Height / 2) Xor (mOrientGraf = -1), i, i + 1) ' <= t sopra, > t sotto
                     End If
                 End If
             Next
             ' Points outside every span go before the first layer or after the last.
-            If Orient > 0 Then
+            If mOrientGraf > 0 Then
                 Return If(pt.X < stratiBounds.First.Left, 0, stratiBounds.Count)
             Else
-                Return If(pt.Y < stratiBounds.First.Top, 0, stratiBounds.Count)
+                Return If((pt.Y < stratiBounds.First.Top) Xor (mOrientGraf = -1), 0, stratiBounds.Count)
             End If
         End If
     End Function
