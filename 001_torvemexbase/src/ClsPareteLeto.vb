@@ -244,7 +244,8 @@ Public Class ClsPareteLeto
         MyBase.Salva(cnn, tabella, tabellaMat, ID, IDpar)
 
 
-        With New OleDbCommand("", cnn)
+        Using cmd As New OleDbCommand("", cnn)
+        With cmd
             ' Pattern for every column: try the UPDATE. If it fails, add the column with default
             ' 0, set it to 0 on every row, then repeat the UPDATE.
             Try
@@ -383,6 +384,7 @@ Public Class ClsPareteLeto
                 .ExecuteNonQuery()
             End Try
         End With
+        End Using
     End Sub
     ''' <summary>
     ''' Same column order and recovery rules as the OleDb overload, on a SQLiteCommand bound to cnn.
@@ -391,7 +393,8 @@ Public Class ClsPareteLeto
         MyBase.Salva(cnn, tabella, tabellaMat, ID, IDpar)
 
 
-        With New SQLiteCommand(cnn)
+        Using cmd As New SQLiteCommand(cnn)
+        With cmd
             Try
 
                 .CommandText = String.Format("UPDATE {0} SET ChiInt=", tabella) & ZenvozoUtil.VirgPunto(mChiInt.ToString) & " WHERE ID=" & ID & " AND IDpar=" & IDpar
@@ -525,6 +528,7 @@ Public Class ClsPareteLeto
                 .ExecuteNonQuery()
             End Try
         End With
+        End Using
     End Sub
 
     ''' <summary>
@@ -537,7 +541,8 @@ Public Class ClsPareteLeto
 
         ' OleDb binds parameters by position, not by name, so the AddWithValue calls must keep the
         ' order of the placeholders in the VALUES list.
-        With New OleDbCommand("INSERT INTO parProg (IDzona, IDstrutt, IDpar, IDprog) VALUES (@IDzona, @IDstrutt, @IDpar, @IDprog)", cnn)
+        Using cmd As New OleDbCommand("INSERT INTO parProg (IDzona, IDstrutt, IDpar, IDprog) VALUES (@IDzona, @IDstrutt, @IDpar, @IDprog)", cnn)
+        With cmd
             .Parameters.AddWithValue("@IDzona", IDzona)
             .Parameters.AddWithValue("@IDstrutt", IDstrutt)
             .Parameters.AddWithValue("@IDpar", IDpar)
@@ -545,6 +550,7 @@ Public Class ClsPareteLeto
             .ExecuteNonQuery()
 
         End With
+        End Using
         ' Runs after the link insert. Every slot must be filled, since each entry saves itself
         ' with IDpar.
         For j = 0 To 8
