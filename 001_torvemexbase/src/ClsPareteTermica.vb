@@ -257,6 +257,7 @@ Public Class ClsPareteTermica : Inherits ClsPareteBase : Implements ClsInvolucro
                 Case Else : descrOrient = "Solaio copertura"
             End Select
             dr("orientDescr") = descrOrient
+            dr("chk") = False
         Next
         Try
             ' The message with False stops redrawing while the binding is rebuilt. The Finally
@@ -560,15 +561,15 @@ Public Class ClsPareteTermica : Inherits ClsPareteBase : Implements ClsInvolucro
     ''' conditions.
     ''' </summary>
     Protected Function CalcIntDebVent(resS As Double, resSest As Double, ByRef mat As ClsMateriale) As Boolean
-        Dim resIntDebVent As Double, resComplessivo As Double
+        Dim resIntDebVent As Double, resComplessivo As Double, resModo0 As Double
         Dim bSchermo As Boolean = False
-        resIntDebVent = mat.ResInterc(10, mOrient, 0)
+        resModo0 = mat.ResInterc(10, mOrient, 0)
         resComplessivo = mat.ResInterc(10, mOrient, 2)
-        resIntDebVent = resS * ((1500 - mat.areaVent) / 1000 - 1) + resIntDebVent * (1500 - mat.areaVent) / 1000 + resComplessivo * (mat.areaVent - 500) / 1000
+        resIntDebVent = resS * ((1500 - mat.areaVent) / 1000 - 1) + resModo0 * (1500 - mat.areaVent) / 1000 + resComplessivo * (mat.areaVent - 500) / 1000
         ' A negative first estimate is recomputed with resS weighted positively, and the True
         ' return tells CalcU to restart its sums at this layer.
         If resIntDebVent < 0 Then
-            resIntDebVent = resS * (1500 - mat.areaVent) / 1000 + resIntDebVent * (1500 - mat.areaVent) / 1000 + resComplessivo * (mat.areaVent - 500) / 1000
+            resIntDebVent = resS * (1500 - mat.areaVent) / 1000 + resModo0 * (1500 - mat.areaVent) / 1000 + resComplessivo * (mat.areaVent - 500) / 1000
             bSchermo = True
         End If
         mat.resDebVent = resIntDebVent
@@ -579,10 +580,10 @@ Public Class ClsPareteTermica : Inherits ClsPareteBase : Implements ClsInvolucro
         ' Codes below 1 are mapped for the Est pass: 0 → −1, −1 → 0, −2 → 1. Code 1 and above stay
         ' unchanged.
         If orientAdj < 1 Then orientAdj = -1 - mOrient
-        resIntDebVent = mat.ResInterc(27, orientAdj, 0)
+        resModo0 = mat.ResInterc(27, orientAdj, 0)
         resComplessivo = mat.ResInterc(27, orientAdj, 2)
-        resIntDebVent = resSest * ((1500 - mat.areaVent) / 1000 - 1) + resIntDebVent * (1500 - mat.areaVent) / 1000 + resComplessivo * (mat.areaVent - 500) / 1000
-        If resIntDebVent < 0 Then resIntDebVent = resSest * (1500 - mat.areaVent) / 1000 + resIntDebVent * (1500 - mat.areaVent) / 1000 + resComplessivo * (mat.areaVent - 500) / 1000
+        resIntDebVent = resSest * ((1500 - mat.areaVent) / 1000 - 1) + resModo0 * (1500 - mat.areaVent) / 1000 + resComplessivo * (mat.areaVent - 500) / 1000
+        If resIntDebVent < 0 Then resIntDebVent = resSest * (1500 - mat.areaVent) / 1000 + resModo0 * (1500 - mat.areaVent) / 1000 + resComplessivo * (mat.areaVent - 500) / 1000
         mat.resDebVentEst = resIntDebVent
         Return bSchermo
     End Function
@@ -758,12 +759,14 @@ Public Class ClsPareteTermica : Inherits ClsPareteBase : Implements ClsInvolucro
     End Sub
     Public Overrides Sub Salva(cnn As SQLite.SQLiteConnection, tabella As String, tabellaMat As String, ID As Integer, IDpar As Integer)
         MyBase.Salva(cnn, tabella, tabellaMat, ID, IDpar)
-        ' Writes U, Yie, chi and bInt one field per UpdateCampo call, after the base row and
+        ' Writes U, Yie, chi, bInt, Rse and Rsi one field per UpdateCampo call, after the base row and
         ' layers are saved.
         UpdateCampo(cnn, tabella, "U", "DOUBLE", 0, U, ID, "IDpar", IDpar)
         UpdateCampo(cnn, tabella, "Yie", "DOUBLE", 0, Yie, ID, "IDpar", IDpar)
         UpdateCampo(cnn, tabella, "chi", "DOUBLE", 0, Chi, ID, "IDpar", IDpar)
         UpdateCampo(cnn, tabella, "bInt", "BYTE", 0, Bint, ID, "IDpar", IDpar)
+        UpdateCampo(cnn, tabella, "Rse", "DOUBLE", 0, Rse, ID, "IDpar", IDpar)
+        UpdateCampo(cnn, tabella, "Rsi", "DOUBLE", 0, Rsi, ID, "IDpar", IDpar)
         SupEst.Salva(cnn, tabella, ID, IDpar, 1)
     End Sub
     ''' <summary>
@@ -792,7 +795,7 @@ Public Class ClsPareteTermica : Inherits ClsPareteBase : Implements ClsInvolucro
         R BYTE DEFAULT 0,
         G BYTE DEFAULT 0,
         B BYTE DEFAULT 0)", tabella)
-        Dim cmd As New SQLite.SQLiteCommand(strsql, cnn)
+        Using cmd As New SQLite.SQLiteCommand(strsql, cnn)
         cmd.ExecuteNonQuery()
         cmd.CommandText = String.Format("CREATE TABLE {0}Mat (
         ID INTEGER DEFAULT 0,
@@ -810,6 +813,7 @@ Public Class ClsPareteTermica : Inherits ClsPareteBase : Implements ClsInvolucro
         vent TINYINT DEFAULT 0,
         bUte TINYINT DEFAULT 0)", tabella)
         cmd.ExecuteNonQuery()
+        End Using
 
     End Sub
 End Class
