@@ -350,12 +350,14 @@ Public MustInherit Class ClsProg
     End Function
 
     Public Overridable Sub Apri(ByVal cnn As OleDb.OleDbConnection)
-        Dim OLEDBcmd As New OleDb.OleDbCommand("SELECT * FROM prog", cnn)
-        Dim OLEDBdr As OleDb.OleDbDataReader = OLEDBcmd.ExecuteReader
-        ' Only the first row of prog is read.
-        OLEDBdr.Read()
-        Apri(OLEDBdr)
-        OLEDBdr.Close()
+        Using OLEDBcmd As New OleDb.OleDbCommand("SELECT * FROM prog", cnn)
+            Using OLEDBdr As OleDb.OleDbDataReader = OLEDBcmd.ExecuteReader
+                ' Only the first row of prog is read.
+                OLEDBdr.Read()
+                Apri(OLEDBdr)
+                OLEDBdr.Close()
+            End Using
+        End Using
     End Sub
     Public Overridable Sub Apri(ByVal DR As IDataReader)
         'controllo l'esistenza dei campi
