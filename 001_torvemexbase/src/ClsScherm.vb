@@ -62,8 +62,13 @@ Public Class ClsScherm
             .AddWithValue("@rho", Rho)
         End With
 
-        CommModificaFin.ExecuteNonQuery()
-        trans.Commit()
+        Try
+            CommModificaFin.ExecuteNonQuery()
+            trans.Commit()
+        Catch
+            trans.Rollback()
+            Throw
+        End Try
 
     End Sub
     Public Sub Salva(cnn As SQLite.SQLiteConnection, ID As Integer)
@@ -90,17 +95,19 @@ Public Class ClsScherm
         Try
             CommModificaFin.ExecuteNonQuery()
         Catch ex As Exception
-            ' The table is created here, but this insert is not run again.
+            ' The table is created here, and this insert is run again.
             If ex.Message Like "*no such table*" Then
                 CreaTabella(cnn)
+                CommModificaFin.ExecuteNonQuery()
             Else
                 ' The rename handles the old IDfin key. Any failure of the rename or of the retry
-                ' is not reported to the caller.
+                ' is passed on to the caller.
                 Try
                     Dim cmd As New SQLite.SQLiteCommand("ALTER TABLE finScherm RENAME COLUMN IDfin TO ID", cnn)
                     cmd.ExecuteNonQuery()
                     CommModificaFin.ExecuteNonQuery()
                 Catch
+                    Throw
                 End Try
             End If
 
@@ -123,8 +130,8 @@ Public Class ClsScherm
         If recs.HasRows Then
             recs.Read()
             Apri(recs)
-            recs.Close()
         End If
+        recs.Close()
     End Sub
     Public Sub Apri(cnn As SQLite.SQLiteConnection, ID As Integer)
         Dim recs As SQLite.SQLiteDataReader
@@ -147,8 +154,8 @@ Public Class ClsScherm
         If recs.HasRows Then
             recs.Read()
             Apri(recs)
-            recs.Close()
         End If
+        recs.Close()
     End Sub
     Public Sub Apri(DR As IDataReader)
         Try
@@ -194,6 +201,7 @@ Public Class ClsScherm
                     cmd.ExecuteNonQuery()
                     CommCerca.ExecuteNonQuery()
                 Catch
+                    Throw
                 End Try
             End If
         End Try
