@@ -200,11 +200,15 @@ Public Class ClsStrutturaBase(Of TParete As {ClsInvolucro, ClsInvolucro.IOpa}, T
         DisegnaHT(c)
         ' This must come after DisegnaHT, which resets the font to size 10. The large font keeps
         ' the labels readable once the 800 by 800 chart is scaled down by C.
+        c.Series(0).Font.Dispose()
         c.Series(0).Font = New Drawing.Font("Microsoft Sans Serif", 48, Drawing.FontStyle.Regular)
         Dim Cell As MigraDoc.DocumentObjectModel.Tables.Cell
         ' Row 0 is the header row and column 2 is the 9 cm column that holds the chart.
         Cell = tab.Cell(0, 2)
         ZenvozoRtfRep.C(Cell.AddParagraph, c, 2.5)
+        Dim cFont As Drawing.Font = c.Series(0).Font
+        c.Dispose()
+        cFont.Dispose()
         Cell.Shading.Color = MigraDoc.DocumentObjectModel.Colors.Transparent
         ' This must stay after the last AddRow. It merges the chart cell of the header row down
         ' over every summary row, so adding rows after it would leave them outside the chart
