@@ -208,8 +208,8 @@ Public Class ClsSupEsterna
         Try
             Comm.ExecuteNonQuery()
         Catch ex As Exception
-            ' The branch is chosen from the error message text alone.
-            If ex.Message Like "*no such table*" Then
+            ' The branch is chosen from the error message text or the table list of the connection.
+            If ex.Message Like "*no such table*" OrElse cnn.GetOleDbSchemaTable(OleDb.OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, tabella, "TABLE"}).Rows.Count = 0 Then
                 CreaTabella(cnn, tabella)
                 ' A new table needs the text columns in the first insert as well.
                 Comm.CommandText = String.Format("INSERT INTO {0} (ID, IDpar, azienda, nome, codice, indCol, alpha, bIrr, eps) VALUES ({1},{2},'{3}','{4}','{5}',{6}, {7},{8}, {9})", tabella, ID, IDpar, ZenvozoUtil.Apo2(azienda), ZenvozoUtil.Apo2(nome), ZenvozoUtil.Apo2(codice), mIndCol, ZenvozoUtil.VirgPunto(mAlpha.ToString), bIrr, ZenvozoUtil.VirgPunto(mEps.ToString))
@@ -247,9 +247,8 @@ Public Class ClsSupEsterna
                     Comm.ExecuteNonQuery()
                 Catch
                 End Try
-                ' The retry always uses the UPDATE form, whatever bPar is.
-                Comm.CommandText = String.Format("UPDATE {0} SET indCol={1}, alpha={2}, bIrr={3}, eps={4} WHERE ID={5} AND IDpar={6}", tabella,
-                                                 mIndCol, ZenvozoUtil.VirgPunto(mAlpha.ToString), bIrr, ZenvozoUtil.VirgPunto(mEps.ToString), ID, IDpar)
+                ' The retry uses the same INSERT or UPDATE form as the first attempt, following bPar.
+                Comm.CommandText = stmUpd
                 Comm.ExecuteNonQuery()
             End If
         End Try
@@ -297,10 +296,10 @@ Public Class ClsSupEsterna
                     Comm.ExecuteNonQuery()
                     Comm.CommandText = String.Format("UPDATE {0} SET IDpar=0", tabella)
                     Comm.ExecuteNonQuery()
-                    Comm.CommandText = stmUpd
-                    Comm.ExecuteNonQuery()
                 Catch
                 End Try
+                Comm.CommandText = stmUpd
+                Comm.ExecuteNonQuery()
 
             Else
                 Try
@@ -331,8 +330,7 @@ Public Class ClsSupEsterna
                     Comm.ExecuteNonQuery()
                 Catch
                 End Try
-                Comm.CommandText = String.Format("UPDATE {0} SET indCol={1}, alpha={2}, bIrr={3}, eps={4} WHERE ID={5} AND IDpar={6}", tabella,
-                                                 mIndCol, ZenvozoUtil.VirgPunto(mAlpha.ToString), bIrr, ZenvozoUtil.VirgPunto(mEps.ToString), ID, IDpar)
+                Comm.CommandText = stmUpd
                 Comm.ExecuteNonQuery()
             End If
 
