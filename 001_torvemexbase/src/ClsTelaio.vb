@@ -56,8 +56,13 @@ Public Class ClsTelaio
             .AddWithValue("@tipoDato", TipoDato)
         End With
 
-        cmd.ExecuteNonQuery()
-        trn.Commit()
+        Try
+            cmd.ExecuteNonQuery()
+            trn.Commit()
+        Catch
+            trn.Rollback()
+            Throw
+        End Try
     End Sub
 
     Public Sub Salva(cnn As SQLiteConnection, ID As Integer)
@@ -219,7 +224,7 @@ Public Class ClsTelaio
     'non eliminare se usata
     Public Sub Elimina(cnn As SQLiteConnection, ID As Integer)
         ' A missing table is created empty, leaving nothing to delete. Any other failure tries the
-        ' IDfin rename and a retry, and errors from that attempt are swallowed.
+        ' IDfin rename and a retry, and if that attempt fails the original error is rethrown.
         Dim q = "DELETE FROM finTelai WHERE ID=" & ID
         Dim cmd = New SQLiteCommand(q, cnn)
         Try
@@ -233,6 +238,7 @@ Public Class ClsTelaio
 
                     cmd.ExecuteNonQuery()
                 Catch
+                    Throw ex
                 End Try
 
             End If
