@@ -498,6 +498,7 @@ Public Class ClsTerra
                     el.Apri(cnn, ID, IDterr, CInt(dr.Item("tipoPar")))
                 End While
             End If
+            dr.Close()
         Else
             Try
                 While dr.Read()
@@ -546,8 +547,14 @@ Public Class ClsTerra
                     If CInt(dr.Item("tipoPar")) = 3 Then
                         mTipoScherm = dr.Item("tipoTerr")
                         mFw = dr.Item("lambda")
-                        mVvent = dr.Item("V")
-                        mEps = dr.Item("eps")
+                        Try
+                            mVvent = dr.Item("V")
+                        Catch
+                        End Try
+                        Try
+                            mEps = dr.Item("eps")
+                        Catch
+                        End Try
                     End If
                     ' Every row overwrites mBvesp, so the last row read decides the mode.
                     Try
@@ -566,6 +573,8 @@ Public Class ClsTerra
                     Muri(0).H = al
                 End If
             Catch
+            Finally
+                If Not dr.IsClosed Then dr.Close()
             End Try
         End If
         If Muri.Any = False Then
@@ -581,8 +590,9 @@ Public Class ClsTerra
     ''' </summary>
     Public Sub Apri(cnn As SQLiteConnection, ID As Integer)
         Dim cmd As New SQLiteCommand(String.Format("SELECT * FROM terreno WHERE IDponte={0}", ID), cnn)
+        Dim datareader As SQLiteDataReader = Nothing
         Try
-            Dim datareader As SQLiteDataReader = cmd.ExecuteReader()
+            datareader = cmd.ExecuteReader()
             If Not datareader.HasRows Then Exit Sub
             datareader.Read()
             mTerra.ID = datareader("IDterr")
@@ -602,6 +612,8 @@ Public Class ClsTerra
             mTerra.Mu = datareader.Item("mu")
             datareader.Close()
         Catch
+        Finally
+            If datareader IsNot Nothing AndAlso Not datareader.IsClosed Then datareader.Close()
         End Try
     End Sub
     ''' <summary>
@@ -658,6 +670,7 @@ Public Class ClsTerra
                     el.Apri(cnn, ID, IDterr, CInt(dr.Item("tipoPar")))
                 End While
             End If
+            dr.Close()
         Else
             Try
                 While dr.Read()
@@ -701,8 +714,14 @@ Public Class ClsTerra
                     If CInt(dr.Item("tipoPar")) = 3 Then
                         mTipoScherm = dr.Item("tipoTerr")
                         mFw = dr.Item("lambda")
-                        mVvent = dr.Item("V")
-                        mEps = dr.Item("eps")
+                        Try
+                            mVvent = dr.Item("V")
+                        Catch
+                        End Try
+                        Try
+                            mEps = dr.Item("eps")
+                        Catch
+                        End Try
                     End If
                     Try
                         mBvesp = dr.Item("bVesp")
@@ -718,6 +737,8 @@ Public Class ClsTerra
                     Muri(0).H = al
                 End If
             Catch
+            Finally
+                If Not dr.IsClosed Then dr.Close()
             End Try
         End If
         If Muri.Any = False Then
