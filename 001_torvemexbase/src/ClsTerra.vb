@@ -47,7 +47,7 @@ Public Class ClsTerra
         result.mFw = mFw
         result.mEps = mEps
         result.mVvent = mVvent
-        result.TipoScherm = mTipoScherm
+        result.mTipoScherm = mTipoScherm
         result.TipoTerr = mTipoTerr
         ' Replaced after TipoTerr, so the copied material's Lambda wins over the value the
         ' TipoTerr setter assigns.
@@ -380,6 +380,7 @@ Public Class ClsTerra
                     End Select
                     elT.Apri(cnn, ID, IDterr, CInt(rst("tipoPar")))
                 End While
+                rst.Close()
             End If
         Else
             Try
@@ -455,6 +456,7 @@ Public Class ClsTerra
         ' terreno table.
         If (Not Muri.Any) Then Muri.Add(New ClsElemTerra)
         CalcLs()
+        sqlc.Dispose()
     End Sub
 
     ''' <summary>
@@ -465,7 +467,7 @@ Public Class ClsTerra
         Dim sqlc As New SQLite.SQLiteCommand(String.Format("SELECT * FROM terreno WHERE IDponte={0}", ID), cnn), rst As SQLite.SQLiteDataReader
         Try
             rst = sqlc.ExecuteReader
-            If Not rst.HasRows Then Exit Sub
+            If Not rst.HasRows Then rst.Close() : Exit Sub
             rst.Read()
             mTerra.ID = rst("IDterr")
             Try
@@ -483,6 +485,8 @@ Public Class ClsTerra
             mTerra.Mu = rst("mu")
             rst.Close()
         Catch
+        Finally
+            sqlc.Dispose()
         End Try
     End Sub
 
@@ -537,6 +541,9 @@ Public Class ClsTerra
                     End Select
                     elT.Apri(cnn, ID, IDterr, CInt(rst("tipoPar")))
                 End While
+                rst.Close()
+            Else
+                rst.Close()
             End If
         Else
             Try
@@ -612,7 +619,7 @@ Public Class ClsTerra
             sqlc.Parameters.AddWithValue("descr", If(descr, ""))
             sqlc.ExecuteNonQuery()
         Catch ex As Exception
-
+            Throw
         End Try
         sqlc.Parameters.Clear()
         If mBvesp = 1 Then
