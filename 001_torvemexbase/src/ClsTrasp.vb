@@ -46,6 +46,7 @@ Public Class ClsTrasp
         Dim cmd As New OleDbCommand("", cnn, t)
         Dim cmdStr As String
         cmdStr = "INSERT INTO finTrasp (ID, nrVetri, incl, Ag, Ug, descr, g) VALUES (@ID, @nrVetri, @incl, @Ag, @Ug, @descr, @g)"
+        Try
         With cmd
             .CommandText = cmdStr
             With .Parameters
@@ -60,6 +61,12 @@ Public Class ClsTrasp
             .ExecuteNonQuery()
         End With
         t.Commit()
+        Catch
+            t.Rollback()
+            Throw
+        Finally
+            t.Dispose()
+        End Try
         For i As Integer = 1 To NrVetri
             Vetro(i).Salva(cnn, ID, i)
         Next
@@ -84,15 +91,17 @@ Public Class ClsTrasp
             Catch ex As Exception
                 ' A missing table is created here. Any other error is treated as a table whose key
                 ' column is still IDfin: the column is renamed and the insert rerun, and failures
-                ' are ignored.
+                ' are passed on to the caller.
                 If ex.Message Like "*no such table*" Then
                     CreaTabella(cnn)
+                    .ExecuteNonQuery()
                 Else
                     Try
                         Dim cmd3 As New SQLite.SQLiteCommand("ALTER TABLE finTrasp RENAME COLUMN IDfin TO ID", cnn)
                         cmd3.ExecuteNonQuery()
                         .ExecuteNonQuery()
                     Catch
+                        Throw
                     End Try
                 End If
             End Try
@@ -140,8 +149,8 @@ Public Class ClsTrasp
         ' ID 1.
         Dim id As Integer = 1
         Dim cmd As System.Data.SQLite.SQLiteCommand
+        Dim colID As String = ""
         Try
-            Dim colID As String = ""
             ' A schema-only query gives the name of the first column, ID or IDfin depending on the
             ' table's age, which is then used as the key.
             cmd = New System.Data.SQLite.SQLiteCommand("SELECT * FROM finTrasp WHERE 1=0", cnn)
@@ -160,7 +169,10 @@ Public Class ClsTrasp
                     frmS.ShowDialog()
                     bSalva = frmS.DR
                     frmS = Nothing
-                    If bSalva < 0 Then Exit Sub
+                    If bSalva < 0 Then
+                        DR.Close()
+                        Exit Sub
+                    End If
                 ElseIf bSalva = ZenvozoIO.Salva.Boh Then
                     If MessageBox.Show(String.Format("Elemento '{0}' già presente, sovrascrivere?", Descr), "Salva",
                                        MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
@@ -186,6 +198,13 @@ Public Class ClsTrasp
         Catch ex As Exception
             If ex.Message Like "*no such table*" Then
                 CreaTabella(cnn)
+            ElseIf ex.Message Like "*no such column*" Then
+                ' An older table without descr holds no element of this name: the next free ID.
+                cmd.Parameters.Clear()
+                cmd.CommandText = String.Format("SELECT IFNULL(MAX({0}), 0) FROM finTrasp", colID)
+                id = CInt(cmd.ExecuteScalar) + 1
+            Else
+                Throw
             End If
         End Try
         ' Every path that did not exit ends here, including the one where the table was just
@@ -370,6 +389,8 @@ Public Class ClsTrasp
             .mIncl = Me.mIncl
             .mU = Me.mU
             .mGgln = Me.mGgln
+            ._bCalcU = Me._bCalcU
+            ._bCalcG = Me._bCalcG
             .mArea = Me.mArea
             .mIndSpess = Me.mIndSpess
             .mIndEps = Me.mIndEps
@@ -649,12 +670,16 @@ Public Class ClsTrasp
         Catch
             Return 0
         End Try
-        If DR IsNot Nothing AndAlso DR.HasRows Then
-            DR.Read()
-            Return DR(IndGas + 4)
-        Else
-            Return 0
-        End If
+        Try
+            If DR IsNot Nothing AndAlso DR.HasRows Then
+                DR.Read()
+                Return DR(IndGas + 4)
+            Else
+                Return 0
+            End If
+        Finally
+            If DR IsNot Nothing Then DR.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Solar factor as direct transmittance plus the absorbed share passed inward.
@@ -675,12 +700,16 @@ Public Class ClsTrasp
         Catch
             Return 0
         End Try
-        If DR IsNot Nothing AndAlso DR.HasRows Then
-            DR.Read()
-            Return DR("G")
-        Else
-            Return 0
-        End If
+        Try
+            If DR IsNot Nothing AndAlso DR.HasRows Then
+                DR.Read()
+                Return DR("G")
+            Else
+                Return 0
+            End If
+        Finally
+            If DR IsNot Nothing Then DR.Close()
+        End Try
     End Function
     Public ReadOnly Property Rsi As Double
         Get
