@@ -33,7 +33,12 @@ Public Class ClsVetro
             .AddWithValue("@epsEst", epsEst)
             .AddWithValue("@epsInt", epsInt)
         End With
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Catch
+            tr.Rollback()
+            Throw
+        End Try
         ' The row is committed only after the insert succeeds.
         tr.Commit()
     End Sub
@@ -50,14 +55,16 @@ Public Class ClsVetro
             Catch ex As Exception
                 If ex.Message Like "*no such table*" Then
                     CreaTabella(cnn)
+                    .ExecuteNonQuery()
                 Else
                     Try
                         ' Any failure other than a missing table is handled by renaming IDfin to
-                        ' ID and retrying the insert; an error during the retry is ignored.
+                        ' ID and retrying the insert; if that also fails, the original error is raised.
                         Dim cmdAlt As New SQLite.SQLiteCommand("ALTER TABLE finVetri RENAME COLUMN IDfin TO ID", cnn)
                         cmdAlt.ExecuteNonQuery()
                         .ExecuteNonQuery()
                     Catch
+                        Throw ex
                     End Try
                 End If
             End Try
@@ -88,7 +95,10 @@ Public Class ClsVetro
             DR = cmdSel.ExecuteReader
             If DR.HasRows Then
                 ' Answering No leaves the archived row unchanged and writes nothing.
-                If MessageBox.Show("Elemento presente in archivio, sovrascrivere?", "Salva", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
+                If MessageBox.Show("Elemento presente in archivio, sovrascrivere?", "Salva", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
+                    DR.Close()
+                    Exit Sub
+                End If
                 DR.Read()
                 ' The archived pane keeps its ID; its row is deleted and inserted again, so a
                 ' description appears in only one row.
@@ -174,8 +184,8 @@ Public Class ClsVetro
         If DR.HasRows Then
             DR.Read()
             Apri(DR)
-            DR.Close()
         End If
+        DR.Close()
     End Sub
 
     Public Sub Apri(ByVal cnn As SQLite.SQLiteConnection, ByVal ID As Integer, ByVal nr As Integer)
@@ -195,8 +205,8 @@ Public Class ClsVetro
         If DR.HasRows Then
             DR.Read()
             Apri(DR)
-            DR.Close()
         End If
+        DR.Close()
     End Sub
 
     Public Sub Elimina(ByVal cnn As SQLite.SQLiteConnection, ByVal ID As Integer)
