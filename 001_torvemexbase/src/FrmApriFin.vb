@@ -14,9 +14,9 @@ Public Class FrmApriFin
     Private Sub BtnElim_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnElim.Click
         If MessageBox.Show("Eliminare gli elementi selezionati?", "Elimina", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.No Then
             For Each r As DataGridViewRow In grdFin.Rows.Cast(Of DataGridViewRow).Where(Function(x) CBool(x.Cells("colChk").Value))
-                ' The id is the header text set in GrdFin_CellFormatting, so that value must
+                ' The id is the first column of the bound row, so that value must
                 ' convert to Integer.
-                Dim id As Integer = r.HeaderCell.Value
+                Dim id As Integer = CInt(DirectCast(r.DataBoundItem, DataRowView).Row(0))
                 Dim fin As New ClsFinestra(ZenvozoIO.Prog.Clima)
                 fin.Elimina(ZenvozoIO.connUte, id, "", "")
             Next
@@ -28,7 +28,7 @@ Public Class FrmApriFin
     Private Sub BtnApriMany_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApriMany.Click
         Cursor.Current = Cursors.WaitCursor
         For Each r As DataGridViewRow In grdFin.Rows.Cast(Of DataGridViewRow).Where(Function(x) CBool(x.Cells("colChk").Value))
-            Dim id As Integer = r.HeaderCell.Value
+            Dim id As Integer = CInt(DirectCast(r.DataBoundItem, DataRowView).Row(0))
             ' Each ticked row becomes a new unit handed to CallAddFinestra, and the dialog stays
             ' open.
             Dim fin As ClsInvolucro = CallNewFinestra?.Invoke()
