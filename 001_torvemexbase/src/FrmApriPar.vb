@@ -65,7 +65,7 @@ Public Class FrmApriPar
         ' With YesNo buttons, anything other than No means Yes.
         If MessageBox.Show("Eliminare gli elementi selezionati?", "Elimina", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> Windows.Forms.DialogResult.No Then
             For Each item As DataGridViewRow In grdPar.Rows.Cast(Of DataGridViewRow)().Where(Function(x) CBool(x.Cells("colChk").Value))
-                Dim ID As Integer = CInt(item.HeaderCell.Value)
+                Dim ID As Integer = CInt(DirectCast(item.DataBoundItem, DataRowView).Row(0))
                 Dim p As ClsPareteTermica = CallNewParete?.Invoke()
                 p.Elimina(connUte, ID, "pareti", "IDpar")
             Next
@@ -76,9 +76,11 @@ Public Class FrmApriPar
     Private Sub BtnApriMany_Click(sender As Object, e As EventArgs) Handles btnApriMany.Click
         Cursor.Current = Cursors.WaitCursor
         For Each item As DataGridViewRow In grdPar.Rows.Cast(Of DataGridViewRow)().Where(Function(x) CBool(x.Cells("colChk").Value))
-            Dim ID As Integer = CInt(item.HeaderCell.Value)
+            Dim ID As Integer = CInt(DirectCast(item.DataBoundItem, DataRowView).Row(0))
             Dim p As ClsPareteTermica = CallNewParete?.Invoke()
-            If bDB = 1 Then
+            If My.Application.Info.ProductName = "Apollo" Then
+                p.Apri(connUte, "pannelli", "pannelliMat", ID, 0, "")
+            ElseIf bDB = 1 Then
                 p.Apri(conn, "pareti11552", "paretiMat", 0, ID, "")
             Else
                 p.Apri(connUte, "pareti", "paretiMat", 0, ID, "")
@@ -181,7 +183,7 @@ Public Class FrmApriPar
                 ' formatting pass.
                 If currentRow.HeaderCell.Value Is Nothing OrElse currentRow.HeaderCell.Value.ToString() <> dataItem Then
                     ' The header cell holds the record ID taken from the first column of the bound
-                    ' row. The click, open and delete handlers read the ID back from here.
+                    ' row. The click and open-one handlers read the ID back from here.
                     currentRow.HeaderCell.Value = dataItem
                 End If
             End If
