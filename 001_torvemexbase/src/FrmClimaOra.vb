@@ -364,7 +364,9 @@ Public Class FrmClimaOra
         e.Graphics.DrawString(tooltipText, e.Font, Brushes.Black, posX, posY)
 
         'Disegniamo il bordo del tooltip.
-        e.Graphics.DrawRectangle(New Pen(tooltipColor) With {.Width = 5}, New Rectangle(0, 0, e.Bounds.Width - 1, e.Bounds.Height - 1))
+        Using borderPen As New Pen(tooltipColor) With {.Width = 5}
+            e.Graphics.DrawRectangle(borderPen, New Rectangle(0, 0, e.Bounds.Width - 1, e.Bounds.Height - 1))
+        End Using
         e.DrawBorder()
     End Sub
     ''' <summary>
