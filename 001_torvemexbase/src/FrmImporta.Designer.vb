@@ -166,7 +166,7 @@ Partial Class FrmImporta
         '
         'btnImporta
         '
-        Me.btnImporta.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.btnImporta.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.btnImporta.Location = New System.Drawing.Point(12, 12)
         Me.btnImporta.Name = "btnImporta"
         Me.btnImporta.Size = New System.Drawing.Size(80, 40)
