@@ -80,11 +80,10 @@ Public Class FrmLocUte
 
         For Each r In From x As DataGridViewRow In GrdLoc.Rows Where CBool(x.Cells("colChk").Value)
 
-            ' The location ID is read back from the row header text, which CellFormatting fills
-            ' from IDloc; the grid holds no other copy of the ID.
-            Dim id As Integer = CInt(r.HeaderCell.Value)
+            ' The location ID is read from IDloc, column 0 of the row's bound data.
+            Dim id As Integer = CInt(DirectCast(r.DataBoundItem, DataRowView).Row(0))
 
-            Dim cmd As New OleDb.OleDbCommand(String.Format("DELETE FROM localita WHERE IDloc={0}", id), Prog.Clima.ConnCliUte)
+            Using cmd As New OleDb.OleDbCommand(String.Format("DELETE FROM localita WHERE IDloc={0}", id), Prog.Clima.ConnCliUte)
 
             cmd.ExecuteNonQuery()
 
@@ -93,6 +92,7 @@ Public Class FrmLocUte
 
             cmd.CommandText = String.Format("DELETE FROM datiMensili WHERE IDloc={0}", id)
             cmd.ExecuteNonQuery()
+            End Using
 
         Next
 
@@ -134,8 +134,7 @@ Public Class FrmLocUte
         Dim rv = TryCast(r.DataBoundItem, DataRowView)
         If rv Is Nothing Then Exit Sub
 
-        ' Column 0 of the query is IDloc, so the header shows each location's ID and the delete
-        ' depends on it.
+        ' Column 0 of the query is IDloc, so the header shows each location's ID.
         Dim valIdr As String = rv.Row(0).ToString()
 
         If r.HeaderCell.Value Is Nothing OrElse r.HeaderCell.Value.ToString() <> valIdr Then
