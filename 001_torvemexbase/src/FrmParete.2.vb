@@ -116,6 +116,7 @@ Public Class FrmParete
     End Sub
 
     Private Sub RbtOr_CheckedChanged(sender As Object, e As EventArgs) Handles rbtOrSoff.CheckedChanged, rbtOrPav.CheckedChanged, rbtOrPar.CheckedChanged
+        If Not DirectCast(sender, RadioButton).Checked Then Return
         Parete.Orient = CInt(DirectCast(sender, RadioButton).Tag)
         ' Vent area is per metre for a wall and per square metre otherwise.
         lblUmAreaVent.Text = If(Parete.Orient = 1, "mm²/m", "mm²/m²")
@@ -126,6 +127,7 @@ Public Class FrmParete
                 Case 0
                     If .Count = 4 Then
                         .RemoveAt(3)
+                        .RemoveAt(2)
                     ElseIf .Count = 3 Then
                         .RemoveAt(2)
                     End If
@@ -138,6 +140,7 @@ Public Class FrmParete
                 Case -1
                     If .Count = 2 Then
                         .Add("Controterra")
+                        .Add("Su vespaio aerato")
                     ElseIf .Count = 3 Then
                         .Add("Su vespaio aerato")
                     End If
