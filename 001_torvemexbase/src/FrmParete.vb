@@ -82,11 +82,8 @@ Public Class FrmParete
         With cboLim.Items
             Select Case Parete.Orient
                 Case ZenvozoConst.OrientTipo.Soffitto
-                    If .Count = 4 Then
-                        .RemoveAt(3)
-                    ElseIf .Count = 3 Then
-                        .RemoveAt(2)
-                    End If
+                    If .Count = 4 Then .RemoveAt(3)
+                    If .Count = 3 Then .RemoveAt(2)
                 Case ZenvozoConst.OrientTipo.Parete
                     If .Count = 4 Then
                         .RemoveAt(3)
@@ -94,11 +91,8 @@ Public Class FrmParete
                         .Add("Controterra")
                     End If
                 Case ZenvozoConst.OrientTipo.Pavimento
-                    If .Count = 2 Then
-                        .Add("Controterra")
-                    ElseIf .Count = 3 Then
-                        .Add("Su vespaio aerato")
-                    End If
+                    If .Count = 2 Then .Add("Controterra")
+                    If .Count = 3 Then .Add("Su vespaio aerato")
             End Select
         End With
         ' Removing the selected item leaves no selection. Selecting 0 fires
@@ -139,6 +133,7 @@ Public Class FrmParete
         rbtOrPar.Checked = True
         Parete = If(CallNewParete?.Invoke(),
             Nothing)
+        TxtDescr.Text = Parete.Descr
         UcParete1.AggiornaDati()
     End Sub
 
@@ -160,11 +155,11 @@ Public Class FrmParete
             f.btnApri1.Visible = True
             f.CallNewParete = CallNewParete
             If f.ShowDialog = DialogResult.OK Then
+                grpOrient.Controls.OfType(Of RadioButton).ToList.ForEach(Sub(x) x.Checked = False)
                 ' FrmApriPar returns the chosen structure in its Tag.
                 Parete = CType(f.Tag, ClsPareteTermica)
                 TxtDescr.Text = Parete.Descr
 
-                grpOrient.Controls.OfType(Of RadioButton).ToList.ForEach(Sub(x) x.Checked = False)
                 grpOrient.Controls.OfType(Of RadioButton).ToList.ForEach(
                 Sub(x)
                     x.Checked = CInt(x.Tag) = If(Parete.Orient = -2, 0, Parete.Orient)
