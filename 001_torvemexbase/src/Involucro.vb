@@ -378,7 +378,7 @@ Public Class ClsOmbra
     Public Sub Apri(ByVal DR As IDataReader)
 
         Dim colNames As HashSet(Of String) = Enumerable.Range(0, DR.FieldCount).Select(Function(i) DR.GetName(i)).ToHashSet()
-        If colNames.Contains("L") AndAlso colNames.Contains("H") Then
+        If colNames.Contains("L0") AndAlso colNames.Contains("H0") Then
             For i = 0 To 2
                 Ostacoli(i).L = DR.Item($"L{i}")
                 Ostacoli(i).H = DR.Item($"H{i}")
@@ -442,11 +442,15 @@ Public Class ClsOmbra
         End Try
 
         ' With no matching row, the shading keeps its constructor defaults.
-        If DR.HasRows Then
-            DR.Read()
-            Apri(DR)
+        Try
+            If DR.HasRows Then
+                DR.Read()
+                Apri(DR)
+            End If
+        Finally
             DR.Close()
-        End If
+            cmd.Dispose()
+        End Try
 
     End Sub
     Public Overridable Sub Apri(ByVal cnn As OleDbConnection, ByVal ID As Integer)
@@ -476,11 +480,15 @@ Public Class ClsOmbra
             DR = cmd.ExecuteReader()
         End Try
 
-        If DR.HasRows Then
-            DR.Read()
-            Apri(DR)
+        Try
+            If DR.HasRows Then
+                DR.Read()
+                Apri(DR)
+            End If
+        Finally
             DR.Close()
-        End If
+            cmd.Dispose()
+        End Try
 
     End Sub
 
