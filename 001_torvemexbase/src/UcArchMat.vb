@@ -32,9 +32,11 @@ Public Class UcArchMat
                 RaiseEvent VisualizzaIgro(lstmat)
                 ' Each Text assignment raises that box's TextChanged handler, which writes the
                 ' parsed value back into materiale. The spessore, massa and R handlers also
-                ' recompute Rho and Lambda, so the order of these lines decides what materiale
-                ' holds afterwards.
-                With materiale
+                ' recompute Rho and Lambda, so while the boxes are filled the handlers write into
+                ' a temporary material and the loaded values are kept as read.
+                Dim caricato As ClsMateriale = materiale
+                materiale = New ClsMateriale
+                With caricato
                     txtDescr.Text = .Descr
                     txtSpess.Text = .Spess.ToString("0.000")
                     txtMassaSup.Text = .MassaSup.ToString("0.0")
@@ -47,6 +49,7 @@ Public Class UcArchMat
                     ' handlers, so materiale.C keeps the loaded value.
                     txtC.Text = (.C / 4184.0).ToString("0.000")
                     txtCJ.Text = .C.ToString("0")
+                    materiale = caricato
                     RaiseEvent Visualizza()
                 End With
             End If
@@ -251,6 +254,7 @@ Public Class UcArchMat
             While rs.Read
                 .Items.Add(rs.Item("cat").ToString() & " - " & rs.Item("descr").ToString())
             End While
+            rs.Close()
         End With
 
         Try
@@ -271,6 +275,8 @@ Public Class UcArchMat
             End With
         Catch ex As Exception
             pnlAziende.Visible = False
+        Finally
+            If rs IsNot Nothing AndAlso Not rs.IsClosed Then rs.Close()
         End Try
 
         ZenvozoForm.EnableDoubleBuffered(grdMat)
