@@ -199,10 +199,11 @@ Public Class UcClima
             ' solo se selezione attiva
             If grdIrr.SelectedCells.Count = 0 Then Exit Sub
 
-            ' Blank lines are dropped, so a trailing newline from a spreadsheet copy adds no row.
-            Dim rows = txt.Split(New String() {vbCrLf, vbCr, vbLf},
-                                 StringSplitOptions.RemoveEmptyEntries)
-            If rows.Length = 0 Then Exit Sub
+            ' Trailing line breaks are dropped, so a trailing newline from a spreadsheet copy adds no
+            ' row. Blank lines in between are kept, so later values stay on their rows.
+            Dim rows = txt.TrimEnd(ControlChars.Cr, ControlChars.Lf).Split(New String() {vbCrLf, vbCr, vbLf},
+                                 StringSplitOptions.None)
+            If rows.Length = 0 OrElse (rows.Length = 1 AndAlso rows(0).Length = 0) Then Exit Sub
 
             ' [CASO BULK: SINGOLO valore, selezione multipla]
             If rows.Length = 1 AndAlso rows(0).Split(vbTab).Length = 1 AndAlso grdIrr.SelectedCells.Count > 1 _
