@@ -447,6 +447,7 @@ Public Class UcParete
         If grdStrati.CurrentCell Is Nothing Then Exit Sub
         Dim idx1 As Integer = grdStrati.CurrentCell.RowIndex - 1
         Dim idx2 As Integer = idx1 + delta
+        If idx1 < 0 OrElse idx1 > parete.materiali.Count - 1 Then Exit Sub
         If idx2 < 0 OrElse idx2 > parete.materiali.Count - 1 Then Exit Sub
 
         Dim mat1 = parete.materiali(idx1)
