@@ -712,7 +712,7 @@ nextRead:
         Dim indexDestinazione As Integer = indexOrigine + delta 'indice destinazione nell'array
 
         ' Moving the first layer up or the last layer down does nothing.
-        If indexDestinazione < 0 OrElse indexDestinazione > parete.materiali.Count - 1 Then Exit Sub
+        If indexOrigine < 0 OrElse indexOrigine > parete.materiali.Count - 1 OrElse indexDestinazione < 0 OrElse indexDestinazione > parete.materiali.Count - 1 Then Exit Sub
 
         Dim mat1 As ClsMateriale = parete.materiali.Item(indexOrigine)
         Dim mat2 As ClsMateriale = parete.materiali(indexDestinazione)
