@@ -169,6 +169,8 @@ Public NotInheritable Class ZenvozoDina
                 ig.scala(i) = CInt(dimY - 2 * ig.bordoY) / (ig.valMax(i) - ig.valMin(i))
             End If
         Next i
+        fsy.Dispose()
+        fontAsse.Dispose()
         InitG = ig
     End Function
 End Class
