@@ -157,7 +157,7 @@ Public NotInheritable Class ZenvozoDina
                 Next
             End If
             ig.iIni += (indGiorno - 1) * 24
-            ig.iFin = ig.iIni + 24
+            ig.iFin = ig.iIni + 23
         End If
 
         For i = 1 To 5
@@ -169,6 +169,8 @@ Public NotInheritable Class ZenvozoDina
                 ig.scala(i) = (dimY - 2 * ig.bordoY) / (ig.valMax(i) - ig.valMin(i))
             End If
         Next
+        ft.Dispose()
+        sf.Dispose()
         Return ig
     End Function
 End Class
