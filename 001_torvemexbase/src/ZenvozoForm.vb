@@ -31,6 +31,8 @@ Public Module ZenvozoForm
             While rd.Read
                 .Items.Add(rd.Item("cat").ToString & " - " & rd.Item("descr").ToString)
             End While
+            rd.Close()
+            cmd.Dispose()
 
         End With
     End Sub
@@ -145,6 +147,7 @@ Public Module ZenvozoForm
                     dt.Load(cmd.ExecuteReader())
                 End Using
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
                 grd.DataSource = Nothing
                 Application.UseWaitCursor = False
                 Return
@@ -166,6 +169,7 @@ Public Module ZenvozoForm
                     dt.Load(cmd.ExecuteReader())
                 End Using
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
                 grd.DataSource = Nothing
                 Application.UseWaitCursor = False
                 Return
@@ -597,8 +601,11 @@ Public Module ZenvozoForm
             AddHandler gestore.Item1.CheckedChanged, Async Sub(sender As Object, e As EventArgs)
                                                          ' CheckedChanged also fires when a button is
                                                          ' unchecked. Only the button that became checked
-                                                         ' acts.
-                                                         If gestore.Item1.Checked Then
+                                                         ' acts, except the user button, which also
+                                                         ' disables the pickers when unchecked.
+                                                         If gestore.Item1 Is rbtUte AndAlso Not rbtUte.Checked Then
+                                                             gestore.Item2.Invoke()
+                                                         ElseIf gestore.Item1.Checked Then
                                                              Await protectDuration(Sub()
                                                                                        gestore.Item2.Invoke()
                                                                                        valueChangedAction?.Invoke()
