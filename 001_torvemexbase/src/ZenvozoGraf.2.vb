@@ -121,7 +121,8 @@ Public Module ZenvozoGraf
 
         With area.AxisY
             ' Calcolo dell'intervallo dinamico per l'asse Y
-            .Interval = (10 ^ Math.Floor(Math.Log10(If(valMax > 1, valMax - 1, valMax))))
+            Dim rif As Double = If(valMax > 0, valMax, Math.Abs(valMin))
+            .Interval = (10 ^ Math.Floor(Math.Log10(If(rif > 1, rif - 1, If(rif > 0, rif, 1)))))
             .Minimum = Math.Floor(valMin / .Interval) * .Interval
             .Maximum = Math.Ceiling(valMax / .Interval) * .Interval ' Aggiunge margine superiore
 
@@ -257,6 +258,7 @@ Public Module ZenvozoGraf
         Catch ex As Exception
             ' If PNG encoding fails, the image is saved again as a cloned Bitmap in its own raw
             ' format.
+            m.SetLength(0)
             Using realBitmap = CType(img.Clone, Bitmap)
                 realBitmap.Save(m, realBitmap.RawFormat)
                 imageBytes = m.ToArray()
@@ -276,11 +278,13 @@ Public Module ZenvozoGraf
 
             ' Convert byte[] to Image
             ms.Write(imageBytes, 0, imageBytes.Length)
-            br = Image.FromStream(ms, True)
+            Using orig As Image = Image.FromStream(ms, True)
+                br = CType(orig.Clone(), Image)
+            End Using
             ms.Close()
         End Using
 
-        Return br.Clone()
+        Return br
     End Function
 
     Public Function RidFoto(Img As Image, maxW As Double, maxH As Double, maxQuadr As Double) As Image
@@ -315,11 +319,13 @@ Public Module ZenvozoGraf
         If Img.Width = w And Img.Height = h Then
             Return Img
         Else
-            Dim bmp = New Bitmap(w, h)
-            Dim gfx = Graphics.FromImage(bmp)
-            gfx.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
-            gfx.DrawImage(Img, 0, 0, w, h)
-            RidFoto = CType(bmp.Clone(), Image)
+            Using bmp = New Bitmap(w, h)
+                Using gfx = Graphics.FromImage(bmp)
+                    gfx.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+                    gfx.DrawImage(Img, 0, 0, w, h)
+                End Using
+                RidFoto = CType(bmp.Clone(), Image)
+            End Using
         End If
     End Function
 
@@ -338,24 +344,28 @@ Public Module ZenvozoGraf
             ' An unreadable or missing file yields Nothing instead of a path.
             Return Nothing
         End Try
-        Dim h As Double
-        h = w * Img.Height / Img.Width
-        If maxH > 0 AndAlso h > maxH Then
-            h = maxH
-            w = h * Img.Width / Img.Height
-        End If
+        Using Img
+            Dim h As Double
+            h = w * Img.Height / Img.Width
+            If maxH > 0 AndAlso h > maxH Then
+                h = maxH
+                w = h * Img.Width / Img.Height
+            End If
 
-        Dim dpi As Integer = 150
-        ' Centimetres become pixels at 150 dpi, so 10 cm gives 590.55, stored as 591 px.
-        Dim nw As Integer = w * dpi / 2.54
-        Dim nh As Integer = h * dpi / 2.54
+            Dim dpi As Integer = 150
+            ' Centimetres become pixels at 150 dpi, so 10 cm gives 590.55, stored as 591 px.
+            Dim nw As Integer = w * dpi / 2.54
+            Dim nh As Integer = h * dpi / 2.54
 
-        Dim bmp As New Bitmap(nw, nh)
-        bmp.SetResolution(dpi, dpi)
-        Dim gfx As Graphics = Graphics.FromImage(bmp)
-        gfx.InterpolationMode = InterpolationMode.HighQualityBicubic
-        gfx.DrawImage(Img, 0, 0, nw, nh)
-        bmp.Save(str_dest, Imaging.ImageFormat.Jpeg)
+            Using bmp As New Bitmap(nw, nh)
+                bmp.SetResolution(dpi, dpi)
+                Using gfx As Graphics = Graphics.FromImage(bmp)
+                    gfx.InterpolationMode = InterpolationMode.HighQualityBicubic
+                    gfx.DrawImage(Img, 0, 0, nw, nh)
+                End Using
+                bmp.Save(str_dest, Imaging.ImageFormat.Png)
+            End Using
+        End Using
         RidFoto = str_dest
     End Function
 
@@ -395,9 +405,14 @@ Public Module ZenvozoGraf
 
             ' Disegno della stringa ottimizzata
             gr.DrawString(quant, fnt, bNero, xStart, yStart)
+            brush.Dispose()
+            bNero.Dispose()
+            fnt.Dispose()
         End Using
 
-        Return CType(imm.Clone(), Bitmap)
+        Using imm
+            Return CType(imm.Clone(), Bitmap)
+        End Using
     End Function
 
 
