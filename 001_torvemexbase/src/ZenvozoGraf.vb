@@ -126,7 +126,8 @@ Public Module ZenvozoGraf
             ' Subtracting 1 above 1 keeps an exact power of ten from becoming its own step. For
             ' example, valMax = 100 gives an interval of 10 with Maximum 100, valMax = 250 gives
             ' 100 with Maximum 300, and valMax = 0.35 gives 0.1 with one decimal.
-            .Interval = 10 ^ Math.Floor(Math.Log10(If(valMax > 1, valMax - 1, valMax)))
+            Dim valRif = If(valMax > 0, valMax, -valMin)
+            .Interval = 10 ^ Math.Floor(Math.Log10(If(valRif > 1, valRif - 1, valRif)))
             .Minimum = Math.Floor(valMin / .Interval) * .Interval
             .Maximum = Math.Ceiling(valMax / .Interval) * .Interval
             Dim decimals = 0
@@ -207,9 +208,9 @@ Public Module ZenvozoGraf
                 For i = 1 To 24
 
                     ' Vett must hold at least 8760 hourly values, and ranges past the year end
-                    ' wrap to its start. Mod keeps the sign, so the index stays within 0..8759
-                    ' only while oraf is not negative.
-                    Dim orai = oraf Mod 8760
+                    ' wrap to its start. A negative oraf wraps to the end of the year, so the
+                    ' index stays within 0..8759.
+                    Dim orai = ((oraf Mod 8760) + 8760) Mod 8760
                     .Points.AddXY(dt.AddHours(i - 1).ToOADate, Vett(orai) * molt)
                     oraf += 1
 
@@ -248,6 +249,7 @@ Public Module ZenvozoGraf
             Using Brush As SolidBrush = New SolidBrush(foreColor)
                 e.Graphics.DrawString(text, e.CellStyle.Font, Brush, boundS, sf)
             End Using
+            sf.Dispose()
         End If
         If cel.Tag IsNot Nothing Then
             ' Tag must convert with CInt. The result gives the symbol (Item1), its colour (Item2)
@@ -265,6 +267,7 @@ Public Module ZenvozoGraf
             Using Brush As SolidBrush = New SolidBrush(mosca.Item2)
                 e.Graphics.DrawString(mosca.Item1.ToString, mosca.Item3, Brush, boundI, sf2)
             End Using
+            sf2.Dispose()
         End If
         ' Setting Handled stops the grid from painting the cell over this drawing.
         e.Handled = True
