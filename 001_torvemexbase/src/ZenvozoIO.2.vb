@@ -136,7 +136,6 @@ Public Module ZenvozoIO
             ' local Temp folder and opened there. bDatiServer records this so ChiudiConnServer
             ' copies it back.
             Try
-                bDatiServer = True
 
                 ' MoveFile will not overwrite an existing file, so a copy left in Temp by an
                 ' earlier session is deleted first.
@@ -155,6 +154,7 @@ Public Module ZenvozoIO
 
                 My.Computer.FileSystem.
                     MoveFile(percorsoDb & "\zenvozoU.db", My.Computer.FileSystem.SpecialDirectories.Temp & "\zenvozoU.db")
+                bDatiServer = True
 
                 Try
                     connUte.ConnectionString = StringaConn(TipoConn.Sqlite, My.Computer.FileSystem.SpecialDirectories.Temp & "\zenvozoU.db")
@@ -239,7 +239,8 @@ Public Module ZenvozoIO
                     cmd0.ExecuteNonQuery()
                 End If
                 cmd.ExecuteNonQuery()
-            Catch
+            Catch ex As Exception
+                MessageBox.Show("UpdateCampo " & eEc.Message & " " & ex.Message)
             End Try
         End Try
 
@@ -274,7 +275,8 @@ Public Module ZenvozoIO
                     cmd0.ExecuteNonQuery()
                 End If
                 cmd.ExecuteNonQuery()
-            Catch
+            Catch ex As Exception
+                MessageBox.Show("UpdateCampo " & eEc.Message & " " & ex.Message)
             End Try
         End Try
 
