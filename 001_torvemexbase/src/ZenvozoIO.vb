@@ -214,7 +214,6 @@ Public Module ZenvozoIO
             connUte.Open()
         Catch
             Try
-                bDatiServer = True
                 ' se esiste nella cartella temp lo cancello
                 If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.SpecialDirectories.Temp & "\zenvozoU.db") Then
                     My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\zenvozoU.db")
@@ -229,6 +228,7 @@ Public Module ZenvozoIO
                 End Try
                 ' sposto il file sul server in temp (soluzione temporanea finché gira solo su uno PC)
                 My.Computer.FileSystem.MoveFile(percorsoDb & "\zenvozoU.db", My.Computer.FileSystem.SpecialDirectories.Temp & "\zenvozoU.db")
+                bDatiServer = True
                 Try
                     ' Reuses the same connection object, now pointed at the local copy in the temp
                     ' folder.
@@ -286,7 +286,7 @@ Public Module ZenvozoIO
     ''' update throws, the column is treated as missing: ALTER TABLE adds it with type tipo and
     ''' DEFAULT val0, sets every row to val0, and reruns the first command. Example: ("pareti",
     ''' "Tprog", "DOUBLE", 0, 20.5, 7) adds Tprog DOUBLE DEFAULT 0, sets all rows to 0, then row 7
-    ''' to 20.5. Failures in this recovery are swallowed.
+    ''' to 20.5. If this recovery also fails, the first error is rethrown to the caller.
     ''' </summary>
     Public Sub UpdateCampo(cnn As OleDbConnection, tabella As String, campo As String, tipo As String, val0 As Object, val As Object, ID As Integer, Optional sID1 As String = "", Optional ID1 As Integer = 0)
         ' Table and column names are formatted into the SQL text; only the values are parameters,
@@ -315,7 +315,7 @@ Public Module ZenvozoIO
                 cmd2.CommandText = String.Format("ALTER TABLE {0} ADD {1} {2} DEFAULT {3}", tabella, campo, tipo, val0)
                 cmd2.ExecuteNonQuery()
 
-                ' If val0 is Nothing, ToString throws and the empty Catch ends the recovery after
+                ' If val0 is Nothing, ToString throws and the Catch ends the recovery after
                 ' the column is added, so the first update is not retried.
                 If Not String.IsNullOrEmpty(val0.ToString) Then
                     cmd2.CommandText = String.Format("UPDATE {0} SET {1}=@{2}", tabella, campo, campo)
@@ -327,7 +327,7 @@ Public Module ZenvozoIO
                 ' the column exists.
                 cmd.ExecuteNonQuery()
             Catch
-
+                Throw ex
             End Try
         End Try
     End Sub
@@ -364,7 +364,7 @@ Public Module ZenvozoIO
 
                 cmd.ExecuteNonQuery()
             Catch
-
+                Throw ex
             End Try
         End Try
     End Sub
