@@ -67,7 +67,9 @@ Public NotInheritable Class ZenvozoRtfRep
             ' The stream must be rewound after SaveImage, or FromStream would start reading at the
             ' end.
             ms.Position = 0
-            ChartToImage = Image.FromStream(ms)
+            Using tmp = Image.FromStream(ms)
+                ChartToImage = New System.Drawing.Bitmap(tmp)
+            End Using
         End Using
     End Function
 
