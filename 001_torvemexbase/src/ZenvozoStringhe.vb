@@ -349,7 +349,7 @@ Public Module ZenvozoRtfRep
         img.WrapFormat.Style = MigraDoc.DocumentObjectModel.Shapes.WrapStyle.None
         ' Only the width is set and the ratio is locked, so height follows; zero or less keeps the
         ' image's own size.
-        If width > 0 Then img.Width = String.Format("{0}cm", width)
+        If width > 0 Then img.Width = String.Format(System.Globalization.CultureInfo.InvariantCulture, "{0}cm", width)
         img = Nothing
         Return par
     End Function
@@ -369,7 +369,7 @@ Public Module ZenvozoRtfRep
             Dim txtFrame1 As Shapes.TextFrame = cella.Elements.AddTextFrame()
             ' Bar length scales with valore and reaches 2.75cm at valoreMax: 50 of 200 gives
             ' 0.6875cm.
-            txtFrame1.Width = String.Format("{0}cm", (valore / valoreMax * 2.75).ToString("0.0000"))
+            txtFrame1.Width = String.Format("{0}cm", (valore / valoreMax * 2.75).ToString("0.0000", System.Globalization.CultureInfo.InvariantCulture))
             txtFrame1.Height = "0.34cm"
             txtFrame1.Top = "0.025cm"
             txtFrame1.WrapFormat.Style = Shapes.WrapStyle.Through
