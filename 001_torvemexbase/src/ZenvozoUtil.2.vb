@@ -89,7 +89,7 @@ Public Module ZenvozoUtil
     Public Function DataToOra(dt As Date, DataIni As Date) As Integer
         Dim dd As TimeSpan = dt.Subtract(DataIni)
         Dim ore = (dt - DataIni).Hours
-        Return (dd.Days + 365 * (dt.Year - DataIni.Year)) * 24 + dt.Hour
+        Return dd.Days * 24 + dt.Hour
     End Function
     Public Function GiorniMese(index As Integer) As Integer
         If (index = 0) Then Return 0
@@ -466,7 +466,7 @@ Public Module ZenvozoUtil
                     e.Value = Convert.ToDouble(result)
                     e.ParsingApplied = True
                 End If
-            Else
+            ElseIf e.DesiredType IsNot GetType(String) Then
                 ' Parse come valore numerico
                 Dim parsedValue As Double = Val(inputStr)
                 e.Value = parsedValue
@@ -490,14 +490,15 @@ Public Module ZenvozoUtil
         End If
 
         'Normalizza i separatori in formula (deve funzionare con , e ;)
+        Dim argomenti As String = formula
         formula = formula.Replace(";", ",")
 
         Try
             If formula.StartsWith("max(") OrElse formula.StartsWith("min(") Then
-                ' The semicolon is already a comma here, so inside max/min a comma always splits
-                ' arguments: "=max(1,5;2)" gives 5, not 2. Only the first two parts are read;
+                ' When a semicolon is present it alone splits the arguments, so commas stay
+                ' decimal: "=max(1,5;2)" gives 2. Only the first two parts are read;
                 ' fewer than two throws and the Catch returns the input.
-                Dim parts As String() = formula.Replace("max(", "").Replace("min(", "").Replace(")", "").Split(New Char() {","c, ";"c})
+                Dim parts As String() = argomenti.Replace("max(", "").Replace("min(", "").Replace(")", "").Split(If(argomenti.Contains(";"), New Char() {";"c}, New Char() {","c}))
                 Dim v1 As Double = Val(parts(0))
                 Dim v2 As Double = Val(parts(1))
                 Return If(formula.StartsWith("max"), Math.Max(v1, v2), Math.Min(v1, v2))
