@@ -65,7 +65,7 @@ Public Module ZenvozoUtil
         Dim ts = (dt - DataIni)
         Dim A = (dt - DataIni).Hours
 
-        Return 24 * (ts.Days + (365 * (dt.Year - DataIni.Year))) + dt.Hour
+        Return 24 * ts.Days + ts.Hours
     End Function
 
     Public Function GiorniMese(index As Integer) As Integer
