@@ -581,12 +581,16 @@ Public Class ClsOmbreOra
 
         ' Only the first matching row is read. With no row, or when the query fails, the object
         ' stays unchanged.
-        If DR.HasRows Then
+        Try
+            If DR.HasRows Then
 
-            DR.Read()
-            Apri(DR)
+                DR.Read()
+                Apri(DR)
+            End If
+        Finally
             DR.Close()
-        End If
+            cmd.Dispose()
+        End Try
     End Sub
 
     'lettura database msAcess
@@ -604,11 +608,14 @@ Public Class ClsOmbreOra
             Exit Sub
         End Try
 
-        If DR.HasRows Then
-            DR.Read()
-            Apri(DR)
+        Try
+            If DR.HasRows Then
+                DR.Read()
+                Apri(DR)
+            End If
+        Finally
             DR.Close()
-        End If
+        End Try
     End Sub
 
     Public Sub Apri(ByVal DR As Data.IDataReader)
