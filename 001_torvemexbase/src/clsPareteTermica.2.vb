@@ -267,7 +267,7 @@ Public Class ClsPareteTermica
             Select Case tt
                 Case -2 : orientDescr = "Solaio interno"
                 Case -1 : orientDescr = "Solaio pavimento"
-                Case 1 : orientDescr = "Parete verticale"
+                Case Is >= 1 : orientDescr = "Parete verticale"
                 Case Else : orientDescr = "Solaio copertura"
             End Select
             row("orientDescr") = orientDescr
@@ -567,8 +567,8 @@ Public Class ClsPareteTermica
                         ' A restart discards Rse and all layers outside. Otherwise the plain
                         ' resistance already added above is swapped for the reduced one.
                         If mBvent = j Then
-                            mRes = mat.resDebVent
-                            mResEst = mat.resDebVentEst
+                            mRes = mRsi + mat.resDebVent
+                            mResEst = mRsiEst + mat.resDebVentEst
                         ElseIf mBvent < j Then
                             mRes += mat.resDebVent - mat.Res
                             mResEst += mat.resDebVentEst - mat.ResEst
@@ -604,7 +604,7 @@ Public Class ClsPareteTermica
         mSpessFuoriInterc = 0
         ' Thickness of the layers outside the cavity, with the cavity itself excluded. It is zero
         ' when mBvent is 0.
-        For j As Integer = 0 To mBvent - 1 'intercapedine esclusa
+        For j As Integer = 0 To mBvent - 2 'intercapedine esclusa
             mSpessFuoriInterc += materiali(j).Spess
         Next
 
@@ -868,7 +868,7 @@ Public Class ClsPareteTermica
         R BYTE DEFAULT 0,
         G BYTE DEFAULT 0,
         B BYTE DEFAULT 0)", tabella)
-        Dim cmd As New SQLite.SQLiteCommand(strSql, cnn)
+        Using cmd As New SQLite.SQLiteCommand(strSql, cnn)
         cmd.ExecuteNonQuery()
         cmd.CommandText = String.Format("CREATE TABLE {0}Mat (
         ID INTEGER DEFAULT 0,
@@ -886,6 +886,7 @@ Public Class ClsPareteTermica
         vent TINYINT DEFAULT 0,
         bUte TINYINT DEFAULT 0)", tabella)
         cmd.ExecuteNonQuery()
+        End Using
     End Sub
 
 End Class
