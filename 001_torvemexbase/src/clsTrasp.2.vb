@@ -348,13 +348,15 @@ Public Class ClsTrasp
             ' Any query failure or missing row yields 0 instead of an error.
             Return 0
         End Try
-        If dr IsNot Nothing AndAlso dr.HasRows Then
-            dr.Read()
-            ' Gas columns are taken by position, so IndGas 0 reads the fifth column of the row.
-            Return CDbl(dr.Item(IndGas + 4))
-        Else
-            Return 0
-        End If
+        Using dr
+            If dr IsNot Nothing AndAlso dr.HasRows Then
+                dr.Read()
+                ' Gas columns are taken by position, so IndGas 0 reads the fifth column of the row.
+                Return CDbl(dr.Item(IndGas + 4))
+            Else
+                Return 0
+            End If
+        End Using
     End Function
     Private Function InitializeArrays() As (Double(), Double(), Double())
         Dim rhoV(3), tauV(3), rTot(3) As Double
@@ -398,12 +400,14 @@ Public Class ClsTrasp
         Catch
             Return 0
         End Try
-        If dr IsNot Nothing AndAlso dr.HasRows Then
-            dr.Read()
-            Return CDbl(dr.Item("G"))
-        Else
-            Return 0
-        End If
+        Using dr
+            If dr IsNot Nothing AndAlso dr.HasRows Then
+                dr.Read()
+                Return CDbl(dr.Item("G"))
+            Else
+                Return 0
+            End If
+        End Using
     End Function
     Public ReadOnly Property Rsi As Double
         Get
@@ -478,9 +482,16 @@ Public Class ClsTrasp
             .AddWithValue("@descr", If(Descr, ""))
             .AddWithValue("@g", Ggln)
         End With
-        cmd.ExecuteNonQuery()
-        ' The transaction covers only the finTrasp row; panes and gaps are saved after the commit.
-        tr.Commit()
+        Try
+            cmd.ExecuteNonQuery()
+            ' The transaction covers only the finTrasp row; panes and gaps are saved after the commit.
+            tr.Commit()
+        Catch
+            tr.Rollback()
+            Throw
+        Finally
+            tr.Dispose()
+        End Try
         ' Only NrVetri panes and NrVetri - 1 gaps are written.
         For i As Integer = 1 To NrVetri
             Vetro(i).Salva(cnn, ID, i)
@@ -502,15 +513,16 @@ Public Class ClsTrasp
             cmd.ExecuteNonQuery()
         Catch ex As Exception
             ' A missing table is created here. Other errors try renaming an IDfin key column to ID
-            ' and repeat the insert, ignoring any further failure.
+            ' and repeat the insert; if the rename fails, the original error is raised.
             If ex.Message Like "*no such table*" Then
                 CreaTabella(cnn)
             Else
                 Try
                     Call New SQLiteCommand("ALTER TABLE finTrasp RENAME COLUMN IDfin TO ID", cnn).ExecuteNonQuery()
-                    cmd.ExecuteNonQuery()
                 Catch
+                    Throw ex
                 End Try
+                cmd.ExecuteNonQuery()
             End If
         End Try
         Try
@@ -544,8 +556,8 @@ Public Class ClsTrasp
             Exit Sub
         End If
         Dim newID As Integer = 1
+        Dim idCol As String = ""
         Try
-            Dim idCol As String = ""
             ' Reads only the first column name, so the key column may be ID or IDfin.
             Dim cmd As New SQLiteCommand("SELECT * FROM finTrasp WHERE 1=0", cnn)
             Dim dr As SQLiteDataReader
@@ -566,6 +578,7 @@ Public Class ClsTrasp
                     bSalva = frm.DR
                     frm = Nothing
                     If bSalva < 0 Then
+                        dr.Close()
                         Exit Sub
                     End If
                 ElseIf bSalva = 0 Then
@@ -591,10 +604,15 @@ Public Class ClsTrasp
                 End If
             End If
         Catch ex As Exception
-            ' After a missing table is created the save still runs with newID 1. Other errors are
-            ' ignored, and the save runs with newID as it stood.
+            ' After a missing table is created the save still runs with newID 1. An older table
+            ' without descr holds no element of this name, so it takes the next free ID. Other
+            ' errors are raised to the caller.
             If ex.Message Like "*no such table*" Then
                 CreaTabella(cnn)
+            ElseIf ex.Message Like "*no such column*" Then
+                newID = CInt(New SQLiteCommand(String.Format("SELECT IFNULL(MAX({0}), 0) FROM finTrasp", idCol), cnn).ExecuteScalar) + 1
+            Else
+                Throw
             End If
         End Try
         Salva(cnn, newID)
