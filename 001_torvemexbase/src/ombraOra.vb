@@ -97,6 +97,9 @@ Public Class ClsOmbraOra
     Public Sub New(indOrient As Integer, bt As Byte)
         MyBase.New(indOrient, bt)
         ReDim Ostacoli(3)
+        For k = 0 To 3
+            Ostacoli(k) = New ClsOstacolo(mTipo, k)
+        Next
         ' Positive indOrient means a vertical window with an azimuth in 45° steps. Gamma is
         ' wrapped so it stays between -π and 3π/4, e.g. indOrient 6 gives 3π/4 instead of -5π/4.
         ' With 0, Beta and Gamma are left unchanged.
@@ -223,7 +226,7 @@ Public Class ClsOmbraOra
         For i = 1 To 24
             Ind = Ind + 1
             If FshDir(Ind, bov, bfi, bob) >= 0 Then
-                Rd = Clima.RadDir(mBeta, mGamma, i)
+                Rd = Clima.RadDir(mBeta, mGamma, Ind)
                 FshD += FshDir(Ind, bov, bfi, bob) * Rd
                 Par += Rd
             End If
@@ -245,7 +248,7 @@ Public Class ClsOmbraOra
             For i = 1 To 24
                 Ind = Ind + 1
                 If FshDir(Ind, 1, 1, 1) >= 0 Then
-                    Rd = Clima.RadDir(mBeta, mGamma, i)
+                    Rd = Clima.RadDir(mBeta, mGamma, Ind)
                     FshD += FshDir(Ind, 1, 1, 1) * Rd
                     Par += Rd
                 End If
@@ -335,6 +338,8 @@ Public Class ClsOmbraOra
         End Get
         Set(ByVal Value As Double)
             mHw = Value
+            CalcAng(0)
+            CalcAng(1)
             CalcFshMedio()
         End Set
     End Property
@@ -344,6 +349,8 @@ Public Class ClsOmbraOra
         End Get
         Set(ByVal Value As Double)
             mLw = Value
+            CalcAng(2)
+            CalcAng(3)
             CalcFshMedio()
         End Set
     End Property
@@ -567,12 +574,15 @@ Public Class ClsOmbraOra
         Catch
             Exit Sub
         End Try
-        If DR.HasRows Then
+        Try
+            If DR.HasRows Then
 
-            DR.Read()
-            Apri(DR)
+                DR.Read()
+                Apri(DR)
+            End If
+        Finally
             DR.Close()
-        End If
+        End Try
     End Sub
 
     Public Overrides Sub Apri(cnn As OleDb.OleDbConnection, ID As Integer)
@@ -586,12 +596,15 @@ Public Class ClsOmbraOra
         Catch
             Exit Sub
         End Try
-        If DR.HasRows Then
+        Try
+            If DR.HasRows Then
 
-            DR.Read()
-            Apri(DR)
+                DR.Read()
+                Apri(DR)
+            End If
+        Finally
             DR.Close()
-        End If
+        End Try
     End Sub
 
 
