@@ -1287,17 +1287,18 @@ Public Class ClsCertificato
                 For Each i In indZone
                     z = Prog.edif.zoneH(i - 1)
                     ' A building with exactly one zone takes the full transport totals. Otherwise
-                    ' each zone takes half the sum of its pMill and pPiano weights. For example,
-                    ' 0.2 and 0.3 give a 0.25 share.
+                    ' each zone takes half the sum of its pMill and pPiano weights. Each entry
+                    ' counts with its share of the transport electricity. For example, 0.2 and 0.3
+                    ' give a 0.25 share.
                     If Prog.edif.zoneH.Count = 1 Then
-                        mQPTnren += Prog.edif.impTrasp.QpNrenTot
-                        mQPTren += Prog.edif.impTrasp.QpRenTot
-                        mCO2T += Prog.edif.impTrasp.CO2tot
+                        mQPTnren += Prog.edif.impTrasp.QpNrenTot * tr.QelTot / Prog.edif.impTrasp.QinTot
+                        mQPTren += Prog.edif.impTrasp.QpRenTot * tr.QelTot / Prog.edif.impTrasp.QinTot
+                        mCO2T += Prog.edif.impTrasp.CO2tot * tr.QelTot / Prog.edif.impTrasp.QinTot
                     Else
                         'Energia elettrica divisa a metà ....
-                        mQPTnren += Prog.edif.impTrasp.QpNrenTot * 0.5 * (tr.pMill(i - 1) + tr.pPiano(i - 1))
-                        mQPTren += Prog.edif.impTrasp.QpRenTot * 0.5 * (tr.pMill(i - 1) + tr.pPiano(i - 1))
-                        mCO2T += Prog.edif.impTrasp.CO2tot * 0.5 * (tr.pMill(i - 1) + tr.pPiano(i - 1))
+                        mQPTnren += Prog.edif.impTrasp.QpNrenTot * 0.5 * (tr.pMill(i - 1) + tr.pPiano(i - 1)) * tr.QelTot / Prog.edif.impTrasp.QinTot
+                        mQPTren += Prog.edif.impTrasp.QpRenTot * 0.5 * (tr.pMill(i - 1) + tr.pPiano(i - 1)) * tr.QelTot / Prog.edif.impTrasp.QinTot
+                        mCO2T += Prog.edif.impTrasp.CO2tot * 0.5 * (tr.pMill(i - 1) + tr.pPiano(i - 1)) * tr.QelTot / Prog.edif.impTrasp.QinTot
                     End If
                 Next
             Next
