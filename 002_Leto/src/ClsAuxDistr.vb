@@ -101,6 +101,7 @@ Public Class ClsAuxDistr
 
         End Try
         mBtrifase = CByte(dr("bTrifase"))
+        If mBtrifase = 1 Then mK = 1.73 Else mK = 1
         mTV = CDbl(dr("TV"))
         mI = CDbl(dr("I"))
         mAngPhi = CDbl(dr("angPhi"))
@@ -141,6 +142,7 @@ Public Class ClsAuxDistr
 
             End Try
             mBtrifase = CByte(dr("bTrifase"))
+            If mBtrifase = 1 Then mK = 1.73 Else mK = 1
             mTV = CDbl(dr("TV"))
             mI = CDbl(dr("I"))
             mAngPhi = CDbl(dr("angPhi"))
