@@ -67,13 +67,16 @@ Public Class ClsBiomasse
             End Try
             ' With no matching row, the fields keep their current values. CalcQin still runs
             ' afterwards.
-            If rec.HasRows Then
-                rec.Read()
-                mEtaBase = rec.Item("etaBase")
-                mBaccInerz = rec.Item("bSerbInerz")
-                mPhiPint = rec.Item("PhiPint")
-            End If
-            rec.Close()
+            Try
+                If rec.HasRows Then
+                    rec.Read()
+                    mEtaBase = rec.Item("etaBase")
+                    mBaccInerz = rec.Item("bSerbInerz")
+                    mPhiPint = rec.Item("PhiPint")
+                End If
+            Finally
+                rec.Close()
+            End Try
         End If
         CalcQin()
     End Sub
@@ -120,13 +123,16 @@ Public Class ClsBiomasse
                                                   " AND bServ =@bServizio"
                 rec = cmd.ExecuteReader
             End Try
-            If rec.HasRows Then
-                rec.Read()
-                mEtaBase = rec.Item("etaBase")
-                mBaccInerz = rec.Item("bSerbInerz")
-                mPhiPint = rec.Item("PhiPint")
-            End If
-            rec.Close()
+            Try
+                If rec.HasRows Then
+                    rec.Read()
+                    mEtaBase = rec.Item("etaBase")
+                    mBaccInerz = rec.Item("bSerbInerz")
+                    mPhiPint = rec.Item("PhiPint")
+                End If
+            Finally
+                rec.Close()
+            End Try
         End If
         CalcQin()
     End Sub
@@ -325,6 +331,7 @@ Public Class ClsBiomasse
                 Case 3, 4, 6   'Stufa a pellets
                     mEtaBase = 0.75
             End Select
+            CalcEta()
             CalcQuota()
         End Set
     End Property
