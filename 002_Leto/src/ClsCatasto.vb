@@ -73,10 +73,14 @@ Public Class ClsCatasto
         ' before inserting.
         Try
             Com.ExecuteNonQuery()
+            Com.CommandText = "DELETE FROM subalterni WHERE IDcert=@IDcert AND IDcat=@IDcat"
+            Com.Parameters.AddWithValue("@IDcert", IDcert)
+            Com.Parameters.AddWithValue("@IDcat", IDcat)
+            Com.ExecuteNonQuery()
         Catch ex As Exception
             CreaTabella(cnn)
         End Try
-        ' Insert errors are swallowed, so a failed save leaves no row and no message.
+        ' Insert errors reach the caller.
         Try
             Com.CommandText = "INSERT INTO catasto (IDcert,IDcat,sezione,foglio,particella) VALUES (" & IDcert & "," & IDcat & ",@sezione,@foglio,@particella)"
             Com.Parameters.Clear()
@@ -85,7 +89,7 @@ Public Class ClsCatasto
             Com.Parameters.AddWithValue("@particella", If(particella, ""))
             Com.ExecuteNonQuery()
         Catch ex As Exception
-
+            Throw
         End Try
         Try
             Com.Parameters.Clear()
@@ -152,6 +156,10 @@ Public Class ClsCatasto
         Dim Com As New OleDbCommand("DELETE FROM catasto WHERE IDcert=" & IDcert & " AND IDcat=" & IDcat, cnn)
         Try
             Com.ExecuteNonQuery()
+            Com.CommandText = "DELETE FROM subalterni WHERE IDcert=? AND IDcat=?"
+            Com.Parameters.AddWithValue("@IDcert", IDcert)
+            Com.Parameters.AddWithValue("@IDcat", IDcat)
+            Com.ExecuteNonQuery()
         Catch ex As Exception
             CreaTabella(cnn)
         End Try
@@ -165,7 +173,7 @@ Public Class ClsCatasto
             Com.Parameters.AddWithValue("@particella", If(particella, ""))
             Com.ExecuteNonQuery()
         Catch ex As Exception
-
+            Throw
         End Try
         Try
             Com.Parameters.Clear()
@@ -226,18 +234,18 @@ Public Class ClsCatasto
     ''' </summary>
     Public Sub Apri(ByRef cnn As OleDbConnection, IDcert As Integer, IDcat As Integer)
         Dim Com As New OleDbCommand("Select * FROM catasto WHERE IDcert=" & IDcert & " AND IDcat=" & IDcat, cnn)
-        Dim rec As OleDbDataReader
+        Dim rec As OleDbDataReader = Nothing
         Try
             rec = Com.ExecuteReader
             If rec.HasRows Then
                 rec.Read()
                 comune = rec("comune").ToString
                 ' Reading a column that the table lacks throws, so codice falls back to the code
-                ' of the current Prog.Clima.
+                ' of the current Prog.Clima when one is loaded.
                 Try
                     codice = rec("codice").ToString
                 Catch ex As Exception
-                    codice = Prog.Clima.CodCat
+                    If Not Prog Is Nothing AndAlso Not Prog.Clima Is Nothing Then codice = Prog.Clima.CodCat
                 End Try
                 sezione = rec("sezione").ToString
                 foglio = rec("foglio").ToString
@@ -245,6 +253,7 @@ Public Class ClsCatasto
             End If
             rec.Close()
         Catch ex As Exception
+            If Not rec Is Nothing AndAlso Not rec.IsClosed Then rec.Close()
             MessageBox.Show(ex.Message)
         End Try
         ' Rows come in nr order, so if an nr appears twice the later row wins.
@@ -286,7 +295,7 @@ Public Class ClsCatasto
 
     Public Sub Apri(ByRef cnn As SQLiteConnection, IDcert As Integer, IDcat As Integer)
         Dim Com As New SQLiteCommand("Select * FROM catasto WHERE IDcert=" & IDcert & " AND IDcat=" & IDcat, cnn)
-        Dim rec As SQLiteDataReader
+        Dim rec As SQLiteDataReader = Nothing
         Try
             rec = Com.ExecuteReader
             If rec.HasRows Then
@@ -295,7 +304,7 @@ Public Class ClsCatasto
                 Try
                     codice = rec("codice").ToString
                 Catch ex As Exception
-                    codice = Prog.Clima.CodCat
+                    If Not Prog Is Nothing AndAlso Not Prog.Clima Is Nothing Then codice = Prog.Clima.CodCat
                 End Try
                 sezione = rec("sezione").ToString
                 foglio = rec("foglio").ToString
@@ -303,6 +312,7 @@ Public Class ClsCatasto
             End If
             rec.Close()
         Catch ex As Exception
+            If Not rec Is Nothing AndAlso Not rec.IsClosed Then rec.Close()
             MessageBox.Show(ex.Message)
         End Try
         Com.CommandText = "Select * FROM subalterni WHERE IDcert=" & IDcert & " AND IDcat=" & IDcat & " ORDER BY nr"
