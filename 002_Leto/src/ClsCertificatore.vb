@@ -69,6 +69,7 @@ Public Class ClsCertificatore
     Dim Reader As OleDbDataReader
     Reader = Cmd.ExecuteReader
     ' Only the first row is read. With no rows, all fields keep their current values.
+    Try
     If Reader.HasRows Then
       Reader.Read()
       tipo = Reader.Item("tipo")
@@ -90,7 +91,9 @@ Public Class ClsCertificatore
       dichGenere = Reader.Item("dichGenere").ToString
       dichNome = Reader.Item("dichNome").ToString
     End If
-    Reader.Close()
+    Finally
+      Reader.Close()
+    End Try
   End Sub
 
   ''' <summary>
@@ -171,6 +174,7 @@ Public Class ClsCertificatore
       ' Any failure above, such as a missing table or column, switches to the datiCert row with
       ' IDcert=0 and its own column names. If that query also fails, every field keeps its current
       ' value.
+      If Reader IsNot Nothing Then Reader.Close()
       Cmd.CommandText = "SELECT * FROM datiCert WHERE IDcert=0"
       Try
         Reader = Cmd.ExecuteReader
@@ -200,12 +204,14 @@ Public Class ClsCertificatore
 
     ' These are read from whichever reader opened, so both certificatore and datiCert must hold
     ' these columns.
-    titolo = Reader.Item("titolo").ToString
-    ordine = Reader.Item("ordine").ToString
-    dichGenere = Reader.Item("dichGenere").ToString
-    dichNome = Reader.Item("dichNome").ToString
-
-    Reader.Close()
+    Try
+      titolo = Reader.Item("titolo").ToString
+      ordine = Reader.Item("ordine").ToString
+      dichGenere = Reader.Item("dichGenere").ToString
+      dichNome = Reader.Item("dichNome").ToString
+    Finally
+      Reader.Close()
+    End Try
   End Sub
 
   ''' <summary>
