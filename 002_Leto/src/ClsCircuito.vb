@@ -193,6 +193,7 @@ Public Class ClsCircuito
             TUB.Apri(cnn, IDimp, bServizio, bDistr, IDcirc, DR("IDtubo"))
             tubazioni.Add(TUB)
         Loop
+        DR.Close()
     End Sub
     Private Sub CreaTabella(ByRef cnn As OleDbConnection)
         Dim sCreate As String
