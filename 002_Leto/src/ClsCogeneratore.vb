@@ -607,13 +607,6 @@ Public Class ClsCogeneratore
         ' (0.726 + 0.667) ≈ 0.521, so AlphaQ ≈ 0.479. With both efficiencies at 0 there is no fuel to share.
         mAlphaW = If(mEtaEl + mEtaTer = 0, 0, (mEtaEl / mEtaElRef) / (mEtaEl / mEtaElRef + mEtaTer / mEtaTerRef))
         mAlphaQ = 1 - mAlphaW
-        If mQcgInTot = 0 Then
-            mFpNrenExp = 0
-            mFpRenExp = 0
-        Else
-            mFpNrenExp = mQelTot * mFpNren * mAlphaW / mQcgInTot
-            mFpRenExp = mQelTot * mFpRen * mAlphaW / mQcgInTot
-        End If
 
         For i = 1 To 12
             ' elettrica auto prodotta  usata per Qaux
@@ -650,6 +643,13 @@ Public Class ClsCogeneratore
             mQpRenTot += mQpRen(i)
             mQpNrenTot += mQpNren(i)
         Next
+        If mQcgInTot = 0 Then
+            mFpNrenExp = 0
+            mFpRenExp = 0
+        Else
+            mFpNrenExp = mQelTot * mFpNren * mAlphaW / mQcgInTot
+            mFpRenExp = mQelTot * mFpRen * mAlphaW / mQcgInTot
+        End If
         ' rendimento cogeneratore
         If mQinTot = 0 Then
             mEta = 0
@@ -702,7 +702,7 @@ Public Class ClsCogeneratore
             ' raised by one when the remaining load exceeds FCmin.
             mNrFunz(m) = CInt(mFC(m) * mNrUnit)
             If mNrFunz(m) >= mNrUnit Then mNrFunz(m) = mNrUnit - 1
-            If (mNrUnit * mQout(m) - mNrFunz(m) * mPhiPn) / mPhiPn > mFCmin Then
+            If (mNrUnit * mPhiPn * mFC(m) - mNrFunz(m) * mPhiPn) / mPhiPn > mFCmin Then
                 mNrFunz(m) += 1
             End If
             ' caso senza accumulo inerziale: inverno e mezze stagioni
