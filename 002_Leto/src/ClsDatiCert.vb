@@ -99,8 +99,10 @@ Public Class ClsDatiCert
         cmd.CommandText = "INSERT INTO datiCert (IDcert,indirEdif,tipoCert) VALUES (" & IDcert & ",'" & ZenvozoUtil.Apo2(indirEdif) & "'," & tipoCert & ")"
         cmd.ExecuteNonQuery()
 
-        cmd.CommandText = "UPDATE datiCert SET capEdif='" & ZenvozoUtil.Apo2(capEdif) & "' WHERE IDcert=" & IDcert
+        cmd.CommandText = "UPDATE datiCert SET capEdif='" & ZenvozoUtil.Apo2(capEdif) & "', nrCivico=? WHERE IDcert=" & IDcert
+        cmd.Parameters.AddWithValue("@nrCivico", If(nrCivico, ""))
         cmd.ExecuteNonQuery()
+        cmd.Parameters.Clear()
         cmd.CommandText = "UPDATE datiCert SET logo='" & ZenvozoUtil.Apo2(logo) & "' WHERE IDcert=" & IDcert
         cmd.ExecuteNonQuery()
         ' Dates are stored as text in the current culture's short date format, for example
