@@ -307,10 +307,12 @@ Public Class ClsDatiRel
                 Exit Sub
             End Try
         End Try
-        ' The Read result is not checked. Apri(DR) expects a current row.
-        DR.Read()
-        Apri(DR)
-        DR.Close()
+        ' Apri(DR) expects a current row, so it runs only when Read finds one.
+        Try
+            If DR.Read() Then Apri(DR)
+        Finally
+            DR.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -325,9 +327,11 @@ Public Class ClsDatiRel
             Exit Sub
         End Try
 
-        DR.Read()
-        Apri(DR)
-        DR.Close()
+        Try
+            If DR.Read() Then Apri(DR)
+        Finally
+            DR.Close()
+        End Try
     End Sub
 
     ''' <summary>
