@@ -207,7 +207,7 @@ Partial Public Class ClsEdificio
                             End If
                             'Accumula i termini
                             zona.phiExU(indMese) += BtrU * PhiexU
-                            Qex += zona.phiExU(indMese) * 0.024 * nGiorni
+                            Qex += BtrU * PhiexU * 0.024 * nGiorni
                         End If
                 End Select
             Next
@@ -255,7 +255,7 @@ Partial Public Class ClsEdificio
                             End If
                             'Accumula i termini
                             zona.phiExU(indMese) += BtrU * PhiexU
-                            Qex += zona.phiExU(indMese) * 0.024 * nGiorni
+                            Qex += BtrU * PhiexU * 0.024 * nGiorni
                         End If
                 End Select
             Next
@@ -315,6 +315,9 @@ Partial Public Class ClsEdificio
                     Hi = Strutt.Ht
 
                     If Hi > 0 Then
+                        IrrSolTra = 0
+                        Atra = 0
+                        AtraTot = 0
                         'Calcola l'irraggiamento convenzionale attraverso la partizione interna
                         'Lo calcola sommando gli irraggiamenti complessivi solari
                         'Quindi solo radiativi
@@ -383,12 +386,16 @@ Partial Public Class ClsEdificio
                         'Calcolo somma trasparente
                         SottrComp1 = 0
                         SottrComp2 = 0
+                        Atra = 0
+                        AtraTot = 0
+                        scambioRad = 0
+                        scambioRadZona = 0
                         For Each Wind As ClsFinestra In StruttU.finestre
                             For indR = 0 To 8
                                 SottrComp1 += irr(indR) * Wind.Ombre.Fsh(indR, indMese) * Wind.Asol(indR, indMese) * nGiorni
                                 If zoneU.Item(i).Tipo = TIPO_ZONA.ALTRA Then
                                     'Se zona in corrispondenza di edificio attiguo
-                                    AtraTot += Wind.AreaTot
+                                    If indR = 0 Then AtraTot += Wind.AreaTot
                                     Atra += Wind.Ombre.Fsh(indR, indMese) * Wind.Asol(indR, indMese)
                                 End If
                             Next
