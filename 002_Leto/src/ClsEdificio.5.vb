@@ -40,9 +40,9 @@ Partial Public Class ClsEdificio
                 ' District-heating and cogeneration generators are booked by QinTot, not by
                 ' UsoCombust.
                 If G.CatGen = 6 Then
-                    mUsoCombust(12) = G.QinTot  'Teleriscaldamento
+                    mUsoCombust(12) += G.QinTot  'Teleriscaldamento
                 ElseIf G.CatGen = 5 Then
-                    mUsoCombust(9) = G.QinTot   'Cogenerazione
+                    mUsoCombust(9) += G.QinTot   'Cogenerazione
                 Else
                     ' Slot 0 is filled only from the system electric balances, never from a
                     ' generator's fuel use.
@@ -62,7 +62,7 @@ Partial Public Class ClsEdificio
             For Each G As ClsGeneratore In impA.generazione.generatori
                 G.CalcUsoCombust()
                 If G.CatGen = 6 Then
-                    mUsoCombust(12) = G.QinTot  'Teleriscaldamento
+                    mUsoCombust(12) += G.QinTot  'Teleriscaldamento
                 ElseIf G.IndCombust <> 0 And G.CatGen <> 0 Then
                     mUsoCombust(G.IndCombust) += G.UsoCombust
                 End If
@@ -370,7 +370,7 @@ Partial Public Class ClsEdificio
                 ia.CalcQgnOut()
                 ia.CalcQin()
                 For Each auxw As ClsAuxDistr In ia.distrGener.auxW
-                    If auxw.bTipo = 1 And auxw.IndGen > 0 And auxw.IndGen < ia.generazione.generatori.Count Then
+                    If auxw.bTipo = 1 And auxw.IndGen > 0 And auxw.IndGen <= ia.generazione.generatori.Count Then
                         For i As Integer = 1 To 12
                             auxw.Qout(i) = ia.generazione.generatori(auxw.IndGen - 1).Qout(i)
                         Next
@@ -380,7 +380,7 @@ Partial Public Class ClsEdificio
                 Next
                 For Each G As ClsGeneratore In ia.generazione.generatori
                     If G.CatGen = 0 Then
-                        If G.IndGenH > 0 And G.IndImpH = n Then
+                        If G.IndGenH > 0 And (G.IndImpH = n Or (G.IndImpH = 0 And n = 1)) Then
                             If G.IndGenH <= impRisc(n - 1).generazione.generatori.Count Then
                                 With impRisc(n - 1).generazione.generatori(G.IndGenH - 1)
                                     For i As Integer = 1 To 12
