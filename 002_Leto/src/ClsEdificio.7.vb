@@ -29,7 +29,7 @@ Partial Public Class ClsEdificio
                 Emiss = Nothing
 
                 Dim rg As ClsRegolazione = imp.regol(i - 1)
-                If rg.Eta = 0.0 Then Exit For
+                If rg.Eta = 0.0 Then Continue For
 
                 'dati impianto
                 For j As Integer = 1 To 12
@@ -257,7 +257,7 @@ Partial Public Class ClsEdificio
         CalcQimpTotRif(TipoImpianto.iRaffrescamento)
         Dim nf As Integer = Fotovolt.Count
         For i As Integer = 1 To nf
-            CalcQelRif(1)
+            CalcQelRif(i)
         Next
 
         ' The on-site balance runs after the photovoltaic step. It subtracts each system's
