@@ -549,6 +549,9 @@ Partial Public Class ClsEdificio
                 ' per element of zoneU, in the same order.
                 Dim str As ClsStrutt = zona.struttInt(iz)
                 If str.Ht > 0 Then
+                    qTotPar = 0
+                    AolParete = 0
+                    FshAolParete = 0
                     For Each finestra As ClsFinestra In str.finestre
                         For iOrient = 0 To 8
                             qOmb = irr(iOrient) * finestra.Ombre.Fsh(iOrient, indMese) * finestra.AsolRif(iOrient, indMese) * nGiorni
@@ -640,6 +643,10 @@ Partial Public Class ClsEdificio
             If zoneU(iz).BsemplHU = 0 Then
                 str = zona.struttInt(iz)
                 If str.Ht > 0 Then
+                    areaTot = 0
+                    fshGl = 0
+                    qApLna = 0
+                    aolGl = 0
 
                     Dim strext As ClsStrutt = zoneU(iz).struttEst
 
@@ -654,7 +661,7 @@ Partial Public Class ClsEdificio
 
                             If zoneU(iz).Tipo = 2 Then
                                 '   Fattore di ombreggiatura generale
-                                areaTot += finestra.AreaTot
+                                If iOrient = 0 Then areaTot += finestra.AreaTot
                                 fshGl += finestra.Ombre.Fsh(iOrient, indMese) * finestra.AsolRif(iOrient, indMese)
                             End If
                         Next
@@ -1028,7 +1035,7 @@ Partial Public Class ClsEdificio
                 For iMese As Integer = 1 To 12
                     ' The year comes from the bAnnoRif field, since this method takes none.
                     imp.QoutRif(iMese) += zona.QCndImpRif(bAnnoRif, iMese)
-                    imp.QoutTotRif += imp.QoutRif(iMese)
+                    imp.QoutTotRif += zona.QCndImpRif(bAnnoRif, iMese)
                 Next
 
             End If
