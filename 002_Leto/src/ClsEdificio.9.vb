@@ -299,6 +299,7 @@ Partial Public Class ClsEdificio
             For mese = 1 To 12
                 .QinRif(mese) = 0.0
             Next
+            .QinTotRif = 0.0
             ' The reference ventilation months are filled only when the actual-condition total
             ' QinTot is positive. Otherwise they stay at zero.
             If .QinTot > 0.0 Then
