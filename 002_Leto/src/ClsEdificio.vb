@@ -73,19 +73,27 @@ Partial Public Class ClsEdificio
 
         cmd = New OleDbCommand("SELECT * FROM edificio", cnn)
         DR = cmd.ExecuteReader
-        DR.Read()
-        Apri(DR)
-        DR.Close()
+        Try
+            DR.Read()
+            Apri(DR)
+        Finally
+            DR.Close()
+        End Try
 
     End Sub
 
     Public Sub Apri(ByVal cnn As SQLiteConnection)
         Dim DR As SQLiteDataReader
 
-        DR = New SQLiteCommand("SELECT * FROM edificio", cnn).ExecuteReader
-        DR.Read()
-        Apri(DR)
-        DR.Close()
+        Using cmdL As New SQLiteCommand("SELECT * FROM edificio", cnn)
+            DR = cmdL.ExecuteReader
+            Try
+                DR.Read()
+                Apri(DR)
+            Finally
+                DR.Close()
+            End Try
+        End Using
 
     End Sub
 
@@ -157,7 +165,10 @@ Partial Public Class ClsEdificio
         tipoValA BYTE DEFAULT 0,
         anno INTEGER DEFAULT 0,
         bRif BYTE DEFAULT 0,
-        bMisInt BYTE DEFAULT 0)"
+        bMisInt BYTE DEFAULT 0,
+        destUso BYTE DEFAULT 0,
+        bCalc11300 BYTE DEFAULT 0,
+        bCalcCarichi BYTE DEFAULT 0)"
 
 
         cmd = New OleDbCommand(sSQL, cnn)
