@@ -32,6 +32,7 @@ Public Class ClsElemGraf 'utilizzata per i diagrammi del sistema di laterizio ar
 		elTmp.bTrasp = bTrasp
 		elTmp.U = U
 		elTmp.Spess = Spess
+		elTmp.BambConf = BambConf
 		elTmp.Colore = Colore
 		' With bPon False the copy keeps its own new, empty bridges.
 		If bPon = True Then
