@@ -61,7 +61,7 @@ Public Class ClsEmissione
         Catch ex As Exception
             ' A failing DELETE is taken to mean the table is missing, and the table is created
             ' before the INSERT.
-            CreaTabella(cnn)
+            CreaTabella(cnn, strTabella, strID)
         End Try
 
         ' Numbers pass through VirgPunto before going into the SQL text.
@@ -160,8 +160,8 @@ Public Class ClsEmissione
             CreaTabella(cnn)
         End Try
 
-        cmd.CommandText = "INSERT INTO emiss (ID, IDcat, bServizio, bRifl, indAux, Waux) VALUES (" _
-    & ID & ", " & IDcat & ", " & mBservizio & ", " & mBrifl & ",  " & mIndAux & ", " & VirgPunto(mWaux.ToString) & ")"
+        cmd.CommandText = "INSERT INTO emiss (ID, bServizio, bRifl, indAux, Waux) VALUES (" _
+    & ID & ", " & mBservizio & ", " & mBrifl & ",  " & mIndAux & ", " & VirgPunto(mWaux.ToString) & ")"
         cmd.ExecuteNonQuery()
 
         Try
@@ -341,9 +341,12 @@ Public Class ClsEmissione
         Dim DR As SQLite.SQLiteDataReader
 
         DR = cmd.ExecuteReader
-        DR.Read()
-        Apri(DR)
-        DR.Close()
+        Try
+            DR.Read()
+            Apri(DR)
+        Finally
+            DR.Close()
+        End Try
 
     End Sub
 
@@ -360,9 +363,12 @@ Public Class ClsEmissione
         Dim DR As OleDb.OleDbDataReader
 
         DR = cmd.ExecuteReader
-        DR.Read()
-        Apri(DR)
-        DR.Close()
+        Try
+            DR.Read()
+            Apri(DR)
+        Finally
+            DR.Close()
+        End Try
 
     End Sub
 
@@ -408,10 +414,10 @@ Public Class ClsEmissione
         End Try
 
     End Sub
-    Private Sub CreaTabella(ByRef cnn As OleDb.OleDbConnection)
+    Private Sub CreaTabella(ByRef cnn As OleDb.OleDbConnection, ByVal strTabella As String, ByVal strID As String)
 
-        Dim strCmd As String = "CREATE TABLE emiss (
-        IDimp INTEGER DEFAULT 0,
+        Dim strCmd As String = "CREATE TABLE " & strTabella & " (
+        " & strID & " INTEGER DEFAULT 0,
         IDzona INTEGER DEFAULT 0,
         bServizio TINYINT DEFAULT 0,
         
