@@ -20,7 +20,8 @@ Public Class ClsFabbAcs
         ' Each setter recalculates, so Vw is assigned last to overwrite whatever the earlier
         ' setters computed.
         Return New ClsFabbAcs With {.DestUso = mDestUso, .SubDest = mSubDest, .NrApp = mNrApp, .Nu = mNu, 
-                                    .Area = mArea, .Eps = mEps, .NdRec = mNdRec, .NdNrec = mNdNrec, .Nv = mNv, .Vw = mVw}
+                                    .Area = mArea, .BcalcNu = mBcalcNu, .AreaUI = mAreaUI,
+                                    .Eps = mEps, .NdRec = mNdRec, .NdNrec = mNdNrec, .Nv = mNv, .Vw = mVw}
     End Function
     Public Property Eps As Double
         Get
