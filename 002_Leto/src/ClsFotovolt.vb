@@ -247,6 +247,7 @@ Public Class ClsFotovolt
         Try
             dr = cmd.ExecuteReader
         Catch ex As Exception
+            dr = Nothing
         End Try
         If Not dr Is Nothing Then
             Dim i% = 0
@@ -259,6 +260,7 @@ Public Class ClsFotovolt
                 ' Panels are appended to the list, so this expects an instance with no panels yet.
                 pannelli.Add(pa)
             Loop
+            dr.Close()
         End If
 
         ' Totals are recomputed from the loaded panels, since QuotaAltriUsi was assigned to the
@@ -320,6 +322,7 @@ Public Class ClsFotovolt
         Try
             dr = cmd.ExecuteReader
         Catch ex As Exception
+            dr = Nothing
         End Try
         If Not dr Is Nothing Then
             Dim i% = 0
@@ -329,6 +332,7 @@ Public Class ClsFotovolt
                 pa.Apri(cnn, ID, i)
                 pannelli.Add(pa)
             Loop
+            dr.Close()
         End If
         Calcola()
     End Sub
