@@ -469,6 +469,7 @@ Public Class ClsGeneratore
             Else
                 mCO2(i) = (mQin(i) * mKco2 + mQaux(i) * modLeto.kCO2el) / 1000
             End If
+            mCO2tot += mCO2(i)
         Next
     End Sub
     Public Sub CalcUsoCombust()
@@ -635,7 +636,7 @@ Public Class ClsGeneratore
         End If
         ' Kco2 and the factors may have changed, so primary energy and CO2 are recomputed here.
         CalcQp()
-        CalcCO2()
+        CalcQHW()
     End Sub
 
     ''' <summary>
