@@ -393,8 +393,8 @@ Public Class ClsGenerazione
                     ' load of 100, it covers up to 60 and passes 40 on.
                     If gen.CatGen = 3 And i < generatori.Count Then
                         If gen.Qout(j) > q * mQout(j) Then
+                            qunsat(j) = gen.Qout(j) - q * mQout(j)
                             gen.Qout(j) = q * mQout(j)
-                            qunsat(j) = (1 - q) * mQout(j)
                         End If
                     End If
                     ' Flow and temperatures must be set before ImpostaCombi, CalcThetaW and
@@ -456,6 +456,7 @@ Public Class ClsGenerazione
             'suddivisione uguale (ma non in base alla quota dei pannelli FV)
             For Each gen2 In generatori
                 If mPhiPn = 0 Then
+                    q = 1
                     For j As Integer = 1 To 12
                         gen2.Qout(j) = mQout(j) / generatori.Count
                     Next
@@ -479,6 +480,7 @@ Public Class ClsGenerazione
                         gen2.Vavg(j) = q * mVavg(j) * gen2.PhiPn / mPhiPn
                     End If
                     gen2.ThetaWr(j) = mThetaWr(j)
+                    gen2.ThetaWf(j) = mThetaWf(j)
                 Next
                 If gen2.Bservizio = 2 Then 'H o C+H 
                     gen2.ImpostaCombi()
@@ -514,6 +516,10 @@ Public Class ClsGenerazione
 
             Next
             If generatori.Count = 0 Then
+                mQoutTot = 0
+                For j As Integer = 1 To 12
+                    mQoutTot += mQout(j)
+                Next
                 mQresTot = mQoutTot
             Else
                 mQresTot = 0
