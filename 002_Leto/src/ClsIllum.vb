@@ -384,10 +384,9 @@ Public Class ClsLocIllum
         Try
             cmd.ExecuteNonQuery()
         Catch ex As Exception
-            ' If locillum already exists, all of its rows are deleted, for every zone.
+            ' If locillum already exists, the error is passed on and no rows are deleted.
             If ex.Message Like "*already exists*" Then
-                cmd.CommandText = "DELETE FROM locIllum"
-                cmd.ExecuteNonQuery()
+                Throw
             End If
         End Try
         sql = "CREATE TABLE pzoneillum (
