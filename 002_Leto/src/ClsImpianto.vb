@@ -119,7 +119,7 @@ Public Class ClsImpianto
         End Select
 
         Dim H As Double = 16 / nCol
-        Dim Hstr As String = H.ToString("0.0")
+        Dim Hstr As String = H.ToString("0.0", System.Globalization.CultureInfo.InvariantCulture)
 
         tabella.AddColumn("1.0cm")
         For n As Integer = 1 To nCol
@@ -498,6 +498,7 @@ Public Class ClsImpianto
                 o.Apri(cnn, IDimp, nRegol)
                 regol.Add(o)
             Loop
+            myReader.Close()
             distrUtenza.Apri(cnn, IDimp)
             distrComune.Apri(cnn, IDimp)
             distrPrim.Apri(cnn, IDimp)
@@ -1701,7 +1702,7 @@ Public Class ClsImpianto
         Next
 
         For n As Integer = 1 To 12
-            mQel(n) += uta.QhumEl(n) + uta.Qaux(n)
+            mQel(n) += uta.QhumEl(n)
             ' Qnd counts as electricity only when Belettr is 1. Otherwise CalcQgnOut already added
             ' it to the generator output.
             If uta.Belettr = 1 Then
