@@ -75,7 +75,7 @@ Public Class ClsPannelloFV
             & ")"
             cmd.ExecuteNonQuery()
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
@@ -104,7 +104,7 @@ Public Class ClsPannelloFV
             cmd.ExecuteNonQuery()
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
@@ -141,6 +141,7 @@ Public Class ClsPannelloFV
 
                 End Try
             Loop
+            dr.Close()
 
             ' CalcIrr runs once the angles are loaded and before CalcE, which reads mQ.
             CalcIrr()
@@ -292,6 +293,7 @@ Public Class ClsPannelloFV
             CalcE()
 
         End If
+        dr.Close()
     End Sub
 
     Private Sub CreaTabella(ByRef cnn As OleDb.OleDbConnection)
