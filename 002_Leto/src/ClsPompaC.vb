@@ -92,13 +92,13 @@ Public Class ClsPompaC
             cmd.ExecuteNonQuery()
         Catch ex                            'per upgrade dati
             ' If the UPDATE fails, the EER and GUE columns are taken as missing. They are added,
-            ' every row is set to 0, and then this row is written from mEER.
+            ' every row is set to 0, and then this row is written from mEERrif.
             cmd.CommandText = "ALTER TABLE pompe ADD EER1 DOUBLE DEFAULT 0, EER2 DOUBLE DEFAULT 0, EER3 DOUBLE DEFAULT 0, EER4 DOUBLE DEFAULT 0, GUE DOUBLE DEFAULT 0"
             cmd.ExecuteNonQuery()
             cmd.CommandText = "UPDATE pompe SET EER1=0, EER2=0, EER3=0, EER4=0, GUE=0"
             cmd.ExecuteNonQuery()
 
-            cmd.CommandText = "UPDATE pompe SET EER1=" & ZenvozoUtil.VirgPunto(mEER(1).ToString) & ", " & "EER2=" & ZenvozoUtil.VirgPunto(mEER(2).ToString) & ", " & "EER3=" & ZenvozoUtil.VirgPunto(mEER(3).ToString) & ", " & "EER4=" & ZenvozoUtil.VirgPunto(mEER(4).ToString) & ", GUE=" & ZenvozoUtil.VirgPunto(mGUE.ToString) & " WHERE IDimp=" & IDimp & " AND ID=" & IDgen & " AND bServizio=3"
+            cmd.CommandText = "UPDATE pompe SET EER1=" & ZenvozoUtil.VirgPunto(mEERrif(1).ToString) & ", " & "EER2=" & ZenvozoUtil.VirgPunto(mEERrif(2).ToString) & ", " & "EER3=" & ZenvozoUtil.VirgPunto(mEERrif(3).ToString) & ", " & "EER4=" & ZenvozoUtil.VirgPunto(mEERrif(4).ToString) & ", GUE=" & ZenvozoUtil.VirgPunto(mGUE.ToString) & " WHERE IDimp=" & IDimp & " AND ID=" & IDgen & " AND bServizio=3"
             cmd.ExecuteNonQuery()
         End Try
 
@@ -169,7 +169,7 @@ Public Class ClsPompaC
         rs.Close()
         ' CalcEERrif needs EERrif(4) and IndElemOut from the row just read.
         Call SelTipoGen()
-        Call CalcEERrif()
+        If mIndElemOut > 0 Then Call CalcEERrif()
 
         If mIndElemOut = 2 Then
             mBcorrEta(3) = 1
@@ -294,12 +294,16 @@ Public Class ClsPompaC
             cmd.CommandText = "UPDATE pompe SET EER1=" & ZenvozoUtil.VirgPunto(mEERrif(1).ToString) & ", " & "EER2=" & ZenvozoUtil.VirgPunto(mEERrif(2).ToString) & ", " & "EER3=" & ZenvozoUtil.VirgPunto(mEERrif(3).ToString) & ", " & "EER4=" & ZenvozoUtil.VirgPunto(mEERrif(4).ToString) & ", GUE=" & ZenvozoUtil.VirgPunto(mGUE.ToString) & " WHERE IDimp=" & IDimp & " AND ID=" & IDgen & " AND bServizio=3"
             cmd.ExecuteNonQuery()
         Catch ex                            'per upgrade dati
-            cmd.CommandText = "ALTER TABLE pompe ADD EER1 DOUBLE DEFAULT 0, EER2 DOUBLE DEFAULT 0, EER3 DOUBLE DEFAULT 0, EER4 DOUBLE DEFAULT 0, GUE DOUBLE DEFAULT 0"
+            For i = 1 To 4
+                cmd.CommandText = "ALTER TABLE pompe ADD EER" & i & " DOUBLE DEFAULT 0"
+                cmd.ExecuteNonQuery()
+            Next
+            cmd.CommandText = "ALTER TABLE pompe ADD GUE DOUBLE DEFAULT 0"
             cmd.ExecuteNonQuery()
             cmd.CommandText = "UPDATE pompe SET EER1=0, EER2=0, EER3=0, EER4=0, GUE=0"
             cmd.ExecuteNonQuery()
 
-            cmd.CommandText = "UPDATE pompe SET EER1=" & ZenvozoUtil.VirgPunto(mEER(1).ToString) & ", " & "EER2=" & ZenvozoUtil.VirgPunto(mEER(2).ToString) & ", " & "EER3=" & ZenvozoUtil.VirgPunto(mEER(3).ToString) & ", " & "EER4=" & ZenvozoUtil.VirgPunto(mEER(4).ToString) & ", GUE=" & ZenvozoUtil.VirgPunto(mGUE.ToString) & " WHERE IDimp=" & IDimp & " AND ID=" & IDgen & " AND bServizio=3"
+            cmd.CommandText = "UPDATE pompe SET EER1=" & ZenvozoUtil.VirgPunto(mEERrif(1).ToString) & ", " & "EER2=" & ZenvozoUtil.VirgPunto(mEERrif(2).ToString) & ", " & "EER3=" & ZenvozoUtil.VirgPunto(mEERrif(3).ToString) & ", " & "EER4=" & ZenvozoUtil.VirgPunto(mEERrif(4).ToString) & ", GUE=" & ZenvozoUtil.VirgPunto(mGUE.ToString) & " WHERE IDimp=" & IDimp & " AND ID=" & IDgen & " AND bServizio=3"
             cmd.ExecuteNonQuery()
         End Try
 
@@ -360,7 +364,7 @@ Public Class ClsPompaC
         End If
         rs.Close()
         Call SelTipoGen()
-        Call CalcEERrif()
+        If mIndElemOut > 0 Then Call CalcEERrif()
 
         If mIndElemOut = 2 Then
             mBcorrEta(3) = 1
@@ -883,7 +887,7 @@ Public Class ClsPompaC
                     ' Storage sink rows are expected at every whole degree from 4 to 10. For
                     ' example, 6.3 is bracketed by Tout 6 and 7.
                     toutMin = Int(mThetaOut(Index))
-                    toutMax = Int(mThetaOut(Index)) + 1
+                    toutMax = Math.Min(Int(mThetaOut(Index)) + 1, 10)
                     str = str & " AND (Tout=" & toutMin & " OR Tout=" & toutMax & ")"
                 Case Else
                     str = str & " AND Tout=10"
