@@ -70,6 +70,7 @@ Partial Public Class ClsProgLeto
                 End Try
                 Application.DoEvents()
             End While
+            rec.Close()
         End If
         ' Runs only after every panel has been attached to its system.
         For Each fot As ClsFotovolt In edif.Fotovolt
