@@ -116,8 +116,7 @@ Public Class ClsRecuperatore
             oleCommand.ExecuteNonQuery()
         Catch ex As Exception
             If ex.Message Like "*already exists*" Then
-                oleCommand.CommandText = "DELETE FROM ponti"
-                oleCommand.ExecuteNonQuery()
+                Throw
             End If
         End Try
 
