@@ -294,4 +294,43 @@ Public Class ImpiantiTests
         Assert.Equal(imp.emiss(0).Eta < prima(0), imp.QpNrenTot > reg(1))
         Assert.Equal(qh, p.edif.zoneH(0).QHndFabbTot, 6)
     End Sub
+
+    ''' <summary>The boiler's CO2, as ModXML_ER exports it: the year's total is the sum of its months.</summary>
+    <Fact>
+    Public Sub Co2DelGeneratoreSullAnno()
+        Dim p = Progetto.Nuovo()
+        Progetto.Calcola(p)
+        Dim cald = p.edif.impRisc(0).generazione.generatori(0)
+        Assert.True(cald.CO2tot > 0, "CO2 " & cald.CO2tot)
+        Assert.Equal(Somma(Function(m) cald.CO2(m)), cald.CO2tot, 6)
+    End Sub
+
+    ''' <summary>FrmTeleRisc twice in the heating plant: the fuel use of the APE and the XML (UsoCombust 9) counts both substations.</summary>
+    <Fact>
+    Public Sub TeleriscaldamentoDaDueSottostazioni()
+        Dim p = Progetto.Nuovo()
+        Dim gen = p.edif.impRisc(0).generazione.generatori
+        gen.Clear()
+        For i = 1 To 2
+            Dim tr As New ClsTelerisc(0) With {.descr = "Rete " & i}
+            gen.Add(tr)
+            tr.PhiPn = 5
+            tr.PhiPnTot = 1000
+        Next
+        Progetto.Calcola(p)
+        p.edif.CalcUsoCombust()
+        Assert.True(gen(0).QinTot > 0)
+        Assert.Equal(gen(0).QinTot + gen(1).QinTot, p.edif.UsoCombust(9), 6)
+    End Sub
+
+    ''' <summary>FrmImpRiscUta with humidification: the unit's auxiliaries enter the plant's electricity once.</summary>
+    <Fact>
+    Public Sub AusiliariDellUtaContatiUnaVolta()
+        Dim p = Progetto.Nuovo()
+        Dim imp = p.edif.impRisc(0)
+        imp.uta.Bumid = 1 : imp.uta.Gh2o = 2 : imp.uta.Wdir = 3 : imp.uta.Wind = 1
+        Progetto.Calcola(p)
+        Assert.True(imp.uta.QauxTot > 0)
+        Assert.Equal(imp.QauxTot + Somma(Function(m) imp.uta.QhumEl(m)), imp.QelTot, 6)
+    End Sub
 End Class
