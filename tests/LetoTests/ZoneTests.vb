@@ -341,5 +341,39 @@ Public Class ZoneTests
             Assert.Equal(phiBE(0), .CarichiZo(1).PhiTiaBE, 6)
         End With
     End Sub
+
+    ''' <summary>FrmUte on a duplicated shop whose users come from its area (chkCalcNu): a new area reworks its hot water as it does the original's.</summary>
+    <Fact>
+    Public Sub AcquaCaldaDellaZonaDuplicata()
+        Dim p = Progetto.Nuovo()
+        p.edif.zoneH(0).DestUso = 10
+        p.edif.zoneH(0).fabbAcs.BcalcNu = 1
+        p.edif.DuplZonaH(0)
+        For Each z In p.edif.zoneH
+            z.AreaN = 150
+        Next
+        Assert.Equal(p.edif.zoneH(0).fabbAcs.Vw, p.edif.zoneH(1).fabbAcs.Vw, 6)
+    End Sub
+
+    ''' <summary>Two unheated rooms beside the zone (FrmZone, FrmOpache): each passes on its share of the outdoor exchange once.</summary>
+    <Fact>
+    Public Sub ScambioDaDueZoneNonRiscaldate()
+        Dim p = Progetto.Nuovo()
+        With p.edif
+            For i = 0 To 1
+                .AddZonaU()
+                Dim par = .ParProg(0).Clone, tetto = .ParProg(1).Clone
+                par.AreeOrient(0) = 10
+                tetto.AreeOrient(0) = 20
+                .zoneH(0).struttInt(i).pareti.Add(par)
+                .zoneU(i).struttEst.pareti.Add(tetto)
+            Next
+            Progetto.Calcola(p)
+            Dim qex = CDbl(GetType(ClsEdificio).GetMethod("CalcQex", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(p.edif, {0, 1, 31}))
+            Dim z = .zoneH(0)
+            Assert.NotEqual(0.0, z.phiExU(1))
+            Assert.Equal((z.struttEst.PhiExOp(1) + z.struttEst.PhiExW(1) + z.phiExU(1)) * 0.024 * 31, qex, 6)
+        End With
+    End Sub
 #End Region
 End Class
