@@ -47,4 +47,15 @@ Public Class RiaperturaTests
         Assert.True(p.edif.impRisc(0).regol(0).QlTot > 0)
         Assert.Equal(ep, Riapri("regolazione.leto").edif.EPtot, 6)
     End Sub
+
+    ''' <summary>FrmPompaC left before its sink is chosen (pozzoCd 0): the project opens again with its chiller.</summary>
+    <Fact>
+    Public Sub PompaSenzaPozzoRiaperta()
+        Dim p = Progetto.Nuovo()
+        p.edif.AggNuovoImp(3)
+        p.edif.zoneH(0).IDimpRaffr = 1
+        p.edif.impRaffr(0).generazione.generatori.Add(New ClsPompaC With {.descr = "Chiller"})
+        Dim g = Riapri("pompa.leto").edif.impRaffr(0).generazione.generatori
+        Assert.Equal("Chiller", g.Single.descr)
+    End Sub
 End Class
