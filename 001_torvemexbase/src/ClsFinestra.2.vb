@@ -790,6 +790,8 @@ Public Class ClsFinestra
             End If
             Oscur.Apri(cnn, ID)
             Scherm.Apri(cnn, ID)
+        Else
+            DR.Close()
         End If
     End Sub
 
@@ -820,6 +822,8 @@ Public Class ClsFinestra
             End If
             Oscur.Apri(cnn, ID)
             Scherm.Apri(cnn, ID)
+        Else
+            DRsq.Close()
         End If
     End Sub
 
@@ -935,7 +939,7 @@ Public Class ClsFinestra
                     FSavePrg2Arch.lblSalva.Text = String.Format("Elemento '{0}' già presente, sovrascrivere?", Descr)
                     FSavePrg2Arch.ShowDialog()
                     bSalva = FSavePrg2Arch.DR
-                    If bSalva < 0 Then Exit Sub
+                    If bSalva < 0 Then DR.Close() : Exit Sub
                 ElseIf bSalva = 0 Then
                     If MessageBox.Show(String.Format("Elemento '{0}' già presente, sovrascrivere?", Descr), _
                                         "Salva", MessageBoxButtons.YesNo, _
