@@ -1089,7 +1089,12 @@ Public Class ClsFinestra
             .AddWithValue("@Hg", Hg)
             .AddWithValue("@Hg2", Hg2)
         End With
-        cmd.ExecuteNonQuery() : trn.Commit()
+        Try
+            cmd.ExecuteNonQuery() : trn.Commit()
+        Catch
+            trn.Rollback()
+            Throw
+        End Try
         Telaio.Salva(cnn, ID)
         If BOpa < 2 Then Trasp.Salva(cnn, ID) : GiuntoTrasp.Salva(cnn, ID, 1, "finGiunti", 0)
         If BOpa > 0 Then Pann.Salva(cnn, "pannelli", "pannelliMat", ID, 0) : GiuntoPann.Salva(cnn, ID, 2, "finGiunti", 0)
