@@ -1037,6 +1037,14 @@ Public Class ClsFinestra
             cmd.CommandText = String.Format("UPDATE finestre SET indQ={0} WHERE ID={1}", IndQ, ID)
             cmd.ExecuteNonQuery()
         End Try
+        Try
+            cmd.CommandText = "UPDATE finestre SET Q=@Q WHERE ID=@ID"
+            cmd.Parameters.AddWithValue("@Q", Q)
+            cmd.Parameters.AddWithValue("@ID", ID)
+            cmd.ExecuteNonQuery()
+        Catch
+        End Try
+        cmd.Parameters.Clear()
 
         cmd.CommandText = String.Format( _
          "UPDATE finestre SET tipo={0},opa={1},Lw={2},Hw={3},Lg={4},Hg={5},Hg2={6} WHERE ID={7}", _
