@@ -630,7 +630,7 @@ Public Class ClsFinestra
         a = angSole / 90
         Fwdir = 1 - 0.25 / Q * a * a
         If a > 0 Then Fwdir += -8 * Math.Exp((5.2 + 0.7 * Q) * Math.Log(a)) + _
-        (7 + 0.25 / Q) * Math.Exp((5.26 + 0.06 * Trasp.NrVetri + (0.73 + 0.04 * Trasp.NrVetri)) * Q * Math.Log(a))
+        (7 + 0.25 / Q) * Math.Exp((5.26 + 0.06 * Trasp.NrVetri + (0.73 + 0.04 * Trasp.NrVetri) * Q) * Math.Log(a))
         If Fwdir < 0 Then Fwdir = 0
         ' At a = 0, Fwdir is 1, so Idiff 100 and Idir 300 give (80 + 300) / 400 = 0.95.
         Fw = (Fwdiff * Idiff + Fwdir * Idir) / (Idiff + Idir)
