@@ -1175,8 +1175,8 @@ Partial Public Class ClsFinestra
         Try
             cmd.ExecuteNonQuery()
         Catch ex As Exception
-            ' After a missing table is created or the rename is tried, the delete is retried; any
-            ' further error is swallowed.
+            ' After a missing table is created or the rename is tried, the delete is retried; if
+            ' that fails, the original error is raised.
             If ex.Message Like "*no such table*" Then
                 CreaTabella(cnn)
             Else
@@ -1186,11 +1186,11 @@ Partial Public Class ClsFinestra
                     cmd1.ExecuteNonQuery()
                     cmd.ExecuteNonQuery()
                 Catch
-                    'nulla, non è andata ma non mi interessa
+                    Throw ex
                 End Try
             End If
         End Try
-        ' Components are deleted regardless of BOpa, and even when the main delete failed.
+        ' Components are deleted regardless of BOpa.
         Telaio.Elimina(cnn, ID)
         Trasp.Elimina(cnn, ID)
         GiuntoTrasp.Elimina(cnn, ID, 1)
