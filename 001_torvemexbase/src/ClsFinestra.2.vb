@@ -1171,7 +1171,9 @@ Public Class ClsFinestra
                 Try
                     Dim c As New SQLiteCommand("ALTER TABLE finestre RENAME COLUMN IDfin TO ID", cnn) : c.ExecuteNonQuery()
                     cmd.ExecuteNonQuery()
-                Catch : End Try
+                Catch
+                    Throw ex
+                End Try
             End If
         End Try
         ' All parts are deleted whatever the BOpa value, so rows left by an earlier opacity
