@@ -23,7 +23,12 @@ Public Class ClsTelaio
                 .AddWithValue("@tipoMat", TipoMat)
                 .AddWithValue("@tipoDato", TipoDato)
             End With
-            .ExecuteNonQuery()
+            Try
+                .ExecuteNonQuery()
+            Catch
+                OleDbTrans.Rollback()
+                Throw
+            End Try
         End With
         OleDbTrans.Commit()
     End Sub
