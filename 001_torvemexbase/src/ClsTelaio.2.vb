@@ -176,6 +176,7 @@ Public Class ClsTelaio
                     cmdR.ExecuteNonQuery()
                     cmd.ExecuteNonQuery()
                 Catch
+                    Throw ex
                 End Try
             End If
         End Try
