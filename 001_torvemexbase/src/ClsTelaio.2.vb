@@ -43,6 +43,7 @@ Public Class ClsTelaio
             ' still named IDfin.
             If ex.Message Like "*no such table*" Then
                 CreaTabella(cnn)
+                cmd.ExecuteNonQuery()
             Else
                 'prima di aggiungere descr dovevo prima rinominare
                 Dim cmdR As New SQLite.SQLiteCommand("ALTER TABLE finTelai RENAME COLUMN IDfin TO ID", cnn)
