@@ -141,8 +141,8 @@ Public Class ClsTelaio
         If DR.HasRows Then
             DR.Read()
             Apri(DR)
-            DR.Close()
         End If
+        DR.Close()
     End Sub
     Public Sub Apri(cnn As SQLite.SQLiteConnection, ID As Integer)
         Dim cmd As New SQLite.SQLiteCommand()
@@ -159,8 +159,8 @@ Public Class ClsTelaio
         If DR.HasRows Then
             DR.Read()
             Apri(DR)
-            DR.Close()
         End If
+        DR.Close()
     End Sub
     Public Sub Elimina(cnn As SQLite.SQLiteConnection, ID As Integer)
         Dim cmd As New SQLite.SQLiteCommand($"DELETE FROM finTelai WHERE ID={ID}", cnn)
