@@ -512,10 +512,12 @@ Public Class ClsTrasp
         Try
             cmd.ExecuteNonQuery()
         Catch ex As Exception
-            ' A missing table is created here. Other errors try renaming an IDfin key column to ID
-            ' and repeat the insert; if the rename fails, the original error is raised.
+            ' A missing table is created and the insert repeated. Other errors try renaming an
+            ' IDfin key column to ID and repeat the insert; if the rename fails, the original error
+            ' is raised.
             If ex.Message Like "*no such table*" Then
                 CreaTabella(cnn)
+                cmd.ExecuteNonQuery()
             Else
                 Try
                     Call New SQLiteCommand("ALTER TABLE finTrasp RENAME COLUMN IDfin TO ID", cnn).ExecuteNonQuery()
