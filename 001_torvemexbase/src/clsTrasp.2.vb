@@ -772,12 +772,14 @@ Public Class ClsTrasp
         Dim cl As New ClsTrasp
         With cl
             .Descr = Descr
-            ' Fields are copied directly, so no events fire and both recompute flags start False.
-            ' mNrVetri is set first so the Vetro setter below sees the clone's pane count.
+            ' Fields are copied directly, so no events fire; a pending recompute of U or g stays
+            ' pending. mNrVetri is set first so the Vetro setter below sees the clone's pane count.
             .mNrVetri = mNrVetri
             .mIncl = mIncl
             .mU = mU
             .mGgln = mGgln
+            ._bCalcU = _bCalcU
+            ._bCalcG = _bCalcG
             .mArea = mArea
             .mIndSpess = mIndSpess
             .mIndEps = mIndEps
