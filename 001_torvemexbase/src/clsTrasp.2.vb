@@ -681,6 +681,8 @@ Public Class ClsTrasp
                 IntGas(CInt(dr("nr"))).Apri(dr)
             End While
             dr.Close()
+        Else
+            dr.Close()
         End If
     End Sub
 
@@ -727,6 +729,8 @@ Public Class ClsTrasp
             While dr.Read
                 IntGas(CInt(dr("nr"))).Apri(cnn, ID, CInt(dr("nr")))
             End While
+            dr.Close()
+        Else
             dr.Close()
         End If
     End Sub
