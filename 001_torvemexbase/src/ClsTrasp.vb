@@ -277,6 +277,8 @@ Public Class ClsTrasp
                 IntGas(DR("nr")).Apri(DR)
             End While
             DR.Close()
+        Else
+            DR.Close()
         End If
     End Sub
     ''' <summary>
@@ -329,6 +331,8 @@ Public Class ClsTrasp
             While DR.Read
                 IntGas(DR("nr")).Apri(cnn, ID, DR("nr"))
             End While
+            DR.Close()
+        Else
             DR.Close()
         End If
     End Sub
