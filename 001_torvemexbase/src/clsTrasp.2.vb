@@ -747,6 +747,7 @@ Public Class ClsTrasp
                     Call New SQLiteCommand("ALTER TABLE finTrasp RENAME COLUMN IDfin TO ID", cnn).ExecuteNonQuery()
                     cmd.ExecuteNonQuery()
                 Catch
+                    Throw ex
                 End Try
             End If
         End Try
