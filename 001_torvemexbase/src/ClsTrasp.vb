@@ -353,6 +353,7 @@ Public Class ClsTrasp
                     cmd3.ExecuteNonQuery()
                     Cmd.ExecuteNonQuery()
                 Catch
+                    Throw ex
                 End Try
             End If
         End Try
