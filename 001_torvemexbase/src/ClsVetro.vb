@@ -223,6 +223,7 @@ Public Class ClsVetro
                     cmdAlt.ExecuteNonQuery()
                     cmd.ExecuteNonQuery()
                 Catch
+                    Throw ex
                 End Try
             End If
         End Try
