@@ -226,7 +226,8 @@ Public Class ClsIntercGas
         Return New ClsIntercGas With {
             .IDgas = IDgas,
             .Spess = Spess,
-            .R = R
+            .R = R,
+            .Descr = Descr
         }
 
     End Function
