@@ -186,7 +186,8 @@ Public Class ClsOscur
         Return New ClsOscur With {
             .mTipoTapp = mTipoTapp,
             .mPerm = mPerm,
-            .mDeltaR = mDeltaR
+            .mDeltaR = mDeltaR,
+            .Fshut = Fshut
         }
     End Function
 
