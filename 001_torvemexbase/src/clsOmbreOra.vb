@@ -208,7 +208,7 @@ Public Class ClsOmbreOra
             giornoi = giornoi + 1
             'non considero giorni con rad = 0 (notte)
             If FshDir(giornoi, bov, bfi, bob) >= 0 Then
-                radDir = mClima.RadDir(mBeta, mGamma, i)
+                radDir = mClima.RadDir(mBeta, mGamma, giornoi)
                 Num = Num + FshDir(giornoi, bov, bfi, bob) * radDir
                 Den = Den + radDir
             End If
@@ -239,7 +239,7 @@ Public Class ClsOmbreOra
                 'non considero giorni con rad = 0 (notte)
                 giornoi = giornoi + 1
                 If FshDir(giornoi, 1, 1, 1) >= 0 Then
-                    radDir = mClima.RadDir(mBeta, mGamma, i)
+                    radDir = mClima.RadDir(mBeta, mGamma, giornoi)
                     Num = Num + FshDir(giornoi, 1, 1, 1) * radDir
                     Den = Den + radDir
                 End If
