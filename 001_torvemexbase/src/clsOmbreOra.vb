@@ -358,9 +358,10 @@ Public Class ClsOmbreOra
 
         Set(ByVal Value As Double)
             ' Every setter rebuilds the whole monthly table (12 months × 4 columns × 24 hours). Hw
-            ' and Lw do not refresh Ang, so angles that use them keep their old values until a
-            ' related length is set.
+            ' and Lw also refresh the angles measured from the window centre.
             mHw = Value
+            CalcAng(0)
+            CalcAng(1)
             CalcFshMedio()
 
         End Set
@@ -372,6 +373,8 @@ Public Class ClsOmbreOra
         End Get
         Set(ByVal Value As Double)
             mLw = Value
+            CalcAng(2)
+            CalcAng(3)
             CalcFshMedio()
 
         End Set
