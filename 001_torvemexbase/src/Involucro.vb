@@ -557,13 +557,14 @@ Public Class ClsOmbra
             AddHandler Ostacoli(o).ValueChanged, AddressOf Calcola
         Next
 
-        ' Factors start at 1, meaning no shading, until Calcola runs. FshAnno and FshGlRif stay 0
-        ' until they are computed.
+        ' Factors start at 1, meaning no shading, until Calcola runs.
         For i = 1 To 12
             mFsh(i) = 1
             mFshWith(i) = 1
             mFshGl(i) = 1
+            mFshGlRif(i) = 1
         Next
+        mFshAnno = 1
         mFshD = 1
 
         ' Shaded fractions come from the climate only for orientations 1-8, which requires
