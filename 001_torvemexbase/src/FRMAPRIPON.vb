@@ -46,7 +46,7 @@ Public Class FrmApriPon
         Dim lkp = ZenvozoStringhe.categoriePonti.ToLookup(Function(x) x.Value.Item1, Function(x) x.Key)
 
         For Each r As DataGridViewRow In GrdPon.Rows.Cast(Of DataGridViewRow).Where(Function(x) CBool(x.Cells("colChk").Value))
-            Dim iID As Integer = r.HeaderCell.Value
+            Dim iID As Integer = CInt(DirectCast(r.DataBoundItem, DataRowView).Row(0))
             Dim dataItem As DataRowView = TryCast(r.DataBoundItem, DataRowView)
             Dim key As String = lkp(dataItem.Row("catDescr").ToString).FirstOrDefault
             CallNewPonte?.Invoke(key).Elimina(ZenvozoIO.connUte, iID, "", "")
@@ -66,7 +66,7 @@ Public Class FrmApriPon
         For Each r As DataGridViewRow In GrdPon.Rows.Cast(Of DataGridViewRow).Where(Function(x) CBool(x.Cells("colChk").Value))
 
 
-            Dim iID As Integer = r.HeaderCell.Value
+            Dim iID As Integer = CInt(DirectCast(r.DataBoundItem, DataRowView).Row(0))
 
             Dim dataItem As DataRowView = TryCast(r.DataBoundItem, DataRowView)
             Dim key As String = lkp(dataItem.Row("catDescr").ToString).FirstOrDefault
@@ -154,8 +154,7 @@ Public Class FrmApriPon
         If dataItem IsNot Nothing Then
             Dim expected As String = dataItem.Row(0).ToString()
             If row.HeaderCell.Value Is Nothing OrElse row.HeaderCell.Value.ToString() <> expected Then
-                ' The header cell carries column 0 of the bound row, which the open and delete
-                ' loops read back as the record ID.
+                ' The header cell carries column 0 of the bound row, the record ID.
                 row.HeaderCell.Value = expected
             End If
         End If
