@@ -2243,7 +2243,7 @@ Public Class ClsClima
                 Return mUrel * 100
             End Get
             Set(value As Double)
-                If mUrel / 100 <> value / 100 Then
+                If mUrel <> value / 100 Then
                     mUrel = value / 100
                     Notify("Urel")
                 End If
@@ -2343,7 +2343,7 @@ Public Class ClsClima
                 Return mIrrDir * mGiorniMese
             End Get
             Set(value As Double)
-                If mIrrDir / mGiorniMese <> value / mGiorniMese Then
+                If mIrrDir <> value / mGiorniMese Then
                     mIrrDir = value / mGiorniMese
                     Notify("IrrDir")
                 End If
@@ -2354,7 +2354,7 @@ Public Class ClsClima
                 Return mIrrDiff * mGiorniMese
             End Get
             Set(value As Double)
-                If mIrrDiff / mGiorniMese <> value / mGiorniMese Then
+                If mIrrDiff <> value / mGiorniMese Then
                     mIrrDiff = value / mGiorniMese
                     Notify("IrrDiff")
                 End If
