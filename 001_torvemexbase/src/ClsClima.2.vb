@@ -527,13 +527,13 @@ Public Class ClsClima
     Public Overridable Sub SalvaUte(cnn As OleDbConnection)
         Dim trans As OleDbTransaction = cnn.BeginTransaction()
         Dim cmd As New OleDbCommand("", cnn, trans)
+        Try
         Dim dt As DataTable = ConnCliUte.GetOleDbSchemaTable(OleDbSchemaGuid.Columns, New Object() {Nothing, Nothing, "localita", "latSec"})
         ' When localita lacks latSec, both columns are added before the insert that names them.
         If dt Is Nothing OrElse dt.Rows.Count = 0 Then
             cmd.CommandText = "ALTER TABLE localita ADD latSec INTEGER DEFAULT 0, longSec INTEGER DEFAULT 0"
             cmd.ExecuteNonQuery()
         End If
-        Try
             cmd.CommandText = "INSERT INTO localita (IDloc, nome, latGr, latMin, latSec, longGr, longMin, longSec, alt, fuso) " &
                 "VALUES (@IDloc, @nome, @latGr, @latMin, @latSec, @longGr, @longMin, @longSec, @alt, @fuso)"
             ' Binding is by position; the parameter order must match the VALUES list.
