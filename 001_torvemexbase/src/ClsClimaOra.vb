@@ -797,16 +797,17 @@ Public Class ClsClimaOra
         Dim F2 As Double
 
         'The ratio of diffuse (the beam intensity measured on a plane normal to the Sun's rays) To direct contributions
-        Const k As Double = 1.014
+        Const k As Double = 1.041
         Const ih0 As Double = 1370
         Dim Am As Double
 
-        ' Sky clearness; with no diffuse it is forced to 999, which falls in the last brightness
-        ' bin. E.g. diffuse 100, beam normal 300, altitude 0.5 rad: (4 + 0.127)/1.127 ≈ 3.66.
+        ' Sky clearness, from the zenith angle; with no diffuse it is forced to 999, which falls in
+        ' the last brightness bin. E.g. diffuse 100, beam normal 300, altitude 0.5 rad (zenith
+        ' 1.07): (4 + 1.278)/2.278 ≈ 2.32.
         If mRadDiffHora(Index) = 0 Then
             Eps = 999
         Else
-            Eps = ((mRadDiffHora(Index) + mRadDirBora(Index)) / mRadDiffHora(Index) + k * Math.Pow(mAlphaS(Index), 3)) / (1 + k * Math.Pow(mAlphaS(Index), 3))
+            Eps = ((mRadDiffHora(Index) + mRadDirBora(Index)) / mRadDiffHora(Index) + k * Math.Pow(PI / 2 - mAlphaS(Index), 3)) / (1 + k * Math.Pow(PI / 2 - mAlphaS(Index), 3))
         End If
 
         Rect = Bright(Eps)
@@ -870,14 +871,14 @@ Public Class ClsClimaOra
         Dim F1 As Double
 
         'The ratio of diffuse (the beam intensity measured on a plane normal to the Sun's rays) To direct contributions
-        Const k As Double = 1.014
+        Const k As Double = 1.041
         Const ih0 As Double = 1370
         Dim Am As Double
 
         If mRadDiffHora(Index) = 0 Then
             Eps = 999
         Else
-            Eps = ((mRadDiffHora(Index) + mRadDirBora(Index)) / mRadDiffHora(Index) + k * Math.Pow(mAlphaS(Index), 3)) / (1 + k * Math.Pow(mAlphaS(Index), 3))
+            Eps = ((mRadDiffHora(Index) + mRadDirBora(Index)) / mRadDiffHora(Index) + k * Math.Pow(PI / 2 - mAlphaS(Index), 3)) / (1 + k * Math.Pow(PI / 2 - mAlphaS(Index), 3))
         End If
 
         Rect = Bright(Eps)
