@@ -1350,7 +1350,7 @@ Public Class ClsClimaOra
         }
 
         ' One entry per slot 0–17; columns become 1-based (+1) because Importa subtracts 1.
-        Dim datiImport() As (bSel As Boolean, col As Integer) = Enumerable.Range(0, 18).Select(Function(i) If(mapColonne.ContainsKey(i), (True, mapColonne(i) + 1), (False, 0))).ToArray
+        Dim datiImport() As (bSel As Boolean, col As Integer) = Enumerable.Range(0, 18).Select(Function(i) If(mapColonne.ContainsKey(i) AndAlso mapColonne(i) >= 0, (True, mapColonne(i) + 1), (False, 0))).ToArray
 
         ' Throwaway controls give Importa a progress target without showing a form.
         Importa(dt, 1, datiImport, New ProgressBar, New Label)
@@ -1422,7 +1422,7 @@ Public Class ClsClimaOra
            {16, colonne.IndexOf("WD10m")}
        }
 
-        Dim datiImport() As (bSel As Boolean, col As Integer) = Enumerable.Range(0, 18).Select(Function(i) If(mapColonne.ContainsKey(i), (True, mapColonne(i) + 1), (False, 0))).ToArray
+        Dim datiImport() As (bSel As Boolean, col As Integer) = Enumerable.Range(0, 18).Select(Function(i) If(mapColonne.ContainsKey(i) AndAlso mapColonne(i) >= 0, (True, mapColonne(i) + 1), (False, 0))).ToArray
 
         Importa(dt, 1, datiImport, New ProgressBar, New Label)
 
