@@ -1616,6 +1616,7 @@ Public Class ClsClimaOra
     Public Overrides Sub SalvaUte(cnn As OleDbConnection)
         Dim Trans As OleDbTransaction = cnn.BeginTransaction()
         Dim cmd As New OleDbCommand("", cnn, Trans)
+        Try
 
         ' Adds missing columns before the inserts so older databases accept them; names compare
         ' case-insensitively.
@@ -1634,7 +1635,7 @@ Public Class ClsClimaOra
         End If
 
 
-        Dim colDatiOrariEsistenti = ConnCliUte.GetOleDbSchemaTable(OleDbSchemaGuid.Columns, New Object() {Nothing, Nothing, "datiOrari", Nothing}).AsEnumerable().Select(Function(r) r.Field(Of String)("COLUMN_NAME")). _
+        Dim colDatiOrariEsistenti = cnn.GetOleDbSchemaTable(OleDbSchemaGuid.Columns, New Object() {Nothing, Nothing, "datiOrari", Nothing}).AsEnumerable().Select(Function(r) r.Field(Of String)("COLUMN_NAME")). _
             ToHashSet(StringComparer.OrdinalIgnoreCase)
         Dim colDatiOrari = New List(Of String)()
         If Not colDatiOrariEsistenti.Contains("orientVent") Then colDatiOrari.Add("orientVent DOUBLE DEFAULT 0")
@@ -1648,7 +1649,6 @@ Public Class ClsClimaOra
         End If
 
 
-        Try
             cmd.CommandText = "INSERT INTO localita (IDloc, nome, latGr, latMin, latSec, longGr, longMin, longSec, alt, fuso, zc) VALUES (@IDloc, @nome, @latGr, @latMin, @latSec, @longGr, @longMin, @longSec, @alt, @fuso, @zc)"
             cmd.Parameters.AddRange(New OleDbParameter() {
                                     New OleDbParameter("IDloc", ID),
