@@ -130,9 +130,9 @@ Public Class ClsClimaOra
 	End Sub
 
 	Public Sub CalcRadOrientamenti()
-		mRadDiffVora = CalcRadDiff(Math.PI / 2)
 		CalcRadDiffDir(False)
 		CalcRadDirBH(False)
+		mRadDiffVora = CalcRadDiff(Math.PI / 2)
 		For i = 1 To 8
 			CalcRadOrientamento(i)
 		Next
@@ -150,7 +150,8 @@ Public Class ClsClimaOra
 		If indOrient = 0 Then
 			Rad = CalcRadDir(0, 0)
 			For i = 0 To 8760
-				Rad(i) += mRadDiffHora(i)
+				' The horizontal diffuse already holds the circumsolar part added by CalcRadDir.
+				Rad(i) += mRadDiffHora(i) - If(mBnormaRad = 1, RadCircum(0, 0, i), 0)
 			Next
 		Else
 			If indOrient <= 4 Then
@@ -308,7 +309,9 @@ Public Class ClsClimaOra
 
 			Dim cmdSel As New OleDb.OleDbCommand("", cnn) With {.CommandText = "SELECT * FROM datiOrari WHERE sigla=? ORDER BY mese,giorno,ora"}
 			cmdSel.Parameters.AddWithValue("@sigla", Sigla)
-			Dim _Read As OleDb.OleDbDataReader = cmdSel.ExecuteReader
+			Dim _Read As OleDb.OleDbDataReader = Nothing
+			Try
+				_Read = cmdSel.ExecuteReader
 
 			Dim IndOra As Integer = 0
 			Do While _Read.Read
@@ -334,9 +337,10 @@ Public Class ClsClimaOra
 				mVventOra(IndOra) = CDbl(_Read.Item("vVent"))		'm/s
 				IndOra += 1
 			Loop
-			_Read.Close()
-
-			cnn.Close()
+			Finally
+				If _Read IsNot Nothing Then _Read.Close()
+				cnn.Close()
+			End Try
 
 			CalcPosSole()
 			' Orientations are recomputed only for standard locations; user data keeps the stored
@@ -988,7 +992,8 @@ Public Class ClsClimaOra
 						mEt(i) = 0.45 * (i - 359)
 				End Select
 
-				mEt(i) /= 60
+				' Minutes with the opposite sign to the other series, turned into hours with its sign.
+				mEt(i) /= -60
 			Next
 		Else
 			'Calcolo dell'equazione del tempo
@@ -1188,8 +1193,13 @@ Public Class ClsClimaOra
 			.AddWithValue("@longMin", LongMin)
 			.AddWithValue("@fuso", FusoOrario)
 		End With
-		cmdIns.ExecuteNonQuery()
-		trn.Commit()
+		Try
+			cmdIns.ExecuteNonQuery()
+			trn.Commit()
+		Catch
+			trn.Rollback()
+			Throw
+		End Try
 
 		If IndNorma < 0 Then
 			SalvaUte(cnn)
