@@ -1497,8 +1497,9 @@ Public Class ClsClimaOra
 	Public Overrides Sub SalvaUte(cnn As OleDbConnection)
 		Dim trn As OleDbTransaction = cnn.BeginTransaction()
 		Dim cmd As New OleDbCommand("", cnn, trn)
+		Try
 
-		Dim schema As DataTable = ConnCliUte.GetOleDbSchemaTable(OleDbSchemaGuid.Columns,
+		Dim schema As DataTable = cnn.GetOleDbSchemaTable(OleDbSchemaGuid.Columns,
 		New Object() {Nothing, Nothing, "localita", Nothing})
 
 		Dim colonneEsistenti = schema.AsEnumerable().Select(Function(r) r.Field(Of String)("COLUMN_NAME")).ToHashSet(StringComparer.OrdinalIgnoreCase)
@@ -1521,7 +1522,6 @@ Public Class ClsClimaOra
 			Next
 		End If
 
-		Try
 			cmd.CommandText = "INSERT INTO localita (IDloc, nome, latGr, latMin, latSec, longGr, longMin, longSec, " &
 	"alt, fuso) VALUES (@IDloc, @nome, @latGr, @latMin, @latSec, @longGr, @longMin, @longSec, @alt, @fuso)"
 			cmd.Parameters.AddRange(
@@ -1537,7 +1537,7 @@ Public Class ClsClimaOra
 		New OleDbParameter("fuso", mFusoOrario)})
 			cmd.ExecuteNonQuery()
 
-			schema = ConnCliUte.GetOleDbSchemaTable(OleDbSchemaGuid.Columns,
+			schema = cnn.GetOleDbSchemaTable(OleDbSchemaGuid.Columns,
 			New Object() {Nothing, Nothing, "datiOrari", "orientVent"})
 			If schema Is Nothing OrElse schema.Rows.Count = 0 Then
 				cmd.CommandText = "ALTER TABLE datiOrari ADD orientVent DOUBLE DEFAULT 0, pioggia DOUBLE DEFAULT 0"
