@@ -46,7 +46,7 @@ Public Class ClsAnagr
     Sub Apri(cnn As OleDbConnection)
         Dim myComm As OleDbCommand
         myComm = New OleDbCommand("SELECT * FROM anagr", cnn)
-        Dim myReader As OleDb.OleDbDataReader
+        Dim myReader As OleDb.OleDbDataReader = Nothing
 
         Try
             myReader = myComm.ExecuteReader()
@@ -61,6 +61,7 @@ Public Class ClsAnagr
 
             myReader.Close()
         Catch
+            If myReader IsNot Nothing Then myReader.Close()
         End Try
     End Sub
 
@@ -71,7 +72,7 @@ Public Class ClsAnagr
     Sub Apri(cnn As SQLite.SQLiteConnection)
         Dim myComm As SQLite.SQLiteCommand
         myComm = New SQLite.SQLiteCommand("SELECT * FROM anagr", cnn)
-        Dim myReader As SQLite.SQLiteDataReader
+        Dim myReader As SQLite.SQLiteDataReader = Nothing
 
         Try
             myReader = myComm.ExecuteReader()
@@ -86,6 +87,7 @@ Public Class ClsAnagr
 
             myReader.Close()
         Catch
+            If myReader IsNot Nothing Then myReader.Close()
         End Try
     End Sub
 
