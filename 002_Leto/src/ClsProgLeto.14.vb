@@ -296,12 +296,12 @@ Partial Public Class ClsProgLeto
                                ' Any failure reading the prog row is ignored, so the base-class
                                ' fields keep their current values when the table or row is absent.
                                Try
-                                   Dim myReader As OleDbDataReader = com.ExecuteReader()
+                                   Using myReader As OleDbDataReader = com.ExecuteReader()
                                    ' Only the first row of prog is read.
                                    myReader.Read()
 
                                    MyBase.Apri(myReader)
-                                   myReader.Close()
+                                   End Using
 
                                Catch e As Exception
                                End Try
