@@ -51,4 +51,67 @@ Public Class ClimaTests
         Assert.Equal(8.0 * (31 + 28 + 31 + 30 + 31 + 30 + 31), c.GG, 6)
         Assert.Equal("D", c.ZC)
     End Sub
+
+    <Fact>
+    Public Sub NormaDel94PrendeLaDiffusaDallaSuaRiga()
+        Dim c = Comune("TO", 2)
+        c.IndNorma = 0
+        ' irrMese (MJ/m² a day): orient 6 is the diffuse on the horizontal, the vertical ones follow
+        Dim cmd As New OleDb.OleDbCommand("SELECT m1 FROM irrMese WHERE ID=? AND orient=?", c.ConnCli)
+        cmd.Parameters.AddWithValue("@ID", 1)
+        cmd.Parameters.AddWithValue("@orient", 6)
+        Assert.Equal(31 * CDbl(cmd.ExecuteScalar) / 3.6, c.Mesi(1).IrrDiff, 6)
+    End Sub
+
+    ''' <summary>FrmImportaExcel with temperature (column A) and humidity in percent (column B), then the user locality opened again.</summary>
+    <Fact>
+    Public Sub ImportaMensileSalvaIValoriImportati()
+        Progetto.Avvia()
+        Dim c = Comune("TO", 2)
+        Dim dt As New DataTable
+        dt.Columns.Add("A")
+        dt.Columns.Add("B")
+        For m = 1 To 12
+            dt.Rows.Add((m + 0.5).ToString(New Globalization.CultureInfo("it-IT")), "60")
+        Next
+        Dim dati = Enumerable.Range(0, 15).Select(Function(i) (i = 0 OrElse i = 13, If(i = 0, 1, 2))).ToArray
+        Using d As New Dialoghi
+            c.Importa(dt, 1, dati, New Windows.Forms.ProgressBar, New Windows.Forms.Label)
+            Assert.Equal({"Importazione completata"}, d.Messaggi)
+        End Using
+        Dim u As New ClsClima
+        u.ID = c.ID
+        Assert.Equal((1.5, 60.0), (u.Mesi(1).Te, u.Mesi(1).Urel))
+        Assert.Equal(12.5, u.Mesi(12).Te, 6)
+    End Sub
+
+    <Fact>
+    Public Sub OrarioDiffusaSulleFacciateDallaDirettaDellaLocalita()
+        Dim c As New ClsClimaOra
+        c.Sigla = "TO"
+        Dim caricata = c.RadDiffVora.ToArray
+        c.CalcRadOrientamenti()
+        Assert.Equal(c.RadDiffVora, caricata)
+    End Sub
+
+    <Fact>
+    Public Sub OrarioTotaleOrizzontaleRicostruito()
+        Dim c As New ClsClimaOra
+        c.Sigla = "TO"
+        c.CalcRadOrientamento(0)
+        ' 30 June at noon: the direct on the horizontal plus the diffuse, which holds the circumsolar part
+        Dim h = 24 * 180 + 12
+        Assert.Equal(c.RadDirHora(h) + c.RadDiffHora(h), c(h, 0), 6)
+    End Sub
+
+    <Fact>
+    Public Sub OrarioLeDueSerieDannoLoStessoSole()
+        Dim c As New ClsClimaOra
+        c.Sigla = "TO"
+        ' 14 February at 9, when the equation of time is about a quarter of an hour
+        Dim h = 24 * 44 + 9
+        Dim alpha = c.AlphaS(h)
+        c.BnormaRad = 0
+        Assert.Equal(alpha, c.AlphaS(h), 0.01)
+    End Sub
 End Class
