@@ -226,6 +226,7 @@ Public Class ClsNodo
         Dim N As ClsNodo = New ClsNodo
         N.M = mM
         N.N = mN
+        If N.mat Is Nothing Then Return N
         For i = 0 To mM + 4
             For j = 0 To mN + 4
                 N.mat(i, j) = mat(i, j).Clone
@@ -258,6 +259,13 @@ Public Class ClsNodo
                         Next
                     Next
                 Else
+                    oldM = mat.GetUpperBound(0) - 4
+                    If mat.GetUpperBound(1) <> mN + 4 Then
+                        Dim newN As Integer = mN, newM As Integer = mM
+                        mN = mat.GetUpperBound(1) - 4 : mM = oldM
+                        Me.N = newN
+                        mM = newM
+                    End If
                     'cambia il numero di colonne
                     'N.B. nei cambiamenti di aree vetrate qualunque colonna (dimensione della vetrata) si cancella, non è detto che sia l'ultima (coincidente con l'area del gruppo di dispositivi)
                     Dim webo As ClsMateriale(,) = New ClsMateriale(oldM + 4, mN + 4) {}
@@ -318,6 +326,13 @@ Public Class ClsNodo
                         Next
                     Next
                 Else
+                    oldN = mat.GetUpperBound(1) - 4
+                    If mat.GetUpperBound(0) <> mM + 4 Then
+                        Dim newM As Integer = mM, newN As Integer = mN
+                        mM = mat.GetUpperBound(0) - 4 : mN = oldN
+                        Me.M = newM
+                        mN = newN
+                    End If
                     Dim webo As ClsMateriale(,) = New ClsMateriale(mM + 4, oldN + 4) {}
                     For i = 0 To mM + 4
                         For j = 0 To oldN + 4
