@@ -7,9 +7,6 @@ Public Class ClsCondInt
     Private mResInt As Double = 0.25
     Private mValMin As Double
     Private mValMax As Double
-    ''' <summary>
-    ''' ValMin and ValMax stay 0 until IndClass is assigned, even though the class defaults to 3.
-    ''' </summary>
     Private mIndClass As Byte = 3
     Private mUrFix As Double = 0.65
     Private mTfix As Double = 20
@@ -24,6 +21,9 @@ Public Class ClsCondInt
     Private mRicAria As Double = 0.3
     Private mVol As Double = 0
 
+    Public Sub New()
+        IndClass = mIndClass
+    End Sub
 
     Public Property Tfix() As Double
         Get
