@@ -713,6 +713,7 @@ Public Class ClsCondSup
         ' Ground data is handled only for exposures 2 and 3, under the same ID.
         If mBsupE = 2 Or mBsupE = 3 Then
             controTerra.Apri(cnn, ID, 0)
+            CalcFattTemp()
         End If
     End Sub
 
@@ -736,6 +737,7 @@ Public Class ClsCondSup
         CalcFattTemp()
         If mBsupE = 2 Or mBsupE = 3 Then
             controTerra.Apri(cnn, ID, 0)
+            CalcFattTemp()
         End If
     End Sub
 
