@@ -780,7 +780,7 @@ Public Class ClsTerra
         End Try
     End Sub
     ''' <summary>
-    ''' A failed insert is ignored, and the updates below still run against any existing row.
+    ''' A failed insert is passed on to the caller, so the updates below never run without the row.
     ''' </summary>
     Public Sub Salva(ByVal cnn As OleDb.OleDbConnection, ByVal ID As Integer, Optional ByVal IDterr As Integer = 0)
         Dim cmd As New OleDb.OleDbCommand("", cnn)
@@ -789,6 +789,7 @@ Public Class ClsTerra
             cmd.Parameters.AddWithValue("@descr", If(descr, ""))
             cmd.ExecuteNonQuery()
         Catch ex As Exception
+            Throw
         End Try
         cmd.Parameters.Clear()
         If mBvesp = 1 Then
