@@ -380,8 +380,8 @@ Public Class ClsTerra
                     End Select
                     elT.Apri(cnn, ID, IDterr, CInt(rst("tipoPar")))
                 End While
-                rst.Close()
             End If
+            rst.Close()
         Else
             Try
                 While rst.Read
@@ -425,8 +425,14 @@ Public Class ClsTerra
                     If CInt(rst("tipoPar")) = 3 Then
                         mTipoScherm = rst("tipoTerr")
                         mFw = rst("lambda")
-                        mVvent = rst("V")
-                        mEps = rst("eps")
+                        Try
+                            mVvent = rst("V")
+                        Catch
+                        End Try
+                        Try
+                            mEps = rst("eps")
+                        Catch
+                        End Try
                     End If
                     ' Without a bVesp column the tipo column is used; it is the same column
                     ' the query above matched against IDterr, so here IDterr also sets mBvesp.
@@ -449,6 +455,8 @@ Public Class ClsTerra
                     Muri(0).H = H2
                 End If
             Catch
+            Finally
+                If Not rst.IsClosed Then rst.Close()
             End Try
         End If
 
@@ -486,6 +494,7 @@ Public Class ClsTerra
             rst.Close()
         Catch
         Finally
+            If rst IsNot Nothing AndAlso Not rst.IsClosed Then rst.Close()
             sqlc.Dispose()
         End Try
     End Sub
@@ -581,8 +590,14 @@ Public Class ClsTerra
                     If CInt(rst("tipoPar")) = 3 Then
                         mTipoScherm = rst("tipoTerr")
                         mFw = rst("lambda")
-                        mVvent = rst("V")
-                        mEps = rst("eps")
+                        Try
+                            mVvent = rst("V")
+                        Catch
+                        End Try
+                        Try
+                            mEps = rst("eps")
+                        Catch
+                        End Try
                     End If
                     Try
                         mBvesp = rst("bVesp")
@@ -599,6 +614,8 @@ Public Class ClsTerra
                     Muri(0).H = H2
                 End If
             Catch
+            Finally
+                If Not rst.IsClosed Then rst.Close()
             End Try
         End If
 
