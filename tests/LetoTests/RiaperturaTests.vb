@@ -58,4 +58,14 @@ Public Class RiaperturaTests
         Dim g = Riapri("pompa.leto").edif.impRaffr(0).generazione.generatori
         Assert.Equal("Chiller", g.Single.descr)
     End Sub
+
+    ''' <summary>A wall against the ground as the workbook import files it (modIO GestisciControterra), named with an apostrophe.</summary>
+    <Fact>
+    Public Sub MuroControTerraRiapertoColSuoNome()
+        Dim p = Progetto.Nuovo()
+        Dim t As New ClsTerra(0) With {.descr = "Controterra 1"}
+        t.Muri(0).FromPar(Progetto.Muro("Muro dell'interrato", 0.08))
+        p.edif.zoneH(0).controterra.Add(t)
+        Assert.Equal("Muro dell'interrato", Riapri("controterra.leto").edif.zoneH(0).controterra(0).Muri(0).Descr)
+    End Sub
 End Class
