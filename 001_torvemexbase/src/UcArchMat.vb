@@ -202,7 +202,7 @@ Public Class UcArchMat
             Else
                 catElim = cat
             End If
-            IDmat = row.HeaderCell.Value
+            IDmat = CInt(DirectCast(row.DataBoundItem, DataRowView).Row("ID"))
             Dim cmd As New SQLite.SQLiteCommand("", ZenvozoIO.connUte)
             cmd.CommandText = "DELETE FROM materiali WHERE cat=@cat AND ID=@id"
             cmd.Parameters.AddWithValue("@cat", catElim)
@@ -316,7 +316,7 @@ Public Class UcArchMat
         Dim rowView As DataRowView = TryCast(row.DataBoundItem, DataRowView)
         If rowView IsNot Nothing Then
             Dim idVal As String = rowView.Row("ID").ToString()
-            ' The ID shown in the row header is what the click, open and delete handlers read
+            ' The ID shown in the row header is what the click and open handlers read
             ' back. It is written only when it differs.
             If row.HeaderCell.Value Is Nothing OrElse row.HeaderCell.Value.ToString() <> idVal Then
                 row.HeaderCell.Value = idVal
