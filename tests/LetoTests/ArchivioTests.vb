@@ -63,4 +63,22 @@ Public Class ArchivioTests
         Assert.Equal(3, q.materiali.Count)
         Assert.Equal(p.U, q.U, 6)
     End Sub
+
+    ''' <summary>FrmApriPar (FrmArchOpa, FrmParete Apri): select all, Elimina, with more walls than the list shows at once.</summary>
+    <Fact>
+    Public Sub SelezionaTuttoEliminaAncheLeParetiFuoriVista()
+        Progetto.Avvia()
+        For i = 1 To 40
+            Parete("Da eliminare " & i).Salva(ZenvozoIO.connUte, ZenvozoIO.Salva.Nessuna)
+        Next
+        Using d As New Dialoghi, f As New FrmApriPar With {.CallNewParete = Function() New ClsPareteLeto}
+            f.Show()
+            f.cboOrient.SelectedIndex = 1
+            f.txtFiltro.Text = "Da eliminare"
+            Windows.Forms.Application.DoEvents()
+            f.ChkSel.Checked = True
+            f.btnElim.PerformClick()
+        End Using
+        Assert.All(Enumerable.Range(1, 40), Sub(i) Assert.Empty(IDpar("Da eliminare " & i)))
+    End Sub
 End Class
