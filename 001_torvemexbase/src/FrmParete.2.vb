@@ -181,6 +181,7 @@ Public Class FrmParete
         ' replaced.
         rbtOrPar.Checked = True 'Chiama rbtOr_CheckedChanged e resetta CboLim
         Parete = CallNewParete?.Invoke()
+        TxtDescr.Text = Parete.Descr
         UcParete1.AggiornaDati()
     End Sub
 
