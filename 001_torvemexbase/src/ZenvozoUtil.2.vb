@@ -89,7 +89,7 @@ Public Module ZenvozoUtil
     Public Function DataToOra(dt As Date, DataIni As Date) As Integer
         Dim dd As TimeSpan = dt.Subtract(DataIni)
         Dim ore = (dt - DataIni).Hours
-        Return dd.Days * 24 + dt.Hour
+        Return dd.Days * 24 + dd.Hours
     End Function
     Public Function GiorniMese(index As Integer) As Integer
         If (index = 0) Then Return 0
