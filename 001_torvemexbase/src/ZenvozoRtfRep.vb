@@ -54,7 +54,7 @@ Public NotInheritable Class ZenvozoRtfRep
 
                 ' A width of zero or less keeps the image's own size. Because the aspect ratio is
                 ' locked, height follows the width, e.g. 8 gives "8cm".
-                If width > 0 Then objImg.Width = String.Format("{0}cm", width) ' set width of image
+                If width > 0 Then objImg.Width = String.Format(System.Globalization.CultureInfo.InvariantCulture, "{0}cm", width) ' set width of image
             End Using
         End If
     End Sub
