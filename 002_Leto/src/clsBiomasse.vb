@@ -34,13 +34,16 @@ Public Class ClsBiomasse
 
             ' Only the first matching row is read. With no row, the fields keep their earlier
             ' values.
-            If DR.HasRows Then
-                DR.Read()
-                mEtaBase = DR("etaBase")
-                mBaccInerz = DR("bSerbInerz")
-                mPhiPint = DR("PhiPint")
-            End If
-            DR.Close()
+            Try
+                If DR.HasRows Then
+                    DR.Read()
+                    mEtaBase = DR("etaBase")
+                    mBaccInerz = DR("bSerbInerz")
+                    mPhiPint = DR("PhiPint")
+                End If
+            Finally
+                DR.Close()
+            End Try
         End If
         ' CalcQin runs whatever mTipoCalc is.
         CalcQin()
@@ -65,13 +68,16 @@ Public Class ClsBiomasse
                 DR = cmd.ExecuteReader
             End Try
 
-            If DR.HasRows Then
-                DR.Read()
-                mEtaBase = DR("etaBase")
-                mBaccInerz = DR("bSerbInerz")
-                mPhiPint = DR("PhiPint")
-            End If
-            DR.Close()
+            Try
+                If DR.HasRows Then
+                    DR.Read()
+                    mEtaBase = DR("etaBase")
+                    mBaccInerz = DR("bSerbInerz")
+                    mPhiPint = DR("PhiPint")
+                End If
+            Finally
+                DR.Close()
+            End Try
         End If
         CalcQin()
     End Sub
@@ -283,8 +289,7 @@ Public Class ClsBiomasse
                 Case 3, 4, 6
                     mEtaBase = 0.75
             End Select
-            ' Only the quota is recalculated here. Efficiency is refreshed only when a setter that
-            ' calls CalcEta runs.
+            CalcEta()
             CalcQuota()
 
         End Set
