@@ -999,7 +999,8 @@ Public Class ClsCertificato
                     With Prog.edif.zoneH(i - 1)
                         ' A building with a single zone takes the full transport totals, once (with
                         ' the first item). Otherwise the share averages pMill and pPiano for the
-                        ' zone: 0.2 and 0.4 give 0.3.
+                        ' zone: 0.2 and 0.4 give 0.3. Each item counts with its share of the transport
+                        ' electricity.
                         If Prog.edif.zoneH.Count = 1 Then
                             If trasp IsNot Prog.edif.trasporti(0) Then Exit For
                             ' se edificio monozona prendo tutti i trasporti
@@ -1007,9 +1008,9 @@ Public Class ClsCertificato
                             mQPTren += Prog.edif.impTrasp.QpRenTot
                             mCO2T += Prog.edif.impTrasp.CO2tot
                         Else
-                            mQPTnren += Prog.edif.impTrasp.QpNrenTot * 0.5 * (trasp.pMill(i - 1) + trasp.pPiano(i - 1))
-                            mQPTren += Prog.edif.impTrasp.QpRenTot * 0.5 * (trasp.pMill(i - 1) + trasp.pPiano(i - 1))
-                            mCO2T += Prog.edif.impTrasp.CO2tot * 0.5 * (trasp.pMill(i - 1) + trasp.pPiano(i - 1))
+                            mQPTnren += Prog.edif.impTrasp.QpNrenTot * 0.5 * (trasp.pMill(i - 1) + trasp.pPiano(i - 1)) * trasp.QelTot / Prog.edif.impTrasp.QinTot
+                            mQPTren += Prog.edif.impTrasp.QpRenTot * 0.5 * (trasp.pMill(i - 1) + trasp.pPiano(i - 1)) * trasp.QelTot / Prog.edif.impTrasp.QinTot
+                            mCO2T += Prog.edif.impTrasp.CO2tot * 0.5 * (trasp.pMill(i - 1) + trasp.pPiano(i - 1)) * trasp.QelTot / Prog.edif.impTrasp.QinTot
                         End If
 
                     End With
