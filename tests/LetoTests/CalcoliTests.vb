@@ -46,6 +46,26 @@ Public Class CalcoliTests
         Assert.Equal(solo, p.edif.certEdif.EPTnren, 6)
     End Sub
 
+    ''' <summary>Impianti > Trasporto, two zones each ticked in FrmAscens: a second like lift doubles EPt, not quadruples it.</summary>
+    <Fact>
+    Public Sub TrasportoDiPiuZoneContatoUnaVolta()
+        Dim p = Progetto.Nuovo()
+        p.edif.AddZonaH()
+        p.edif.zoneH(1).DestUso = 1 : p.edif.zoneH(1).AreaN = 100 : p.edif.zoneH(1).VolN = 300 : p.edif.zoneH(1).AreaTot = 100
+        p.edif.zoneH(0).mill = 500 : p.edif.zoneH(1).mill = 500 : p.edif.zoneH(1).piano = 1
+        Dim ep As New List(Of Double)
+        For n = 1 To 2
+            Dim asc = Ascensore()
+            asc.bZona(0) = 1 : asc.bZona(1) = 1
+            p.edif.trasporti.Add(asc)
+            p.edif.CalcPtrasp(n)
+            Progetto.Calcola(p)
+            ep.Add(p.edif.certEdif.EPTnren)
+        Next
+        Assert.True(ep(0) > 0)
+        Assert.Equal(2 * ep(0), ep(1), 6)
+    End Sub
+
     ''' <summary>FrmFotovolt, "Altri impianti" with only transport above zero: ticking its row gives the field to transport.</summary>
     <Fact>
     Public Sub CampoFvAlTrasporto()
