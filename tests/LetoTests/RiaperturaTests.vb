@@ -36,6 +36,13 @@ Public Class RiaperturaTests
         Assert.Equal(espc, t(1).Espc, 9)
     End Sub
 
+    ''' <summary>The building's house number (the ER XML's NumeroCivico) as a project opened with one holds it.</summary>
+    <Fact>
+    Public Sub NumeroCivicoRiaperto()
+        Progetto.Nuovo().edif.certEdif.datiCert.nrCivico = "12"
+        Assert.Equal("12", Riapri("civico.leto").edif.certEdif.datiCert.nrCivico)
+    End Sub
+
     ''' <summary>A heating plant whose emission and regulation are left as made (0: regulation "Manuale").</summary>
     <Fact>
     Public Sub RegolazioneLasciataAZeroRiapertaUguale()
