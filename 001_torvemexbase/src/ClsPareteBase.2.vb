@@ -414,6 +414,7 @@ Public Class ClsPareteBase
                     frm.lblSalva.Text = String.Format("Elemento '{0}' già presente, sovrascrivere?", Descr)
                     frm.ShowDialog()
                     bSalva = frm.DR
+                    frm.Dispose()
                     frm = Nothing
                     If bSalva < 0 Then
                         DR.Close()
