@@ -158,7 +158,7 @@ Public NotInheritable Class ZenvozoDina
             End If
             ' A single day adds 24 hours for each earlier day of the month.
             ig.iIni += 24 * (indGiorno - 1)
-            ig.iFin = ig.iIni + 24
+            ig.iFin = ig.iIni + 23
         End If
         For i = 1 To 5
             ' scala is pixels per data unit. Equal limits would divide by zero, so 0 is stored
