@@ -42,8 +42,8 @@ Public Class ClsPareteTermica : Inherits ClsPareteBase : Implements ClsInvolucro
     ''' </summary>
     Protected mBvent As Byte
     ''' <summary>
-    ''' Total thickness of the layers before index mBvent. For example, mBvent = 2 adds layers 0 and
-    ''' 1.
+    ''' Total thickness of the layers before the cavity layer, index mBvent - 1. For example,
+    ''' mBvent = 2 adds layer 0.
     ''' </summary>
     Protected mSpessFuoriInterc As Double
     ''' <summary>
@@ -248,12 +248,12 @@ Public Class ClsPareteTermica : Inherits ClsPareteBase : Implements ClsInvolucro
         For Each dr As DataRow In dt.Rows
             Dim Orient As Integer = Convert.ToInt32(dr("orient"))
             Dim descrOrient As String
-            ' Only -2, -1 and 1 have their own labels. Orientation 0, or any other code, is
-            ' described as a roof slab.
+            ' Only -2, -1 and 1 or above have their own labels. Orientation 0, or any other code,
+            ' is described as a roof slab.
             Select Case Orient
                 Case -2 : descrOrient = "Solaio interno"
                 Case -1 : descrOrient = "Solaio pavimento"
-                Case 1 : descrOrient = "Parete verticale"
+                Case Is >= 1 : descrOrient = "Parete verticale"
                 Case Else : descrOrient = "Solaio copertura"
             End Select
             dr("orientDescr") = descrOrient
@@ -519,12 +519,13 @@ Public Class ClsPareteTermica : Inherits ClsPareteBase : Implements ClsInvolucro
                         mResEst += c.ResEst
                     Case 1
                         ' If CalcIntDebVent reports a negative first estimate, this layer becomes
-                        ' the restart point and the sums start again from its resDebVent pair.
+                        ' the restart point and the sums start again from the inner surface
+                        ' resistance plus its resDebVent pair.
                         ' Otherwise the layer's Res, already added above, is swapped for
                         ' resDebVent.
                         If CalcIntDebVent(Rses, rsies, c) Then mBvent = j
                         If mBvent = j Then
-                            mRes = c.resDebVent : mResEst = c.resDebVentEst
+                            mRes = mRsi + c.resDebVent : mResEst = mRsiEst + c.resDebVentEst
                         ElseIf mBvent < j Then
                             mRes += c.resDebVent - c.Res : mResEst += c.resDebVentEst - c.ResEst
                         End If
@@ -550,7 +551,7 @@ Public Class ClsPareteTermica : Inherits ClsPareteBase : Implements ClsInvolucro
         ' A zero resistance yields U = 0 rather than a division by zero.
         mU = If(mRes = 0, 0, 1 / mRes) : mUest = If(mResEst = 0, 0, 1 / mResEst)
         mSpessFuoriInterc = 0
-        For j = 0 To mBvent - 1
+        For j = 0 To mBvent - 2
             mSpessFuoriInterc += materiali(j).Spess
         Next
     End Sub
