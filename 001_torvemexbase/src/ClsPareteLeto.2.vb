@@ -297,7 +297,7 @@ Public Class ClsPareteLeto
     End Sub
     Public Overrides Sub Salva(ByVal cnn As OleDb.OleDbConnection, ByVal tabella As String, ByVal tabellaMat As String, ByVal ID As Integer, ByVal IDpar As Integer)
         MyBase.Salva(cnn, tabella, tabellaMat, ID, IDpar)
-        Dim cmd As New OleDb.OleDbCommand("", cnn)
+        Using cmd As New OleDb.OleDbCommand("", cnn)
         Try
             ' If the update fails, the column is assumed absent. It is added, every existing row
             ' is set to 0, and then this row gets its value. The inner Try keeps a failure there
@@ -428,10 +428,11 @@ Public Class ClsPareteLeto
             cmd.ExecuteNonQuery()
         End Try
         '*** Fine inserto modifica 08/05/08 
+        End Using
     End Sub
     Public Overrides Sub Salva(ByVal cnn As System.Data.SQLite.SQLiteConnection, ByVal tabella As String, ByVal tabellaMat As String, ByVal ID As Integer, ByVal IDpar As Integer)
         MyBase.Salva(cnn, tabella, tabellaMat, ID, IDpar)
-        Dim cmd As New SQLite.SQLiteCommand(cnn)
+        Using cmd As New SQLite.SQLiteCommand(cnn)
         Try
             ' The same per-column add-on-failure pattern as the OLE DB version, applied to the
             ' SQLite connection.
@@ -556,6 +557,7 @@ Public Class ClsPareteLeto
             cmd.ExecuteNonQuery()
         End Try
         '*** Fine inserto modifica 08/05/08 
+        End Using
     End Sub
     Public Overrides Sub SalvaOrient(ByVal cnn As OleDb.OleDbConnection, ByVal ID As Integer)
 
