@@ -629,9 +629,9 @@ Public Class UcParete
             picOverlay.Cursor = Cursors.Default
             Return
         End If
-        ' Orient > 0 draws layers side by side, so the insertion marker is a vertical line.
-        ' Otherwise layers are stacked and the line is horizontal.
-        picOverlay.Cursor = If(parete.Orient > 0, Cursors.VSplit, Cursors.HSplit)
+        ' Grafico drew the layers side by side when its orientation was above 0, so the insertion
+        ' marker is a vertical line. Otherwise layers are stacked and the line is horizontal.
+        picOverlay.Cursor = If(parete.mOrientGraf > 0, Cursors.VSplit, Cursors.HSplit)
 
         indEnd = parete.DropIndex(e.Location)
 
@@ -641,7 +641,7 @@ Public Class UcParete
             Using p As New Pen(Color.Red, 3)
                 Dim first = parete.stratiBounds.First
                 Dim last = parete.stratiBounds.Last
-                If parete.Orient > 0 Then
+                If parete.mOrientGraf > 0 Then
                     Dim xLine As Single
                     If indEnd = 0 Then
                         xLine = first.Left
@@ -653,12 +653,13 @@ Public Class UcParete
                     bg.DrawLine(p, xLine, first.Top, xLine, first.Bottom)
                 Else
                     Dim yLine As Single
+                    ' -1 stacks the layers from the bottom up, so a slot lies below its layer.
                     If indEnd = 0 Then
-                        yLine = first.Top
+                        yLine = If(parete.mOrientGraf = -1, first.Bottom, first.Top)
                     ElseIf indEnd < parete.stratiBounds.Count Then
-                        yLine = parete.stratiBounds(indEnd).Top
+                        yLine = If(parete.mOrientGraf = -1, parete.stratiBounds(indEnd).Bottom, parete.stratiBounds(indEnd).Top)
                     Else
-                        yLine = last.Bottom
+                        yLine = If(parete.mOrientGraf = -1, last.Top, last.Bottom)
                     End If
                     bg.DrawLine(p, first.Left, yLine, first.Right, yLine)
                 End If
