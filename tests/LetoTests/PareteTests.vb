@@ -36,4 +36,28 @@ Public Class PareteTests
         Assert.InRange(p.Yie, 0.0001, p.U)
         Assert.True(p.ChiInt > 0)
     End Sub
+
+    <Fact>
+    Public Sub IntercapedineDebolmenteVentilataCheRiparteConservaRsi()
+        Dim p As New ClsPareteTermica
+        p.materiali.Add(Strato("ISO", 0.1, 0.035, 30, 1450))
+        Dim cav As New ClsMateriale With {.cat = "INA", .areaVent = 1000}
+        cav.Spess = 0.05
+        cav.Vent = 1
+        p.materiali.Add(cav)
+        p.materiali.Add(Strato("MUR", 0.3, 0.5, 1200, 840))
+        p.Orient = 1
+        p.Calcola()
+        Assert.Equal(2, CInt(p.Bvent))
+        Assert.Equal(1 / (p.Rsi + cav.resDebVent + 0.3 / 0.5), p.U, 6)
+    End Sub
+
+    <Fact>
+    Public Sub TrascinamentoInUnPavimentoInserisceSopraLoStrato()
+        Dim p = Muro()
+        p.Orient = -1
+        p.Grafico()
+        Dim muratura = p.stratiBounds(1)
+        Assert.Equal(2, p.DropIndex(New Drawing.Point(CInt(muratura.X + 5), CInt(muratura.Top + 5))))
+    End Sub
 End Class
