@@ -81,4 +81,20 @@ Public Class ArchivioTests
         End Using
         Assert.All(Enumerable.Range(1, 40), Sub(i) Assert.Empty(IDpar("Da eliminare " & i)))
     End Sub
+
+    <Fact>
+    Public Sub StratoUtenteEIntercapedineConLarghezzaRiapertiUguali()
+        Dim p = Parete("Muro con intercapedine stretta")
+        p.materiali(1).bUte = 1
+        Dim cav As New ClsMateriale With {.cat = "INA", .Descr = "Intercapedine"}
+        cav.Spess = 0.05
+        cav.B = 0.05
+        p.materiali.Insert(2, cav)
+        p.Salva(ZenvozoIO.connUte, ZenvozoIO.Salva.Nessuna)
+
+        Dim q As New ClsPareteLeto
+        q.Apri(ZenvozoIO.connUte, "pareti", "paretiMat", 0, IDpar(p.Descr).Single)
+        Assert.Equal(1, CInt(q.materiali(1).bUte))
+        Assert.Equal(cav.Res, q.materiali(2).Res, 6)
+    End Sub
 End Class
