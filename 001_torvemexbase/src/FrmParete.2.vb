@@ -146,8 +146,9 @@ Public Class FrmParete
                     End If
             End Select
         End With
-        ' Removing the selected item leaves no selection, so fall back to the first item.
-        If cboLim.SelectedIndex = -1 Then cboLim.SelectedIndex = 0
+        ' With no selection (first shown, or the selected item removed), select the element's
+        ' boundary if this orientation offers it, else the first item.
+        If cboLim.SelectedIndex = -1 Then cboLim.SelectedIndex = If(Parete.Bint < cboLim.Items.Count, Parete.Bint, 0)
         For Each mat In Parete.materiali
             ' Air-gap layers take the orientation of the element.
             If mat.cat = "INA" Then mat.Orient = Parete.Orient

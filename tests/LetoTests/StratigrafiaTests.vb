@@ -47,6 +47,19 @@ Public Class StratigrafiaTests
         End Using
     End Sub
 
+    ''' <summary>A floor over a crawl space opened again keeps its boundary.</summary>
+    <Fact>
+    Public Sub RiapreUnPavimentoSuVespaioAerato()
+        Progetto.Nuovo()
+        Dim p = Progetto.Muro("Pavimento", 0.08)
+        p.Orient = -1
+        p.Bint = 3
+        Using f = Apri(p)
+            Assert.Equal(3, f.cboLim.SelectedIndex)
+            Assert.Equal(3, f.Parete.Bint)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SpostaGiuDallaPrimaRiga()
         Progetto.Nuovo()
