@@ -1765,7 +1765,6 @@ Public Class ClsClimaOra
                     ' Older databases may lack these columns or hold empty values, read as 0.
                     mOrientVentOra(i) = If(namCol.Contains("orientVent") AndAlso Not IsDBNull(rdr("orientVent")), CDbl(rdr("orientVent")), 0)
                     mPioggiaOra(i) = If(namCol.Contains("pioggia") AndAlso Not IsDBNull(rdr("pioggia")), CDbl(rdr("pioggia")), 0)
-                    If namCol.Contains("tSky") Then Mesi(i).Tsky = If(IsDBNull(rdr("tSky")), 0, CDbl(rdr("tSky")))
                 End With
                 i += 1
             End While

@@ -114,4 +114,20 @@ Public Class ClimaTests
         c.BnormaRad = 0
         Assert.Equal(alpha, c.AlphaS(h), 0.01)
     End Sub
+
+    ''' <summary>An hourly location stored in the user archive as the yearly import stores it (SalvaDatiImport), then picked again from FrmClima's list.</summary>
+    <Fact>
+    Public Sub OrarioUtenteSalvatoSiRiapre()
+        Progetto.Avvia()
+        Dim c As New ClsClimaOra
+        c.Sigla = "TO"
+        Using d As New Dialoghi
+            c.SalvaDatiImport(New Windows.Forms.ProgressBar, New Windows.Forms.Label)
+            Assert.Equal({"Importazione completata"}, d.Messaggi)
+        End Using
+        Dim u As New ClsClimaOra
+        u.ID = c.ID
+        Dim h = 24 * 180 + 12
+        Assert.Equal(c.RadDirHora(h), u.RadDirHora(h), 6)
+    End Sub
 End Class
