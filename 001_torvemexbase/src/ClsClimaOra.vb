@@ -1273,11 +1273,11 @@ Public Class ClsClimaOra
     End Function
 
     Public Overrides Sub Salva(ByVal cnn As OleDbConnection)
-        ' cnn must be open. The edificio row is committed before SalvaUte opens its own
+        ' cnn must be open. The clima row is committed before SalvaUte opens its own
         ' transaction, so a rollback there leaves this row. Hourly data are written only when
         ' IndNorma < 0.
         Dim Trans As OleDbTransaction = cnn.BeginTransaction()
-        Dim cmd As New OleDbCommand("", cnn, Trans) With {.CommandText = "INSERT INTO edificio (IDcomune, alt, sigla, siglaRif, indNorma, indGG, latGr, latMin, longGr, longMin, fuso) VALUES (@IDcomune, @alt, @sigla, @siglaRif, @indNorma, @indGG, @latGr, @latMin, @longGr, @longMin, @fuso)"}
+        Dim cmd As New OleDbCommand("", cnn, Trans) With {.CommandText = "INSERT INTO clima (IDcom, alt, sigla, siglaRif, indNorma, indGG, latGr, latMin, longGr, longMin, fuso) VALUES (@IDcomune, @alt, @sigla, @siglaRif, @indNorma, @indGG, @latGr, @latMin, @longGr, @longMin, @fuso)"}
         With cmd.Parameters
             .AddWithValue("@IDcomune", ID)
             .AddWithValue("@alt", Alt)

@@ -75,4 +75,19 @@ Public Class RiaperturaTests
         p.edif.zoneH(0).controterra.Add(t)
         Assert.Equal("Muro dell'interrato", Riapri("controterra.leto").edif.zoneH(0).controterra(0).Muri(0).Descr)
     End Sub
+
+    ''' <summary>FrmClima's Importa > Anno: an hourly user location. The project saves with no error and opens again with its zone.</summary>
+    <Fact>
+    Public Sub ClimaOrarioRiapertoConLaZona()
+        Dim p = Progetto.Nuovo()
+        p.ApriClima(True)
+        p.Clima.Comune = "Località oraria"
+        modIO.sFile = IO.Path.Combine(Avvio.Cartella, "orario.leto")
+        Using d As New Dialoghi
+            d.Attendi(modIO.SalvaProgLeto())
+            Assert.Equal({"Salvataggio completato"}, d.Messaggi)
+            d.Attendi(modIO.ApriProgLeto())
+        End Using
+        Assert.Single(modLeto.Prog.edif.zoneH)
+    End Sub
 End Class
