@@ -9,6 +9,9 @@ out=tests/LetoTests/bin/Debug/net48
 export MONO_IOMAP=all
 # a fresh user folder (Documents) for each run: a new installation in its demo days
 export HOME=$(mktemp -d)
+# and a temp folder of its own: the program keeps fixed names there (temp.leto while saving), which
+# another test run on the same machine would otherwise overwrite under this one
+export TMPDIR=$(mktemp -d)
 set +e
 xvfb-run -a -s "-screen 0 1920x1200x24" mono "$runner" "$out/LetoTests.dll" -noshadow -parallel none -xml "$out/results.xml"
 rc=$?
