@@ -1,4 +1,5 @@
 Imports torvemex.base
+Imports Xunit
 
 ''' <summary>
 ''' What the program does at its start, once per test run: the databases (ZenvozoIO.ImpostaDB) in a
@@ -13,11 +14,15 @@ Friend Module Avvio
         If giorni > 0 Then Return
         IO.Directory.CreateDirectory(Cartella)
         Leto.My.MyApplication.ImpostaCultura()
-        ZenvozoIO.ImpostaDB()
-        ' Mono takes the home folder once, at start: the user archive is opened again in Cartella
-        ZenvozoIO.connUte.Close()
-        ZenvozoIO.percorsoDb = Cartella
-        ZenvozoIO.ApriConnUte()
+        ' a message box at the start (a data file missing while a build makes them again) fails the tests instead of waiting
+        Using d As New Dialoghi
+            ZenvozoIO.ImpostaDB()
+            ' Mono takes the home folder once, at start: the user archive is opened again in Cartella
+            ZenvozoIO.connUte.Close()
+            ZenvozoIO.percorsoDb = Cartella
+            ZenvozoIO.ApriConnUte()
+            Assert.Empty(d.Messaggi)
+        End Using
         giorni = ZenvozoAttiv.VerifAttiv()
         If giorni <= 0 Then Throw New InvalidOperationException("licence check refused: " & giorni)
     End Sub
