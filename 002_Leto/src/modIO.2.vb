@@ -1254,7 +1254,7 @@ Module modIO
         Try
             ' SQLite database files begin with the text "SQLite format 3", so the first line tells
             ' the two formats apart. Anything else is opened as an Access database through OleDb.
-            If New System.IO.StreamReader(sFile).ReadLine.StartsWith("SQLite") Then
+            If System.IO.File.ReadLines(sFile).First.StartsWith("SQLite") Then
                 Using dbProgLeto = New System.Data.SQLite.SQLiteConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.sqlite, sFile, ""))
                     Prog = Await Leto.Prog.ApriAsync(dbProgLeto)
                 End Using

@@ -1266,7 +1266,7 @@ Module modIO
 
             ' SQLite database files begin with the header text "SQLite format 3", so the first
             ' line tells SQLite from Access files.
-            If New StreamReader(sFile).ReadLine.StartsWith("SQLite") Then
+            If System.IO.File.ReadLines(sFile).First.StartsWith("SQLite") Then
                 Using conn = New SQLiteConnection(StringaConn(TipoConn.SQlite, sFile, ""))
                     ' ApriAsync returns the project that replaces Prog.
                     Prog = Await Prog.ApriAsync(conn)
