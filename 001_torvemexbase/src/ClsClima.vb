@@ -95,7 +95,7 @@ Public Class ClsClima
 
     Private mConnCli As OleDbConnection
     Private mConnCliUte As OleDbConnection
-    Private mSalvaUteOk As Boolean = True
+    Protected mSalvaUteOk As Boolean = True
     Public Event ApriClima As Action(Of Boolean)
     'Variabili per il calcolo
     Private mLatGrProv1 As Integer

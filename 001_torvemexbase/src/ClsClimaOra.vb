@@ -1586,11 +1586,9 @@ Public Class ClsClimaOra
             mID = CInt(cmd.ExecuteScalar()) + 1
             mComune = univoName
 
+            mSalvaUteOk = True
             SalvaUte(ConnCliUte)
-            ' SalvaUte reports its own error; a rolled-back location ends the import here.
-            cmd.CommandText = "SELECT COUNT(*) FROM localita WHERE IDloc=?"
-            cmd.Parameters.AddWithValue("@IDloc", mID)
-            If CInt(cmd.ExecuteScalar()) = 0 Then Exit Sub
+            If Not mSalvaUteOk Then Exit Sub
 
             prg.Value = 0
             prg.Maximum = 8760
@@ -1731,6 +1729,7 @@ Public Class ClsClimaOra
         Catch ex As Exception
             ' Any failure rolls back both the localita row and the hourly rows.
             Trans.Rollback()
+            mSalvaUteOk = False
             MessageBox.Show($"Errore nel salvataggio dati: {ex.Message}", "!", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
