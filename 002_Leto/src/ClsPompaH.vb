@@ -70,7 +70,7 @@ Public Class ClsPompaH
         cmd.ExecuteNonQuery()
 
         'Output
-        cmd.CommandText = "DELETE FROM pompeThetaInOut WHERE IDimp=" & IDimp & " AND ID=" & IDgen & " AND bServizio=" & Bservizio
+        cmd.CommandText = "DELETE FROM pompeThetaInOut WHERE IDimp=" & IDimp & " AND IDgen=" & IDgen & " AND bServizio=" & Bservizio
         Try
             cmd.ExecuteNonQuery()
         Catch ex As Exception
@@ -199,7 +199,7 @@ Public Class ClsPompaH
         cmd.ExecuteNonQuery()
 
         'Output
-        cmd.CommandText = "DELETE FROM pompeThetaInOut WHERE IDimp=" & IDimp & " AND ID=" & IDgen & " AND bServizio=" & Bservizio
+        cmd.CommandText = "DELETE FROM pompeThetaInOut WHERE IDimp=" & IDimp & " AND IDgen=" & IDgen & " AND bServizio=" & Bservizio
         Try
             cmd.ExecuteNonQuery()
         Catch ex As Exception
@@ -664,6 +664,7 @@ Public Class ClsPompaH
                 CrF.Add(CDbl(rd("CR")))
                 fCop.Add(CDbl(rd("Fcop")))
             Loop
+            rd.Close()
         Catch ex As Exception
 
         End Try
@@ -1011,9 +1012,9 @@ Public Class ClsPompaH
                     mQaux(i) = xr(1) + DentroRegimazione(1)
                     mQelettr(i) = xr(2) + DentroRegimazione(2)
                     mQres(i) = xr(3) + DentroRegimazione(3)
-                    mCR(i) = (xr(4) * (24 * ZenvozoUtil.GiorniMese(i) - DentroRegimazione(7)) + DentroRegimazione(4) * DentroRegimazione(7)) / (24 * ZenvozoUtil.GiorniMese(i))
-                    mCOP(i) = (xr(5) * (24 * ZenvozoUtil.GiorniMese(i) - DentroRegimazione(7)) + DentroRegimazione(5) * DentroRegimazione(7)) / (24 * ZenvozoUtil.GiorniMese(i))
-                    mPhi(i) = (xr(6) * (24 * ZenvozoUtil.GiorniMese(i) - DentroRegimazione(7)) + DentroRegimazione(6) * DentroRegimazione(7)) / (24 * ZenvozoUtil.GiorniMese(i))
+                    mCR(i) = (xr(4) * (24 * Prog.Clima.Risc(i) - DentroRegimazione(7)) + DentroRegimazione(4) * DentroRegimazione(7)) / (24 * ZenvozoUtil.GiorniMese(i))
+                    mCOP(i) = (xr(5) * (24 * Prog.Clima.Risc(i) - DentroRegimazione(7)) + DentroRegimazione(5) * DentroRegimazione(7)) / (24 * ZenvozoUtil.GiorniMese(i))
+                    mPhi(i) = (xr(6) * (24 * Prog.Clima.Risc(i) - DentroRegimazione(7)) + DentroRegimazione(6) * DentroRegimazione(7)) / (24 * ZenvozoUtil.GiorniMese(i))
                 Else
                     If mBservizio = 1 Then
                         ' Water service runs over all hours of the month; heating runs only over
@@ -1216,8 +1217,8 @@ Public Class ClsPompaH
                     Qin = Phi * t / COP
                 End If
                 If mTipoGen = 3 Then
-                    Qaux = mWaux * t * Phi
-                    Qsuppl = mWsuppl * t * Phi
+                    Qaux = 0.01 * mWaux * t * Phi
+                    Qsuppl = 0.01 * mWsuppl * t * Phi
                 Else
                     Qaux = mWaux * t
                 End If
