@@ -57,9 +57,9 @@ Partial Public Class ClsProgLeto
 
                End Try
                If .IDnonRisc > 0 Then
-                  ' IDnonRisc counts from 1, so zone 3 reads zoneU(2). Values that are not below
+                  ' IDnonRisc counts from 1, so zone 3 reads zoneU(2). Values above
                   ' zoneU.Count are reset to 0 and take no Btr.
-                  If .IDnonRisc < edif.zoneU.Count Then
+                  If .IDnonRisc <= edif.zoneU.Count Then
                      ' Btr must be computed before it is copied, or a stale value would be taken.
                      edif.CalcBtr(.IDnonRisc - 1)
                      .Btr = edif.zoneU(.IDnonRisc - 1).Btr
@@ -169,12 +169,13 @@ Partial Public Class ClsProgLeto
                               " And bServizio=" & bServizio & " And bAria=" & circ.Baria, cnn)
                   Dim db1 As SQLiteDataReader
                   db1 = .ExecuteReader
-                  db1.Read()
-                  For i As Integer = 1 To 12
-                     ' Column ordinals 6 to 17 hold months 1 to 12, so ThetaA(1) comes from
-                     ' ordinal 6.
-                     o.ThetaA(i) = db1(i + 5) 'prima posizione mese
-                  Next
+                  If db1.Read() Then
+                     For i As Integer = 1 To 12
+                        ' Column ordinals 6 to 17 hold months 1 to 12, so ThetaA(1) comes from
+                        ' ordinal 6.
+                        o.ThetaA(i) = db1(i + 5) 'prima posizione mese
+                     Next
+                  End If
                   db1.Close()
                End With
             Catch
