@@ -32,6 +32,7 @@ Partial Public Class ClsProgLeto
         rd = cmd.ExecuteReader
         If rd Is Nothing Then Exit Sub
 
+        Try
         Do While rd.Read
             cod = rd("catGen")
             ' critIns is used both as the key into the detail tables and, after remapping, as the
@@ -188,7 +189,7 @@ Partial Public Class ClsProgLeto
                         Case 0, 2
                             edif.impRisc(IDimp - 1).generazione.generatori.Add(Caux)
                         Case 1
-                            edif.impAcs(CInt(rd("IDimp")) - 1).generazione.generatori.Add(Caux)
+                            edif.impAcs(IDimp - 1).generazione.generatori.Add(Caux)
                     End Select
                 Case enum_CatGen.Telerisc
                     Taux = New ClsTelerisc(0)
@@ -316,7 +317,10 @@ Partial Public Class ClsProgLeto
 
             'fine do while
         Loop
-        rd.Close()
+        Finally
+            rd.Close()
+            cmd.Dispose()
+        End Try
     End Sub
 
     ''' <summary>
