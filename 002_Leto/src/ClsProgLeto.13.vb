@@ -269,7 +269,7 @@ Partial Public Class ClsProgLeto
         Next
         'quindi la apre e sovrascrive: così indipendentemente che il db sia già aperto è la vera matrice
         Dim comm As New SQLiteCommand("Select * FROM maxImpRisc ORDER BY IDzona,IDimp", cnn)
-        Dim ds As SQLiteDataReader
+        Dim ds As SQLiteDataReader = Nothing
 
         Try
             ds = comm.ExecuteReader
@@ -293,6 +293,8 @@ Partial Public Class ClsProgLeto
 
         Catch ex As Exception
 
+        Finally
+            If ds IsNot Nothing Then ds.Close()
         End Try
     End Sub
 
@@ -306,7 +308,7 @@ Partial Public Class ClsProgLeto
         Next
         'quindi la apre e sovrascrive: così indipendentemente che il db sia già aperto è la vera matrice
         Dim comm As New OleDb.OleDbCommand("Select * FROM maxImpRisc ORDER BY IDzona,IDimp", cnn)
-        Dim ds As OleDb.OleDbDataReader
+        Dim ds As OleDb.OleDbDataReader = Nothing
 
         Try
             ds = comm.ExecuteReader
@@ -325,6 +327,8 @@ Partial Public Class ClsProgLeto
 
         Catch ex As Exception
 
+        Finally
+            If ds IsNot Nothing Then ds.Close()
         End Try
     End Sub
 
