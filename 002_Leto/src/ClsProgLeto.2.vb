@@ -295,13 +295,20 @@ Partial Public Class ClsProgLeto
             Me.edif.impRaffr.Item(i - 1).Salva(cnn, i)
             System.Windows.Forms.Application.DoEvents()
         Next
-        ' One Try covers all three saves. A failure in ventilation silently skips lighting and
-        ' transport too.
+        ' Each of the three saves has its own Try, so a failure in one does not skip the others.
         Try
             FrmMainLeto.lblStep.Text = "Salva ventilazione"
             Me.edif.impVent.Salva(cnn, 1)
+        Catch ex As Exception
+
+        End Try
+        Try
             FrmMainLeto.lblStep.Text = "Salva illuminazione"
             Me.edif.impIll.Salva(cnn, 1)
+        Catch ex As Exception
+
+        End Try
+        Try
             FrmMainLeto.lblStep.Text = "Salva trasporto"
             Me.edif.impTrasp.Salva(cnn, 1)
         Catch ex As Exception
