@@ -138,13 +138,16 @@ Partial Public Class ClsProgLeto
     End Sub
     Private Sub ApriIllum(cnn As SQLiteConnection)
 
-        ' The heated zones' room lists are emptied so that reloaded rooms replace the old ones
-        ' instead of adding to them.
+        ' The heated and other zones' room lists are emptied so that reloaded rooms replace the
+        ' old ones instead of adding to them.
         For Each zona As ClsZona In edif.zoneH
             zona.illum.locali.Clear()
         Next
+        For Each zona As ClsZona In edif.zoneU
+            zona.illum.locali.Clear()
+        Next
         Dim cmd As New SQLiteCommand("SELECT * FROM locIllum ORDER BY IDzona,IDloc", cnn)
-        Dim rec As SQLiteDataReader, n As Integer, nz As Integer, z As ClsZona, lIll As ClsLocIllum, ex As Exception
+        Dim rec As SQLiteDataReader = Nothing, n As Integer, nz As Integer, z As ClsZona, lIll As ClsLocIllum, ex As Exception
         ' A failing row ends the load at that point, without an error. Rooms added before it
         ' are kept, and the zone links and CalcQ below do not run.
         Try
@@ -202,7 +205,7 @@ Partial Public Class ClsProgLeto
             Next
 
         Catch ex1 As Exception
-
+            If rec IsNot Nothing AndAlso Not rec.IsClosed Then rec.Close()
 
         End Try
 
