@@ -304,12 +304,13 @@ Partial Public Class ClsProgLeto
             End While
             rs.Close()
         Catch ex As Exception
-
+            If rs IsNot Nothing Then rs.Close()
         End Try
         cmd.CommandText = "SELECT * FROM raccom ORDER BY IDcert,nr"
         Try
             rs = cmd.ExecuteReader
             While rs.Read
+                Try
                 Dim app As ClsDatiCert
                 Dim nrCert As Int32 = CInt(rs("IDcert"))
                 ' Rows for -1 are skipped, so certConv never receives recommendations.
@@ -344,10 +345,13 @@ Partial Public Class ClsProgLeto
                         End With
                     End If
                 End If
+                Catch ex As Exception
+
+                End Try
             End While
             rs.Close()
         Catch ex As Exception
-
+            If rs IsNot Nothing Then rs.Close()
         End Try
         Dim catAltro As ClsCatasto = New ClsCatasto
         cmd.CommandText = "SELECT * FROM catasto ORDER BY IDcert,IDcat"
@@ -416,8 +420,9 @@ Partial Public Class ClsProgLeto
                 ' shifted ID.
                 Dim cmd0 As SQLiteCommand = New SQLiteCommand("SELECT * FROM subalterni WHERE IDcert=@IDcert ORDER BY nr", cnn)
                 cmd0.Parameters.AddWithValue("@IDcert", nrCert)
+                Dim rs0 As SQLiteDataReader = Nothing
                 Try
-                    Dim rs0 As SQLiteDataReader = cmd0.ExecuteReader
+                    rs0 = cmd0.ExecuteReader
                     With app.Catasto(0)
                         While rs0.Read
                             ' nr 0 to 4 fill the subDa/subA pairs at the same index. Higher nr go
@@ -432,8 +437,9 @@ Partial Public Class ClsProgLeto
                     End With
                     rs0.Close()
                 Catch ex1 As Exception
-
+                    If rs0 IsNot Nothing Then rs0.Close()
                 End Try
+                cmd0.Dispose()
             End While
             rs.Close()
         End Try
