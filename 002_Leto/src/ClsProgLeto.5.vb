@@ -34,7 +34,7 @@ Partial Public Class ClsProgLeto
                     par.SupEst.bIrr = dtr("bIrr")
                 Catch ex As Exception
                     ' Fallback for files where bIrr is stored as a number: 1 means True.
-                    par.SupEst.bIrr = CByte(dtr("bIrr")) = 1
+                    Try : par.SupEst.bIrr = CByte(dtr("bIrr")) = 1 : Catch ex2 As Exception : End Try
                 End Try
                 Try
                     par.SupEst.Eps = dtr("eps")
@@ -222,6 +222,7 @@ Partial Public Class ClsProgLeto
     Private Sub ApriPareti(ByVal cnn As SQLiteConnection)
         Dim cmdPar As New SQLiteCommand("SELECT * FROM pareti ORDER BY IDpar", cnn)
         Dim dtr As SQLiteDataReader = cmdPar.ExecuteReader
+        Dim parLette As New List(Of ClsPareteLeto)
         Dim ipar As Integer
         Dim par As ClsPareteLeto, Zona As ClsZona, Strutt As ClsStrutt
         If Not dtr Is Nothing Then
@@ -243,6 +244,7 @@ Partial Public Class ClsProgLeto
                         Exit For
                     End If
                 Next
+                parLette.Add(par)
                 If Not bpres Then edif.ParProg.Add(par)
             End While
             dtr.Close()
@@ -259,7 +261,7 @@ Partial Public Class ClsProgLeto
             While dtr.Read
                 ipar = dtr!IDpar
                 Try
-                    par = edif.ParProg(CInt(dtr!IDprog) - 1).Clone
+                    par = parLette(CInt(dtr!IDprog) - 1).Clone
                 Catch ex As Exception
                     par = New ClsPareteLeto(Clima)
                     par.Apri(cnn, "pareti", "paretiMat", 0, ipar, "")
@@ -299,6 +301,7 @@ Partial Public Class ClsProgLeto
         Dim fin As ClsFinestra = New ClsFinestra(Clima)
         Dim cmdFin As New SQLiteCommand("SELECT * FROM finestre ORDER BY IDfin", cnn)
         Dim dtrFin As SQLiteDataReader = cmdFin.ExecuteReader
+        Dim finLette As New List(Of ClsFinestra)
         Dim ifin As Integer
         Dim bpres As Boolean
         Dim zona As ClsZona, strutt As ClsStrutt
@@ -314,6 +317,7 @@ Partial Public Class ClsProgLeto
                         Exit For
                     End If
                 Next
+                finLette.Add(fin)
                 If Not bpres Then edif.FinProg.Add(fin)
                 Try : FrmMainLeto.prgSalva.Value += 1 : Catch ex As Exception : End Try
                 Application.DoEvents()
@@ -333,7 +337,7 @@ Partial Public Class ClsProgLeto
             ' Rows with IDprog 0 or less have no window type and are skipped.
             If CInt(dtrFin!IDprog) > 0 Then
                 Try
-                    fin = edif.FinProg(CInt(dtrFin!IDprog) - 1).Clone
+                    fin = finLette(CInt(dtrFin!IDprog) - 1).Clone
                 Catch ex As Exception
                     fin = New ClsFinestra(Clima)
                     fin.Apri(cnn, CInt(dtrFin!IDprog))
@@ -367,6 +371,8 @@ Partial Public Class ClsProgLeto
                 strutt.finestre.Add(fin)
             End If
         End While
+        dtrFin.Close()
+        cmdFin.Dispose()
     End Sub
 
 #End Region
