@@ -8,9 +8,10 @@ Partial Public Class ClsProgLeto
     Private Sub ApriFinestre(cnn As OleDbConnection)
         Dim fin As ClsFinestra
         Dim cmd As New OleDbCommand("", cnn)
-        Dim dtr As OleDbDataReader
+        Dim dtr As OleDbDataReader = Nothing
         Dim IDfin As Integer
 
+        Try
         Try
             ' The key column is named either ID or IDfin; if this query fails, the same query is
             ' retried on IDfin.
@@ -352,8 +353,8 @@ Partial Public Class ClsProgLeto
         ' j counts distinct window IDs and rises by one per new ID, so it stays aligned with
         ' arrStruttFin only if finOrient IDs run 1, 2, 3 without gaps.
         Dim iMem As Integer = 0
-        ' iMem is the window's position in its structure's list: it rises while consecutive
-        ' windows share zone and structure, and resets to 0 otherwise.
+        ' iMem is the window's position in its structure's list: the number of earlier
+        ' windows that share its zone and structure.
         Dim j As Integer = 0
         Do While dtr.Read
             Dim IDfin_ As Integer
@@ -364,14 +365,13 @@ Partial Public Class ClsProgLeto
             End Try
             If IDfin_ > j Then
                 j = j + 1
-                If j > 1 Then
-                    If arrStruttFin.Item(j - 1)(0) = arrStruttFin.Item(j - 2)(0) And
-                        arrStruttFin.Item(j - 1)(1) = arrStruttFin.Item(j - 2)(1) Then
+                iMem = 0
+                For k As Integer = 0 To j - 2
+                    If arrStruttFin.Item(k)(0) = arrStruttFin.Item(j - 1)(0) And
+                        arrStruttFin.Item(k)(1) = arrStruttFin.Item(j - 1)(1) Then
                         iMem = iMem + 1
-                    Else
-                        iMem = 0
                     End If
-                End If
+                Next
             End If
             Dim IDzona As Integer = arrStruttFin.Item(j - 1)(0)
             Dim IDstrutt As Integer = arrStruttFin.Item(j - 1)(1)
@@ -394,14 +394,14 @@ Partial Public Class ClsProgLeto
                 Case Else
                     str = zona.struttInt.Item(IDstrutt - 1)
             End Select
-            ' This picks the right window only when windows on one structure are consecutive in
-            ' finProg order and the list held none before this load.
+            ' This picks the right window only when the list held none before this load.
             Dim finDef As ClsFinestra = str.finestre.Item(iMem)
             finDef.ApriOrient(dtr)
         Loop
-        dtr.Close()
-
-        cmd.Dispose()
+        Finally
+            If dtr IsNot Nothing Then dtr.Close()
+            cmd.Dispose()
+        End Try
     End Sub
 
 End Class
