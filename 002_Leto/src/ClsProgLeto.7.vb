@@ -283,6 +283,8 @@ Partial Public Class ClsProgLeto
             End Select
         Loop
         reader.Close()
+        cmdOr.Dispose()
+        cmd.Dispose()
     End Sub
 
     Private Sub ApriControterra(ByVal cnn As OleDbConnection)
@@ -407,6 +409,7 @@ Partial Public Class ClsProgLeto
             reader = cmd.ExecuteReader
         End Try
         If Not reader Is Nothing Then
+            Try
             Do While reader.Read
                 Try
                     bServiz = reader("bServizio")
@@ -540,7 +543,10 @@ Partial Public Class ClsProgLeto
                     End With
                 End If
             Loop
-            reader.Close()
+            Finally
+                reader.Close()
+                cmd.Dispose()
+            End Try
             ' The heat demand of each heating plant depends on the emitter and control settings
             ' just read, so it is recalculated after the last row. CalcQhr takes a 1-based plant
             ' number.
