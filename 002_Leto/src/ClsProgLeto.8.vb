@@ -37,6 +37,7 @@ Partial Public Class ClsProgLeto
                 u.Bumid = rd("bUmid")
             End While
         Catch ex As Exception
+            If rd IsNot Nothing AndAlso Not rd.IsClosed Then rd.Close()
             ' If the indImp query fails, the rows are read again ordered by ID, and ID is used as
             ' the plant position instead.
             cmd.CommandText = "SELECT * FROM uta ORDER BY ID"
@@ -80,7 +81,7 @@ Partial Public Class ClsProgLeto
                 Dim i As Integer = rd("ID")
                 ' Rows come ordered by ID, so the first ID beyond the plant count means no later
                 ' row can match. An ID of 0 also ends the loop.
-                If i = 0 Or i > edif.impRisc.Count Then Return
+                If i = 0 Or i > edif.impRisc.Count Then Exit While
                 edif.impRisc(i - 1).uta.rec.Apri(cnn, i)
             End While
             rd.Close()
@@ -217,7 +218,10 @@ Partial Public Class ClsProgLeto
                 End Select
                 ' A plant index beyond its list ends the whole load, so circuits and auxiliaries
                 ' are not read either.
-                If imp Is Nothing Then Exit Sub
+                If imp Is Nothing Then
+                    Rd.Close()
+                    Exit Sub
+                End If
 
                 Dim distr As ClsDistribuzione
                 ' Types 1 to 4 are user, common, primary and generation distribution; any other
@@ -373,7 +377,7 @@ Partial Public Class ClsProgLeto
                             imp = Nothing
                         End If
                 End Select
-                If imp Is Nothing Then Exit Sub
+                If imp Is Nothing Then Exit While
                 Dim j1 As Byte = Rd("tipoDistr")
                 Dim distr As ClsDistribuzione
                 Select Case j1
