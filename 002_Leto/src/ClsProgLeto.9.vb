@@ -166,6 +166,7 @@ Partial Public Class ClsProgLeto
         Dim utClima As ClsImpianto
         rdt = TubOle.ExecuteReader()
 
+        Try
         While rdt.Read()
             myIDimp = rdt("IDimp")
             myIDCirc = rdt("IDcirc")
@@ -180,11 +181,11 @@ Partial Public Class ClsProgLeto
 
             Select Case mybServizio
                 Case 1
-                    utClima = edif.impAcs(myIDimp - 1)
+                    utClima = edif.impAcs(If(myIDimp = 0, 1, myIDimp) - 1)
                 Case 3
-                    utClima = edif.impRaffr(myIDimp - 1)
+                    utClima = edif.impRaffr(If(myIDimp = 0, 1, myIDimp) - 1)
                 Case Else
-                    utClima = edif.impRisc(myIDimp - 1)
+                    utClima = edif.impRisc(If(myIDimp = 0, 1, myIDimp) - 1)
             End Select
             Dim myCirc As ClsCircuito
             Select Case mybDistr
@@ -231,8 +232,8 @@ Partial Public Class ClsProgLeto
                 Catch
                     myCirc.tubazioni.Add(tub)
                     ' If the insulation query cannot run, the pipe is stored without insulation,
-                    ' ThetaA and Psi, and the remaining pipe rows are not read.
-                    Exit While
+                    ' ThetaA and Psi, and the next pipe row is read.
+                    Continue While
                 End Try
                 Try
                     Dim myMat As ClsMateriale
@@ -242,11 +243,13 @@ Partial Public Class ClsProgLeto
                         myMat.Spess = CDbl(rdIsol("spess"))
                         tub.isolanti.Add(myMat)
                     End While
-                    rdIsol.Close()
                 Catch ex As Exception
 
+                Finally
+                    rdIsol.Close()
                 End Try
             End If
+            Dim rdTtetaA As OleDb.OleDbDataReader = Nothing
             Try
                 ' OLE DB binds "?" by position, so the values must be added in exactly this column
                 ' order, which differs from the insulation query.
@@ -257,7 +260,7 @@ Partial Public Class ClsProgLeto
                 cmdTetaA.Parameters.AddWithValue("?", myIDTubo)
                 cmdTetaA.Parameters.AddWithValue("?", CInt(mybServizio))
                 cmdTetaA.Parameters.AddWithValue("?", CInt(mybAria))
-                Dim rdTtetaA As OleDb.OleDbDataReader = cmdTetaA.ExecuteReader()
+                rdTtetaA = cmdTetaA.ExecuteReader()
                 rdTtetaA.Read()
                 For myMese As Integer = 1 To 12
                     ' Months 1 to 12 come from column ordinals 6 to 17 (January is ordinal 6,
@@ -265,8 +268,9 @@ Partial Public Class ClsProgLeto
                     ' matches, the read throws, is swallowed, and ThetaA keeps its defaults.
                     tub.ThetaA(myMese) = CDbl(rdTtetaA(myMese + 5))
                 Next
-                rdTtetaA.Close()
             Catch ex As Exception
+            Finally
+                If rdTtetaA IsNot Nothing Then rdTtetaA.Close()
             End Try
             tub.CalcPsi()
             ' Psi ends as the stored U column, which is written after CalcPsi runs.
@@ -278,6 +282,9 @@ Partial Public Class ClsProgLeto
             End Try
             Application.DoEvents()
         End While
+        Finally
+            rdt.Close()
+        End Try
     End Sub
     Private Sub ApriCircuiti(ByVal cnn As SQLiteConnection)
         Dim circOle As New SQLiteCommand("", cnn)
