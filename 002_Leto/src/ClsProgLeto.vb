@@ -22,7 +22,7 @@ Partial Public Class ClsProgLeto : Inherits ClsProg
 
     Private ReadOnly mPsiRifEst(,) As Double = {{0.39, 0.39, 0.32, 0.32, 0.29, 0.29},
                                                 {0.1, 0.1, 0.09, 0.1, 0.1, 0.11},
-                                                {0.7, 0.7, 0.07, 0.08, 0.08, 0.08},
+                                                {0.07, 0.07, 0.07, 0.08, 0.08, 0.08},
                                                 {0.12, 0.12, 0.12, 0.12, 0.12, 0.12},
                                                 {0.28, 0.28, 0.25, 0.21, 0.22, 0.23}}
     Private ReadOnly mPsiRifInt(,) As Double = {{0.57, 0.57, 0.46, 0.44, 0.4, 0.39},
@@ -57,7 +57,7 @@ Partial Public Class ClsProgLeto : Inherits ClsProg
                 ' Clearing DataSource first makes the grid rebind to the new Mesi list; assigning
                 ' a new source over the old one may leave stale columns.
                 FrmClima.grdCli.DataSource = Nothing
-                FrmClima.grdCli.DataSource = Clima.Mesi
+                If Not Clima Is Nothing Then FrmClima.grdCli.DataSource = Clima.Mesi
             End If
 
             ' Value may be Nothing, so the handler is attached only to a real climate object.
