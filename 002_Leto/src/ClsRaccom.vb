@@ -80,6 +80,6 @@ Public Class ClsRaccom
     End Sub
     Public Function Clone() As ClsRaccom
 
-        Return New ClsRaccom With {.intervento = Me.intervento, .EP = Me.EP, .classe = Me.classe, .anni = Me.anni}
+        Return New ClsRaccom With {.intervento = Me.intervento, .EP = Me.EP, .classe = Me.classe, .anni = Me.anni, .bRistrutt = Me.bRistrutt}
     End Function
 End Class
