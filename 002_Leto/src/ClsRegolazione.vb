@@ -74,6 +74,7 @@ Public Class ClsRegolazione : Inherits ClsSistema
                                             & " AND IDzona=" & CStr(IDzo) & " AND bServizio=" & mBservizio, cnn)
         Dim dr As OleDb.OleDbDataReader = dbCmd.ExecuteReader
 
+        Try
         dr.Read()
         mIDreg = dr("IDreg")
         mCarReg = dr("carReg")
@@ -89,7 +90,9 @@ Public Class ClsRegolazione : Inherits ClsSistema
             mBcontab = 0
         End Try
 
+        Finally
         dr.Close()
+        End Try
 
         CalcEta()
         CalcQin()
