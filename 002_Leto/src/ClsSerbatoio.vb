@@ -131,7 +131,7 @@ Public Class ClsSerbatoio
             descr = dr("descr").ToString
             mBcalcKboll = CType(dr("bCalcKboll"), Byte)
             Select Case mBcalcKboll
-                Case 0
+                Case 0, 3
                     mKboll = CType(dr("Kboll"), Double)
                 Case 1
                     mSs = CType(dr("Ss"), Double)
@@ -218,6 +218,9 @@ Public Class ClsSerbatoio
             .Kboll = mKboll
             .thetaS = mThetaS
             .bUbic = mBubic
+            .bTr = mBtr
+            .IDnonRisc = mIDnonRisc
+            .indVol = mIndVol
             For i As Integer = 1 To 12
                 .giorniAtt(i) = mGiorniAtt(i)
             Next
@@ -300,6 +303,7 @@ Public Class ClsSerbatoio
     Public Sub calcQl()
 
         mQlTot = 0.0R
+        mQlrhTot = 0.0R
         For i As Integer = 1 To 12
             ' For service 3 the difference is reversed, so the loss is positive when the tank is
             ' colder than its surroundings.
@@ -311,6 +315,7 @@ Public Class ClsSerbatoio
                 mQlrh(i) = mKboll * (mThetaS - mThetaA(i)) * 0.024 * mGiorniAtt(i) * mFrh
             End If
             mQlTot += mQl(i)
+            mQlrhTot += mQlrh(i)
         Next
 
     End Sub
