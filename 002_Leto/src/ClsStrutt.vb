@@ -126,9 +126,9 @@ Public Class ClsStrutt
             Next
             PhiExWrif(Mese) = 0
             For Each Fin As ClsFinestra In finestre
-                Dim PhiEx As Double = Fin.Trasp.Rse * Prog.Urif(3) * Fin.Area * Fin.Eps * Prog.Clima.Hr(Mese)     'innesca calcolo asolest
+                Dim PhiEx As Double = Fin.Trasp.Rse * If(bClass, Prog.Uclass(3), Prog.Urif(3)) * Fin.Area * Fin.Eps * Prog.Clima.Hr(Mese)     'innesca calcolo asolest
                 PhiExWrif(Mese) += PhiEx * Fin.Ombre(0).Qta
-                ' Every window uses Prog.Urif(3), whatever bClass is.
+                ' Every window uses Prog.Urif(3), or Prog.Uclass(3) when bClass is set.
                 Fin.phiEx(Mese) = PhiEx * Fin.Ombre(0).Qta
                 For Ibr = 1 To 8
                     PhiExWrif(Mese) += Fin.Ombre(Ibr).FshD * PhiEx * Fin.Ombre(Ibr).Qta * 0.5
@@ -144,9 +144,9 @@ Public Class ClsStrutt
 
 
     Public Sub CalcAsol()
-        ' Only month 7 is used, with irradiance indexed straight by j and no mapping of exposures
-        ' 6 to 8. With no windows the sum is 0.
-        mAsolEst = finestre.SelectMany(Function(fi) Enumerable.Range(0, 9).Select(Function(j) fi.Ombre(j).Fsh(7) * fi.AsolEst(j) * Prog.Clima.Mesi(7).IrrGiorno(j) / (0.024 * Prog.Clima.IrrMediaRoma))).Sum
+        ' Only month 7 is used, and exposures 6 to 8 read the irradiance of 4, 3 and 2 as in
+        ' CalcPhiSol. With no windows the sum is 0.
+        mAsolEst = finestre.SelectMany(Function(fi) Enumerable.Range(0, 9).Select(Function(j) fi.Ombre(j).Fsh(7) * fi.AsolEst(j) * Prog.Clima.Mesi(7).IrrGiorno(If(j > 5, 10 - j, j)) / (0.024 * Prog.Clima.IrrMediaRoma))).Sum
     End Sub
 
     'Proprietà 
