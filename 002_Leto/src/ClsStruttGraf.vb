@@ -459,6 +459,7 @@ Public Class ClsStruttGraf
                 If Not br Is Nothing Then
                     g.FillRectangle(br, x1, y1, x2 - x1, y2 - y1)
                     g.DrawRectangle(Pens.Black, x1, y1, x2 - x1, y2 - y1)
+                    br.Dispose()
                 End If
             Next
         Next
@@ -643,6 +644,8 @@ Public Class ClsStruttGraf
             End If
             Dim P As New Pen(Color.Black, 3)
             g.DrawLine(P, xi, yi, xf, yf)
+            P.Dispose()
+            g.Dispose()
         End If
     End Sub
 
@@ -656,6 +659,8 @@ Public Class ClsStruttGraf
             y2 = ny(indY)
             Dim P As New Pen(Color.Black, 3)
             g.DrawRectangle(P, x1, y1, x2 - x1, y2 - y1)
+            P.Dispose()
+            g.Dispose()
         End If
     End Sub
 
@@ -770,7 +775,7 @@ Public Class ClsStruttGraf
             If IndW > 1 And IndW <= N Then
                 e1 = Elementi(-IndH - 1)(IndW - 1)
                 e2 = Elementi(-IndH - 1)(IndW - 2)
-            ElseIf IndH > 0 And IndH <= M Then
+            ElseIf IndH > 1 And IndH <= M Then
                 e1 = Elementi(IndH - 1)(-IndW - 1)
                 e2 = Elementi(IndH - 2)(-IndW - 1)
             End If
