@@ -55,11 +55,14 @@ Public Class ClsSubZona
         DR = cmd.ExecuteReader
         ' The result of Read is not checked. With no matching row, the first field read throws and
         ' the exception reaches the caller.
-        DR.Read()
-        mSubDest = DR!subDest
-        mArea = DR!area
-        mVol = DR!vol
-        DR.Close()
+        Try
+            DR.Read()
+            mSubDest = DR!subDest
+            mArea = DR!area
+            mVol = DR!vol
+        Finally
+            DR.Close()
+        End Try
         CalcQve()
     End Sub
     Public Sub Apri(ByRef cnn As SQLiteConnection, ByVal IDzo As Integer, ByVal ID As Integer)
@@ -67,11 +70,15 @@ Public Class ClsSubZona
         Dim cmd As SQLiteCommand
         cmd = New SQLiteCommand("SELECT * FROM subZone WHERE IDzona=" & IDzo & " AND ID=" & ID, cnn)
         DR = cmd.ExecuteReader
-        DR.Read()
-        mSubDest = DR!subDest
-        mArea = DR!area
-        mVol = DR!vol
-        DR.Close()
+        Try
+            DR.Read()
+            mSubDest = DR!subDest
+            mArea = DR!area
+            mVol = DR!vol
+        Finally
+            DR.Close()
+            cmd.Dispose()
+        End Try
         CalcQve()
     End Sub
     ''' <summary>
