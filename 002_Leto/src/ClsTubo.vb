@@ -116,6 +116,8 @@ Public Class ClsTubo
             cmd.CommandText = "UPDATE tubi SET bSol=" & mBsol & ", alpha=" & mAlpha.ToString.VirgPunto & ", betaE=" & mBetaE.ToString.VirgPunto & " WHERE IDimp=" & IDimp & " AND IDcirc=" & IDcirc & " AND bServizio=" & bServizio & " AND bDistr=" & bDistr & " AND IDtubo=" & IDtubo & " AND bAria=" & mBaria
             cmd.ExecuteNonQuery()
         Else
+            cmd.CommandText = "DELETE FROM tubiIsol WHERE IDimp=" & IDimp & " AND bServizio=" & bServizio & " AND bDistr=" & bDistr & " AND IDcirc=" & IDcirc & " AND IDtubo=" & IDtubo
+            cmd.ExecuteNonQuery()
             Dim nr As Integer = 0
             For Each isol As ClsMateriale In isolanti
                 nr += 1
@@ -153,10 +155,10 @@ Public Class ClsTubo
         Catch ex As Exception
 
         End Try
-        ' IDnonRisc is 1-based and 0 means no zone. Ids not below zoneU.Count are reset to 0 and
+        ' IDnonRisc is 1-based and 0 means no zone. Ids above zoneU.Count are reset to 0 and
         ' Btr keeps its current value. Btr is recalculated for the zone before it is copied.
         If mIDnonRisc > 0 Then
-            If mIDnonRisc < Prog.edif.zoneU.Count Then
+            If mIDnonRisc <= Prog.edif.zoneU.Count Then
                 Prog.edif.CalcBtr(mIDnonRisc - 1)
                 mBtr = Prog.edif.zoneU(mIDnonRisc - 1).Btr
             Else
@@ -243,7 +245,7 @@ Public Class ClsTubo
 
         End Try
         If mIDnonRisc > 0 Then
-            If mIDnonRisc < Prog.edif.zoneU.Count Then
+            If mIDnonRisc <= Prog.edif.zoneU.Count Then
                 Prog.edif.CalcBtr(mIDnonRisc - 1)
                 mBtr = Prog.edif.zoneU(mIDnonRisc - 1).Btr
             Else
@@ -331,9 +333,10 @@ Public Class ClsTubo
         End If
         ' Set before CalcPsi so that hot-water recirculation loops use the volume-based Psi.
         If bServizio = Servizio.acs And mBaria = 0 And bDistr = Distribuzione.circolazione Then mTipoCalcPsi = 1
+        Dim rec4 As OleDbDataReader = Nothing
         Try
             Dim cmd4 As New OleDbCommand("Select * FROM tubiThetaA WHERE IDimp=" & IDimp & " And bDistr=" & bDistr & " And IDcirc = " & IDcirc & " And IDtubo=" & CInt(rec.Item("IDtubo")) & " And bServizio=" & bServizio & " And bAria=" & mBaria, cnn)
-            Dim rec4 As OleDbDataReader = cmd4.ExecuteReader()
+            rec4 = cmd4.ExecuteReader()
             rec4.Read()
             For i As Integer = 1 To 12
                 ' Ordinals 0 to 5 of tubiThetaA are the key columns in CreaTabella order, so month
@@ -345,6 +348,7 @@ Public Class ClsTubo
         Catch ex As Exception
 
         End Try
+        If rec4 IsNot Nothing Then rec4.Close()
         CalcPsi()
         ' CalcPsi runs first so that PsiNiso, Leq and fStaff are refreshed from the loaded inputs.
         ' The stored U then replaces the recalculated Psi, so the saved value wins over the
