@@ -263,6 +263,7 @@ Public Class ClsUta
         Set(ByVal Value As Double)
             mFve = Value
             CalcQnd()
+            CalcQaux()
         End Set
     End Property
     ''' <summary>
