@@ -37,16 +37,18 @@ Public Class ClsVentilatore
        Dim cmd = New OleDbCommand("DELETE FROM ventilatori WHERE IDvent=" & ID, cnn)
        Try
            cmd.ExecuteNonQuery()
+           cmd.CommandText = "DELETE FROM ventilatoriMese WHERE IDvent=" & ID
+           cmd.ExecuteNonQuery()
        Catch ex As Exception
            ' A failed delete is taken to mean the tables are missing. They are created before the
            ' insert runs.
            CreaTabella(cnn)
        End Try
-       cmd.CommandText = "INSERT INTO ventilatori (IDvent,descr,tipoCond,clTenuta,bPress,press,qExPm,supInt,WelN) VALUES (" _
+       cmd.CommandText = "INSERT INTO ventilatori (IDvent,descr,tipoCond,clTenuta,bPress,press,qExPm,supInt,qveN,WelN) VALUES (" _
            & ID & ",'" & Apo2(descr) & "'," & mTipoCond & "," & mClTenuta & "," & mBpress & "," _
            & VirgPunto(mPress.ToString) & "," _
            & VirgPunto(mQexPm.ToString) & "," _
-           & VirgPunto(mSupInt.ToString) & "," & VirgPunto(mWelN.ToString) & ")"
+           & VirgPunto(mSupInt.ToString) & "," & VirgPunto(mQveN.ToString) & "," & VirgPunto(mWelN.ToString) & ")"
        cmd.ExecuteNonQuery()
 
        'aggiorno il campo anno
@@ -98,6 +100,7 @@ Public Class ClsVentilatore
            dr = cmd.ExecuteReader()
        Catch ex As Exception
        End Try
+       If dr Is Nothing Then Exit Sub
 
        dr.Read()
        Try
@@ -158,6 +161,7 @@ Public Class ClsVentilatore
            dr = cmd.ExecuteReader()
        Catch ex As Exception
        End Try
+       If dr Is Nothing Then Exit Sub
 
        dr.Read()
        Try
@@ -249,13 +253,14 @@ Public Class ClsVentilatore
            ' Order matters here. Bpress resets Press, so Press must follow it. QexPm is
            ' recomputed by the three setters above it, so the stored value is assigned after
            ' them. WelN and FrazPotenze rebuild Wel, so the saved Wel values are copied last.
-           ' QveN is not copied, so FrazPortate stay 0 until QveN is set.
+           ' QveN is copied, so FrazPortate match the original.
            .TipoCond = mTipoCond
            .ClTenuta = mClTenuta
            .Bpress = mBpress
            .Press = mPress
            .QexPm = mQexPm
            .SupInt = mSupInt
+           .QveN = mQveN
            .WelN = mWelN
            For i = 1 To 12
                .Qve(i) = mQve(i)
