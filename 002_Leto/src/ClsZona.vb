@@ -760,7 +760,6 @@ Public Class ClsZona
         vent.DestUso = mDestUso
         vent.TipoZona = mTipo
         vent.Area = mAreaN
-        vent.AreaTot = mAreaTot
         ' With one unit, AreaTot is at least the net area. With more units it becomes the mean
         ' unit area. Example: 300 over 4 units gives 75.
         If mNrApp = 1 Then
@@ -770,6 +769,7 @@ Public Class ClsZona
         Else
             mAreaTot = mAreaN / mNrApp
         End If
+        vent.AreaTot = mAreaTot
         vent.Vol = mVolN
 
         fabbAcs.DestUso = mDestUso
@@ -2194,6 +2194,15 @@ Public Class ClsZona
             .vent = vent.Clone
             .Graf = Graf.Clone
 
+            .mBcalcAn = mBcalcAn
+            .mBcalcVn = mBcalcVn
+            .TintI = mTintI
+            .TintE = mTintE
+            .TintC = mTintC
+            .piano = piano
+            .mill = mill
+            .SupL = mSupL
+
         End With
         Return Ogg
     End Function
@@ -3027,12 +3036,14 @@ Public Class ClsZona
         For indFascia As Integer = 0 To Graf.Pianta.H.Count - 1
             For indCol As Integer = 0 To Graf.Pianta.W.Count - 1
                 If Graf.Pianta.Elementi(indFascia)(indCol).bTrasp = 3 Then
+                    PP = Nothing
                     For Each pp1 As ClsPareteLeto In Prog.edif.ParProg
                         If pp1.Descr = Graf.Pianta.Elementi(indFascia)(indCol).Descr Then
                             PP = pp1.Clone
                             Exit For
                         End If
                     Next
+                    If PP Is Nothing Then Continue For
                     ' A cell no wider than the wall thickness is read as a wall running along
                     ' the other side. Its area is that side's length times the zone height,
                     ' stored in orientation slot 0.
@@ -3549,7 +3560,7 @@ Public Class ClsZona
                         (1 / Q2 - 1 / vG(indMese))
                 End If
                 ' Months with no cooling share are not written. The array must be zeroed
-                ' beforehand, which InitRaffrRif(0) does for raffrRif, or an earlier count
+                ' beforehand, which InitRaffrRif does for both arrays, or an earlier count
                 ' would remain.
                 If Q3 > 0 Then
                     If bImp = 1 Then
@@ -3903,6 +3914,9 @@ Public Class ClsZona
             mRaffrGiornoFinImpRif = 0
             raffrMeseFinImpRif = 0
             mDraffrImpRif = 0
+            For i = 1 To 12
+                raffrImpRif(i) = 0
+            Next
         Else
             For i = 1 To 12
                 mQCtrRif(i) = 0
