@@ -123,6 +123,10 @@ txtDeltaR.KeyPress, TxtQ.KeyPress, txtRid.KeyPress, txtArea.KeyPress, txtFf.KeyP
             lblUshut.Text = .Ushut.ToString("0.000")
             lblUcorr.Text = .Ucorr.ToString("0.000")
 
+            ' The shading handlers below set TipoCalc to 1 and recompute Fshut, so the stored
+            ' values are kept and put back afterwards.
+            Dim tipoCalcSch = .Scherm.TipoCalc
+            Dim fshutSch = .Scherm.Fshut
             cboTenda.SelectedIndex = -1
             ' A Scherm.Tipo outside 0 to 4 makes the setter throw. The error is swallowed and the
             ' list stays empty.
@@ -135,7 +139,10 @@ txtDeltaR.KeyPress, TxtQ.KeyPress, txtRid.KeyPress, txtArea.KeyPress, txtFf.KeyP
             grpBesterna.Controls.OfType(Of RadioButton).ToList().ForEach(Sub(x) x.Checked = False)
             ' Besterna equals the button TabIndex: 0 is interior, 1 is exterior.
             grpBesterna.Controls.OfType(Of RadioButton).ToList().ForEach(Sub(x) x.Checked = (x.TabIndex = .Scherm.Besterna))
+            .Scherm.Fshut = fshutSch
+            .Scherm.TipoCalc = tipoCalcSch
             txtRid.Text = .Scherm.Fshut.ToString("0.000")
+            lblGglSh.Text = .GglSh.ToString("0.000")
             CboQ.SelectedIndex = -1
             CboQ.SelectedIndex = .IndQ - 1
             TxtQ.Text = .Q.ToString("0.0")
@@ -152,7 +159,8 @@ txtDeltaR.KeyPress, TxtQ.KeyPress, txtRid.KeyPress, txtArea.KeyPress, txtFf.KeyP
                 chkEmiss.Checked = False
                 AddHandler chkEmiss.CheckedChanged, AddressOf ChkEmiss_CheckedChanged
                 ' Once reattached, checking runs ChkEmiss_CheckedChanged, which replaces IndEps
-                ' with the current cboEmiss index plus one.
+                ' with the current cboEmiss index plus one, so the list is set to IndEps first.
+                If .Trasp.IndEps > 0 Then cboEmiss.SelectedIndex = .Trasp.IndEps - 1
                 chkEmiss.Checked = (.Trasp.IndEps > 0)
                 txtUg.Text = .Trasp.U.ToString("0.000")
 
@@ -461,7 +469,7 @@ Handles cboNrVetri.DropDownClosed, cboGas.DropDownClosed, cboSpessF.DropDownClos
                     ' Clearing first forces CboSpessF_SelectedIndexChanged so that Ug, g and Uw
                     ' are recomputed from the stored IndSpess.
                     cboSpessF.SelectedIndex = -1
-                    cboSpessF.SelectedIndex = finestra.Trasp.IndSpess - 1
+                    cboSpessF.SelectedIndex = Math.Min(CInt(finestra.Trasp.IndSpess), cboSpessF.Items.Count) - 1
                     cboGas.SelectedIndex = -1
                     cboGas.SelectedIndex = finestra.Trasp.IndGas
                 Else
