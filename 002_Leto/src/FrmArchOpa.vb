@@ -267,7 +267,8 @@ Public Class FrmArchOpa
     End Sub
     Private Sub RbtOrient_CheckedChanged(sender As Object, e As EventArgs) Handles rbtOrientOrizz.CheckedChanged, rbtOrientVert.CheckedChanged, rbtOrientPav.CheckedChanged
         Dim bot As RadioButton = CType(sender, RadioButton)
-        If bot.Checked Then
+        ' An Orient of -2 is shown as ceiling, so checking the ceiling button for it keeps the stored value.
+        If bot.Checked AndAlso Not (parete.Orient = -2 AndAlso CType(bot.Tag, Integer) = 0) Then
             ' Tag is the string "-1", "0" or "1" and is converted to a number on assignment.
             parete.Orient = bot.Tag
             pnlYie.Visible = Not (parete.Orient = -1 Or parete.bChius = 1 Or parete.Bint = 1)
