@@ -244,7 +244,7 @@ Public Class FrmArchOpache
                     txtU.Focus()
                     Exit Sub
                 End If
-            Case 2
+            Case 2, 3
                 If parete.descr = "" Then
                     MsgBox("Selezionare la struttura da inserire")
                     Exit Sub
@@ -316,7 +316,7 @@ Public Class FrmArchOpache
 
         grpColore.Visible = chkSupEst.Checked
 
-        Dim nr As Integer
+        Dim nr As Integer = CaricaPareti(bOr, grdPareti, sFil, parete.tipoDato, nRec, iIni)
         ScriviNr(nr)
 
 
