@@ -147,6 +147,8 @@ Public Class FrmArchPon
             ponte.Descr = rd("descr").ToString
             psiE = CDbl(rd("PsiEst"))
             psiI = CDbl(rd("PsiInt"))
+            rd.Close()
+            cmd.Dispose()
             ' If neither coefficient is chosen, Psi is set to 0 so that BtnOK_Click rejects it.
             If Not (rbtPsiE.Checked Or rbtPsiI.Checked) Then
                 MessageBox.Show("Selezionare il coefficiente lineare esterno o interno", "!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
