@@ -5,8 +5,8 @@ Public Class FrmAssocTubiAria
     Public bEstraz As Byte
     Private risc As ClsImpianto
 
-    Private Sub FrmAssocTubiAria_Activated(sender As Object, e As EventArgs) Handles Me.Activated
-        ' Runs on every activation, so the grid is rebuilt from the saved links. IDimp is 1-based.
+    Private Sub FrmAssocTubiAria_Activated(sender As Object, e As EventArgs) Handles Me.Load
+        ' Runs once when the form loads, so the grid is built from the saved links. IDimp is 1-based.
         risc = Prog.edif.impRisc(IDimp - 1)
         Carica()
     End Sub
@@ -30,7 +30,7 @@ Public Class FrmAssocTubiAria
         Else
             CaricaDistr(1)
             CaricaDistr(2)
-            CaricaCirc(circ, 3, IDcirc - 1, 0)
+            CaricaCirc(risc.distrPrim.circAria(0), 3, IDcirc - 1, 0)
             CaricaCirc(circ, 4, IDcirc, IDtubo)
         End If
     End Sub
