@@ -17,6 +17,7 @@ Public Class FrmAssocZone
     ''' Common circuit being linked in modes 1, 2, 4 and 5. An IDcom of 0 on a circuit means none.
     ''' </summary>
     Public IDcirc As Integer
+    Private caricato As Boolean
 
     Private Sub FrmAssocZone_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         ' Modes 0, 3 and 6 run as maximized MDI children with no OK or Annulla. Their changes are
@@ -79,8 +80,16 @@ Public Class FrmAssocZone
                     .Columns(1).Visible = False
                 End With
         End Select
-        ' Carica rebuilds every row each time the form is activated.
-        Carica()
+        ' Carica rebuilds every row each time the form is activated in modes 0, 3 and 6. Circuit
+        ' modes rebuild only once per showing, so pending ticks survive a switch of window.
+        If tipoAss = 0 Or tipoAss = 3 Or tipoAss = 6 Or Not caricato Then
+            Carica()
+            caricato = True
+        End If
+    End Sub
+
+    Private Sub FrmAssocZone_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+        If Not Me.Visible Then caricato = False
     End Sub
 
     Private Sub Carica()
@@ -150,7 +159,7 @@ Public Class FrmAssocZone
                         If Z.maxImpRisc(IDimp - 1) > 0 Then
                             DirectCast(.Rows(j).Cells(0), DataGridViewCheckBoxCell).Value = True
                             ' Stored fraction shown as a whole percent: 0.755 shows as "76", and
-                            ' saving it back gives 0.76.
+                            ' Deactivate saves it back only if the text was changed.
                             .Rows(j).Cells(1).Value = (100 * Z.maxImpRisc(IDimp - 1)).ToString("0")
                         Else
                             DirectCast(.Rows(j).Cells(0), DataGridViewCheckBoxCell).Value = False
@@ -258,6 +267,12 @@ Public Class FrmAssocZone
     End Sub
 
     Private Sub BtnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
+        ' The description is checked before any association is written.
+        If txtDescr.Text = "" Then
+            MessageBox.Show("Inserire la descrizione")
+            txtDescr.Focus()
+            Exit Sub
+        End If
         For j = 0 To GrdAssocZone.RowCount - 1
             ' Convert the 1-based row header back to a zone index. In circuit modes only served
             ' zones get a row, so the row index j is not the zone index there.
@@ -316,12 +331,6 @@ Public Class FrmAssocZone
                     End If
             End Select
         Next
-        ' The associations above are already written by the time this check keeps the form open.
-        If txtDescr.Text = "" Then
-            MessageBox.Show("Inserire la descrizione")
-            txtDescr.Focus()
-            Exit Sub
-        End If
         Me.Hide()
     End Sub
 
@@ -366,7 +375,9 @@ Public Class FrmAssocZone
                     Dim ch As DataGridViewCheckBoxCell = DirectCast(GrdAssocZone.Rows(j).Cells(0), DataGridViewCheckBoxCell)
                     Dim Z As ClsZona = Prog.edif.zoneH(j)
                     If ch.Value Then
-                        Z.maxImpRisc(IDimp - 1) = 0.01 * Val(VirgPunto(GrdAssocZone.Rows(j).Cells(1).Value.ToString))
+                        If GrdAssocZone.Rows(j).Cells(1).Value.ToString <> (100 * Z.maxImpRisc(IDimp - 1)).ToString("0") Then
+                            Z.maxImpRisc(IDimp - 1) = 0.01 * Val(VirgPunto(GrdAssocZone.Rows(j).Cells(1).Value.ToString))
+                        End If
                     Else
                         Z.maxImpRisc(IDimp - 1) = 0
                     End If
