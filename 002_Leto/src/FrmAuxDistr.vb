@@ -50,7 +50,7 @@ Public Class FrmAuxDistr
             txtTV.Text = aux.TV.ToString
             txtI.Text = aux.I.ToString
             txtAngPhi.Text = aux.AngPhi.ToString
-            If aux.BcalcW = 1 Then
+            If aux.BcalcW = 1 AndAlso aux.Baria = 1 Then
                 chkBcalcEta.Checked = True
             Else
                 chkBcalcEta.Checked = False
