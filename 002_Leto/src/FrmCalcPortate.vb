@@ -145,6 +145,9 @@ Public Class FrmCalcPortate
             .ClearSelection()
         End With
         AggiornaGrdQv(Me.GrdQv, carico)
+        If GrdQvTransf.Rows.Count > 0 Then
+            GrdQvTransf.Rows(GrdQvTransf.Rows.Count - 1).Cells(0).Value = carico.QvTransferTot.ToString("0.0")
+        End If
     End Sub
 
     Private Sub TxtAreaA_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtAreaA.TextChanged
@@ -238,6 +241,9 @@ Public Class FrmCalcPortate
             ' matching QvTransfer(i).
             carico.QvTransfer.RemoveAt(e.RowIndex)
             GrdQvTransf.Rows.RemoveAt(e.RowIndex)
+            For i As Integer = e.RowIndex To carico.QvTransfer.Count - 1
+                GrdQvTransf.Rows(i).HeaderCell.Value = (i + 1).ToString
+            Next
             Aggiorna()
         End If
 
