@@ -3,6 +3,9 @@ Imports torvemex.base
 Partial Public Class FrmCald
     Inherits System.Windows.Forms.Form
 
+    ' True once the current generator has been loaded into the controls; cleared when the form is hidden.
+    Private bCaricatoGen As Boolean = False
+
     Public Sub New()
 
         ' Chiamata richiesta dalla finestra di progettazione
@@ -19,6 +22,11 @@ Partial Public Class FrmCald
     End Sub
 
     Private Sub FrmCald_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
+
+        If bCaricatoGen Then
+            Exit Sub
+        End If
+        bCaricatoGen = True
 
         ' indImp and indGen are 1-based. Bservizio 1 selects the impAcs list, and any other value
         ' selects impRisc.
@@ -50,7 +58,7 @@ Partial Public Class FrmCald
             grdQgn1.Columns("colQren").Visible = True
             pnlBm.Visible = True
             ' Biomass fuels start at IndCombust 6, which maps to item 0 of cboCombustBio.
-            If (cald.IndCombust - 6) <= cboCombustBio.Items.Count Then
+            If (cald.IndCombust - 6) < cboCombustBio.Items.Count Then
                 cboCombustBio.SelectedIndex = cald.IndCombust - 6
             Else
                 cboCombustBio.SelectedIndex = -1
@@ -125,6 +133,12 @@ Partial Public Class FrmCald
         ' -1 last leaves the form marked as freshly loaded.
         bSalva = -1
 
+    End Sub
+
+    Private Sub FrmCald_VisibleChanged(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged
+        If Not Me.Visible Then
+            bCaricatoGen = False
+        End If
     End Sub
 
     Public Sub CboUbic_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboUbic1.SelectedIndexChanged, cboUbic2.SelectedIndexChanged, cboUbic3.SelectedIndexChanged
