@@ -443,7 +443,7 @@ Partial Public Class FrmCald
         Dim ris As DialogResult = DialogResult.Yes
 
         If bSalva = 0 Then 'non faccio salvare prima exit form
-            ris = MessageBox.Show("Salvare le modifiche al generatore?", "Salva", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            ris = MessageBox.Show("Salvare le modifiche al generatore?", "Salva", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
             If ris = DialogResult.Cancel Then
                 Me.Show()
                 Exit Sub
