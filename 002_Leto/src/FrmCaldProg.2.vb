@@ -28,8 +28,8 @@ Partial Public Class FrmCaldProg
             pnlBm.Visible = True
 
             ' Biomass fuels sit after the others in IndCombust, so the biomass list is offset by
-            ' 6. IndCombust 8 selects item 2.
-            If cald.IndCombust - 6 <= cboCombustBio.Items.Count Then
+            ' 6. IndCombust 7 selects item 1.
+            If cald.IndCombust - 6 >= 0 AndAlso cald.IndCombust - 6 < cboCombustBio.Items.Count Then
                 cboCombustBio.SelectedIndex = cald.IndCombust - 6
             Else
                 cboCombustBio.SelectedIndex = -1
