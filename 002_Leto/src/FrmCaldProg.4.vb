@@ -31,8 +31,12 @@ Partial Public Class FrmCaldProg
     End Sub
 
     Private Sub TxtNt_TextChanged(sender As Object, e As EventArgs) Handles txtNt.TextChanged
-        ' The text goes in unconverted; the KeyPress filter only limits which keys can be typed.
-        cald.Nt = txtNt.Text
+        ' An empty box becomes 0; other text goes in unconverted; the KeyPress filter only limits which keys can be typed.
+        If txtNt.Text = "" Then
+            cald.Nt = 0
+        Else
+            cald.Nt = txtNt.Text
+        End If
         txtPhiPn.Text = cald.PhiPn.ToString("0.00")
         txtPhiCnMin.Text = cald.PhiCnMin.ToString("0.00")
         lblEtaGn.Text = cald.Eta.ToString("0.000")
