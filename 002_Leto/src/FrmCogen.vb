@@ -91,7 +91,7 @@ Public Class FrmCogen
         ' OK (keep without asking).
         Dim rs As DialogResult = DialogResult.Yes
         If bSalva = 0 Then
-            rs = MessageBox.Show("Salvare le modifiche al generatore?", "Salva", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            rs = MessageBox.Show("Salvare le modifiche al generatore?", "Salva", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
             If rs = DialogResult.Cancel Then
                 Me.Show()
                 Exit Sub
@@ -496,17 +496,20 @@ Public Class FrmCogen
         If txtAnno.Text = "" Then
             cog.Anno = 0
         Else
-            cog.Anno = CInt(txtAnno.Text)
+            Dim anno As Integer
+            If Integer.TryParse(txtAnno.Text, anno) Then cog.Anno = anno
         End If
+        bSalva = 0
     End Sub
 
     Private Sub TxtCatasto_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCatasto.TextChanged
         cog.catasto = txtCatasto.Text
+        bSalva = 0
     End Sub
 
 
     Private Sub TxtAnno_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtAnno.KeyPress
-        e.KeyChar = e.KeyChar.Reali
+        e.KeyChar = e.KeyChar.Interi
     End Sub
 
 End Class
