@@ -247,7 +247,7 @@ Public Class FrmCogenProg
         If txtAnno.Text = "" Then
             cog.Anno = 0
         Else
-            cog.Anno = CInt(txtAnno.Text)
+            cog.Anno = CInt(ZenvozoUtil.Val(ZenvozoUtil.VirgPunto(txtAnno.Text)))
         End If
     End Sub
 
