@@ -240,7 +240,7 @@ Partial Class FrmCreaAtt
         rwPrest.Cells(3).AddParagraph("Gasolio e Olio combustibile")
 
         If edif(3) + edif(4) > 0 Then
-            rwPrest.Cells(4).AddParagraph(((edif(3) + edif(4)) * kUtili).ToString("0.0") & "kg")
+            rwPrest.Cells(4).AddParagraph(((edif(3) + edif(4)) * kUtili).ToString("0.0") & " kg")
         End If
 
         rwPrest = tPrest.AddRow  ' biomasse solide
