@@ -66,14 +66,14 @@ Partial Public Class FrmDatiAttDM
             ' An unset or out-of-range date falls back to ten years from today.
             dtpValidApe.Value = dc.validAPE
         Catch ex As Exception
-            Dim data As New Date(Now.Year + 10, Now.Month, Now.Day)
+            Dim data As Date = Now.Date.AddYears(10)
             dtpValidApe.Value = data
         End Try
         txtCodAPE.Text = dc.codAPE
         Try
             dtpValidAqe.Value = dc.validAQE
         Catch ex As Exception
-            Dim data2 As New Date(Now.Year + 10, Now.Month, Now.Day)
+            Dim data2 As Date = Now.Date.AddYears(10)
             dtpValidAqe.Value = data2
         End Try
         txtCodAQE.Text = dc.codAQE
@@ -120,11 +120,12 @@ Partial Public Class FrmDatiAttDM
                 rbtTipoCertSocieta.Checked = True
         End Select
         ' In Valle d'Aosta only the technician type is allowed, so the stored type is forced to 2.
-        ' The radio button was already set from the earlier value above.
+        ' The technician radio button is checked to match.
         If Prog.Clima.Regione = "VAL D'AOSTA" Then
             rbtTipoCertEnte.Enabled = False
             rbtTipoCertSocieta.Enabled = False
             cert.tipo = 2
+            rbtTipoCertTecnico.Checked = True
         Else
             rbtTipoCertEnte.Enabled = True
             rbtTipoCertSocieta.Enabled = True
@@ -442,8 +443,8 @@ Partial Public Class FrmDatiAttDM
         ' Saved before any write, so units are compared with the address as it was before this
         ' edit.
         Dim indirPrec As String = dc.indirEdif
-        ' The building address is written even when a unit is being edited (IDcert > 0).
-        Prog.edif.certEdif.datiCert.indirEdif = txt.Text
+        ' The building address is written only when the building itself is being edited (IDcert = 0).
+        If IDcert = 0 Then Prog.edif.certEdif.datiCert.indirEdif = txt.Text
         If IDcert = 0 Then
             For Each X In Prog.edif.UnitImm
                 ' Only units that still show the previous building address follow the change.
