@@ -125,6 +125,8 @@ Partial Public Class FrmDatiAttDM
         myGraphic = Graphics.FromImage(myBitmap)
 
         myGraphic.DrawImage(myImage, 0, 0, newW, newH)
+        myGraphic.Dispose()
+        myImage.Dispose()
 
         picFoto.Image = myBitmap
         myBitmap.Save(percorsoUte & "\prova.jpg", ImageFormat.Jpeg)
