@@ -121,13 +121,13 @@ Partial Public Class FrmDatiAttDM
 
     Private Sub TxtCap_TextChanged(sender As Object, e As EventArgs) Handles TxtCap.TextChanged
         Dim txt As TextBox = sender
-        Prog.edif.certEdif.datiCert.capEdif = txt.Text
         If IDcert = 0 Then
             For Each c As ClsCertificato In Prog.edif.UnitImm
                 If c.datiCert.capEdif = dc.capEdif Then
                     c.datiCert.capEdif = txt.Text
                 End If
             Next
+            Prog.edif.certEdif.datiCert.capEdif = txt.Text
         End If
         dc.capEdif = txt.Text
     End Sub
