@@ -124,7 +124,7 @@ Public Class FrmDatiEdif
     End Sub
 
     Private Sub ChkDetr_VisibleChanged(sender As Object, e As EventArgs) Handles ChkDetr.VisibleChanged
-        If Not ChkDetr.Visible Then ChkDetr.Checked = False
+        If Not ChkDetr.Visible AndAlso ChkDetr.Parent IsNot Nothing AndAlso ChkDetr.Parent.Visible Then ChkDetr.Checked = False
     End Sub
 
     Private Sub RbtDest_CheckedChanged(sender As Object, e As EventArgs) Handles RbtDestPriv.CheckedChanged, RbtDestPubb.CheckedChanged
@@ -221,7 +221,7 @@ Public Class FrmDatiEdif
         If TxtAnno.Text = "" Then
             Prog.edif.Anno = 0
         Else
-            Prog.edif.Anno = CInt(TxtAnno.Text)
+            Prog.edif.Anno = CInt(Val(TxtAnno.Text))
         End If
     End Sub
 
