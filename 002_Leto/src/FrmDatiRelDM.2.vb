@@ -106,7 +106,7 @@ Partial Public Class FrmDatiRelDM
                 If .bTeleriscaldamento = 1 Then
                     rbnTeleriscaldamentoSi.Checked = True
                 Else
-                    rbnTeleriscaldamentoSi.Checked = False
+                    rbnTeleriscaldamentoNo.Checked = True
                 End If
                 txbMotivTeleRisc.Text = .motivTeleRisc
                 grpBacs.Visible = True
