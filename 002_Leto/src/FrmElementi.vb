@@ -238,7 +238,7 @@ Public Class FrmElementi
 
         ' Runs after the rebuilds, which clear the current cell, so the selection follows the
         ' moved element.
-        GrdOpa.CurrentCell = GrdOpa.Rows(toIdx).Cells(0)
+        GrdOpa.CurrentCell = GrdOpa.Rows(blOpa.IndexOf(item1)).Cells(0)
     End Sub
 
     Private Sub GrdOpa_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles GrdOpa.ColumnHeaderMouseClick
