@@ -7,9 +7,14 @@ Public Class FrmElimRigaCol
     End Sub
 
     ''' <summary>
-    ''' Belim is left as set by the last checked radio button.
+    ''' Belim is taken from the radio button that is checked when OK is pressed.
     ''' </summary>
     Private Sub BtnOK_Click(sender As Object, e As EventArgs) Handles BtnOK.Click
+        If RbtElimRiga.Checked Then
+            Belim = CByte(RbtElimRiga.Tag)
+        ElseIf RbtElimCol.Checked Then
+            Belim = CByte(RbtElimCol.Tag)
+        End If
         Me.Hide()
     End Sub
 
