@@ -88,6 +88,7 @@ Public Class FrmEmissDir
 
     Private Sub CboCombust_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboCombust.SelectedIndexChanged
         If cboCombust.SelectedIndex >= 0 Then ed.IndCombust = cboCombust.SelectedIndex
+        Aggiorna()
     End Sub
 
     Private Sub TxtPhiPn_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtPhiPn.KeyPress
@@ -96,6 +97,7 @@ Public Class FrmEmissDir
 
     Private Sub TxtPhiPn_TextChanged(sender As Object, e As EventArgs) Handles txtPhiPn.TextChanged
         ed.PhiPn = ZenvozoUtil.Val(ZenvozoUtil.VirgPunto(txtPhiPn.Text))
+        Aggiorna()
     End Sub
 
     Private Sub TxtAnno_TextChanged(sender As Object, e As EventArgs) Handles txtAnno.TextChanged
@@ -105,6 +107,7 @@ Public Class FrmEmissDir
         Else
             ed.Anno = txtAnno.Text
         End If
+        Aggiorna()
     End Sub
 
     Private Sub TxtCatasto_TextChanged(sender As Object, e As EventArgs) Handles txtCatasto.TextChanged
