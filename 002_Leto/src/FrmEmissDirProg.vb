@@ -68,7 +68,8 @@ Public Class FrmEmissDirProg
         If txtAnno.Text = "" Then
             ed.Anno = 0
         Else
-            ed.Anno = CInt(txtAnno.Text)
+            Dim anno As Integer
+            If Integer.TryParse(txtAnno.Text, anno) Then ed.Anno = anno
         End If
     End Sub
 
