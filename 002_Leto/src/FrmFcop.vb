@@ -34,7 +34,7 @@ Public Class FrmFcop
 
         End If
 
-        If (Fcop < 0) Then
+        If (Fcop <= 0) Then
             MessageBox.Show("Inserire un fattore di correzione maggiore di 0.")
             TxtFcop.Focus()
 
