@@ -17,6 +17,7 @@ Public Class FrmGraf
   Dim bTrasp As Integer
   Dim bPianta As Byte = 0
   Dim bPonti As Byte = 0
+  Dim StruttSoff As New List(Of ClsStruttGraf)
 
 
   ''' <summary>
@@ -30,14 +31,17 @@ Public Class FrmGraf
     ' undone steps.
     For i As Integer = Strutture.Count - 1 To IDvers Step -1
       Strutture.RemoveAt(i)
+      StruttSoff.RemoveAt(i)
     Next
     Strutture.Add(strutt)
+    StruttSoff.Add(graf.Soffitto.Clone)
     IDvers += 1
     ' History keeps at most IDversMax snapshots. On the eleventh the oldest is removed and IDvers
     ' stays at 10.
     If IDvers > IDversMax Then
       IDvers -= 1
       Strutture.RemoveAt(0)
+      StruttSoff.RemoveAt(0)
     End If
     BtnRedo.Enabled = False
     BtnUndo.Enabled = True
@@ -609,11 +613,19 @@ Public Class FrmGraf
       Exit Sub
     End If
 
+    Dim perc As Double = 1
+    If bPonti = 1 Then
+      ' Percentage entered as 0–100 and stored as a fraction, e.g. 100 gives 1.0.
+      Dim sPerc As String = InputBox("Percentuale di pertinenza", "Ponte termico", "100")
+      If sPerc = "" Then
+        Exit Sub
+      End If
+      perc = sPerc / 100
+    End If
+
     AddStrutt()
 
     If bPonti = 1 Then
-      ' Percentage entered as 0–100 and stored as a fraction, e.g. 100 gives 1.0.
-      Dim perc As Double = InputBox("Percentuale di pertinenza", "Ponte termico", "100") / 100
       For Each uw As Integer() In stru.SelMat
         stru.InsPon(indElem, uw(0), uw(1), perc)
       Next
@@ -938,6 +950,7 @@ Public Class FrmGraf
 
     ' Undo history belongs to one structure and is cleared on every switch.
     Strutture.Clear()
+    StruttSoff.Clear()
     IDvers = 0
     BtnUndo.Enabled = False
     BtnRedo.Enabled = False
@@ -1036,7 +1049,12 @@ Public Class FrmGraf
 
         ' Items are ordered riscaldata, non riscaldata, Esterno, Controterra, which gives BambConf
         ' 2, 1, 0, -1. A value not in the list gives 3, and SetZonaConf then locks the zone cell.
+        Dim bAmbPrec As Integer = stru.BambConf
         stru.BambConf = 2 - cellaCbo.Items.IndexOf(cella.Value)
+        If stru.BambConf <> bAmbPrec Then
+          stru.IDzoConf = 0
+          GrdStrutt.Rows(e.RowIndex).Cells("ColZoConf").Value = Nothing
+        End If
         SetZonaConf(e.RowIndex, stru.BambConf, stru.IDzoConf)
 
       Case "ColZoConf"
@@ -1090,6 +1108,7 @@ Public Class FrmGraf
           graf.Pianta = stru
         Else
           graf.Pavimento = stru
+          graf.Soffitto = StruttSoff(IDvers).Clone
         End If
       Case 0
         graf.Soffitto = stru
@@ -1121,6 +1140,7 @@ Public Class FrmGraf
           graf.Pianta = stru
         Else
           graf.Pavimento = stru
+          graf.Soffitto = StruttSoff(IDvers).Clone
         End If
       Case 0
         graf.Soffitto = stru
@@ -1223,6 +1243,7 @@ Public Class FrmGraf
       RbtElemOpaV.Enabled = True
       RbtElemTrasp.Enabled = True
       GrdElem.Rows.Clear()
+      indElem = 0
     End If
     Disegna()
 
