@@ -377,6 +377,7 @@ Public Class FrmImpAcsGen
                         Prog.edif.impRisc(gen.IndImpH - 1).generazione.generatori(gen.IndGenH - 1).Bservizio = 0
                     End If
                     acs.generazione.generatori.Remove(gen)
+                    indGen = 0
                 End If
         End Select
 
