@@ -14,10 +14,13 @@ Public Class FrmImpElem
     ''' </summary>
     Dim Emiss As ClsEmissione
     ''' <summary>
-    ''' Service code from the radio button Tags: 0 heating, 1 hot water, 3 cooling. Both tabs set
-    ''' this one field, so it holds the value of the radio button checked last on either tab.
+    ''' Service code from the generator radio button Tags: 0 heating, 1 hot water, 3 cooling.
     ''' </summary>
     Dim bServizio As Byte = 0
+    ''' <summary>
+    ''' Service code from the terminal radio button Tags: 0 heating, 3 cooling.
+    ''' </summary>
+    Dim bServizioEmiss As Byte = 0
     ''' <summary>
     ''' 0 means all categories; otherwise it is the position in CboArchEmiss.
     ''' </summary>
@@ -55,7 +58,7 @@ Public Class FrmImpElem
         CboEmiss.Items.Clear()
         CboArchEmiss.Items.Clear()
         CboArchEmiss.Items.Add("Tutti i terminali")
-        cmd.CommandText = "SELECT * FROM emissCat WHERE bServizio=" & bServizio & " ORDER BY IDcat"
+        cmd.CommandText = "SELECT * FROM emissCat WHERE bServizio=" & bServizioEmiss & " ORDER BY IDcat"
         cmd.Connection = connLeto
         reader = cmd.ExecuteReader
 
@@ -79,7 +82,7 @@ Public Class FrmImpElem
 
         Dim elenco As List(Of ClsEmissione)
 
-        If bServizio = 3 Then
+        If bServizioEmiss = 3 Then
             elenco = Prog.edif.EmissRaffr
         Else
             elenco = Prog.edif.EmissRisc
@@ -144,10 +147,10 @@ Public Class FrmImpElem
             ' The Tipo column is shown only when all categories are listed; for one category it
             ' would repeat on every row.
             If IDcatArch = 0 Then
-                cmd.CommandText = "SELECT * FROM emiss WHERE bServizio=" & bServizio & " ORDER BY ID"
+                cmd.CommandText = "SELECT * FROM emiss WHERE bServizio=" & bServizioEmiss & " ORDER BY ID"
                 .Columns(0).Visible = True
             Else
-                cmd.CommandText = "SELECT * FROM emiss WHERE bServizio=" & bServizio & " AND IDcat=" & IDcatArch & " ORDER BY ID"
+                cmd.CommandText = "SELECT * FROM emiss WHERE bServizio=" & bServizioEmiss & " AND IDcat=" & IDcatArch & " ORDER BY ID"
                 .Columns(0).Visible = False
             End If
 
@@ -195,7 +198,7 @@ Public Class FrmImpElem
         Emiss.IDcat = CByte(CboEmiss.SelectedIndex + 1)
         cmd = New OleDb.OleDbCommand("SELECT * FROM emissTipo" & _
                                      " WHERE IDcat=" & Emiss.IDcat, connLeto)
-        If bServizio = 3 Then
+        If bServizioEmiss = 3 Then
             cmd.CommandText &= " AND bRaffr=1"
         Else
             cmd.CommandText &= " AND (bRisc0=1 OR bRisc1=1)"
@@ -225,7 +228,7 @@ Public Class FrmImpElem
 
         ChkRifl.Visible = False
         PnlPannelli.Visible = False
-        If bServizio = 3 Then
+        If bServizioEmiss = 3 Then
             PnlEtaE.Visible = True
             lblEtaE.Text = Emiss.Eta.ToString
         Else
@@ -255,7 +258,7 @@ Public Class FrmImpElem
         ' handler returns and Waux stays 0.
         Emiss.Waux = 0
 
-        If bServizio = 3 Then
+        If bServizioEmiss = 3 Then
             pnlWvn.Visible = True
             CboVentRaffr.Visible = True
             CboVent_SelectedIndexChanged(CboVentRaffr, Nothing)
@@ -326,7 +329,7 @@ Public Class FrmImpElem
         Dim elenco As List(Of ClsEmissione)
         Dim ind As Integer = 0 'Indice di emi nella programma, 0 se non c'è. Attenzione, indici partono da 1!
 
-        If bServizio = 3 Then
+        If bServizioEmiss = 3 Then
             elenco = Prog.edif.EmissRaffr
         Else
             elenco = Prog.edif.EmissRisc
@@ -381,7 +384,7 @@ Public Class FrmImpElem
         Emiss.Btipo = CByte(CboTipo.SelectedIndex + 1)
 
         ChkRifl.Visible = False
-        If bServizio = 0 Then
+        If bServizioEmiss = 0 Then
             If Emiss.IDcat = 1 And Emiss.Btipo < 3 Then
                 ChkRifl.Visible = True
             End If
@@ -392,7 +395,7 @@ Public Class FrmImpElem
 
         Dim elenco As List(Of ClsEmissione)
 
-        If bServizio = 3 Then
+        If bServizioEmiss = 3 Then
             elenco = Prog.edif.EmissRaffr
         Else
             elenco = Prog.edif.EmissRisc
@@ -475,8 +478,8 @@ Public Class FrmImpElem
         ' CheckedChanged also fires for the button losing the check; only the newly checked one
         ' acts. The new ClsEmissione discards what was in the editor.
         If rb.Checked Then
-            bServizio = CByte(rb.Tag)
-            Emiss = New ClsEmissione(bServizio)
+            bServizioEmiss = CByte(rb.Tag)
+            Emiss = New ClsEmissione(bServizioEmiss)
             CaricaEmiss()
         End If
     End Sub
@@ -980,6 +983,7 @@ Public Class FrmImpElem
                 Case Else
                     gen = New ClsGeneratore(bServizio)
             End Select
+            reader.Close()
         End If
 
         Select Case e.ColumnIndex
@@ -1026,7 +1030,10 @@ Public Class FrmImpElem
                         id = CInt(reader("ID"))
 
                         Dim rit As DialogResult = MessageBox.Show("Generatore già presente, sovrascrivere?", "Modifica", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
-                        If rit = Windows.Forms.DialogResult.Cancel Then Exit Sub
+                        If rit = Windows.Forms.DialogResult.Cancel Then
+                            reader.Close()
+                            Exit Sub
+                        End If
 
                         If rit = Windows.Forms.DialogResult.No Then
                             gen.descr = NomeGen(gen.descr, bServizio, IsArch)
@@ -1093,10 +1100,10 @@ Public Class FrmImpElem
 
             Case 5 'Salva archvio
                 If IsArch = 0 Then
-                    ' Lookup by description only; category is not part of the match here, unlike
-                    ' the edit path.
-                    Dim cmd As New SQLite.SQLiteCommand("SELECT * FROM generatori WHERE descr=@descr", connUte)
+                    ' Lookup by description and category, as in the edit path.
+                    Dim cmd As New SQLite.SQLiteCommand("SELECT * FROM generatori WHERE descr=@descr AND catGen=@catGen", connUte)
                     cmd.Parameters.AddWithValue("@descr", gen.descr)
+                    cmd.Parameters.AddWithValue("@catGen", gen.CatGen)
 
                     Try
                         Dim reader As SQLite.SQLiteDataReader = cmd.ExecuteReader
