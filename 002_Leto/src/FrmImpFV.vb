@@ -193,32 +193,44 @@ Public Class FrmImpFV
 
                 Case 6 ' Elimina
                     If MessageBox.Show(String.Format("Eliminare l'impianto '{0}'?", Prog.edif.Fotovolt(ID - 1).descr), "Elimina", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                        ' Removal shifts every later system down one position. Only links equal to
-                        ' the removed ID are reset to 0 below.
+                        ' Removal shifts every later system down one position. Links equal to
+                        ' the removed ID are reset to 0 below, and higher links are shifted down.
                         Prog.edif.Fotovolt.RemoveAt(ID - 1)
                         For Each imp In Prog.edif.impRisc
                             If imp.IDimpFV = ID Then
                                 imp.IDimpFV = 0
+                            ElseIf imp.IDimpFV > ID Then
+                                imp.IDimpFV -= 1
                             End If
                         Next
                         For Each imp In Prog.edif.impRaffr
                             If imp.IDimpFV = ID Then
                                 imp.IDimpFV = 0
+                            ElseIf imp.IDimpFV > ID Then
+                                imp.IDimpFV -= 1
                             End If
                         Next
                         For Each imp In Prog.edif.impAcs
                             If imp.IDimpFV = ID Then
                                 imp.IDimpFV = 0
+                            ElseIf imp.IDimpFV > ID Then
+                                imp.IDimpFV -= 1
                             End If
                         Next
                         If Prog.edif.impVent.IDimpFV = ID Then
                             Prog.edif.impVent.IDimpFV = 0
+                        ElseIf Prog.edif.impVent.IDimpFV > ID Then
+                            Prog.edif.impVent.IDimpFV -= 1
                         End If
                         If Prog.edif.impIll.IDimpFV = ID Then
                             Prog.edif.impIll.IDimpFV = 0
+                        ElseIf Prog.edif.impIll.IDimpFV > ID Then
+                            Prog.edif.impIll.IDimpFV -= 1
                         End If
                         If Prog.edif.impTrasp.IDimpFV = ID Then
                             Prog.edif.impTrasp.IDimpFV = 0
+                        ElseIf Prog.edif.impTrasp.IDimpFV > ID Then
+                            Prog.edif.impTrasp.IDimpFV -= 1
                         End If
                         Aggiorna()
                     End If
