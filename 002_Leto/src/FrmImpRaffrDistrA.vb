@@ -74,7 +74,7 @@ Public Class FrmImpRaffrDistrA
                 .Rows(12).Cells(3).Value = raffr.distrPrim.QlaTot.ToString("0.0")
                 .Rows(12).Cells(4).Value = raffr.distrGener.QlaTot.ToString("0.0")
                 .Rows(12).Cells(5).Value = Qtot.ToString("0.0")
-                .Rows(12).Cells(6).Value = (raffr.distrUtenza.QauxAtot + raffr.distrComune.QauxTot + raffr.distrPrim.QauxTot + raffr.distrGener.QauxTot).ToString("0.0")
+                .Rows(12).Cells(6).Value = (raffr.distrUtenza.QauxAtot + raffr.distrComune.QauxAtot + raffr.distrPrim.QauxAtot + raffr.distrGener.QauxAtot).ToString("0.0")
             End If
             .ClearSelection()
         End With
@@ -329,8 +329,11 @@ Public Class FrmImpRaffrDistrA
             If MessageBox.Show("Eliminare il circuito '" & circA.descr & "'?", "Elimina circuito", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                 ' Removing a circuit shifts every later circuit down by one position.
                 distrA.circAria.RemoveAt(IDcircA - 1)
+                circA = Nothing
+                GrpTubiA.Visible = False
                 Prog.edif.AggZoneCirc(IDcircA, 1, indImp, 3)
                 CaricaCboDistrComA()
+                AggDistrA()
             End If
         End If
     End Sub
