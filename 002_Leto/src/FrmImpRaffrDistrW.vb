@@ -447,6 +447,8 @@ Public Class FrmImpRaffrDistrW
         If MessageBox.Show("Eliminare il circuito '" & circW.descr & "'?", "Elimina circuito", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
             distrW.circAcqua.RemoveAt(IDcircW - 1)
             prog.edif.AggZoneCirc(IDcircW, 0, indImp, 3)
+            circW = Nothing
+            grpTubiW.Visible = False
             CaricaCboDistrComW()
         End If
     End Sub
