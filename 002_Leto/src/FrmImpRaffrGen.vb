@@ -175,9 +175,9 @@ Public Class FrmImpRaffrGen
                         raffr.generazione.generatori.Remove(generatore)
                     End If
             End Select
-            ' indGen is reset to 0 after any button action. btnSu and btnGiu do nothing while it
+            ' indGen is reset to 0 after the delete button. btnSu and btnGiu do nothing while it
             ' is 0.
-            indGen = 0
+            If e.ColumnIndex = 10 Then indGen = 0
             Call AggGen()
         End If
     End Sub
