@@ -17,10 +17,11 @@ Public Class FrmImpRegolazione
     End Sub
 
     ''' <summary>
-    ''' This runs on every activation, not only the first. It replaces reg and emi with new ones for
-    ''' the service and reloads the grid and lists.
+    ''' This runs each time the form is shown, not on every activation. It creates reg and emi for
+    ''' the service and loads the grid and lists.
     ''' </summary>
-    Private Sub FrmImpRiscEmissione_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub FrmImpRiscEmissione_Activated(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+        If Not Visible Then Exit Sub
         reg = New ClsRegolazione(bServizio)
         emi = New ClsEmissione(bServizio)
 
@@ -189,12 +190,11 @@ Public Class FrmImpRegolazione
 
         If emi.BvCost = 1 Then
             RbtVcost.Checked = True
-            ' The design flow is only written when the flow is constant. Otherwise the box keeps
-            ' its previous text.
-            TxtVdesDistr.Text = emi.Vdes.ToString
         Else
             RbtVvar.Checked = True
         End If
+        ' The design flow is always written, so the box matches the value that is saved.
+        TxtVdesDistr.Text = emi.Vdes.ToString
 
         If emi.BtfCost = 1 Then
             RbtTfCost.Checked = True
@@ -332,7 +332,7 @@ Public Class FrmImpRegolazione
             ChkBvalv.Visible = False
         Else
             emi.BonOff = 0
-            ChkBvalv.Visible = True
+            ChkBvalv.Visible = Not (emi.BvCost = 1 OrElse emi.BtfCost = 1)
 
         End If
     End Sub
