@@ -152,6 +152,11 @@ Public Class FrmImpRisc
                 For Each z As ClsZona In edif.zoneH
                     z.maxImpRisc.RemoveAt(z.maxImpRisc.Count - 1)
                 Next
+                IDimp = 0
+                btnMod.Enabled = False
+                btnDupl.Enabled = False
+                btnElim.Enabled = False
+                btnZone.Enabled = False
             Else
                 Call Aggiorna()
             End If
@@ -171,6 +176,11 @@ Public Class FrmImpRisc
             For Each z As ClsZona In edif.zoneH
                 z.maxImpRisc.RemoveAt(IDimp - 1)
             Next
+            IDimp = 0
+            btnMod.Enabled = False
+            btnDupl.Enabled = False
+            btnElim.Enabled = False
+            btnZone.Enabled = False
             Call Aggiorna()
         End If
 
