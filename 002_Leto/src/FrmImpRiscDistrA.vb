@@ -191,7 +191,7 @@ Public Class FrmImpRiscDistrA
 
             ' The dialog signals a confirmed duct with Psi > 0. Zero or less means nothing is
             ' added. This needs a selected circuit in circA.
-            If .tubo.Psi > 0 Then
+            If .tubo.Psi > 0 AndAlso circA IsNot Nothing Then
 
                 Dim tubo As ClsTubo = .tubo.Clone
                 circA.tubazioni.Add(tubo)
@@ -291,9 +291,9 @@ Public Class FrmImpRiscDistrA
 
     Private Sub BtnAggCircAria_Click(sender As Object, e As EventArgs) Handles btnAggCircAria.Click
 
-        ' The new circuit is assigned to circA before the dialog opens. It is stored only if a
+        ' The new circuit is created before the dialog opens. It is stored only if a
         ' description comes back.
-        circA = New ClsCircuito(1)
+        Dim circN As New ClsCircuito(1)
 
         With New FrmAssocZone
 
@@ -308,9 +308,9 @@ Public Class FrmImpRiscDistrA
 
             If .txtDescr.Text <> "" Then
 
-                circA.descr = .txtDescr.Text.Trim
+                circN.descr = .txtDescr.Text.Trim
 
-                distrA.circAria.Add(circA)
+                distrA.circAria.Add(circN)
 
                 CaricaCboDistrComAria()
                 ' Selecting the last item raises SelectedIndexChanged, which points circA at the
@@ -372,7 +372,7 @@ Public Class FrmImpRiscDistrA
 
         ' IDcircA = Nothing compares with 0. Zero is the "no selection" value set after a
         ' deletion.
-        If IDcircA = Nothing Then
+        If IDcircA = Nothing OrElse circA Is Nothing Then
 
             MessageBox.Show("Selezionare il circuito da eliminare")
 
@@ -393,6 +393,7 @@ Public Class FrmImpRiscDistrA
 
                 IDcircA = 0
                 circA = Nothing
+                grdTubiAria.Rows.Clear()
 
             End If
 
@@ -438,7 +439,7 @@ Public Class FrmImpRiscDistrA
 
                 ' The header value is the running number among rows with Baria = 1, written by
                 ' AggAuxDistrAria.
-                ind = CInt(grdAuxAria.Rows(e.RowIndex).HeaderCell.Value)
+                ind = IndAuxAria(CInt(grdAuxAria.Rows(e.RowIndex).HeaderCell.Value))
 
                 Select Case e.ColumnIndex
 
@@ -551,6 +552,21 @@ Public Class FrmImpRiscDistrA
         End With
 
     End Sub
+
+    Private Function IndAuxAria(n As Integer) As Integer
+
+        Dim k As Integer
+
+        For j As Integer = 0 To risc.distrGener.auxA.Count - 1
+            If risc.distrGener.auxA(j).Baria = 1 Then
+                k += 1
+                If k = n Then Return j + 1
+            End If
+        Next
+
+        Return n
+
+    End Function
 
     Private Sub AggAuxDistrAria()
 
