@@ -473,7 +473,7 @@ Public Class FrmImpRiscDistrW
                     End If
                 Next
             Else
-                distrW.Piani = cboPiani.SelectedIndex + 1
+                circW.Piani = cboPiani.SelectedIndex + 1
             End If
             AggDistrAcqua()
         End If
@@ -496,7 +496,7 @@ Public Class FrmImpRiscDistrW
 
 
     Private Sub BtnAggCirc_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAggCircAc.Click
-        circW = New ClsCircuito(0)
+        Dim nuovoCirc As New ClsCircuito(0)
         With New FrmAssocZone
             .tipoAss = 1
             .IDimp = indImp
@@ -507,6 +507,7 @@ Public Class FrmImpRiscDistrW
             ' An empty description means the dialog was cancelled, and the new circuit is dropped.
             If .txtDescr.Text = "" Then
             Else
+                circW = nuovoCirc
                 circW.descr = .txtDescr.Text.Trim
                 distrW.circAcqua.Add(circW)
                 CaricaCboDistr()
@@ -559,6 +560,8 @@ Public Class FrmImpRiscDistrW
             distrW.circAcqua.RemoveAt(IDcircW - 1)
             'Elimino il riferimento al Circuito eliminato
             Prog.edif.AggZoneCirc(IDcircW, 0, 0, 0)
+            circW = Nothing
+            IDcircW = 0
             CaricaCboDistr()
         End If
     End Sub
@@ -581,7 +584,7 @@ Public Class FrmImpRiscDistrW
     'Click su bottoni nella griglia ausiliari
     Private Sub GrdAux_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdAux.CellClick
         If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 4 Then
-            Dim ind As Integer = CInt(grdAux.Rows.Item(e.RowIndex).HeaderCell.Value)
+            Dim ind As Integer = IndAuxW(CInt(grdAux.Rows.Item(e.RowIndex).HeaderCell.Value)) + 1
             Select Case e.ColumnIndex
                 Case 4  'MODIFICA
                     With FrmAuxDistr
@@ -607,6 +610,18 @@ Public Class FrmImpRiscDistrW
 
     End Sub
 
+
+    'Posizione nella lista completa dell'n-esimo ausiliario ad acqua (Baria = 0)
+    Private Function IndAuxW(ByVal n As Integer) As Integer
+        Dim conta As Integer
+        For i As Integer = 0 To risc.distrGener.auxW.Count - 1
+            If risc.distrGener.auxW.Item(i).Baria = 0 Then
+                conta = conta + 1
+                If conta = n Then Return i
+            End If
+        Next
+        Return -1
+    End Function
 
     Private Sub grdTubi_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdTubi.CellContentClick
 
