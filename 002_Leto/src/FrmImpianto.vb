@@ -386,10 +386,13 @@ Public Class FrmImpianto
 
         impNew.descr = NomeImp(impNew.descr)
 
-        ' Each zone gets a zero share for the new system so maxImpRisc keeps one entry per system.
-        For Each z As ClsZona In Prog.edif.zoneH
-            z.maxImpRisc.Add(0)
-        Next
+        ' For heating, each zone gets a zero share for the new system so maxImpRisc keeps one entry
+        ' per system.
+        If bServizio <> 1 And bServizio <> 3 Then
+            For Each z As ClsZona In Prog.edif.zoneH
+                z.maxImpRisc.Add(0)
+            Next
+        End If
 
         'Scelta delle zone da servire
         impianti.Add(impNew)
@@ -412,7 +415,7 @@ Public Class FrmImpianto
             ' An empty description after the dialog means the copy is discarded.
             If .txtDescr.Text = "" Then
                 impianti.Remove(impNew)
-                If bServizio = 0 Then
+                If bServizio <> 1 And bServizio <> 3 Then
                     For Each z As ClsZona In Prog.edif.zoneH
                         z.maxImpRisc.RemoveAt(z.maxImpRisc.Count - 1)
                     Next
