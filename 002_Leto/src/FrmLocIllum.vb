@@ -7,6 +7,7 @@ Public Class FrmLocIllum
     Dim ill As ClsIllum
     Public locale As ClsLocIllum
     Dim areaRes As Double
+    Dim originale As ClsLocIllum
 
     ''' <summary>
     ''' Each SelectedIndex or Text assignment fires its handler, which writes the value back to
@@ -102,6 +103,8 @@ Public Class FrmLocIllum
             locale = New ClsLocIllum(ill.DestUso)
         Else
             locale = ill.locali(indLoc - 1)
+            originale = New ClsLocIllum(ill.DestUso)
+            CopiaCampi(locale, originale)
         End If
         ' The room's own area is added back so an existing room isn't counted against itself. For
         ' example, 200 - 150 + 40 = 90 m².
@@ -124,9 +127,26 @@ Public Class FrmLocIllum
     End Sub
 
     Private Sub BtnAnnulla_Click(sender As Object, e As EventArgs) Handles btnAnnulla.Click
-        ' Only the area is reset. Every other field edited here stays changed on locale.
-        locale.area = 0.0
+        ' A new room gets area 0. An existing room gets back the values it had on load.
+        If indLoc = 0 Then
+            locale.area = 0.0
+        Else
+            CopiaCampi(originale, locale)
+        End If
         Hide()
+    End Sub
+
+    Private Sub CopiaCampi(da As ClsLocIllum, a As ClsLocIllum)
+        a.descr = da.descr
+        a.SubDest = da.SubDest
+        a.area = da.area
+        a.Pn = da.Pn
+        a.FC = da.FC
+        a.Bcentr = da.Bcentr
+        a.IndControlPres = da.IndControlPres
+        a.IndD = da.IndD
+        a.IndLux = da.IndLux
+        a.Bautom = da.Bautom
     End Sub
 
     Private Sub TxtDescr_TextChanged(sender As Object, e As EventArgs) Handles txtDescr.TextChanged
