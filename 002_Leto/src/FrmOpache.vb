@@ -169,10 +169,9 @@ Public Class FrmOpache
                 rbtOrientOrizz.Checked = True
             End If
             If IndConf = -3 Then
-                If CboZone.Items.Count = 0 Then Exit Sub
                 If Prog.edif.BcalcCarichi = 1 Then
                     rbtDivInt.Checked = True
-                Else
+                ElseIf CboZone.Items.Count > 0 Then
                     rbtDivEst.Checked = False
                     For I = 0 To CboZone.Items.Count - 1
                         Dim item As ClsCboItem = CType(CboZone.Items(I), ClsCboItem)
