@@ -184,8 +184,8 @@ Partial Public Class FrmPompaC
                             chkC = chkEta5ArAc
                             txtE = txtEta5ArAc
                         Case 6
-                            ' As in the Ac branches, eta 6 reuses the eta 5 checkbox.
-                            chkC = chkEta5ArAc
+                            ' Unlike the Ac branches, eta 6 has its own checkbox here.
+                            chkC = chkEta6ArAc
                             txtE = txtEta6ArAc
                     End Select
                     If pdc.BcorrEta(i) = 1 Then
@@ -354,12 +354,14 @@ Partial Public Class FrmPompaC
         Aggiorna()
     End Sub
     Private Sub TxtAnno_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAnno.TextChanged
-        ' Empty text means 0. CInt throws InvalidCastException on text that is not a number, e.g.
-        ' "19a0".
+        ' Empty text means 0. Text that is not a whole number in Integer range, e.g. "19a0", also
+        ' gives 0.
         If txtAnno.Text = "" Then
             pdc.Anno = 0
         Else
-            pdc.Anno = CInt(txtAnno.Text)
+            Dim iAnno As Integer
+            Integer.TryParse(txtAnno.Text, iAnno)
+            pdc.Anno = iAnno
         End If
 
     End Sub
