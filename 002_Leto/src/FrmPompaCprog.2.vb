@@ -263,7 +263,11 @@ Partial Public Class FrmPompaCprog
             Dim disegno As Graphics = Graphics.FromImage(grafico)
 
             'no memory leak
-            If Not pic Is Nothing Then pic.Image = Nothing
+            If Not pic Is Nothing AndAlso Not pic.Image Is Nothing Then
+                Dim vecchia As Image = pic.Image
+                pic.Image = Nothing
+                vecchia.Dispose()
+            End If
 
             'sfondo
             disegno.FillRectangle(Brushes.White, 0, 0, Larg, Alt)
@@ -335,6 +339,8 @@ Partial Public Class FrmPompaCprog
             pic.Image = CType(grafico.Clone, Image)
             disegno.Dispose()
             grafico.Dispose()
+            duepunti.Dispose()
+            fnt.Dispose()
         End If
     End Sub
     Private Sub TxtPhiPn_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPhiPn.TextChanged
