@@ -4,11 +4,14 @@ Partial Public Class FrmPompaCprog
 #Region "Eventi"
 
     Private Sub TxtAnno_TextChanged(sender As Object, e As EventArgs) Handles txtAnno.TextChanged
-        ' An empty box stores 0, since CInt cannot convert an empty string.
+        ' An empty box, or text that cannot be read as an integer, stores 0.
+        Dim anno As Integer
         If txtAnno.Text = "" Then
             pdc.Anno = 0
+        ElseIf Integer.TryParse(txtAnno.Text, anno) Then
+            pdc.Anno = anno
         Else
-            pdc.Anno = CInt(txtAnno.Text)
+            pdc.Anno = 0
         End If
     End Sub
 
