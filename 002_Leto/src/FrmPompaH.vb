@@ -203,8 +203,9 @@ Public Class FrmPompaH
         End If
         txtThetaGen.Text = pdc0.ThetaGen.ToString
 
-        ' cboTipo index 0 covers both TipoGen 1 and 4. The combo handler first sets TipoGen 1,
-        ' then the radio button's Tag (4 or 1) sets the final value, so this order must be kept.
+        ' cboTipo index 0 covers both TipoGen 1 and 4. The combo handler gives 4 only while the
+        ' declared-factor button is checked, then the radio button's Tag (4 or 1) sets the final
+        ' value, so this order must be kept.
         Select Case pdc0.TipoGen
             Case 4
                 cboTipo.SelectedIndex = 0
@@ -436,8 +437,9 @@ Public Class FrmPompaH
             lblUmAux.Text = "kW"
             grdQgn.Columns("colQsuppl").Visible = False
 
-            pdc.TipoGen = cboTipo.SelectedIndex + 1
-            If pdc.TipoGen >= 2 Then
+            ' Item 0 gives 4 when the declared-factor option is checked.
+            pdc.TipoGen = If(cboTipo.SelectedIndex = 0 AndAlso RbtFcopMis.Checked, 4, cboTipo.SelectedIndex + 1)
+            If pdc.TipoGen = 2 Or pdc.TipoGen = 3 Then
                 If pdc.TipoGen = 3 Then
                     GrpET.Visible = True
                     pdc.IndCombust = cboCombustET.SelectedIndex + 1
@@ -962,10 +964,12 @@ Public Class FrmPompaH
         Else
             pdc.Anno = txtAnno.Text
         End If
+        bSalva = 0
     End Sub
 
     Private Sub TxtCatasto_TextChanged(sender As Object, e As EventArgs) Handles txtCatasto.TextChanged
         pdc.catasto = txtCatasto.Text
+        bSalva = 0
     End Sub
 
     Private Sub GrdFcop_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles GrdFcop.CellClick
