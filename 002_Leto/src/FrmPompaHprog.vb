@@ -300,15 +300,15 @@ Public Class FrmPompaHprog
 
         lblUmAux.Text = "kW"
 
-        ' Combo index 0 to 2 gives TipoGen 1 to 3, which also turns a TipoGen of 4 into 1.
-        pdc.TipoGen = cboTipo.SelectedIndex + 1
+        ' Combo index 0 to 2 gives TipoGen 1 to 3; item 0 gives 4 when the declared-factor option is checked.
+        pdc.TipoGen = If(cboTipo.SelectedIndex = 0 AndAlso RbtFcopMis.Checked, 4, cboTipo.SelectedIndex + 1)
         Select Case pdc.TipoGen
-            Case 1
+            Case 1, 4
                 GrpElettr.Visible = True
                 ' aggiorna griglia del rendimento nominale
                 If grdRif.Columns.Count = 2 * pdc.DimCrif + 1 Then
                     For indCol = 1 To pdc.DimCrif
-                        grdRif.Columns(2 * indCol).HeaderCell.Value = "COP " & pdc.ThetaCrif(indCol) & "°C"
+                        grdRif.Columns(2 * indCol).HeaderCell.Value = If(tipoDato = 1, "Pi ", "COP ") & pdc.ThetaCrif(indCol) & "°C"
                     Next
                 End If
                 btnCd.Visible = False
@@ -600,6 +600,7 @@ Public Class FrmPompaHprog
         If MessageBox.Show("Eliminare tutti i dati corrispondenti alla temperatura " & pdc.ThetaFrif(indTf) & " °C?", _
                         "Elimina", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             pdc.DelTf(indTf)
+            indTf = 0
         End If
         AggDimRif()
     End Sub
