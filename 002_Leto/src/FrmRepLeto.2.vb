@@ -121,14 +121,13 @@ Partial Public Class FrmRepLeto
         r.Format.Font.Size = 10
         r(3).AddParagraph("si")
         r(6).AddParagraph("no")
-        ' "si" needs the value 2, as for heat and cooling, but "no" here is ticked only when the
-        ' value is 0.
+        ' "si" needs the value 2 and anything below 2 ticks "no", as for heat and cooling.
         If edif.datiRel.bContabACS = 2 Then
             r(2).AddImage(ZenvozoIO.percorsoAppl & "\Resources\check.png")
         Else
             r(2).AddImage(ZenvozoIO.percorsoAppl & "\Resources\ncheck.png")
         End If
-        If edif.datiRel.bContabACS = 0 Then
+        If edif.datiRel.bContabACS < 2 Then
             r(5).AddImage(ZenvozoIO.percorsoAppl & "\Resources\check.png")
         Else
             r(5).AddImage(ZenvozoIO.percorsoAppl & "\Resources\ncheck.png")
@@ -196,7 +195,7 @@ Partial Public Class FrmRepLeto
         r(0).AddParagraph("- Superficie in pianta dell'edificio a livello del terreno S (mq):  " & edif.FotoVoltTot.S.ToString())
         r = tbl.AddRow
         r.Format.Font.Size = 10
-        r(0).AddParagraph("- Potenza elettrica P = " & edif.FotoVoltTot.Wpv.ToString("0.0") & " > (1/K)*S = " & edif.FotoVoltTot.Wlim.ToString("0.0"))
+        r(0).AddParagraph("- Potenza elettrica P = " & edif.FotoVoltTot.Wpv.ToString("0.0") & If(edif.FotoVoltTot.Wpv < edif.FotoVoltTot.Wlim, " < ", " > ") & "(1/K)*S = " & edif.FotoVoltTot.Wlim.ToString("0.0"))
 
         tbl.AddRow()
         r = tbl.AddRow
@@ -379,7 +378,7 @@ Partial Public Class FrmRepLeto
             If edif.certEdif.bVerEst = 0 Then
                 sec.AddParagraph()
                 If clima.Regione = "LOMBARDIA" Then
-                    sec.AddParagraph("Verifiche di cui al punto 6.16 lettera b) dell'Allegato 1 del decreto attuativo della DGR 3868 del 17.7.2015.")
+                    sec.AddParagraph("Verifiche di cui al punto 6.16 lettera c) dell'Allegato 1 del decreto attuativo della DGR 3868 del 17.7.2015.")
                 Else
                     sec.AddParagraph("Verifiche di cui alla lettera c) del punto 3.3.4 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005 ")
                 End If
