@@ -72,7 +72,7 @@ Partial Public Class FrmRepLeto
             par.Add(f2.Clone)
             par.AddText(": coefficiente medio globale limite di scambio termico per trasmissione per unità di superficie disperdente ")
             If clima.Regione = "LOMBARDIA" Then
-                par.AddText("(Tabella 10 Allegato B del decreto attuativo della DGR 3868 del 17.7.2015")
+                par.AddText("(Tabella 10 Allegato B del decreto attuativo della DGR 3868 del 17.7.2015); ")
             Else
                 par.AddText("(Tabella 10 appendice A all’Allegato 1 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005); ")
             End If
