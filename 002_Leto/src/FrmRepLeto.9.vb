@@ -323,8 +323,8 @@ Partial Public Class FrmRepLeto
     ''' </summary>
     Private Sub TxtPag_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtPag.TextChanged
         If Not IsNumeric(txtPag.Text) Then Exit Sub
-        If CInt(txtPag.Text) < 1 Then txtPag.Text = "1"
-        If CInt(txtPag.Text) > pagTot Then txtPag.Text = pagTot.ToString
+        If CDbl(txtPag.Text) < 1 Then txtPag.Text = "1"
+        If CDbl(txtPag.Text) > pagTot Then txtPag.Text = pagTot.ToString
 
         view.Page = CInt(txtPag.Text)
     End Sub
