@@ -351,7 +351,7 @@ Partial Public Class FrmRepLeto
         ' Aosta Valley gets only the first sentence. The other regions also get the sentence
         ' naming the decree the scheme applies to.
         If clima.Regione <> "VAL D'AOSTA" Then
-            par.AddText("Lo schema di relazione tecnica si riferisce all'applicazione integrale del decreto ")
+            par.AddText(" Lo schema di relazione tecnica si riferisce all'applicazione integrale del decreto ")
             If clima.Regione = "LOMBARDIA" Then
                 par.AddText("attuativo della DGR 3868 del 17.7.2015")
             Else
