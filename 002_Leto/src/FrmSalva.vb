@@ -1,14 +1,16 @@
 Public Class FrmSalva
     Public descr As String
 
-    Private Sub FrmSalva_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
-        Me.txtDescr.Text = Me.descr
+    Private Sub FrmSalva_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
+        If Me.Visible Then
+            Me.txtDescr.Text = Me.descr
+        End If
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         Me.descr = Trim(Me.txtDescr.Text)
-        ' Hide, not Close, keeps the form for reuse; descr stays readable, and Activated refills
-        ' the box next show.
+        ' Hide, not Close, keeps the form for reuse; descr stays readable, and the box is refilled
+        ' each time the form is shown.
         Me.Hide()
     End Sub
 
