@@ -20,7 +20,7 @@ Public Class FrmScalaMob
 
         If IDtrasp > 0 Then
             trsp = Prog.edif.trasporti(IDtrasp - 1)
-        Else
+        ElseIf trsp Is Nothing Then
             ' è un nuovo trasporto
             trsp = New ClsTrasporto("S")
         End If
@@ -322,6 +322,8 @@ Public Class FrmScalaMob
                 trsp.Eill = Val(VirgPunto(Me.grdE.Rows(2).Cells(1).Value.ToString))
             Case 3
                 trsp.Ealtri = Val(VirgPunto(Me.grdE.Rows(3).Cells(1).Value.ToString))
+            Case 5
+                trsp.Ealtri = Val(VirgPunto(Me.grdE.Rows(5).Cells(1).Value.ToString))
         End Select
 
         Aggiorna()
@@ -411,6 +413,7 @@ Public Class FrmScalaMob
     Private Sub TxtAlpha_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAlpha.TextChanged
         trsp.Alpha = Val(VirgPunto(txtAlpha.Text))
         txtL.Text = trsp.L.ToString("0.00")
+        lblWcsc.Text = trsp.Wcsc.ToString("0.00")
         Aggiorna()
     End Sub
 
