@@ -37,6 +37,7 @@ Public Class FrmScaldaAcquaProg
                     CboVers1_SelectedIndexChanged(sender, e)
                     pnlCombust.Visible = True
             End Select
+            If scld.TipoGen <> 3 Then CboCombust_SelectedIndexChanged(sender, e)
             lblEtaGn.Text = scld.Eta.ToString
         End If
     End Sub
@@ -114,7 +115,9 @@ Public Class FrmScaldaAcquaProg
         If txtAnno.Text = "" Then
             scld.Anno = 0
         Else
-            scld.Anno = CInt(txtAnno.Text)
+            Dim anno As Integer
+            Integer.TryParse(txtAnno.Text, anno)
+            scld.Anno = anno
         End If
     End Sub
 
