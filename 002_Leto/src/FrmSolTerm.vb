@@ -109,6 +109,8 @@ Public Class FrmSolTerm
             ' so the model matches the screen.
             st.sttSistH.Vnom = Val(VirgPunto(txtVolH.Text))
             st.sttSistW.Vnom = Val(VirgPunto(txtVolW.Text))
+            st.sttSistH.Vbu = Val(VirgPunto(txtVolBuH.Text))
+            st.sttSistW.Vbu = Val(VirgPunto(txtVolBuW.Text))
         Else
             st.NrAcc = 1
             pnlVol.Visible = True
@@ -117,6 +119,8 @@ Public Class FrmSolTerm
             grpVolBu.Visible = False
             st.sttSistH.Vnom = Val(VirgPunto(txtVol.Text))
             st.sttSistW.Vnom = Val(VirgPunto(txtVol.Text))
+            st.sttSistH.Vbu = Val(VirgPunto(txtVolBu.Text))
+            st.sttSistW.Vbu = Val(VirgPunto(txtVolBu.Text))
         End If
         Call Aggiorna()
     End Sub
@@ -181,16 +185,21 @@ Public Class FrmSolTerm
                 ' the volumes back from these boxes.
                 txtVolH.Text = st.sttSistH.Vnom.ToString
                 txtVolW.Text = st.sttSistW.Vnom.ToString
+                txtVolBuH.Text = st.sttSistH.Vbu.ToString
+                txtVolBuW.Text = st.sttSistW.Vbu.ToString
                 chkVol.Checked = True
             Else
                 txtVol.Text = st.sttSistH.Vnom.ToString
+                txtVolBu.Text = st.sttSistH.Vbu.ToString
                 chkVol.Checked = False
             End If
         Else
             chkVol.Visible = False
             txtVol.Text = st.sttSistH.Vnom.ToString
+            txtVolBu.Text = st.sttSistH.Vbu.ToString
             chkVol.Checked = False
         End If
+        If nrAcc = 0 Then st.NrAcc = 0
 
         'Back up
         Select Case st.Bbu
@@ -236,6 +245,8 @@ Public Class FrmSolTerm
             rbtCircForz.Checked = True
             If st.BcalcAux = 1 Then
                 chkCalcWaux.Checked = True
+            Else
+                chkCalcWaux.Checked = False
             End If
 
             txtPstAux.Text = st.Waux.ToString
@@ -321,7 +332,7 @@ Public Class FrmSolTerm
             .Rows(12).Cells(8).Value = st.SttSistH.QoutTot.ToString("0.0")
             .Rows(12).Cells(9).Value = st.SttSistW.QoutTot.ToString("0.0")
             .Rows(12).Cells(10).Value = st.QauxTot.ToString("0.0")
-            .Rows(12).Cells(11).Value = st.QlTot.ToString("0.0")
+            .Rows(12).Cells(11).Value = (st.QlTot * (1 - st.Frh)).ToString("0.0")
             .Rows(12).Cells(12).Value = st.QinTot.ToString("0.0")
             .Rows(12).Cells(13).Value = (st.FsolTot * 100).ToString("0.0")
             .Rows(12).Cells(14).Value = st.QresTot.ToString("0.0")
@@ -567,9 +578,11 @@ Public Class FrmSolTerm
     End Sub
 
     Private Sub BtnCalcEtaLoop_Click(sender As Object, e As EventArgs) Handles btnCalcEtaLoop.Click
-        ' If the input box is cancelled it returns an empty string, which Val turns into 0.
-        st.Ust = Val(VirgPunto(InputBox("Coefficiente di scambio termico" & vbCrLf & _
-                       "dello scambiatore di calore [W/K]")))
+        ' If the input box is cancelled it returns an empty string, and the stored coefficient is kept.
+        Dim sUst As String = InputBox("Coefficiente di scambio termico" & vbCrLf & _
+                       "dello scambiatore di calore [W/K]")
+        If sUst = "" Then Exit Sub
+        st.Ust = Val(VirgPunto(sUst))
         ' Writing the box fires TxtEtaLoop_TextChanged, so st.EtaLoop is stored again rounded to
         ' three decimals.
         txtEtaLoop.Text = st.EtaLoop.ToString("0.000")
@@ -582,7 +595,8 @@ Public Class FrmSolTerm
             st.Anno = 0
             Exit Sub
         End If
-        st.Anno = CInt(txtAnno.Text)
+        Dim nAnno As Integer
+        If Integer.TryParse(txtAnno.Text, nAnno) Then st.Anno = nAnno
     End Sub
 
     Private Sub TxtCatasto_TextChanged(sender As Object, e As EventArgs) Handles txtCatasto.TextChanged
