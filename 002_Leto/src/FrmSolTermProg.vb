@@ -72,7 +72,7 @@ Public Class FrmSolTermProg
             st.sttSistH.Vnom = ZenvozoUtil.Val(VirgPunto(txtVolH.Text))
             st.sttSistW.Vnom = ZenvozoUtil.Val(VirgPunto(txtVolW.Text))
         Else
-            st.NrAcc = 1
+            If st.NrAcc <> 0 Then st.NrAcc = 1
             pnlVol.Visible = True
             grpVol.Visible = False
             pnlVolBU.Visible = True
@@ -361,7 +361,9 @@ Public Class FrmSolTermProg
 
     Private Sub BtnCalcEtaLoop_Click(sender As Object, e As EventArgs) Handles btnCalcEtaLoop.Click
         Dim Ust As Double
-        Ust = ZenvozoUtil.Val(VirgPunto(InputBox("Coefficiente di scambio termico" & vbCrLf & "dello scambiatore di calore [W/K]")))
+        Dim s As String = InputBox("Coefficiente di scambio termico" & vbCrLf & "dello scambiatore di calore [W/K]")
+        If s = "" Then Exit Sub
+        Ust = ZenvozoUtil.Val(VirgPunto(s))
         st.Ust = Ust
         ' The value is shown with three decimals and TxtEtaLoop_TextChanged parses it back, so
         ' st.EtaLoop ends up rounded: 0.81234 becomes 0.812.
@@ -374,7 +376,9 @@ Public Class FrmSolTermProg
         If txtAnno.Text = "" Then
             st.Anno = 0
         Else
-            st.Anno = CInt(txtAnno.Text)
+            Dim n As Integer
+            Integer.TryParse(txtAnno.Text, n)
+            st.Anno = n
         End If
     End Sub
 
