@@ -108,6 +108,7 @@ Class FrmStruttTerr
         Select Case e.ColumnIndex
             Case 6  'modifica opaca
                 FrmOpache.parete = strutt.pareti(iPar)
+                FrmOpache.bSemplCap = If(zona.Tipo > 0, 1, zona.BsemplCap)
                 FrmOpache.bSemplTerr = zona.BsemplTerr
                 ' Gives -1 for the element on soil and -2 for the one over the crawl space (bVesp
                 ' 0 or 1).
