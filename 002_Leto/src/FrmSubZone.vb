@@ -5,12 +5,11 @@ Public Class FrmSubZone
     Public BUMh As Boolean
     Private Sub Carica()
         lblAreaRes.Text = areaRes.ToString
-        If subZ.SubDest < 11 Then
+        If subZ.SubDest < 13 Then
             cboSubDest.SelectedIndex = subZ.SubDest - 1
         Else
-            ' Codes 11 and up are counted back from the end of the list, so 14 selects the last
-            ' item, "Servizi".
-            cboSubDest.SelectedIndex = cboSubDest.Items.Count - (15 - subZ.SubDest)
+            ' Codes 13 and 14 both select the last item, "Servizi".
+            cboSubDest.SelectedIndex = cboSubDest.Items.Count - 1
         End If
         txtArea.Text = subZ.Area.ToString
         txtVol.Text = subZ.Vol.ToString
