@@ -116,7 +116,7 @@ Public Class FrmTeleRisc
         Dim r As DialogResult = DialogResult.Yes
 
         If bSalva = 0 Then
-            r = MessageBox.Show("Salvare le modifiche al generatore?", "Salva", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            r = MessageBox.Show("Salvare le modifiche al generatore?", "Salva", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
             If r = Windows.Forms.DialogResult.Cancel Then
                 Me.Show()
                 Exit Sub
