@@ -39,6 +39,13 @@ Public Class FrmTeleRiscProg
         cboUbic.SelectedIndex = tr.Bubic - 1
         txtAnno.Text = tr.Anno.ToString
         txtCatasto.Text = tr.catasto
+        If tr.bCertifEP = 1 Then
+            rbnCertifEPsi.Checked = True
+        Else
+            rbnCertifEPno.Checked = True
+        End If
+        pnlProtocollo.Visible = (tr.bCertifEP = 1)
+        txbProtocollo.Text = tr.protocollo
         Call Aggiorna()
     End Sub
 
