@@ -28,6 +28,7 @@ Public Class FrmUI
 
             If z.IDcert = 0 Then
                 Dim iLV As New ListViewItem(z.descr, indImm)
+                iLV.Tag = z
                 lsvZone.Items.Add(iLV)
             Else
                 For Each c In pnlCert.Controls
@@ -41,6 +42,7 @@ Public Class FrmUI
                 Next
 
                 Dim iLV As New ListViewItem(z.descr, indImm)
+                iLV.Tag = z
                 lsv.Items.Add(iLV)
             End If
         Next
@@ -114,9 +116,9 @@ Public Class FrmUI
                 ' selection; the loop count is fixed on entry.
                 Dim lvi = CType(lsvs.SelectedItems(0).Clone, ListViewItem)
                 For Each z In Prog.edif.zoneH
-                    ' Zones are matched by description, so with duplicate descriptions only the
-                    ' first match is reassigned.
-                    If z.descr = lvi.Text Then
+                    ' Zones are matched by the zone object stored in the item Tag, so duplicate
+                    ' descriptions are told apart.
+                    If z Is lvi.Tag Then
                         z.IDcert = indT
                         Exit For
                     End If
@@ -144,6 +146,7 @@ Public Class FrmUI
         While pnlCert.Controls.Count > 0
             For Each c In pnlCert.Controls
                 pnlCert.Controls.Remove(DirectCast(c, Control))
+                DirectCast(c, Control).Dispose()
             Next
         End While
 
