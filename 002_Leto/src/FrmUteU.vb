@@ -44,7 +44,7 @@ Public Class FrmUteU
             End If
 
             'Inseriamo il tipo di ambiente:
-            .SelectedIndex = zona.TipoAmb - 1
+            If zona.TipoAmb = 0 AndAlso zona.BsemplHU = 1 Then .SelectedIndex = .Items.Count - 1 Else .SelectedIndex = zona.TipoAmb - 1
         End With
         ' With "0.##", 0.5 shows as "0.5" and 0.123 shows as "0.12".
         LblBtr.Text = zona.BtrSempl().ToString("0.##")
