@@ -154,6 +154,7 @@ Public Class FrmUtubiAria
             grpSol.Visible = False
             pnlPortata.Visible = True
             grpThetaA.Visible = True
+            pnlBestraz.Visible = True
         End If
         Carica()
     End Sub
