@@ -33,6 +33,7 @@ Partial Public Class FrmVent
         ' indZona is 1-based, while zoneH and CarichiZo are indexed from 0 and must stay aligned.
         ' The zone, its ventilation data and its load are read again each time the window is
         ' activated.
+        If indZona = 0 Then Return
         zona = Prog.edif.zoneH(indZona - 1)
         vent = zona.vent
         carico = Prog.edif.CarichiZo(indZona - 1)
