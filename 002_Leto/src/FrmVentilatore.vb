@@ -26,6 +26,7 @@ Public Class FrmVentilatore
         With vent
             txtDescr.Text = .descr
             txtAnno.Text = .Anno.ToString()
+            txtCatasto.Text = .catasto
             ' Pressure and leak rate are read before the combos and radio buttons are set below,
             ' because their change handlers rewrite txtPress and txtQex. The values saved here are
             ' the ones finally shown.
@@ -44,7 +45,7 @@ Public Class FrmVentilatore
                 rbtPressBassa.Checked = True
             End If
             txtPress.Text = pr.ToString()
-            txtQex.Text = qe.ToString("0.0000")
+            txtQex.Text = qe.ToString("0.00000")
             txtS.Text = .SupInt.ToString
             LblQveN.Text = .QveN.ToString
             txtWelN.Text = .WelN.ToString
