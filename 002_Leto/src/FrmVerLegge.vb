@@ -216,6 +216,8 @@ Public Class FrmVerLegge
                 End If
             End If
 
+            .Rows(2).Cells(0).Value = (100 * Prog.edif.certEdif.EtaWgl).ToString("0.0")
+            .Rows(2).Cells(1).Value = (100 * Prog.edif.certEdif.etaWglRif).ToString("0.0")
             If Prog.edif.certEdif.EtaWgl + Prog.edif.certEdif.etaWglRif = 0 Then
                 .Rows(2).Cells(0).Style.BackColor = Color.White
                 .Rows(2).Cells(1).Style.BackColor = Color.White
@@ -224,8 +226,6 @@ Public Class FrmVerLegge
             Else
                 .Rows(2).Cells(0).Style.ForeColor = Color.White
                 .Rows(2).Cells(1).Style.ForeColor = Color.White
-                .Rows(2).Cells(0).Value = (100 * Prog.edif.certEdif.EtaWgl).ToString("0.0")
-                .Rows(2).Cells(1).Value = (100 * Prog.edif.certEdif.etaWglRif).ToString("0.0")
                 If Prog.edif.certEdif.EtaWgl > Prog.edif.certEdif.etaWglRif Then
                     .Rows(2).Cells(0).Style.BackColor = Color.Green
                     .Rows(2).Cells(1).Style.BackColor = Color.Green
@@ -277,7 +277,7 @@ Public Class FrmVerLegge
 
             .ClearSelection()
 
-            For i = 0 To 3
+            For i = 0 To 4
                 For j = 0 To 1
                     .Rows(i).Cells(j).Style.SelectionBackColor = .Rows(i).Cells(j).Style.BackColor
                     .Rows(i).Cells(j).Style.SelectionForeColor = .Rows(i).Cells(j).Style.ForeColor
