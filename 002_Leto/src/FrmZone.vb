@@ -127,14 +127,14 @@ Public Class FrmZone
                 ' Descriptions must be unique across heated and unheated zones together. On a
                 ' clash, the cell is reset to the stored name.
                 For i As Integer = 0 To Prog.edif.zoneH.Count - 1
-                    If Prog.edif.zoneH(i).Descr = val Then
+                    If Prog.edif.zoneH(i).Descr = val AndAlso Not (CInt(g.Tag) <> 1 AndAlso i = e.RowIndex) Then
                         MessageBox.Show("Descrizione già presente")
                         exist = True
                         Exit For
                     End If
                 Next
                 For i As Integer = 0 To Prog.edif.zoneU.Count - 1
-                    If Prog.edif.zoneU(i).Descr = val Then
+                    If Prog.edif.zoneU(i).Descr = val AndAlso Not (CInt(g.Tag) = 1 AndAlso i = e.RowIndex) Then
                         MessageBox.Show("Descrizione già presente")
                         exist = True
                         Exit For
@@ -248,7 +248,7 @@ Public Class FrmZone
         If n < 1 Then Exit Sub
         Prog.edif.SpostaZonaH(n, -1)
         ScriviRigaZo(n - 1, 0) : ScriviRigaZo(n, 0)
-        GrdZoneH.Rows(n - 1).Cells(0).Selected = True
+        GrdZoneH.CurrentCell = GrdZoneH.Rows(n - 1).Cells(0)
         GrdZoneH.CurrentRow.Selected = True
         ' Heated zone order changes the zone numbers shown in the unit grid, so that grid is
         ' rebuilt here. Unheated moves do not need this.
@@ -376,6 +376,7 @@ Public Class FrmZone
     End Sub
 
     Private Sub BtnSuUI_Click(sender As Object, e As EventArgs) Handles BtnSuUI.Click
+        If GrdUI.CurrentCell Is Nothing Then Exit Sub
         Dim n As Integer = CInt(GrdUI.Rows(GrdUI.CurrentCell.RowIndex).HeaderCell.Value) - 1
         If n < 1 Then Exit Sub
         Prog.edif.SpostaUI(n, -1)
@@ -385,6 +386,7 @@ Public Class FrmZone
     End Sub
 
     Private Sub BtnGiuUI_Click(sender As Object, e As EventArgs) Handles BtnGiuUI.Click
+        If GrdUI.CurrentCell Is Nothing Then Exit Sub
         Dim n As Integer = CInt(GrdUI.Rows(GrdUI.CurrentCell.RowIndex).HeaderCell.Value) - 1
         If n >= Prog.edif.UnitImm.Count - 1 Then Exit Sub
         Prog.edif.SpostaUI(n, 1)
@@ -452,6 +454,7 @@ Public Class FrmZone
                     For i As Integer = 1 To Prog.edif.UnitImm.Count
                         GrdUI.Rows(i - 1).HeaderCell.Value = i.ToString
                     Next
+                    CaricaZoneH()
                 End If
 
         End Select
