@@ -52,7 +52,7 @@ Partial Module ModAPE
         par = riga(0).AddParagraph("Il presente documento attesta la ")
         par.AddFormattedText("prestazione", TextFormat.Bold)
         par.AddText(" e la ")
-        par.AddFormattedText("classe energetica", TextFormat.Bold)
+        par.AddFormattedText("classe energetica ", TextFormat.Bold)
         par.AddText("dell'edificio o dell’unità immobiliare, ovvero la quantità di ener-gia necessaria ad assicurare il comfort attraverso i diversi servizi erogati dai sistemi tecnici presenti, in condizioni convenzionali d’uso. Al fine di individuare le potenzialità di miglioramento della prestazione energetica, l’attestato riporta informazioni specifiche sulle prestazioni energetiche del fabbricato e degli impianti. Viene altresì indicata la classe energetica più elevata raggiungibile in caso di realizzazione delle misure migliorative consigliate, così come descritte nella sezione """)
         par.AddFormattedText("raccomandazioni", TextFormat.Bold)
         par.AddText(""" (pag.2).")
