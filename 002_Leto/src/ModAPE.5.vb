@@ -310,6 +310,7 @@ Partial Module ModAPE
         Dim p As Paragraph = row.Cells(4).AddParagraph("(EP")
         Dim f As New FormattedText
         f.AddText("gl,nren")
+        f.Subscript = True
         p.Add(f)
         p.AddText(" kWh/m² anno)")
         row.Cells(5).AddParagraph("CLASSE ENERGETICA")
