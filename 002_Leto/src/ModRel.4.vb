@@ -186,12 +186,12 @@ Partial Module ModRel
                     ' Htg sums Hg over all ground elements, and the global total below uses the
                     ' final sum.
                     Htg += oCon.Hg
-                    If Htg > 0 Then
-                        oRow = oTab.AddRow()
-                        oRow.Cells(0).AddParagraph("Trasmissione verso il terreno")
-                        oRow.Cells(1).AddParagraph(Htg.ToString("0.00") & "W/K")
-                    End If
                 Next
+                If Htg > 0 Then
+                    oRow = oTab.AddRow()
+                    oRow.Cells(0).AddParagraph("Trasmissione verso il terreno")
+                    oRow.Cells(1).AddParagraph(Htg.ToString("0.00") & "W/K")
+                End If
             End If
 
             oRow = oTab.AddRow()
