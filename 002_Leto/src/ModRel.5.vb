@@ -485,7 +485,7 @@ Partial Module ModRel
                 For Each g As ClsGeneratore In .generazione.generatori
                     Select Case g.CatGen
                         Case eCatGen.caldaia, eCatGen.piComplessa
-                            Scrivi5cald(sec, CType(g, ClsCaldaia), 1)
+                            Scrivi5cald(sec, CType(g, ClsCaldaia), i)
                         Case eCatGen.pompaH
                             Scrivi5pompaH(sec, CType(g, ClsPompaH))
                         Case eCatGen.cogen
