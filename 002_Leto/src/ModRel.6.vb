@@ -109,9 +109,10 @@ Partial Module ModRel
 
             ' Zone numbers here follow the same 1-based convention as indZone, and a zone is added
             ' only if it is listed there and served by this system.
-            For i As Integer = i0 + 1 To Prog.edif.zoneH.Count - 1
+            For i As Integer = i0 + 1 To Prog.edif.zoneH.Count
                 If UI.indZone.Contains(i) Then
                     If Prog.edif.zoneH(i - 1).maxImpRisc(IDimp) > 0 Then
+                        emiss = Prog.edif.impRisc(IDimp).emiss(i - 1)
                         If emiss.Alt < 4 Then
                             s1 = s1 & ", " & StermEmiss(emiss.IDemiss(), 0)
                         Else
