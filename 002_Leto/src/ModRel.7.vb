@@ -232,7 +232,7 @@ Partial Module ModRel
             If UI.bVerEst = 0 Then
                 sec.AddParagraph()
                 If Prog.Clima.Regione = "LOMBARDIA" Then
-                    sec.AddParagraph("Verifiche di cui al punto 6.16 lettera b) dell'Allegato 1 del decreto attuativo della DGR 3868 del 17.7.2015.")
+                    sec.AddParagraph("Verifiche di cui al punto 6.16 lettera c) dell'Allegato 1 del decreto attuativo della DGR 3868 del 17.7.2015.")
                 Else
                     sec.AddParagraph("Verifiche di cui alla lettera c) del punto 3.3.4 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005 ")
                 End If
