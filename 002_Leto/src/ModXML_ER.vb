@@ -14,10 +14,13 @@ Module ModXML_ER
                 Dim f As System.IO.StreamWriter
                 ' Append is False, so an existing file is overwritten.
                 f = My.Computer.FileSystem.OpenTextFileWriter(NomeFile, False, enc)
-                ScriviXML(f, cert)
-                f.Flush()
-                f.Close()
-                f.Dispose()
+                Try
+                    ScriviXML(f, cert)
+                    f.Flush()
+                Finally
+                    f.Close()
+                    f.Dispose()
+                End Try
                 f = Nothing
                 MessageBox.Show("Esportazione completata")
             End If
@@ -174,7 +177,7 @@ Module ModXML_ER
     ''' empty string, so the tag is written empty.
     ''' </summary>
     Private Function FotoEdificio(ByVal foto As String) As String
-        Dim image As Image
+        Dim image As Image = Nothing
         Dim DatiFoto As String = ""
 
         Try
@@ -183,7 +186,7 @@ Module ModXML_ER
             Dim LatoY As Double = 400
             Dim DimBidone As Double = 512
 
-            image = ZenvozoGraf.RidFoto(image, LatoX, LatoY, DimBidone)
+            image = RiduciFoto(image, LatoX, LatoY, DimBidone)
             DatiFoto = ZenvozoGraf.ImageToBase64(image)
             Dim MaxDim As Integer = 256000
 
@@ -197,16 +200,23 @@ Module ModXML_ER
                     LatoY *= 0.9
                     DimBidone *= 0.9
 
-                    image = ZenvozoGraf.RidFoto(image, LatoX, LatoY, DimBidone)
+                    image = RiduciFoto(image, LatoX, LatoY, DimBidone)
                     DatiFoto = ZenvozoGraf.ImageToBase64(image)
                 End While
             End If
         Catch ex As Exception
 
+        Finally
+            If image IsNot Nothing Then image.Dispose()
         End Try
 
         Return DatiFoto
 
+    End Function
+    Private Function RiduciFoto(ByVal img As Image, ByVal LatoX As Double, ByVal LatoY As Double, ByVal DimBidone As Double) As Image
+        Dim rid As Image = ZenvozoGraf.RidFoto(img, LatoX, LatoY, DimBidone)
+        If rid IsNot img Then img.Dispose()
+        Return rid
     End Function
     Private Sub TagCertificato(ByRef f As IO.StreamWriter, ByRef cert As ClsCertificato)
         f.WriteLine("<Certificato>")
@@ -555,7 +565,7 @@ Module ModXML_ER
                         ' A hot water CatGen 0 generator takes its code from a heating plant;
                         ' IndImpH is 1-based.
                         With Prog.edif.impRisc(imp.generazione.generatori(0).IndImpH - 1)
-                            Select Case .generazione.generatori(imp.generazione.generatori(0).IndGenH).CatGen
+                            Select Case .generazione.generatori(imp.generazione.generatori(0).IndGenH - 1).CatGen
                                 Case 1
                                     IDs = 36
                                 Case 2
@@ -977,9 +987,9 @@ Module ModXML_ER
         f.WriteLine("</FontiEnergeticheUtilizzate>")
     End Sub
     ''' <summary>
-    ''' Renewable primary energy uses net grid energy (QelTot − QelFVtot), while non-renewable uses
-    ''' gross QelTot. Example: QelTot 100, QelFVtot 30, fPr 0.5, fPnr 2 gives Ren 35, Rnen 200,
-    ''' total 235, and CO2 70 × 460 = 32200.
+    ''' Renewable and non-renewable primary energy both use net grid energy (QelTot − QelFVtot).
+    ''' Example: QelTot 100, QelFVtot 30, fPr 0.5, fPnr 2 gives Ren 35, Rnen 140,
+    ''' total 175, and CO2 70 × 460 = 32200.
     ''' </summary>
     Private Sub TagFontiEnergeticheUtilizzateEl(f As IO.StreamWriter, imp As ClsImpianto, IDfonte As Integer, IDsist As Integer, IDcert As Integer)
 
@@ -1005,8 +1015,8 @@ Module ModXML_ER
 
         Tag(f, "EnergiaTermicaUtile", imp.QelTot - imp.QelFVtot, "0.0000000000000000")
         Tag(f, "EnergiaPrimariaRen", (imp.QelTot - imp.QelFVtot) * fPr(0), "0.0000000000000000")
-        Tag(f, "EnergiaPrimariaRnen", imp.QelTot * fPnr(0), "0.0000000000000000")
-        Tag(f, "EnergiaPrimariaTotale", (imp.QelTot - imp.QelFVtot) * fPr(0) + imp.QelTot * fPnr(0), "0.0000000000000000")
+        Tag(f, "EnergiaPrimariaRnen", (imp.QelTot - imp.QelFVtot) * fPnr(0), "0.0000000000000000")
+        Tag(f, "EnergiaPrimariaTotale", (imp.QelTot - imp.QelFVtot) * fPr(0) + (imp.QelTot - imp.QelFVtot) * fPnr(0), "0.0000000000000000")
         Tag(f, "FattoreConversioneEnergiaPrimariaRen", fPr(0), "0.0000000000000000")
         Tag(f, "FattoreConversioneEnergiaPrimariaRnen", fPnr(0), "0.0000000000000000")
         Tag(f, "FattoreConversioneEnergiaPrimariaTotale", fPr(0) + fPnr(0), "0.0000000000000000")
