@@ -25,8 +25,10 @@ Public Class ClsCarattPpd
     Public Sub CopyA(Cc As ClsCarattPpd)
         iFascePerimetrali = Cc.iFascePerimetrali
         iStratiPas = Cc.iStratiPas
-        ReDim PNomiFiles(0)
-        ' Array Clone is shallow, so the inner lists stay shared with Cc.
-        PNomiFiles = Cc.PNomiFiles.Clone
+        ReDim PNomiFiles(Cc.PNomiFiles.Length - 1)
+        ' Each inner list is copied, so the lists are not shared with Cc.
+        For i As Integer = 0 To Cc.PNomiFiles.Length - 1
+            If Cc.PNomiFiles(i) IsNot Nothing Then PNomiFiles(i) = New List(Of String)(Cc.PNomiFiles(i))
+        Next
     End Sub
 End Class
