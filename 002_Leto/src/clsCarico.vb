@@ -251,11 +251,14 @@ Public Class ClsCarico
 
         ' With no row the fields keep their current values, but ApriQvTransf still runs and
         ' replaces QvTransfer.
-        If dr.HasRows Then
-            dr.Read()
-            Apri(dr)
-        End If
-        dr.Close()
+        Try
+            If dr.HasRows Then
+                dr.Read()
+                Apri(dr)
+            End If
+        Finally
+            dr.Close()
+        End Try
 
         ApriQvTransf(cnn, ID)
 
@@ -277,8 +280,8 @@ Public Class ClsCarico
         mHgz = dr("Hgz")
         QvComb = dr("qvComb")
         TipoCalcPhiHu = dr("tipoCalcPhiHu")
-        ' Written to the field directly, so mTdu is not derived from the loaded index.
-        mIndTdu = dr("indTdu")
+        ' Set through the property so that mTdu is derived from the loaded index.
+        IndTdu = dr("indTdu")
         DeltaTsb = dr("DeltaTsb")
         Nsb = dr("Nsb")
         Thu = dr("Thu")
@@ -634,6 +637,7 @@ Public Class ClsCarico
         CalcHTia()
 
         mHTig = 0
+        mAUig = 0
         ' In simplified mode the struttTerr and struttVesp Ht are used as stored, with no
         ' CalcHT here.
         If zona.BsemplTerr = 1 Then
@@ -645,12 +649,12 @@ Public Class ClsCarico
                     ' With Bvesp 1 the loss is the suspended floor's U times the floor's area.
                     If .Bvesp = 1 Then
                         mHTig += CType(.PavSosp, ClsPareteTermica).U * CType(.Pavimento, ClsPareteTermica).Area
-                        mAUig = mHTig
+                        mAUig += CType(.PavSosp, ClsPareteTermica).U * CType(.Pavimento, ClsPareteTermica).Area
                     Else
-                        ' Otherwise the loss adds 1.45 per unit of Ls. mAUig is reassigned
-                        ' from floor U × area plus each wall's U × P × Z.
+                        ' Otherwise the loss adds 1.45 per unit of Ls. mAUig adds
+                        ' floor U × area plus each wall's U × P × Z.
                         mHTig += 1.45 * elTerra.Ls
-                        mAUig = CType(elTerra.Pavimento, ClsPareteTermica).U * CType(elTerra.Pavimento, ClsPareteTermica).Area
+                        mAUig += CType(elTerra.Pavimento, ClsPareteTermica).U * CType(elTerra.Pavimento, ClsPareteTermica).Area
                         For Each muro As ClsElemTerra In elTerra.Muri
                             mAUig += CType(muro, ClsPareteTermica).U * muro.P * muro.Z
                         Next
