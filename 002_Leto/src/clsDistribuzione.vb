@@ -74,8 +74,8 @@ Public Class ClsDistribuzione
             Next
 
             If mBservizio <> 1 Then
-                Naux = Naux + 1
                 For Each aA As ClsAuxDistr In auxA
+                    Naux = Naux + 1
                     aA.Salva(cnn, IDimp, Naux, mBservizio)
                 Next
             End If
@@ -364,6 +364,8 @@ Public Class ClsDistribuzione
 
 
             Dim circ As ClsCircuito
+            .circAcqua.Clear()
+            .circAria.Clear()
             For Each c As ClsCircuito In circAcqua
                 circ = c.Clone
                 .circAcqua.Add(circ)
@@ -706,6 +708,7 @@ Public Class ClsDistribuzione
 
         For i = 1 To 12
             For Each aD As ClsAuxDistr In auxW
+                Fc = 1
                 Select Case aD.bFunz
                     Case 0 'sempre
                         Fc = 1
@@ -721,7 +724,7 @@ Public Class ClsDistribuzione
                     Case 3 'teorica al 20%
                         Fc = 0.2
                     Case 4 'reale
-                        If aD.PhiSc > 0 Then
+                        If aD.PhiSc > 0 AndAlso mGiorniAtt(i) > 0 Then
                             ' Real running takes the auxiliary's own monthly value over its
                             ' full-load value for the month's active days.
                             Fc = (aD(i) / (aD.PhiSc * 0.024 * mGiorniAtt(i)))
@@ -735,6 +738,7 @@ Public Class ClsDistribuzione
             For Each aA As ClsAuxDistr In auxA
 
 
+                Fc = 1
                 Select Case aA.bFunz
                     Case 0 'sempre
                         Fc = 1
