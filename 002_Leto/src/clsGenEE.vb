@@ -284,14 +284,18 @@ Public Class ClsTelerisc
 
             If mBservizio = 0 Then
                 ' Months without heating days get FC = 0 instead of dividing by zero.
-                If Prog.Clima.Risc(m) = 0 Then
+                If Prog.Clima.Risc(m) = 0 OrElse mQout(m) = 0 Then
                     FC = 0
                 Else
                     FC = mQout(m) / (24 * mPhiPn * Prog.Clima.Risc(m))
                 End If
                 mFC(m) = FC
             Else
-                FC = mQout(m) / (24 * mPhiPn * ZenvozoUtil.GiorniMese(m))
+                If mQout(m) = 0 Then
+                    FC = 0
+                Else
+                    FC = mQout(m) / (24 * mPhiPn * ZenvozoUtil.GiorniMese(m))
+                End If
                 mFC(m) = FC
             End If
 
