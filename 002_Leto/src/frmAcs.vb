@@ -114,7 +114,7 @@ Public Class FrmAcs
     End Sub
 
     Private Sub btnDupl_Click(sender As Object, e As EventArgs) Handles btnDupl.Click
-        If indImp < 0 Then
+        If indImp < 1 OrElse indImp > edif.impAcs.Count Then
             MsgBox("Selezionare l'impianto da duplicare")
             Exit Sub
         End If
@@ -142,13 +142,14 @@ Public Class FrmAcs
     End Sub
 
     Private Sub btnElim_Click(sender As Object, e As EventArgs) Handles btnElim.Click
-        If indImp < 0 Then
+        If indImp < 1 OrElse indImp > edif.impAcs.Count Then
             MsgBox("Selezionare l'impianto da eliminare")
         Else
             If MessageBox.Show("Eliminare l'impianto " & edif.impAcs(indImp - 1).descr & "?", "Elimina", MessageBoxButtons.YesNo) = DialogResult.Yes Then
                 edif.impAcs.RemoveAt(indImp - 1)
                 ' Receives the 1-based position of the system after it has already left the list.
                 edif.AggZoneAcs(indImp)
+                indImp = 0
                 Aggiorna()
             End If
         End If
@@ -184,7 +185,7 @@ Public Class FrmAcs
     End Function
 
     Private Sub btnZone_Click(sender As Object, e As EventArgs) Handles btnZone.Click
-        If indImp < 0 Then
+        If indImp < 1 OrElse indImp > edif.impAcs.Count Then
             MsgBox("Selezionare l'impianto a cui associare le zone")
         Else
             With frmAssocZone
