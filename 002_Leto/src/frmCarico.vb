@@ -881,7 +881,7 @@ Public Class FrmCarico
             Next
 
             'altri edifici
-            b_tr = (Math.Max(Prog.Clima.Tme, 5.0#) - Prog.edif.Tprog) / (Calc.zona.TintC - Prog.edif.Tprog)
+            b_tr = (Calc.zona.TintC - Math.Max(Prog.Clima.Tme, 5.0#)) / (Calc.zona.TintC - Prog.edif.Tprog)
 
             For Each p As ClsPareteLeto In Calc.zona.divInt(0).pareti
                 GrdPhiT.Rows.Add()
@@ -1171,8 +1171,10 @@ Public Class FrmCarico
         Dim Calc As ClsCarico
         Dim CertUI As ClsCertificato
         ' Index is 1-based, and each record goes to worksheet row Index + 1, below the header.
-        Locale = Prog.edif.zoneH(Index - 1)
-        Calc = Prog.edif.CarichiZo(Index - 1)
+        If bTipo = 0 Then
+            Locale = Prog.edif.zoneH(Index - 1)
+            Calc = Prog.edif.CarichiZo(Index - 1)
+        End If
         CertUI = Prog.edif.certEdif
         If bTipo = 1 Then
             CertUI = Prog.edif.UnitImm(Index - 1)
