@@ -314,6 +314,7 @@ Partial Public Class FrmCreaAtt ' 5.1 partial 7 - 2020-04-29
         Dim par As Paragraph = row.Cells(4).AddParagraph("(EP")
         Dim ff As New FormattedText
         ff.AddText("gl,nren")
+        ff.Subscript = True
         par.Add(ff)
         par.AddText(" kWh/m² anno)")
 
