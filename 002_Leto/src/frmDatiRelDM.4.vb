@@ -460,9 +460,9 @@ Partial Public Class FrmDatiRelDM
                     ZenvozoForm.ValCella(rig.Cells(3).Value, 0, -1, 0)
                     par.spessIso = ZenvozoUtil.Val(ZenvozoUtil.VirgPunto(rig.Cells(3).Value.ToString))
                 Case 4
-                    ' Unlike the other columns there is no Try here, so an empty cell raises from
-                    ' ToString.
-                    par.isolante = rig.Cells(4).Value.ToString
+                    ' Unlike the other columns there is no Try here; an empty cell is stored as an
+                    ' empty string.
+                    par.isolante = Convert.ToString(rig.Cells(4).Value)
                 Case 5
                     ' Same sequence as column 3, storing into UanteOp.
                     ZenvozoForm.ValCella(rig.Cells(5).Value, 0, -1, 0)
