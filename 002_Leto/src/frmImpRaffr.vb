@@ -130,7 +130,7 @@ Public Class frmImpRaffr
     End Sub
 
     Private Sub btnDupl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDupl.Click
-        If IDimp < 0 Then
+        If IDimp < 1 Or IDimp > edif.impRaffr.Count Then
             MsgBox("Selezionare l'impianto da duplicare")
             Exit Sub
         End If
@@ -162,7 +162,7 @@ Public Class frmImpRaffr
     End Sub
 
     Private Sub btnElim_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnElim.Click
-        If IDimp < 0 Then
+        If IDimp < 1 Or IDimp > edif.impRaffr.Count Then
             MsgBox("Selezionare l'impianto da eliminare")
             Exit Sub
         End If
