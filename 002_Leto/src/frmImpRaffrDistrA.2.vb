@@ -80,7 +80,7 @@ Public Class frmImpRaffrDistrA
                     .Rows(12).Cells(3).Value = raffr.distrPrim.QlaTot().ToString("0.0")
                     .Rows(12).Cells(4).Value = raffr.distrGener.QlaTot().ToString("0.0")
                     .Rows(12).Cells(5).Value = sngQldA.ToString("0.0")
-                    .Rows(12).Cells(6).Value = (raffr.distrUtenza.QauxAtot() + raffr.distrComune.QauxTot + raffr.distrPrim.QauxTot + raffr.distrGener.QauxTot).ToString("0.0")
+                    .Rows(12).Cells(6).Value = (raffr.distrUtenza.QauxAtot() + raffr.distrComune.QauxAtot() + raffr.distrPrim.QauxAtot() + raffr.distrGener.QauxAtot()).ToString("0.0")
                 End If
             End With
 
@@ -307,6 +307,7 @@ Public Class frmImpRaffrDistrA
         End If
         If MsgBox("Eliminare la tubazione " & IDtubo & " ?", MsgBoxStyle.YesNo, "Elimina") = MsgBoxResult.No Then Exit Sub
         circA.tubazioni.RemoveAt(IDtubo - 1)
+        IDtubo = 0
         aggTubiA()
     End Sub
     Private Sub btnAggCircA_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAggCircA.Click
