@@ -412,6 +412,7 @@ Public Class frmImpRaffrDistrW
 
 
         circW.tubazioni.RemoveAt(IDtubo - 1)
+        IDtubo = 0
         AggTubiW()
     End Sub
 
@@ -505,6 +506,8 @@ Public Class frmImpRaffrDistrW
         If MessageBox.Show("Eliminare il circuito '" & circW.descr & "'?", "Elimina circuito", MessageBoxButtons.YesNo) = DialogResult.Yes Then
             distrW.circAcqua.RemoveAt(IDcircW - 1)
             edif.AggZoneCirc(IDcircW, 0, indImp, 3)
+            circW = Nothing
+            grpTubiW.Visible = False
             ' After the removal, IDcircW either selects the circuit that moved into its position
             ' or is reset to 0 if it is now past the end.
             CaricaCboDistrComW()
