@@ -186,6 +186,7 @@ Public Class frmImpRaffrGen
     End Sub
 
     Private Sub BtnSu_Click(sender As Object, e As EventArgs) Handles btnSu.Click
+        If indGen < 2 Then Exit Sub
         Dim gen As ClsGeneratore = raffr.generazione.generatori(indGen - 1)
         Dim genNew As New ClsGeneratore(0)
         ' CType throws InvalidCastException unless the generator is a ClsPompaC; the same holds
@@ -205,6 +206,7 @@ Public Class frmImpRaffrGen
     End Sub
 
     Private Sub BtnGiu_Click(sender As Object, e As EventArgs) Handles btnGiu.Click
+        If indGen = 0 Then Exit Sub
         Dim gen As ClsGeneratore = raffr.generazione.generatori(indGen - 1)
         Dim genNew As New ClsGeneratore(0)
         genNew = CType(gen, ClsPompaC).Clone
@@ -284,9 +286,9 @@ Public Class frmImpRaffrGen
             txtVdesGen.Text = .Vdes.ToString
             txtKsc.Text = .Ksc.ToString
         End With
-        ' The value is shown rounded to whole m³/h, and the TextChanged this raises writes the
-        ' rounded value back, so 123.6 is stored as 124 in raffr.Qve.
-        txtQve.Text = raffr.Qve.ToString("0")
+        ' The value is shown in full, so the TextChanged this raises writes back the same value
+        ' held in raffr.Qve.
+        txtQve.Text = raffr.Qve.ToString
         AggGen()
     End Sub
 
