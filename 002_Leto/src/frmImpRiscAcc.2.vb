@@ -99,6 +99,7 @@ Public Class frmImpRiscAcc
         End If
 
         My.Forms.frmSerbRisc.indSerb = indAcc
+        My.Forms.frmSerbRisc.indImp = indImp
         Me.Hide()
         My.Forms.frmSerbRisc.Show()
     End Sub
