@@ -2,6 +2,7 @@ Option Explicit On
 Imports torvemex.base
 Public Class FrmImpRiscUta
     Private bLoading As Boolean = True
+    Private bFveEdit As Boolean = False
     Public indImp As Integer
     Private risc As ClsImpianto
     Public Sub New()
@@ -78,9 +79,9 @@ Public Class FrmImpRiscUta
 
         With risc.uta
             ' Writing a changed value raises TxtFve_TextChanged, which stores the two-decimal text
-            ' back into Fve and enters AggUta once more; the second pass writes the same text, so
+            ' back into Fve and enters AggUta once more; the second pass leaves the box as it is, so
             ' no further event follows.
-            txtFve.Text = .Fve.ToString("0.00")
+            If Not bFveEdit Then txtFve.Text = .Fve.ToString("0.00")
 
             lblQve.Text = .QveImm.ToString
 
@@ -195,7 +196,12 @@ Public Class FrmImpRiscUta
 
         risc.uta.Fve = ZenvozoUtil.Val(ZenvozoUtil.VirgPunto(txtFve.Text))
 
-        Call AggUta()
+        bFveEdit = True
+        Try
+            Call AggUta()
+        Finally
+            bFveEdit = False
+        End Try
 
     End Sub
 
