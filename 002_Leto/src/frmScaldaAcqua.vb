@@ -72,13 +72,13 @@ Public Class FrmScaldaAcqua
     Private Sub Carica()
         Dim e = scld
         txtDescr.Text = e.descr : txtPhiPn.Text = e.PhiPn.ToString
-        ' Setting the index raises CboGenerAut_SelectedIndexChanged, which rewrites TipoGen and
-        ' the visible panels.
-        cboGenerAut.SelectedIndex = e.TipoGen - 1
         txtAnno.Text = e.Anno.ToString : txtCatasto.Text = e.catasto
         cboVers0.SelectedIndex = e.Versione - 1
         ' cboVers1 has only two entries, so higher versions are not shown there.
         If e.Versione < 3 Then cboVers1.SelectedIndex = e.Versione - 1
+        ' Setting the index raises CboGenerAut_SelectedIndexChanged, which rewrites TipoGen and
+        ' the visible panels.
+        cboGenerAut.SelectedIndex = e.TipoGen - 1
         ' An IndCombust of 0 gives -1, which clears the selection.
         If e.IndCombust < 7 Then cboCombust.SelectedIndex = e.IndCombust - 1
         e = Nothing
