@@ -238,7 +238,7 @@ Public Class frmUtubiAcqua
         If nr > tubo.isolanti.Count Then
             tubo.isolanti.Add(Materiale)
         Else
-            tubo.isolanti.Insert(nr, Materiale)
+            tubo.isolanti.Insert(nr - 1, Materiale)
         End If
 
         ' Recomputed before aggiorna, which displays tubo.Psi.
@@ -478,7 +478,7 @@ Public Class frmUtubiAcqua
             Case 2
                 grpIsol.Visible = True
                 grpIsol412.Visible = False
-                If tubo.Bubic > 3 And tubo.Bubic < 9 Then
+                If tubo.Bubic > 3 And tubo.Bubic < 9 Or tubo.Bubic = 10 Then
                     pnlIncass.Visible = True
                 End If
         End Select
@@ -504,6 +504,7 @@ Public Class frmUtubiAcqua
         txtKrh.Text = tubo.Krh.ToString("0.00")
     End Sub
     Private Sub cboZoneU_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboZoneU.SelectedIndexChanged
+        If cboZoneU.SelectedIndex < 0 Then Return
 
         tubo.IDnonRisc = cboZoneU.SelectedIndex + 1
 
