@@ -648,7 +648,7 @@ Module modLeto
                     Case 3
                         StermEmiss = "Radiatori su parete interna"
                     Case 4
-                        StermEmiss = "Ventilconvettori()"
+                        StermEmiss = "Ventilconvettori"
                     Case 5
                         StermEmiss = "Bocchette in sistemi ad aria calda"
                     Case 6
