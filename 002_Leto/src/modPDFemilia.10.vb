@@ -118,7 +118,7 @@ Partial Module modPDFemilia
         Riga(0).Format.Font.Italic = True
         ' Hides the left edge of the label column. Data rows do the same below by setting the
         ' width to 0.
-        Riga(0).Format.Borders.Left.Color = Colors.White
+        Riga(0).Borders.Left.Color = Colors.White
         Riga(1).AddParagraph("valore")
         Riga(2).AddParagraph("u.m.")
         ' Cell 3 of the header spans this row plus the next three, covering all four rows of the
@@ -131,14 +131,14 @@ Partial Module modPDFemilia
         Riga = Tabella.AddRow
         Riga(0).AddParagraph("A - Fabbisogno di energia primaria annuo da fonti rinnovabili per la produzione di ACS, il riscaldamento e il raffrescamento")
         Riga(0).Format.Alignment = ParagraphAlignment.Left
-        Riga(0).Format.Borders.Left.Width = 0
+        Riga(0).Borders.Left.Width = 0
         ' Column 1 stays empty in the data rows for the value to be written in.
         Riga(2).AddParagraph("kWh")
 
         Riga = Tabella.AddRow
         Riga(0).AddParagraph("B - Fabbisogno totale annuo di energia primaria, da fonti rinnovabili e non rinnovabili, per la produzione di ACS, il riscaldamento e il raffrescamento")
         Riga(0).Format.Alignment = ParagraphAlignment.Left
-        Riga(0).Format.Borders.Left.Width = 0
+        Riga(0).Borders.Left.Width = 0
         Riga(2).AddParagraph("kWh")
 
         Riga = Tabella.AddRow
@@ -146,7 +146,7 @@ Partial Module modPDFemilia
         ' by hand, not computed.
         Riga(0).AddParagraph("Percentuale di copertura del fabbisogno annuo (A / B)")
         Riga(0).Format.Alignment = ParagraphAlignment.Left
-        Riga(0).Format.Borders.Left.Width = 0
+        Riga(0).Borders.Left.Width = 0
         Riga(2).AddParagraph("%")
         sec.AddParagraph("* N.A. (non applicabile)").Format.Font.Size = 7
         sec.AddParagraph()
