@@ -301,10 +301,11 @@ Partial Module modPDFemilia
         Riga.Cells(1).AddParagraph("........")
         Riga.Cells(2).AddParagraph("........")
         Riga.Cells(3).AddParagraph("........")
-        Riga.Cells(4).AddParagraph("[_]NA* [_]SI [_]NO")
-        Riga.Cells(5).AddParagraph("........")
+        Riga.Cells(4).AddParagraph("........")
+        Riga.Cells(5).AddParagraph("[_]NA* [_]SI [_]NO")
         Riga.Cells(6).AddParagraph("........")
-        Riga.Cells(7).AddParagraph("[_]NA* [_]SI [_]NO")
+        Riga.Cells(7).AddParagraph("........")
+        Riga.Cells(8).AddParagraph("[_]NA* [_]SI [_]NO")
 
 
         Riga = Tabella.AddRow
@@ -312,10 +313,11 @@ Partial Module modPDFemilia
         Riga.Cells(1).AddParagraph("........")
         Riga.Cells(2).AddParagraph("........")
         Riga.Cells(3).AddParagraph("........")
-        Riga.Cells(4).AddParagraph("[_]NA* [_]SI [_]NO")
-        Riga.Cells(5).AddParagraph("........")
+        Riga.Cells(4).AddParagraph("........")
+        Riga.Cells(5).AddParagraph("[_]NA* [_]SI [_]NO")
         Riga.Cells(6).AddParagraph("........")
-        Riga.Cells(7).AddParagraph("[_]NA* [_]SI [_]NO")
+        Riga.Cells(7).AddParagraph("........")
+        Riga.Cells(8).AddParagraph("[_]NA* [_]SI [_]NO")
 
         sec.AddParagraph("* N.A. (non applicabile)").Format.Font.Size = 5
 
@@ -482,10 +484,11 @@ Partial Module modPDFemilia
         Riga.Cells(1).AddParagraph("........")
         Riga.Cells(2).AddParagraph("........")
         Riga.Cells(3).AddParagraph("........")
-        Riga.Cells(4).AddParagraph("[_]NA* [_]SI [_]NO")
-        Riga.Cells(5).AddParagraph("........")
+        Riga.Cells(4).AddParagraph("........")
+        Riga.Cells(5).AddParagraph("[_]NA* [_]SI [_]NO")
         Riga.Cells(6).AddParagraph("........")
-        Riga.Cells(7).AddParagraph("[_]NA* [_]SI [_]NO")
+        Riga.Cells(7).AddParagraph("........")
+        Riga.Cells(8).AddParagraph("[_]NA* [_]SI [_]NO")
 
 
         Riga = Tabella.AddRow
@@ -493,10 +496,11 @@ Partial Module modPDFemilia
         Riga.Cells(1).AddParagraph("........")
         Riga.Cells(2).AddParagraph("........")
         Riga.Cells(3).AddParagraph("........")
-        Riga.Cells(4).AddParagraph("[_]NA* [_]SI [_]NO")
-        Riga.Cells(5).AddParagraph("........")
+        Riga.Cells(4).AddParagraph("........")
+        Riga.Cells(5).AddParagraph("[_]NA* [_]SI [_]NO")
         Riga.Cells(6).AddParagraph("........")
-        Riga.Cells(7).AddParagraph("[_]NA* [_]SI [_]NO")
+        Riga.Cells(7).AddParagraph("........")
+        Riga.Cells(8).AddParagraph("[_]NA* [_]SI [_]NO")
 
         sec.AddParagraph("* N.A. (non applicabile)").Format.Font.Size = 5
 
@@ -703,10 +707,11 @@ Partial Module modPDFemilia
         Riga.Cells(1).AddParagraph("........")
         Riga.Cells(2).AddParagraph("........")
         Riga.Cells(3).AddParagraph("........")
-        Riga.Cells(4).AddParagraph("[_]NA* [_]SI [_]NO")
-        Riga.Cells(5).AddParagraph("........")
+        Riga.Cells(4).AddParagraph("........")
+        Riga.Cells(5).AddParagraph("[_]NA* [_]SI [_]NO")
         Riga.Cells(6).AddParagraph("........")
-        Riga.Cells(7).AddParagraph("[_]NA* [_]SI [_]NO")
+        Riga.Cells(7).AddParagraph("........")
+        Riga.Cells(8).AddParagraph("[_]NA* [_]SI [_]NO")
 
 
         Riga = Tabella.AddRow
@@ -714,10 +719,11 @@ Partial Module modPDFemilia
         Riga.Cells(1).AddParagraph("........")
         Riga.Cells(2).AddParagraph("........")
         Riga.Cells(3).AddParagraph("........")
-        Riga.Cells(4).AddParagraph("[_]NA* [_]SI [_]NO")
-        Riga.Cells(5).AddParagraph("........")
+        Riga.Cells(4).AddParagraph("........")
+        Riga.Cells(5).AddParagraph("[_]NA* [_]SI [_]NO")
         Riga.Cells(6).AddParagraph("........")
-        Riga.Cells(7).AddParagraph("[_]NA* [_]SI [_]NO")
+        Riga.Cells(7).AddParagraph("........")
+        Riga.Cells(8).AddParagraph("[_]NA* [_]SI [_]NO")
 
         sec.AddParagraph("* N.A. (non applicabile)").Format.Font.Size = 5
 
