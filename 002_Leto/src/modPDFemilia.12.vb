@@ -47,6 +47,9 @@ Partial Module modPDFemilia
         Par = sec.AddParagraph("8.1.2" & Chr(9) & "Descrizione dell’impianto:")
         Par.Format.Font.Bold = True
 
+        Tabella = sec.AddTable
+        Tabella.Borders.Width = 0.1
+        Tabella.AddColumn("160mm")
         Riga = Tabella.AddRow
         Par = Riga.Cells(0).AddParagraph("Descrizione impianto (compresi i diversi sottosistemi)")
         Par.Format.Font.Size = 7
@@ -486,7 +489,7 @@ Partial Module modPDFemilia
 
         sec.AddParagraph()
 
-        sec.AddParagraph("11.8 SCHEMI FUNZIONALI DEGLI IMPIANTI TERMICI").Format.Font.Bold = True
+        sec.AddParagraph("8.8 SCHEMI FUNZIONALI DEGLI IMPIANTI TERMICI").Format.Font.Bold = True
         sec.AddParagraph("In allegato inserire schema unifilare degli impianti termici con specificato:")
         ' The paragraph takes its style by name. The bullets depend on a style called "BulletList"
         ' being defined in the document's styles.
