@@ -79,7 +79,7 @@ Partial Module modPDFemilia
         Tabella.AddColumn("157mm")
         Tabella.AddRow()(0).AddParagraph("………………………………………………………………………………………………………………… …………………………………………………………………………………………………………………")
         sec.AddParagraph()
-        sec.AddParagraph("5.1.2	Fattore solare (g) del vetro").Format.Font.Bold = True
+        sec.AddParagraph("5.2.2	Fattore solare (g) del vetro").Format.Font.Bold = True
         sec.AddParagraph("(Requisito All.2 Sezione B.3.1.b nel caso di chiusure trasparenti non protette da sistemi di ombreggiamento)").Format.Font.Size = 7
         sec.AddParagraph()
         Par = sec.AddParagraph("Valore del fattore di solare g")
@@ -157,7 +157,7 @@ Partial Module modPDFemilia
         Par = Riga(1).AddParagraph("area solare equivalente estiva per unità di superficie utile" & vbNewLine & "(A")
         Par.AddFormattedText("sol,est").Subscript = True
         Par.AddText("/ A")
-        Par.AddFormattedText("sup utile")
+        Par.AddFormattedText("sup utile").Subscript = True
         Par.AddText(")")
         ' The title spans columns 1 and 2, which is why cell 2 of this row is never written. The
         ' sub-headers for the two merged columns are filled in the next row.
