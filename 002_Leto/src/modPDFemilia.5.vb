@@ -300,13 +300,13 @@ Partial Module modPDFemilia
         Riga(0).AddParagraph("Potenza elettrica da FER installata ").AddFormattedText("(se applicabile)", TextFormat.Italic)
         Riga(0).Format.Alignment = ParagraphAlignment.Left
         Riga(0).Format.Borders.Left.Width = 0
-        Riga(2).AddParagraph("kWh")
+        Riga(2).AddParagraph("kW")
 
         Riga = Tabella.AddRow
         Riga(0).AddParagraph("Potenza elettrica da FER valore limite minimo")
         Riga(0).Format.Alignment = ParagraphAlignment.Left
         Riga(0).Format.Borders.Left.Width = 0
-        Riga(2).AddParagraph("kWh")
+        Riga(2).AddParagraph("kW")
 
         sec.AddParagraph("* N.A. (non applicabile)").Format.Font.Size = 7
         sec.AddParagraph()
