@@ -374,11 +374,11 @@ Partial Module modPDFemilia
         Riga.Format.Font.Bold = True
         Riga.VerticalAlignment = MigraDoc.DocumentObjectModel.Tables.VerticalAlignment.Center
         Riga.Cells(1).AddParagraph("Dati di progetto")
-        Riga.Cells(1).MergeRight = 2
+        Riga.Cells(1).MergeRight = 3
         Riga.Cells(1).Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
-        Riga.Cells(4).AddParagraph("Edificio di riferimento")
-        Riga.Cells(4).MergeRight = 2
-        Riga.Cells(4).Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
+        Riga.Cells(5).AddParagraph("Edificio di riferimento")
+        Riga.Cells(5).MergeRight = 3
+        Riga.Cells(5).Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
         Riga = Tabella.AddRow()
         Riga.Format.Font.Bold = True
         Riga.Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
