@@ -321,7 +321,7 @@ Partial Module modXML
         ' Useful energy is the smaller of the heating subsystem output and ST.QoutTot, so it never
         ' exceeds ST.QoutTot.
         Tag(f, "energiaUtileH", Math.Min(ST.sttSistH.QoutTot, ST.QoutTot), "0.0000000000000000")
-        Tag(f, "energiaUtileW", Math.Min(ST.sttSistH.QoutTot, ST.QoutTot), "0.0000000000000000")
+        Tag(f, "energiaUtileW", Math.Min(ST.sttSistW.QoutTot, ST.QoutTot), "0.0000000000000000")
         ' The surplus is production minus demand, floored at zero: 300 + 200 - 400 gives 100,
         ' while a demand of 600 gives 0.
         Tag(f, "energiaExtra", Math.Max(ST.sttSistH.QoutTot + ST.sttSistW.QoutTot - ST.QoutTot, 0), "0.0000000000000000")
@@ -334,7 +334,7 @@ Partial Module modXML
             f.WriteLine("<mese>")
             Tag(f, "energiaProdotta", ST.sttSistH.Qout(i) + ST.sttSistW.Qout(i), "0.0000000000000000")
             Tag(f, "energiaUtileH", Math.Min(ST.sttSistH.Qout(i), ST.Qout(i)), "0.0000000000000000")
-            Tag(f, "energiaUtileW", Math.Min(ST.sttSistH.Qout(i), ST.Qout(i)), "0.0000000000000000")
+            Tag(f, "energiaUtileW", Math.Min(ST.sttSistW.Qout(i), ST.Qout(i)), "0.0000000000000000")
             Tag(f, "energiaExtra", Math.Max(ST.sttSistH.Qout(i) + ST.sttSistW.Qout(i) - ST.Qout(i), 0), "0.0000000000000000")
             f.WriteLine("</mese>")
         Next
@@ -576,7 +576,7 @@ Partial Module modXML
         Tag(f, "temperaturaCutOff", pdc.ThetaCutOff, "0.0000000000000000")
         Dim temp(12) As Double
         For i As Integer = 1 To 12
-            temp(i) = pdc.ThetaOut(12)
+            temp(i) = pdc.ThetaOut(i)
         Next
         f.WriteLine("<temperaturePozzo>")
         TagValoriMensili(f, temp)
@@ -713,7 +713,7 @@ Partial Module modXML
                 For Each ge As ClsGeneratore In generazione.generatori
                     If ge.CatGen = 0 Then ' collegamento diretto a impianto riscaldamento
                         Dim gest As ClsGeneratore = Prog.edif.impRisc(ge.indImpH - 1).generazione.generatori(ge.indGenH - 1)
-                        TagGeneratore(f, gest, fluido)
+                        If gest.CatGen <> 6 Then TagGeneratore(f, gest, fluido)
                     Else
                         If ge.CatGen <> 6 Then TagGeneratore(f, ge, fluido)
                     End If
@@ -723,9 +723,11 @@ Partial Module modXML
                 For Each ge As ClsGeneratore In generazione.generatori
                     If ge.CatGen = 0 Then ' collegamento diretto a impianto riscaldamento
                         Dim gest As ClsGeneratore = Prog.edif.impRisc(ge.indImpH - 1).generazione.generatori(ge.indGenH - 1)
-                        f.WriteLine("<listaGeneratori>")
-                        TagGeneratore(f, gest, fluido)
-                        f.WriteLine("</listaGeneratori>")
+                        If gest.CatGen <> 6 Then
+                            f.WriteLine("<listaGeneratori>")
+                            TagGeneratore(f, gest, fluido)
+                            f.WriteLine("</listaGeneratori>")
+                        End If
                     Else
                         If ge.CatGen <> 6 Then
                             f.WriteLine("<listaGeneratori>")
