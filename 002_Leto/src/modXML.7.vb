@@ -590,7 +590,7 @@ Partial Module modXML
 #Region "Dati generali"
 
     Private Sub TagFotoEdificio(ByRef f As StreamWriter, ByRef dc As ClsdatiCert)
-        Dim i As System.Drawing.Image
+        Dim i As System.Drawing.Image = Nothing
         Dim imageBase64 As String = ""
         ' Any failure here, such as a missing or unreadable file, is swallowed. imageBase64 then
         ' stays empty and fotoEdificio is simply omitted.
@@ -599,7 +599,9 @@ Partial Module modXML
             Dim w As Double = 600
             Dim h As Double = 400
             Dim d As Double = 512
-            i = torvemex.base.ZenvozoGraf.RidFoto(i, w, h, d)
+            Dim r As System.Drawing.Image = torvemex.base.ZenvozoGraf.RidFoto(i, w, h, d)
+            If r IsNot i Then i.Dispose()
+            i = r
             imageBase64 = torvemex.base.ZenvozoGraf.ImageToBase64(i)
             ' The limit is on base64 characters, not on image bytes. 250 * 1024 = 256000
             ' characters, which is about 192000 bytes of image because base64 uses 4 characters
@@ -613,12 +615,16 @@ Partial Module modXML
                     w = w * 0.9
                     h = h * 0.9
                     d = d * 0.9
-                    i = torvemex.base.ZenvozoGraf.RidFoto(i, w, h, d)
+                    r = torvemex.base.ZenvozoGraf.RidFoto(i, w, h, d)
+                    If r IsNot i Then i.Dispose()
+                    i = r
                     imageBase64 = torvemex.base.ZenvozoGraf.ImageToBase64(i)
                 End While
             End If
         Catch ex As Exception
 
+        Finally
+            If i IsNot Nothing Then i.Dispose()
         End Try
         If imageBase64 <> "" Then
             f.WriteLine("<fotoEdificio>")
