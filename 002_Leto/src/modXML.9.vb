@@ -288,7 +288,7 @@ Partial Module modXML
 		Tag(f, "regione", Prog.Clima.Regione)
 		Tag(f, "gradiGiorno", Prog.Clima.GG, "0")
 		Tag(f, "dataSopralluogo", FormatoData(cert.datiCert.dataSoprall))
-		Dim soft As String = "Studio Esempio s.r.l.|Leto|" & My.Application.Info.Version.ToString() & "|" & Now.ToString("s") & "Z"
+		Dim soft As String = "Studio Esempio s.r.l.|Leto|" & My.Application.Info.Version.ToString() & "|" & DateTime.UtcNow.ToString("s") & "Z"
 		' For LIGURIA the software string is just the name and version.
 		If Prog.Clima.Regione = "LIGURIA" Then soft = "Leto " & My.Application.Info.Version.ToString()
 		Tag(f, "softwareUtilizzato", soft)
