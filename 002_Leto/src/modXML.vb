@@ -37,11 +37,14 @@ Partial Module modXML
                 ' Append is False, so an existing file with the same name is overwritten.
                 s = My.Computer.FileSystem.OpenTextFileWriter(f, False, encoding)
 
-                ScriviXML(s, cert, bRid)
+                Try
+                    ScriviXML(s, cert, bRid)
 
-                s.Flush()
-                s.Close()
-                s.Dispose()
+                    s.Flush()
+                Finally
+                    s.Close()
+                    s.Dispose()
+                End Try
                 s = Nothing
 
                 MessageBox.Show("Esportazione completata")
@@ -521,9 +524,10 @@ Partial Module modXML
         Dim zona As ClsZona
         Dim imp As ClsImpianto
 
-        ' If the first plant of a service serves none of the certificate's zones, indImp stays 0
-        ' and the loop exits without looking at later plants of that service.
+        ' A heating plant that serves none of the certificate's zones is skipped, and the search
+        ' continues with the later heating plants.
         For i As Integer = 1 To Prog.edif.impRisc.Count
+            indImp = 0
             For Each indZona In cert.indZone
                 zona = Prog.edif.zoneH(indZona - 1)
                 If zona.maxImpRisc(i - 1) > 0 Then
@@ -544,7 +548,7 @@ Partial Module modXML
                     End If
                 Next
             Else    'se non ha impianto di riscaldamento
-                Exit For
+                Continue For
             End If
             If bT = 1 Then Exit For
         Next
