@@ -319,7 +319,7 @@ Partial Public Class ClsProgLeto
             For Each imp As ClsImpianto In edif.impRaffr
                 For Each g As ClsGeneratore In imp.generazione.generatori
                     OkGen = False
-                    For Each genRc As ClsGeneratore In edif.GenRisc
+                    For Each genRc As ClsGeneratore In edif.GenRaffr
                         If genRc.descr = g.descr Then
                             OkGen = True
                             Exit For
@@ -541,7 +541,7 @@ Partial Public Class ClsProgLeto
             rec = cmd.ExecuteReader
         Catch ex As Exception
         End Try
-        If rec.RecordsAffected > 0 Then
+        If rec IsNot Nothing AndAlso Not rec.IsClosed Then
             While rec.Read
                 Dim bServ As Byte = rec("bServizio")
                 Dim emss As New ClsEmissione(bServ)
