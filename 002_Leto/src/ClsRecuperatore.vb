@@ -34,6 +34,7 @@ Public Class ClsRecuperatore
         Catch ex As Exception
             Try
                 CreaTabella(cnn)
+                oleCommand.ExecuteNonQuery()
             Catch
                 Exit Sub
             End Try
@@ -182,7 +183,7 @@ Public Class ClsRecuperatore
             Next
             DR.Close()
         Catch ex As Exception
-
+            If DR IsNot Nothing Then DR.Close()
         End Try
 
     End Sub
