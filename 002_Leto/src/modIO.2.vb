@@ -63,11 +63,12 @@ Module modIO
         Dim openFile As New OpenFileDialog()
         Dim Wb As XLWorkbook
         Dim nomeFile As String
-        openFile.Filter = "File Excel|*.xlsx;*.xls"
+        openFile.Filter = "File Excel|*.xlsx"
         ' Cancel returns before the workbook is opened or the building is replaced.
         If openFile.ShowDialog(FrmMainLeto) = DialogResult.Cancel Then Exit Sub
         nomeFile = openFile.FileName
         Wb = New XLWorkbook(nomeFile)
+        Try
         Application.UseWaitCursor = True
         Application.DoEvents()
         ' A new ClsEdificio replaces the current building, so the import never merges with
@@ -98,6 +99,9 @@ Module modIO
             .Timer1.Stop()
             .pnlTempo.Visible = False
         End With
+        Finally
+            Wb.Dispose()
+        End Try
 
 
         'Iter di calcolo per essere certi che tutti gli LR siano nulli

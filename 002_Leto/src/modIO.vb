@@ -48,13 +48,13 @@ Module modIO
     End Sub
 #Region "Switch tabula"
     Public Sub InputTab()
-        Dim ofd As New OpenFileDialog With {.Filter = "File Excel|*.xlsx;*.xls"}
+        Dim ofd As New OpenFileDialog With {.Filter = "File Excel|*.xlsx"}
         If ofd.ShowDialog(FrmMainLeto) = DialogResult.Cancel Then
             Exit Sub
         End If
         Dim sFil As String
         sFil = ofd.FileName
-        Dim wb As XLWorkbook = New XLWorkbook(sFil)
+        Using wb As XLWorkbook = New XLWorkbook(sFil)
         Application.UseWaitCursor = True
         Application.DoEvents()
 
@@ -93,6 +93,7 @@ Module modIO
             Application.UseWaitCursor = False
             Application.DoEvents()
         End With
+        End Using
 
     End Sub
     Private Sub ApriZone(wb As XLWorkbook)
