@@ -90,4 +90,15 @@ Public Class RiaperturaTests
         End Using
         Assert.Single(modLeto.Prog.edif.zoneH)
     End Sub
+
+    ''' <summary>ClsUta's save of its heat recovery into an older project file that has no recup table yet: the unit's row is written once the table is made.</summary>
+    <Fact>
+    Public Sub RecuperatoreSalvatoSenzaTabella()
+        Using cnn As New SQLite.SQLiteConnection("Data Source=:memory:")
+            cnn.Open()
+            Dim rec As New ClsRecuperatore With {.Qn = 500}
+            rec.Salva(cnn, 1)
+            Assert.Equal(500.0, CDbl(New SQLite.SQLiteCommand("SELECT Qn FROM recup WHERE ID=1", cnn).ExecuteScalar()))
+        End Using
+    End Sub
 End Class
