@@ -449,7 +449,7 @@ Partial Public Class ClsProgLeto
                 edif.trasporti(ds("indTrasp") - 1).bZona(ds("indZonaH") - 1) = 1
             End While
             ds.Close()
-            For i As Integer = 1 To edif.zoneH.Count
+            For i As Integer = 1 To edif.trasporti.Count
                 ' Runs only after every zone link is set. If pZoneTrasp is missing, the catch
                 ' skips this step too.
                 edif.CalcPtrasp(i)
