@@ -481,6 +481,7 @@ Public Class ClsPompaH
                 CrF.Add(CDbl(rd("CR")))
                 fCop.Add(CDbl(rd("Fcop")))
             Loop
+            rd.Close()
         Catch ex As Exception
 
         End Try
