@@ -147,9 +147,10 @@ Partial Public Class ClsProgLeto
                               o.isolanti.Add(MI)
                            End With
                         Loop
-                        DbRs1.Close()
                      Catch ex As Exception
 
+                     Finally
+                        DbRs1.Close()
                      End Try
                   End With
                End If
