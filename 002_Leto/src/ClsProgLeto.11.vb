@@ -293,7 +293,7 @@ Partial Public Class ClsProgLeto
                         End Try
                     End With
                     ApriScaldaacqua(cnn, CInt(rd("IDimp")), rd("ID"), Saux)
-                    edif.impAcs(CInt(rd("IDimp")) - 1).generazione.generatori.Add(Saux)
+                    edif.impAcs(If(critIns = 0, 1, critIns) - 1).generazione.generatori.Add(Saux)
                 Case enum_CatGen.Generic
                     ' A generic generator is always built for hot water and added to a hot-water
                     ' plant.
@@ -311,7 +311,7 @@ Partial Public Class ClsProgLeto
                         gh.IndGenH = gh.TipoGen
                     End Try
                     gh.IndCombust = -1
-                    edif.impAcs(CInt(rd("IDimp")) - 1).generazione.generatori.Add(gh)
+                    edif.impAcs(If(critIns = 0, 1, critIns) - 1).generazione.generatori.Add(gh)
 
             End Select
 
