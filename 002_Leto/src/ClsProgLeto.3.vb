@@ -224,7 +224,7 @@ Partial Public Class ClsProgLeto
         Next
 
         Dim cmd As New OleDbCommand("SELECT * FROM locIllum ORDER BY IDzona,IDloc", cnn)
-        Dim rec As OleDbDataReader, nz As Integer, z As ClsZona, IDLoc As Integer, lIll As ClsLocIllum, ex As Exception
+        Dim rec As OleDbDataReader = Nothing, nz As Integer, z As ClsZona, IDLoc As Integer, lIll As ClsLocIllum, ex As Exception
         Try
             rec = cmd.ExecuteReader
 
@@ -270,6 +270,7 @@ Partial Public Class ClsProgLeto
                 z.illum.CalcQ()
             Next
         Catch ex1 As Exception
+            If rec IsNot Nothing AndAlso Not rec.IsClosed Then rec.Close()
         End Try
     End Sub
     Private Sub ApriVent(cnn As SQLiteConnection)
