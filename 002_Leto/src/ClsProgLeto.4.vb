@@ -385,6 +385,7 @@ Partial Public Class ClsProgLeto
             End While
             rs.Close()
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Close()
             cmd.CommandText = "SELECT * FROM datiCert ORDER BY IDcert"
             rs = cmd.ExecuteReader
             While rs.Read
