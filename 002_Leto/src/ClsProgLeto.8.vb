@@ -104,10 +104,10 @@ Partial Public Class ClsProgLeto
             With s
                 .descr = Rd("descr").ToString
                 .BcalcKboll = Rd("bCalcKboll")
-                ' Mode 0 reads the loss coefficient directly, and mode 1 reads the data used to
+                ' Modes 0 and 3 read the loss coefficient directly, and mode 1 reads the data used to
                 ' derive it.
                 Select Case .BcalcKboll
-                    Case 0
+                    Case 0, 3
                         .Kboll = Rd("Kboll")
                     Case 1
                         .Ss = Rd("Ss")

@@ -82,7 +82,7 @@ Public Class ClsSerbatoio
         descr = dr("descr").ToString
         mBcalcKboll = CType(dr("bCalcKboll"), Byte)
         Select Case mBcalcKboll
-            Case 0
+            Case 0, 3
                 mKboll = CType(dr("Kboll"), Double)
             Case 1
                 mSs = CType(dr("Ss"), Double)
