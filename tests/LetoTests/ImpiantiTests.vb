@@ -63,6 +63,42 @@ Public Class ImpiantiTests
         Assert.True(p.edif.EPnren < base(0), p.edif.EPnren & " vs " & base(0))
     End Sub
 
+    ''' <summary>FrmPompaH, type 3 (COP from the table), too small for the load: auxiliaries typed as a percentage take that share of the heat the pump gives.</summary>
+    <Fact>
+    Public Sub PompaDiTipo3AusiliariInPercentuale()
+        Dim pdc As New ClsPompaH(0) With {.descr = "PdC"}
+        Dim base As Double() = Nothing
+        ConEsenza(Sub(x)
+                      pdc.TipoGen = 3
+                      pdc.Bmod = 1
+                      pdc.IndElemIn = 1
+                      pdc.IndElemOut = 2
+                      For f = 1 To pdc.DimFrif
+                          For c = 1 To pdc.DimCrif
+                              pdc.PhiRif(f, c) = 0.5
+                              pdc.COPrif(f, c) = 3
+                          Next
+                      Next
+                      pdc.PhiPn = 0.5
+                      pdc.Waux = 2
+                      For m = 1 To 12 : pdc.ThetaOut(m) = 45 : Next
+                      x.edif.impRisc(0).generazione.generatori.Insert(0, pdc)
+                  End Sub, base)
+        Dim resa = pdc.QoutTot - pdc.QelettrTot - pdc.QresTot
+        Assert.True(resa > 0, "resa " & resa)
+        Assert.Equal(0.02 * resa, pdc.QauxTot, 6)
+    End Sub
+
+    ''' <summary>FrmImpianto "Duplica": a tank in a room whose temperature is worked out (ubication 4, Btr 0.5) has the same surroundings in the copy.</summary>
+    <Fact>
+    Public Sub SerbatoioDellImpiantoDuplicato()
+        Dim p = Progetto.Nuovo()
+        Dim s As New ClsSerbatoio(0) With {.descr = "Serbatoio", .Kboll = 2, .bUbic = 4, .bTr = 0.5}
+        p.edif.impRisc(0).accumulo.serbatoi.Add(s)
+        Dim copia = p.edif.impRisc(0).Clone().accumulo.serbatoi(0)
+        Assert.Equal(s.thetaA(1), copia.thetaA(1), 6)
+    End Sub
+
     ''' <summary>FrmCogen: a gas engine ahead of the boiler; its heat is charged only the thermal share of the fuel, the boiler takes the rest.</summary>
     <Fact>
     Public Sub CogeneratoreProduceElettricitaEAbbassaEPnren()

@@ -101,4 +101,29 @@ Public Class RiaperturaTests
             Assert.Equal(500.0, CDbl(New SQLite.SQLiteCommand("SELECT Qn FROM recup WHERE ID=1", cnn).ExecuteScalar()))
         End Using
     End Sub
+
+    ''' <summary>Two lifts serving the one zone (FrmAscens): once opened again each still gives the zone its share by thousandths.</summary>
+    <Fact>
+    Public Sub SecondoAscensoreRiapertoConLaQuotaDellaZona()
+        Dim p = Progetto.Nuovo()
+        p.edif.zoneH(0).mill = 500
+        For Each d In {"Ascensore 1", "Ascensore 2"}
+            Dim asc As New ClsTrasporto("A") With {.descr = d}
+            asc.bZona(0) = 1
+            p.edif.trasporti.Add(asc)
+        Next
+        Dim t = Riapri("quote.leto").edif.trasporti
+        Assert.Equal(0.5, t(1).pMill(0), 9)
+    End Sub
+
+    ''' <summary>A hot-water plant whose storage is marked absent: the project opens again with the tank's loss coefficient as typed.</summary>
+    <Fact>
+    Public Sub AccumuloAssenteRiapertoConIlSuoCoefficiente()
+        Dim p = Progetto.Nuovo()
+        p.edif.impAcs(0).accumulo.serbatoi.Add(New ClsSerbatoio(1) With {.descr = "Bollitore", .Kboll = 2})
+        p.edif.impAcs(0).accumulo.Bassente = 1
+        Dim acc = Riapri("assente.leto").edif.impAcs(0).accumulo
+        Assert.Equal(1, acc.Bassente)
+        Assert.Equal(2.0, acc.serbatoi(0).Kboll, 9)
+    End Sub
 End Class

@@ -120,6 +120,19 @@ Public Class ZoneTests
         Assert.Equal(s.Ht + (0.45 * 60 + 0.8 * 40) * tetto.U, z.HT, 6)
     End Sub
 
+    ''' <summary>FrmArchPon, category Wb in climate zone B: the reference building counts the bridge with ψ 0.07 W/mK, as for zone C.</summary>
+    <Fact>
+    Public Sub PonteWbDiRiferimentoInZonaB()
+        Dim p = Progetto.Nuovo()
+        Dim z = p.edif.zoneH(0)
+        p.Clima.ZC = "B"
+        p.edif.CalcHTrif(0, 2)
+        Dim senza = z.HTrif
+        z.struttEst.ponti(0).Cat = "Wb"
+        p.edif.CalcHTrif(0, 2)
+        Assert.Equal(senza + 12 * 0.07, z.HTrif, 6)
+    End Sub
+
     ''' <summary>FrmElementi → FrmArchOpa (known U, after its two refusals), then FrmOpache: the zone's HT grows by A·U.</summary>
     <Fact>
     Public Sub ElementoDellArchivioUsatoNellaZona()
