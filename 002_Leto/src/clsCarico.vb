@@ -2164,11 +2164,11 @@ Public Class ClsCarico
         'where a default value of 5°C is recommended.
         Dim Te2 As Double = Math.Max(Prog.Clima.Tme, 5)
 
-        ' divInt(0) is weighted by (Te2 − Tprog)/(TintC − Tprog). Example: Tme 3 gives Te2 5,
-        ' and with Tprog −5 and TintC 20 the factor is 10/25 = 0.4.
-        mHTiaeA = zona.divInt(0).Ht * (Te2 - Prog.edif.Tprog) / (zona.TintC - Prog.edif.Tprog)
+        ' divInt(0) is weighted by (TintC − Te2)/(TintC − Tprog). Example: Tme 3 gives Te2 5,
+        ' and with Tprog −5 and TintC 20 the factor is 15/25 = 0.6.
+        mHTiaeA = zona.divInt(0).Ht * (zona.TintC - Te2) / (zona.TintC - Prog.edif.Tprog)
         mAUiaeA = zona.divInt(0).Ht
-        mBTRiaeA = (Te2 - Prog.edif.Tprog) / (zona.TintC - Prog.edif.Tprog)
+        mBTRiaeA = (zona.TintC - Te2) / (zona.TintC - Prog.edif.Tprog)
 
         mHTiaeU = 0
         mAUiaeU = 0
