@@ -172,6 +172,7 @@ Public Class frmImpRaffr
             edif.impRaffr.RemoveAt(IDimp - 1)
             ' This runs after the removal and receives the removed system's 1-based number.
             edif.AggZoneRaffr(IDimp)
+            IDimp = 0
             aggiorna()
 
         End If
@@ -180,7 +181,7 @@ Public Class frmImpRaffr
 
     Private Sub btnZone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnZone.Click
 
-        If IDimp < 0 Then
+        If IDimp < 1 Or IDimp > edif.impRaffr.Count Then
             MsgBox("Selezionare l'impianto a cui associare le zone")
             Exit Sub
         End If
