@@ -368,6 +368,8 @@ Public Class frmImpRaffrDistrA
         If MessageBox.Show("Eliminare il circuito '" & circA.descr & "'?", "Elimina circuito", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
             distrA.circAria.RemoveAt(IDcircA - 1)
             edif.AggZoneCirc(IDcircA, 1, indImp, 3)
+            circA = Nothing
+            grpTubiA.Visible = False
             caricaCboDistrComA()
         End If
     End Sub
