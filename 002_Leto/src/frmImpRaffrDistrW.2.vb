@@ -82,7 +82,7 @@ Public Class frmImpRaffrDistrW
                 .Rows(12).Cells(3).Value = raffr.distrPrim.QlwTot.ToString("0.0")
                 .Rows(12).Cells(4).Value = raffr.distrGener.QlwTot.ToString("0.0")
                 .Rows(12).Cells(5).Value = Wtot.ToString("0.0")
-                .Rows(12).Cells(6).Value = (raffr.distrUtenza.QauxWtot + raffr.distrComune.QauxTot + raffr.distrPrim.QauxTot + raffr.distrGener.QauxTot).ToString("0.0")
+                .Rows(12).Cells(6).Value = (raffr.distrUtenza.QauxWtot + raffr.distrComune.QauxWtot + raffr.distrPrim.QauxWtot + raffr.distrGener.QauxWtot).ToString("0.0")
             End If
         End With
         lblEtaDw.Text = distrW.EtaW.ToString("0.000")
