@@ -126,4 +126,33 @@ Public Class RiaperturaTests
         Assert.Equal(1, acc.Bassente)
         Assert.Equal(2.0, acc.serbatoi(0).Kboll, 9)
     End Sub
+
+    ''' <summary>FrmImpRiscDistrA: two air auxiliaries of the heating plant's generation distribution; both open again.</summary>
+    <Fact>
+    Public Sub DueAusiliariAriaRiaperti()
+        Dim p = Progetto.Nuovo()
+        For Each nome In {"Ventilatore 1", "Ventilatore 2"}
+            p.edif.impRisc(0).distrGener.auxA.Add(New ClsAuxDistr(1) With {.descr = nome})
+        Next
+        Dim a = Riapri("ausiliari.leto").edif.impRisc(0).distrGener.auxA
+        Assert.Equal({"Ventilatore 1", "Ventilatore 2"}, a.Select(Function(x) x.descr))
+    End Sub
+
+    ''' <summary>FrmUte's intermittent heating (CboTdu 14 h, CboThu 2 h): the setback drop worked out again once opened.</summary>
+    <Fact>
+    Public Sub RipresaDopoAttenuazioneRiaperta()
+        Dim p = Progetto.Nuovo()
+        p.edif.BcalcCarichi = 1
+        p.edif.Tprog = p.Clima.Tprog
+        Dim c = p.edif.CarichiZo(0)
+        c.IndTdu = 2
+        c.Thu = 2
+        Progetto.Calcola(p)
+        c.CalcCarico()
+        Dim dt = c.DeltaTsb
+        Assert.True(dt > 0, "DeltaTsb " & dt)
+        Dim r = Riapri("ripresa.leto").edif.CarichiZo(0)
+        r.CalcCarico()
+        Assert.Equal(dt, r.DeltaTsb, 6)
+    End Sub
 End Class
