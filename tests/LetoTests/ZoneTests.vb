@@ -388,5 +388,47 @@ Public Class ZoneTests
             Assert.Equal((z.struttEst.PhiExOp(1) + z.struttEst.PhiExW(1) + z.phiExU(1)) * 0.024 * 31, qex, 6)
         End With
     End Sub
+
+    ''' <summary>FrmCarico's detail of a zone with a wall to another building (divInt(0)): the row and ΦT,iaeA go by θint − max(θm,e; 5 °C).</summary>
+    <Fact>
+    Public Sub CaricoVersoAltriEdifici()
+        Dim p = Progetto.Nuovo()
+        With p.edif
+            .BcalcCarichi = 1
+            .Tprog = p.Clima.Tprog
+            Dim m = .ParProg(0).Clone
+            m.AreeOrient(0) = 20
+            .zoneH(0).divInt(0).pareti.Add(m)
+            .CalcQzona(0) ' as FrmCarico's Activated does
+        End With
+        Dim z = p.edif.zoneH(0), c = p.edif.CarichiZo(0)
+        Using d As New Dialoghi, f As New FrmCarico
+            f.Show()
+            f.RbtCaricoZona.Checked = True
+            Evento(f.GrdZone, "CellClick", New DataGridViewCellEventArgs(f.GrdZone.Columns("ColDett").Index, 0))
+            Dim atteso = z.divInt(0).Ht * (z.TintC - Math.Max(p.Clima.Tme, 5))
+            Assert.True(atteso > 0, "atteso " & atteso)
+            Assert.Equal(atteso, c.PhiTiaeA, 6)
+            Dim riga = f.GrdPhiT.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.HeaderCell.Value) = "H_T,iae")
+            Assert.Equal(atteso, CDbl(riga.Cells(7).Value), 6)
+        End Using
+    End Sub
+
+    ''' <summary>FrmCarico's export with a unit (FrmUI) that has no zone yet: each unit gets its row.</summary>
+    <Fact>
+    Public Sub CaricoEsportatoConUnitaSenzaZone()
+        Dim p = DueUnita()
+        p.edif.UnitImm.Add(New ClsCertificato With {.Descr = "UI 3"})
+        p.edif.AggiornaCert()
+        Dim xls = IO.Path.Combine(Avvio.Cartella, "carichi3.xlsx")
+        Using d As New Dialoghi(xls), f As New FrmCarico
+            f.Show()
+            Evento(f.BtnExp, "Click", EventArgs.Empty)
+            Assert.Equal({"Esportazione effettuata"}, d.Messaggi)
+        End Using
+        Using wb As New XLWorkbook(xls)
+            Assert.Equal("UI 3", wb.Worksheet("Unità immobiliari").Cell(4, 1).GetString)
+        End Using
+    End Sub
 #End Region
 End Class
