@@ -369,4 +369,33 @@ Public Class ImpiantiTests
         Assert.True(imp.uta.QauxTot > 0)
         Assert.Equal(imp.QauxTot + Somma(Function(m) imp.uta.QhumEl(m)), imp.QelTot, 6)
     End Sub
+
+    ''' <summary>FrmTeleRisc added behind the boiler and left with no power: it takes no share, and the results stay numbers.</summary>
+    <Fact>
+    Public Sub TeleriscaldamentoVuotoDietroLaCaldaia()
+        Dim base As Double() = Nothing
+        Dim p = ConEsenza(Sub(x) x.edif.impRisc(0).generazione.generatori.Add(New ClsTelerisc(0) With {.descr = "Rete"}), base)
+        Assert.Equal(base(0), p.edif.EPnren, 6)
+    End Sub
+
+    ''' <summary>frmScaldaAcqua opened on a storage heater (type 4), then on an instantaneous one of version 3: the second keeps its version and efficiency.</summary>
+    <Fact>
+    Public Sub ScaldaacquaApertoDopoUnAltro()
+        Dim p = Progetto.Nuovo()
+        Dim gen = p.edif.impAcs(0).generazione.generatori
+        gen.Clear()
+        gen.Add(New ClsScaldaAcqua With {.descr = "Accumulo", .TipoGen = 4, .Versione = 1})
+        Dim ist As New ClsScaldaAcqua With {.descr = "Istantaneo", .TipoGen = 1, .Versione = 3}
+        gen.Add(ist)
+        Dim eta = ist.Eta
+        Using d As New Dialoghi, f As New FrmScaldaAcqua With {.indImp = 1}
+            f.Show()
+            For i = 1 To 2 ' FrmImpAcsGen's Modifica on each, the same form shown again
+                f.indGen = i
+                GetType(System.Windows.Forms.Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {EventArgs.Empty})
+            Next
+        End Using
+        Assert.Equal({CByte(1), CByte(3)}, {ist.TipoGen, ist.Versione})
+        Assert.Equal(eta, ist.Eta, 6)
+    End Sub
 End Class
