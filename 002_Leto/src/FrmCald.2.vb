@@ -58,7 +58,7 @@ Partial Public Class FrmCald
             grdQgn1.Columns("colQren").Visible = True
             pnlBm.Visible = True
             ' Biomass fuels start at IndCombust 6, which maps to item 0 of cboCombustBio.
-            If (cald.IndCombust - 6) < cboCombustBio.Items.Count Then
+            If cald.IndCombust - 6 >= 0 AndAlso (cald.IndCombust - 6) < cboCombustBio.Items.Count Then
                 cboCombustBio.SelectedIndex = cald.IndCombust - 6
             Else
                 cboCombustBio.SelectedIndex = -1
