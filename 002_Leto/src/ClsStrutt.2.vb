@@ -127,9 +127,9 @@ Public Class ClsStrutt
         Next
     End Sub
     Public Sub CalcAsol()
-        ' Uses month 7 only, and indexes IrrGiorno by j directly without the mirroring used in
+        ' Uses month 7 only, and reads IrrGiorno of exposures 6 to 8 mirrored from 4 to 2 as in
         ' CalcPhiSol. The result is normalised by IrrMediaRoma.
-        mAsolEst = finestre.SelectMany(Function(fi) From j In Enumerable.Range(0, 9) Select fi.Ombre.Fsh(j, 7) * fi.AsolEst(j) * Prog.Clima.Mesi(7).IrrGiorno(j) / (0.024 * Prog.Clima.IrrMediaRoma)).Sum()
+        mAsolEst = finestre.SelectMany(Function(fi) From j In Enumerable.Range(0, 9) Select fi.Ombre.Fsh(j, 7) * fi.AsolEst(j) * Prog.Clima.Mesi(7).IrrGiorno(If(j > 5, 10 - j, j)) / (0.024 * Prog.Clima.IrrMediaRoma)).Sum()
     End Sub
     Public ReadOnly Property AsolEst() As Double
         Get
