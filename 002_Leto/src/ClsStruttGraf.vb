@@ -409,6 +409,7 @@ Public Class ClsStruttGraf
                 g.DrawLine(p, nx(N), ny(i), nx(N), ny(i + 1))
             End If
         Next
+        p.Dispose()
     End Sub
 
     Public Sub DefNxy()
