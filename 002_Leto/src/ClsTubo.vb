@@ -326,10 +326,10 @@ Public Class ClsTubo
                     mat.Spess = rec2.Item("spess")
                     isolanti.Add(mat)
                 Loop
-                rec2.Close()
             Catch ex As Exception
 
             End Try
+            rec2.Close()
         End If
         ' Set before CalcPsi so that hot-water recirculation loops use the volume-based Psi.
         If bServizio = Servizio.acs And mBaria = 0 And bDistr = Distribuzione.circolazione Then mTipoCalcPsi = 1
