@@ -102,4 +102,15 @@ Public Class GrigliaGrafTests
         g.Inizializza(100, 300)
         Assert.Equal({1, 2, 3, 4}, g.Muri.Select(Function(m) m.IDstrutt))
     End Sub
+
+    ''' <summary>FrmGraf, thermal bridges on the plan: a click on its top edge (line 1, no row above) selects nothing.</summary>
+    <Fact>
+    Public Sub PonteSulBordoSuperioreDellaPianta()
+        Dim g As New ClsZonaGraf
+        g.Inizializza(16, 48)
+        Dim s = g.Pavimento.Clone ' the plan as DefBordi copies it from the 4 x 4 m floor
+        Dim uw = s.PuntoToInd({s.W(0) / 2, 0.05}, True)
+        Assert.Equal(1, uw(1))
+        Assert.False(s.BaddMat(uw(0), uw(1), 1))
+    End Sub
 End Class

@@ -398,4 +398,17 @@ Public Class ImpiantiTests
         Assert.Equal({CByte(1), CByte(3)}, {ist.TipoGen, ist.Versione})
         Assert.Equal(eta, ist.Eta, 6)
     End Sub
+
+    ''' <summary>frmImpRiscUta: an electric coil (Belettr 1) takes the air distribution's ventilation factor; the unit's auxiliaries follow it.</summary>
+    <Fact>
+    Public Sub AusiliariDellUtaColFattoreDiVentilazione()
+        Dim imp = Progetto.Nuovo().edif.impRisc(0)
+        imp.uta.Bumid = 1 : imp.uta.Gh2o = 2 : imp.uta.Wdir = 3 : imp.uta.Wind = 1
+        Dim pieno = imp.uta.QauxTot
+        imp.distrPrim.circAria(0).Fve = 0.5
+        imp.uta.Belettr = 1
+        imp.CalcFveUta()
+        Assert.True(pieno > 0)
+        Assert.Equal(0.5 * pieno, imp.uta.QauxTot, 9)
+    End Sub
 End Class

@@ -355,4 +355,17 @@ Public Class MainTests
         ' a form may say once what it finds (a plant serving no zone)
         Assert.True(d.Messaggi.Count <= 1, String.Join(vbLf, d.Messaggi))
     End Sub
+
+    ''' <summary>FrmCald on a boiler burning liquid biomass (IndCombust 7), opened from its node: it shows that fuel and keeps it.</summary>
+    <Fact>
+    Public Sub CaldaiaABiomassaColSuoCombustibile()
+        Dim b As New ClsBiomasse(0) With {.descr = "Biomassa", .IndCombust = 7}
+        modLeto.Prog.edif.impRisc(0).generazione.generatori.Add(b)
+        main.InitNodiRiscGen(1)
+        main.trvProg.SelectedNode = Nodo("ndImp/ndRiscaldamento/1/ndRiscGenerazione/1")
+        For i = 1 To 3 : Application.DoEvents() : Next
+        Dim f = main.MdiChildren.OfType(Of FrmCald).Single(Function(x) x.Visible)
+        Assert.Equal(1, f.cboCombustBio.SelectedIndex)
+        Assert.Equal(7, b.IndCombust)
+    End Sub
 End Class

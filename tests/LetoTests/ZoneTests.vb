@@ -430,5 +430,14 @@ Public Class ZoneTests
             Assert.Equal("UI 3", wb.Worksheet("Unità immobiliari").Cell(4, 1).GetString)
         End Using
     End Sub
+
+    ''' <summary>FrmUte: a zone kept at 22 °C (TxtTintI), then duplicated in FrmZone: the copy is kept at 22 °C too.</summary>
+    <Fact>
+    Public Sub ZonaDuplicataConLaSuaTemperatura()
+        Dim p = Progetto.Nuovo()
+        p.edif.zoneH(0).TintI = 22
+        p.edif.DuplZonaH(0)
+        Assert.Equal(22.0, p.edif.zoneH(1).TintI)
+    End Sub
 #End Region
 End Class
