@@ -12,7 +12,7 @@ Partial Public Class FrmPompaC
     ''' bSalva holds a button Tag value as well as the 0/1 dirty flag; see Deactivate for the
     ''' meaning of each value.
     ''' </summary>
-    Private bLoading As Boolean = True, bSalva As Integer = 1
+    Private bLoading As Boolean = True, bSalva As Integer = 1, bCaricato As Boolean
 
     ''' <summary>
     ''' Recalculates the whole cooling system and copies the monthly results into grdQgn; any call
@@ -113,6 +113,9 @@ Partial Public Class FrmPompaC
 #Region "Form"
 
     Private Sub FrmPompa_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        ' Loaded once per showing, so a return to the form keeps pdcV and the pending edits.
+        If bCaricato Then Exit Sub
+        bCaricato = True
         ' pdc becomes the project's own generator object, so every edit below changes the project
         ' model directly; pdcV is a separate clone kept for restoring it.
         pdc = Prog.edif.impRaffr(indImp - 1).generazione.generatori(indGen - 1)
@@ -121,6 +124,10 @@ Partial Public Class FrmPompaC
         ' This is set after Carica because Carica ends in Aggiorna, which sets bSalva to 0;
         ' without it a form that was only opened would look modified.
         bSalva = 1
+    End Sub
+
+    Private Sub FrmPompa_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        If Not Me.Visible Then bCaricato = False
     End Sub
 
     'Salva l'elemento del vano
