@@ -136,7 +136,7 @@ Partial Public Class FrmPompaC
         ' bSalva is 0 after any change, 1 when nothing needs saving and -1 when a button's Tag
         ' asked to discard.
         If bSalva = 0 Then
-            dlgres = MessageBox.Show("Salvare le modifiche al generatore?", "Salva", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
+            dlgres = MessageBox.Show("Salvare le modifiche al generatore?", "Salva", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
             If dlgres = Windows.Forms.DialogResult.Cancel Then 'Se si è selezionato su annulla
                 Me.Show()  'si visualizza la maschera
                 Exit Sub 'E non si esegue altro
