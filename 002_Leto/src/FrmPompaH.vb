@@ -464,7 +464,7 @@ Public Class FrmPompaH
                 GrpElettr.Visible = True
                 If grdRif.Columns.Count = 2 * pdc.DimCrif + 1 Then
                     For i = 1 To pdc.DimCrif
-                        grdRif.Columns(2 * i).HeaderCell.Value = "COP " & pdc.ThetaCrif(i) & "°C"
+                        grdRif.Columns(2 * i).HeaderCell.Value = If(tipoDato = 1, "Pi ", "COP ") & pdc.ThetaCrif(i) & "°C"
                     Next
                 End If
                 btnCd.Visible = False
