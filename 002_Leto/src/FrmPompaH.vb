@@ -706,6 +706,7 @@ Public Class FrmPompaH
         ' The grid is rebuilt whether or not the deletion was confirmed.
         If MessageBox.Show("Eliminare tutti i dati corrispondenti alla temperatura " & pdc.ThetaFrif(indTf) & " °C?", "Elimina", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             pdc.DelTf(indTf)
+            indTf = 0
         End If
 
         AggDimRif()
@@ -719,6 +720,7 @@ Public Class FrmPompaH
 
         If MessageBox.Show("Eliminare tutti i dati corrispondenti alla temperatura " & pdc.ThetaCrif(indTc) & " °C?", "Elimina", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             pdc.DelTc(indTc)
+            indTc = 0
         End If
 
         AggDimRif()

@@ -616,6 +616,7 @@ Public Class FrmPompaHprog
         If MessageBox.Show("Eliminare tutti i dati corrispondenti alla temperatura " & pdc.ThetaCrif(indTc) & " °C?", _
                         "Elimina", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             pdc.DelTc(indTc)
+            indTc = 0
         End If
         AggDimRif()
     End Sub
