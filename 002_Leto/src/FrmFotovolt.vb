@@ -302,7 +302,9 @@ Public Class FrmFotovolt
             FV.Anno = 0
             Exit Sub
         End If
-        FV.Anno = CInt(txtAnno.Text)
+        Dim iAnno As Integer
+        Integer.TryParse(txtAnno.Text, iAnno)
+        FV.Anno = iAnno
     End Sub
 
     Private Sub TxtCatasto_TextChanged(sender As Object, e As EventArgs) Handles txtCatasto.TextChanged

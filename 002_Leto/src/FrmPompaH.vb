@@ -964,7 +964,9 @@ Public Class FrmPompaH
         If txtAnno.Text = "" Then
             pdc.Anno = 0
         Else
-            pdc.Anno = txtAnno.Text
+            Dim iAnno As Integer
+            Integer.TryParse(txtAnno.Text, iAnno)
+            pdc.Anno = iAnno
         End If
         bSalva = 0
     End Sub

@@ -868,7 +868,9 @@ Public Class FrmPompaHprog
             ' An empty box stores 0.
             pdc.Anno = 0
         Else
-            pdc.Anno = txtAnno.Text
+            Dim iAnno As Integer
+            Integer.TryParse(txtAnno.Text, iAnno)
+            pdc.Anno = iAnno
         End If
     End Sub
 
