@@ -360,7 +360,11 @@ Partial Public Class FrmPompaC
         If maxY <> 0 Then
             BmpGrf = New Bitmap(w, h)        'devo comunicare al programma le dimensioni della figura 
             GrGrafico = Graphics.FromImage(BmpGrf)
-            If pic IsNot Nothing Then pic.Image = Nothing
+            If pic IsNot Nothing AndAlso pic.Image IsNot Nothing Then
+                Dim vecchia As Image = pic.Image
+                pic.Image = Nothing
+                vecchia.Dispose()
+            End If
             GrGrafico.FillRectangle(Brushes.White, 0, 0, w, h)
             PenGrf = New Pen(Color.Black, 2)
             GrGrafico.DrawRectangle(PenGrf, bor, bor, w - 2 * bor, h - 2 * bor)
@@ -417,6 +421,8 @@ Partial Public Class FrmPompaC
             pic.Image = CType(BmpGrf.Clone, Bitmap)
             GrGrafico.Dispose()
             BmpGrf.Dispose()
+            PenGrf.Dispose()
+            f.Dispose()
         End If
     End Sub
 
