@@ -83,7 +83,7 @@ Partial Module ModRel
             par.Add(sub2.Clone)
             par.AddText(": coefficiente medio globale limite di scambio termico per trasmissione per unità di superficie disperdente ")
             If Prog.Clima.Regione = "LOMBARDIA" Then
-                par.AddText("(Tabella 10 Allegato B del decreto attuativo della DGR 3868 del 17.7.2015")
+                par.AddText("(Tabella 10 Allegato B del decreto attuativo della DGR 3868 del 17.7.2015); ")
             Else
                 par.AddText("(Tabella 10 appendice A all’Allegato 1 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005); ")
             End If
