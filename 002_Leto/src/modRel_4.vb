@@ -570,7 +570,8 @@ Partial Module ModRel
         r = tb.AddRow()
         r.Format.Font.Size = 10
         r(0).AddParagraph("- Potenza elettrica P = " & Prog.edif.FotoVoltTot.Wpv.ToString("0.0") &
-                              " > (1/K)*S = " & Prog.edif.FotoVoltTot(Prog.edif.bAnnoRif).ToString("0.0"))
+                              If(Prog.edif.FotoVoltTot.Wpv < Prog.edif.FotoVoltTot(Prog.edif.bAnnoRif), " < ", " > ") &
+                              "(1/K)*S = " & Prog.edif.FotoVoltTot(Prog.edif.bAnnoRif).ToString("0.0"))
 
         tb.AddRow()
         r = tb.AddRow()
