@@ -79,8 +79,8 @@ Public Class FrmMyRtfRep
     End Sub
     Private Sub TxtPag_TextChanged(sender As Object, e As EventArgs) Handles txtPag.TextChanged
         If txtPag.Text = "" OrElse pagTot = 0 Then Exit Sub
-        If CInt(txtPag.Text) < 1 Then txtPag.Text = "1"
-        If CInt(txtPag.Text) > pagTot Then txtPag.Text = pagTot.ToString
+        If CDbl(txtPag.Text) < 1 Then txtPag.Text = "1"
+        If CDbl(txtPag.Text) > pagTot Then txtPag.Text = pagTot.ToString
         view.Page = CInt(txtPag.Text)
     End Sub
     Private Sub BtnZoomPiu_Click(sender As Object, e As EventArgs) Handles btnZoomPiu.Click

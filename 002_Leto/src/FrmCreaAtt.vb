@@ -351,10 +351,10 @@ Partial Public Class FrmCreaAtt
     ''' </summary>
     Private Sub TxtPag_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtPag.TextChanged
         If txtPag.Text = "" Then Exit Sub
-        If CInt(txtPag.Text) < 1 Then
+        If CDbl(txtPag.Text) < 1 Then
             txtPag.Text = "1"
         End If
-        If CInt(txtPag.Text) > pagTot Then
+        If CDbl(txtPag.Text) > pagTot Then
             txtPag.Text = pagTot.ToString
         End If
         view.Page = CInt(txtPag.Text)
