@@ -4,9 +4,11 @@ Public Class frmSalva
 
     Public descr As String
 
-    Private Sub frmSalva_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        ' Reloaded on every activation, so descr must be set before showing.
-        txtDescr.Text = descr
+    Private Sub frmSalva_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+        ' Reloaded each time the form is shown, so descr must be set before showing.
+        If Me.Visible Then
+            txtDescr.Text = descr
+        End If
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
