@@ -20,7 +20,7 @@ Public Class FrmImpEmissione
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub FrmImpRiscEmissione_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub FrmImpRiscEmissione_Activated(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         Dim Impianto As ClsImpianto
         Dim i As Integer
         Dim k As Integer
@@ -28,6 +28,7 @@ Public Class FrmImpEmissione
         Dim riga As DataGridViewRow
         Dim IsSelected() As Integer
 
+        If Not Visible Then Exit Sub
         If indImp > 0 Then
             If bServizio = 3 Then ' raffrescamento
                 Impianto = Prog.edif.impRaffr(indImp - 1)
@@ -36,7 +37,7 @@ Public Class FrmImpEmissione
             End If
         End If
 
-        ' Both grids are rebuilt on every activation, so row ticks are lost each time.
+        ' Both grids are rebuilt each time the form is shown; row ticks stay while it is shown.
         GrdZone.Rows.Clear()
 
         ' se estivo
