@@ -517,7 +517,7 @@ Partial Public Class FrmPompaCprog
                             chk = chkEta5ArAc
                             txt = txtEta5ArAc
                         Case 6
-                            chk = chkEta5ArAc
+                            chk = chkEta6ArAc
                             txt = txtEta6ArAc
                     End Select
                     If pdc(i) = 1 Then
