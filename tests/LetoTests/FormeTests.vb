@@ -137,4 +137,18 @@ Public Class FormeTests
         End Using
         Assert.True(errori.Count = 0, errori.Count & " failed:" & vbLf & String.Join(vbLf, errori))
     End Sub
+
+    ''' <summary>The year box of a generator or PV form: "-", a key the box lets through, stores year 0 instead of stopping the form.</summary>
+    <Theory>
+    <InlineData("FrmPompaC")>
+    <InlineData("FrmPompaCprog")>
+    <InlineData("FrmScaldaAcquaProg")>
+    <InlineData("FrmPompaH")>
+    <InlineData("FrmPompaHprog")>
+    <InlineData("FrmFotovolt")>
+    Public Sub AnnoNonNumerico(nome As String)
+        Using f = CType(Activator.CreateInstance(GetType(FrmMainLeto).Assembly.GetType(GetType(FrmMainLeto).Namespace & "." & nome)), Form)
+            CType(f.Controls.Find("txtAnno", True).Single, TextBox).Text = "-"
+        End Using
+    End Sub
 End Class

@@ -368,4 +368,89 @@ Public Class MainTests
         Assert.Equal(1, f.cboCombustBio.SelectedIndex)
         Assert.Equal(7, b.IndCombust)
     End Sub
+
+    ''' <summary>FrmImpRegolazione: a row ticked stays ticked when the form is activated again; another plant's node shows its zones.</summary>
+    <Fact>
+    Public Sub RegolazioneTieneLeSpunte()
+        Dim e = modLeto.Prog.edif
+        e.zoneH(1).maxImpRisc(1) = 1
+        main.trvProg.SelectedNode = Nodo("ndImp/ndRiscaldamento/1/ndRiscReg")
+        Application.DoEvents()
+        Dim f = Global.Leto.My.MyProject.Forms.FrmImpRegolazione
+        Dim zone = Function() f.GrdZone.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToArray
+        Assert.Equal({e.zoneH(0).Descr, e.zoneH(2).Descr}, zone())
+        f.GrdZone.Rows(1).Cells(2).Value = True
+        ' the user comes back to the window: Windows raises Activated again
+        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {EventArgs.Empty})
+        Assert.True(CBool(f.GrdZone.Rows(1).Cells(2).Value))
+        main.trvProg.SelectedNode = Nodo("ndImp/ndRiscaldamento/2/ndRiscReg")
+        Application.DoEvents()
+        Assert.Equal({e.zoneH(1).Descr}, zone())
+        Assert.Empty(errori)
+    End Sub
+
+    ''' <summary>FrmImpianto: a hot-water plant duplicated leaves each zone one heating share per heating plant.</summary>
+    <Fact>
+    Public Sub ImpiantoAcsDuplicato()
+        Dim e = modLeto.Prog.edif
+        main.trvProg.SelectedNode = Nodo("ndImp/ndAcquaCalda")
+        Application.DoEvents()
+        Clic(Global.Leto.My.MyProject.Forms.FrmImpianto.GrdImpianti, 7, 0)
+        Application.DoEvents()
+        Assert.Equal(2, e.impAcs.Count)
+        Assert.All(e.zoneH, Sub(z) Assert.Equal(e.impRisc.Count, z.maxImpRisc.Count))
+        Assert.Empty(errori)
+    End Sub
+
+    ''' <summary>FrmPompaH: a pump with declared COP factors (type 4) keeps its type when opened after an absorption pump and when its kind is picked again.</summary>
+    <Fact>
+    Public Sub PompaDiCaloreDichiarataTieneIlTipo()
+        Dim gen = modLeto.Prog.edif.impRisc(0).generazione.generatori
+        gen.Add(New ClsPompaH(0) With {.descr = "Dichiarata", .TipoGen = 4})
+        gen.Add(New ClsPompaH(0) With {.descr = "Assorbimento", .TipoGen = 2, .IndCombust = 1})
+        main.InitNodiRiscGen(1)
+        For Each i In {1, 2, 1}
+            main.trvProg.SelectedNode = Nodo("ndImp/ndRiscaldamento/1/ndRiscGenerazione/" & i)
+            Application.DoEvents()
+        Next
+        Assert.Equal(4, CType(gen(1), ClsPompaH).TipoGen)
+        Dim f = Global.Leto.My.MyProject.Forms.FrmPompaH
+        f.cboTipo.SelectedIndex = 1
+        f.cboTipo.SelectedIndex = 0
+        Assert.Equal(4, CType(gen(1), ClsPompaH).TipoGen)
+        Assert.Empty(errori)
+    End Sub
+
+    ''' <summary>FrmPompaC: an air-to-water chiller with the eta 5 correction and not eta 6 keeps eta 5 when opened.</summary>
+    <Fact>
+    Public Sub RefrigeratoreTieneLaCorrezioneEta5()
+        Dim e = modLeto.Prog.edif
+        e.AggNuovoImp(3)
+        e.zoneH(0).IDimpRaffr = 1
+        Dim pc As New ClsPompaC With {.descr = "Chiller", .TipoGen = 1, .IndElemIn = 1, .IndElemOut = 2}
+        pc.BcorrEta(5) = 1
+        e.impRaffr(0).generazione.generatori.Add(pc)
+        main.InitNodiRaffr()
+        main.InitNodiRaffrGen(1)
+        main.trvProg.SelectedNode = Nodo("ndImp/ndRaffrescamento/1/ndRaffrGenerazione/0")
+        Application.DoEvents()
+        Assert.Equal(1, CType(e.impRaffr(0).generazione.generatori(0), ClsPompaC).BcorrEta(5))
+        Assert.Empty(errori)
+    End Sub
+
+    ''' <summary>FrmTrasporto opens FrmScalaMob: the daily energy of the accessory services typed in its row is the escalator's.</summary>
+    <Fact>
+    Public Sub ScalaMobileServiziAccessori()
+        Dim sc As New ClsTrasporto("S") With {.descr = "Scala mobile"}
+        modLeto.Prog.edif.trasporti.Add(sc)
+        main.trvProg.SelectedNode = Nodo("ndImp/ndTrasporto")
+        Application.DoEvents()
+        Clic(Global.Leto.My.MyProject.Forms.FrmTrasporto.grdTrasporto, 5, 0)
+        Application.DoEvents()
+        Dim g = Global.Leto.My.MyProject.Forms.FrmScalaMob.grdE
+        g.Rows(5).Cells(1).Value = "1.5"
+        GetType(DataGridView).GetMethod("OnCellEndEdit", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(g, {New DataGridViewCellEventArgs(1, 5)})
+        Assert.Equal(1.5, sc.Ealtri)
+        Assert.Empty(errori)
+    End Sub
 End Class

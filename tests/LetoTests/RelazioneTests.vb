@@ -56,4 +56,17 @@ Public Class RelazioneTests
             Assert.Contains(atteso, testo)
         Next
     End Sub
+
+    ''' <summary>The report viewer: a page number too long for an integer shows the last page.</summary>
+    <Fact>
+    Public Sub PaginaOltreLUltima()
+        Dim doc As New Document
+        doc.AddSection.AddParagraph("1")
+        doc.AddSection.AddParagraph("2")
+        Using f As New FrmMyRtfRep
+            f.Mostra(doc)
+            f.txtPag.Text = "99999999999"
+            Assert.Equal(2, f.view.Page)
+        End Using
+    End Sub
 End Class

@@ -230,6 +230,22 @@ Public Class ZoneTests
         Assert.InRange(ill.QillTot, 0.5 * 250, 0.5 * (2250 + 250) - 1)
     End Sub
 
+    ''' <summary>FrmLocIllum opened on a room of FrmIllum's list and cancelled: the room keeps its area and power.</summary>
+    <Fact>
+    Public Sub LocaleAnnullatoNonCambia()
+        Dim p = Progetto.Nuovo()
+        Dim ill = p.edif.zoneH(0).illum
+        p.edif.zoneH(0).DestUso = 4
+        ill.locali.Add(New ClsLocIllum(4) With {.descr = "Uffici", .SubDest = 1, .area = 40, .Pn = 0.5})
+        Using d As New Dialoghi, f As New FrmLocIllum With {.indZona = 1, .indLoc = 1}
+            f.Show()
+            f.txtPn.Text = "900"
+            f.btnAnnulla.PerformClick()
+            Assert.Empty(d.Messaggi)
+        End Using
+        Assert.Equal({40, 0.5}, {ill.locali(0).area, ill.locali(0).Pn})
+    End Sub
+
     ''' <summary>FrmCarico: design heat load per EN 12831-1 as coded, for each zone and the building, and its Excel export.</summary>
     <Fact>
     Public Sub CaricoDiProgettoEsportato()
