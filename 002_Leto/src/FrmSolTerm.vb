@@ -427,7 +427,7 @@ Public Class FrmSolTerm
 
         'Controlla salvataggio modifiche
         If bSalva = 0 Then
-            bRis = MessageBox.Show("Salvare le modifiche al generatore?", "Salva", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            bRis = MessageBox.Show("Salvare le modifiche al generatore?", "Salva", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
             If bRis = DialogResult.Cancel Then
                 Show()
                 Exit Sub
