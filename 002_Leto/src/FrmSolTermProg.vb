@@ -71,6 +71,8 @@ Public Class FrmSolTermProg
             ' checked, otherwise txtVol for both.
             st.sttSistH.Vnom = ZenvozoUtil.Val(VirgPunto(txtVolH.Text))
             st.sttSistW.Vnom = ZenvozoUtil.Val(VirgPunto(txtVolW.Text))
+            st.sttSistH.Vbu = ZenvozoUtil.Val(VirgPunto(txtVolBuH.Text))
+            st.sttSistW.Vbu = ZenvozoUtil.Val(VirgPunto(txtVolBuW.Text))
         Else
             If st.NrAcc <> 0 Then st.NrAcc = 1
             pnlVol.Visible = True
@@ -79,6 +81,8 @@ Public Class FrmSolTermProg
             grpVolBu.Visible = False
             st.sttSistH.Vnom = ZenvozoUtil.Val(VirgPunto(txtVol.Text))
             st.sttSistW.Vnom = ZenvozoUtil.Val(VirgPunto(txtVol.Text))
+            st.sttSistH.Vbu = ZenvozoUtil.Val(VirgPunto(txtVolBu.Text))
+            st.sttSistW.Vbu = ZenvozoUtil.Val(VirgPunto(txtVolBu.Text))
         End If
     End Sub
 
@@ -135,15 +139,19 @@ Public Class FrmSolTermProg
                 ' these volumes and not stale text.
                 txtVolH.Text = st.sttSistH.Vnom.ToString
                 txtVolW.Text = st.sttSistW.Vnom.ToString
+                txtVolBuH.Text = st.sttSistH.Vbu.ToString
+                txtVolBuW.Text = st.sttSistW.Vbu.ToString
                 chkVol.Checked = True
             Else
                 txtVol.Text = st.sttSistH.Vnom.ToString
+                txtVolBu.Text = st.sttSistH.Vbu.ToString
                 chkVol.Checked = False
             End If
 
         Else
             chkVol.Visible = False
             txtVol.Text = st.sttSistH.Vnom.ToString
+            txtVolBu.Text = st.sttSistH.Vbu.ToString
             chkVol.Checked = False
         End If
 
