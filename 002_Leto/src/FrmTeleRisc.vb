@@ -61,6 +61,13 @@ Public Class FrmTeleRisc
         cboUbic.SelectedIndex = tr.Bubic - 1
         txtAnno.Text = tr.Anno.ToString
         txtCatasto.Text = tr.catasto
+        If tr.bCertifEP = 1 Then
+            rbnCertifEPsi.Checked = True
+        Else
+            rbnCertifEPno.Checked = True
+        End If
+        pnlProtocollo.Visible = (tr.bCertifEP = 1)
+        txbProtocollo.Text = tr.protocollo
         Aggiorna()
     End Sub
 
