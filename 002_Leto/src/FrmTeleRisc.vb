@@ -269,7 +269,9 @@ Public Class FrmTeleRisc
         If txtAnno.Text = "" Then
             tr.Anno = 0
         Else
-            tr.Anno = txtAnno.Text
+            Dim n As Integer
+            Integer.TryParse(txtAnno.Text, n)
+            tr.Anno = n
         End If
     End Sub
 

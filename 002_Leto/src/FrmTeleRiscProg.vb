@@ -158,7 +158,9 @@ Public Class FrmTeleRiscProg
         If txtAnno.Text = "" Then
             tr.Anno = 0
         Else
-            tr.Anno = txtAnno.Text
+            Dim n As Integer
+            Integer.TryParse(txtAnno.Text, n)
+            tr.Anno = n
         End If
     End Sub
     Private Sub TxtCatasto_TextChanged(sender As Object, e As EventArgs) Handles txtCatasto.TextChanged
