@@ -262,7 +262,7 @@ Public Class FrmZone
         If n >= Prog.edif.zoneH.Count - 1 Then Exit Sub
         Prog.edif.SpostaZonaH(n, 1)
         ScriviRigaZo(n, 0) : ScriviRigaZo(n + 1, 0)
-        GrdZoneH.Rows(n + 1).Cells(0).Selected = True
+        GrdZoneH.CurrentCell = GrdZoneH.Rows(n + 1).Cells(0)
         GrdZoneH.CurrentRow.Selected = True
         CaricaUI()
         FrmMainLeto.CaricaProg() ' the zone nodes follow the new order
@@ -273,7 +273,7 @@ Public Class FrmZone
         If n < 1 Then Exit Sub
         Prog.edif.SpostaZonaU(n, -1)
         ScriviRigaZo(n - 1, 1) : ScriviRigaZo(n, 1)
-        GrdZoneU.Rows(n - 1).Cells(0).Selected = True
+        GrdZoneU.CurrentCell = GrdZoneU.Rows(n - 1).Cells(0)
         GrdZoneU.CurrentRow.Selected = True
 
         FrmMainLeto.CaricaProg() ' the zone nodes follow the new order
@@ -284,7 +284,7 @@ Public Class FrmZone
         If n >= Prog.edif.zoneU.Count - 1 Then Exit Sub
         Prog.edif.SpostaZonaU(n, 1)
         ScriviRigaZo(n, 1) : ScriviRigaZo(n + 1, 1)
-        GrdZoneU.Rows(n + 1).Cells(0).Selected = True
+        GrdZoneU.CurrentCell = GrdZoneU.Rows(n + 1).Cells(0)
         GrdZoneU.CurrentRow.Selected = True
 
         FrmMainLeto.CaricaProg() ' the zone nodes follow the new order
@@ -381,7 +381,7 @@ Public Class FrmZone
         If n < 1 Then Exit Sub
         Prog.edif.SpostaUI(n, -1)
         ScriviRigaUI(n - 1) : ScriviRigaUI(n)
-        GrdUI.Rows(n - 1).Cells(0).Selected = True
+        GrdUI.CurrentCell = GrdUI.Rows(n - 1).Cells(0)
         GrdUI.CurrentRow.Selected = True
     End Sub
 
@@ -391,7 +391,7 @@ Public Class FrmZone
         If n >= Prog.edif.UnitImm.Count - 1 Then Exit Sub
         Prog.edif.SpostaUI(n, 1)
         ScriviRigaUI(n) : ScriviRigaUI(n + 1)
-        GrdUI.Rows(n + 1).Cells(0).Selected = True
+        GrdUI.CurrentCell = GrdUI.Rows(n + 1).Cells(0)
         GrdUI.CurrentRow.Selected = True
     End Sub
 
