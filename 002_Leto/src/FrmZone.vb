@@ -244,6 +244,7 @@ Public Class FrmZone
     Private Sub BtnSuH_Click(sender As System.Object, e As System.EventArgs) Handles BtnSuH.Click
         ' The header value is the 1-based position, so n is the row index. The first row cannot
         ' move up.
+        If GrdZoneH.CurrentCell Is Nothing Then Exit Sub
         Dim n As Integer = CInt(GrdZoneH.Rows(GrdZoneH.CurrentCell.RowIndex).HeaderCell.Value) - 1
         If n < 1 Then Exit Sub
         Prog.edif.SpostaZonaH(n, -1)
@@ -258,6 +259,7 @@ Public Class FrmZone
 
     Private Sub BtnGiuH_Click(sender As System.Object, e As System.EventArgs) Handles BtnGiuH.Click
         ' The last row cannot move down.
+        If GrdZoneH.CurrentCell Is Nothing Then Exit Sub
         Dim n As Integer = CInt(GrdZoneH.Rows(GrdZoneH.CurrentCell.RowIndex).HeaderCell.Value) - 1
         If n >= Prog.edif.zoneH.Count - 1 Then Exit Sub
         Prog.edif.SpostaZonaH(n, 1)
@@ -269,6 +271,7 @@ Public Class FrmZone
     End Sub
 
     Private Sub BtnSuU_Click(sender As Object, e As System.EventArgs) Handles BtnSuU.Click
+        If GrdZoneU.CurrentCell Is Nothing Then Exit Sub
         Dim n As Integer = CInt(GrdZoneU.Rows(GrdZoneU.CurrentCell.RowIndex).HeaderCell.Value) - 1
         If n < 1 Then Exit Sub
         Prog.edif.SpostaZonaU(n, -1)
@@ -280,6 +283,7 @@ Public Class FrmZone
     End Sub
 
     Private Sub BtnGiuU_Click(sender As System.Object, e As System.EventArgs) Handles BtnGiuU.Click
+        If GrdZoneU.CurrentCell Is Nothing Then Exit Sub
         Dim n As Integer = CInt(GrdZoneU.Rows(GrdZoneU.CurrentCell.RowIndex).HeaderCell.Value) - 1
         If n >= Prog.edif.zoneU.Count - 1 Then Exit Sub
         Prog.edif.SpostaZonaU(n, 1)
