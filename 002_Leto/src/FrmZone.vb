@@ -424,7 +424,7 @@ Public Class FrmZone
         If e.RowIndex >= 0 AndAlso e.RowIndex < Prog.edif.UnitImm.Count AndAlso e.ColumnIndex = 0 Then
             Dim val As String = GrdUI.Rows(e.RowIndex).Cells(0).Value.ToString
             ' The stored name may differ from the typed one, and only then is the cell rewritten.
-            Dim nuovoVal As String = ZenvozoStringhe.GetUniqueName(Prog.edif.UnitImm, val)
+            Dim nuovoVal As String = ZenvozoStringhe.GetUniqueName(Prog.edif.UnitImm.Where(Function(u) u IsNot Prog.edif.UnitImm(e.RowIndex)), val)
             Prog.edif.UnitImm(e.RowIndex).Descr = nuovoVal
             If val <> nuovoVal Then
                 GrdUI.Rows(e.RowIndex).Cells(0).Value = nuovoVal
