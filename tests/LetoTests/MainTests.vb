@@ -145,6 +145,25 @@ Public Class MainTests
         ComeRicaricato()
     End Sub
 
+    ''' <summary>FrmZone: the last heated zone moved up twice ends first.</summary>
+    <Fact>
+    Public Sub ZonaSpostataDueVolteInSu()
+        Dim e = modLeto.Prog.edif, z = Zone(), ultima = e.zoneH(2).Descr
+        z.GrdZoneH.CurrentCell = z.GrdZoneH.Rows(2).Cells(0)
+        z.BtnSuH.PerformClick()
+        z.BtnSuH.PerformClick()
+        Assert.Equal(ultima, e.zoneH(0).Descr)
+    End Sub
+
+    ''' <summary>FrmZone as it opens, no unit row current: the units' up and down buttons do nothing.</summary>
+    <Fact>
+    Public Sub UnitaSpostataSenzaRigaCorrente()
+        Dim z = Zone()
+        z.BtnSuUI.PerformClick()
+        z.BtnGiuUI.PerformClick()
+        Assert.Empty(errori)
+    End Sub
+
     ''' <summary>FrmImpianto's Add: the new plant of service b at Nodes(count) with its subtree.</summary>
     <Theory, InlineData(0), InlineData(1), InlineData(3)>
     Public Sub NuovoImpianto(b As Byte)

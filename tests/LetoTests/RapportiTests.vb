@@ -129,6 +129,37 @@ Public Class RapportiTests
         Assert.Equal(380, Double.Parse(Tag(x, "Certificato", "VolumeRiscaldato"), inv), 6)
     End Sub
 
+    ''' <summary>The Emilia-Romagna XML with the hot water made by the heating boiler (FrmImpAcsGen): that boiler's generation code.</summary>
+    <Fact>
+    Public Sub XmlEmiliaRomagnaConAcquaCaldaDallaCaldaia()
+        Dim cert = Certificato(0)
+        With modLeto.Prog.edif
+            .impAcs(0).generazione.generatori(0) = New ClsGeneratore(1) With {.IndImpH = 1, .IndGenH = 1}
+            .impRisc(0).generazione.generatori(0).Bservizio = 2
+        End With
+        Progetto.Calcola(modLeto.Prog)
+        Dim file = IO.Path.Combine(Avvio.Cartella, "apeER-acs.xml")
+        Using d As New Dialoghi(file)
+            ModXML_ER.XML_ER(cert)
+            Assert.Equal({"Esportazione completata"}, d.Messaggi)
+        End Using
+        Dim x = XDocument.Load(file)
+        Assert.Contains("36", x.Root.Descendants.Where(Function(e) e.Name.LocalName = "IDSistemaDiGenerazione").Select(Function(e) e.Value))
+    End Sub
+
+    ''' <summary>The technical report names the emitter of each zone the boiler's plant serves, the last zone's too.</summary>
+    <Fact>
+    Public Sub RelazioneConLEmissioneDiOgniZona()
+        Certificato(0)
+        With modLeto.Prog.edif
+            .DuplZonaH(0)
+            .impRisc(0).emiss(1).IDcat = 2
+        End With
+        Progetto.Calcola(modLeto.Prog)
+        Dim t = Testo(ModRel.RelLegge10DM(1, 0), "relazione-emissione")
+        Assert.Contains("Radiatori su parete esterna isolata, Ventilconvettori", t)
+    End Sub
+
     <Theory>
     <InlineData("indirizzo", "Inserire l'indirizzo dell'edificio")>
     <InlineData("catasto", "Inserire i dati catastali")>

@@ -187,6 +187,16 @@ Public Class ZoneTests
         End Using
     End Sub
 
+    ''' <summary>FrmSubZone opened on a stored sub-zone shows its category and keeps it: Servizi (13) of a dwelling, the eleventh of a school.</summary>
+    <Theory, InlineData(2, 13), InlineData(17, 11)>
+    Public Sub SottozonaRiapertaConLaSuaCategoria(dest As Byte, subDest As Byte)
+        Using d As New Dialoghi, f As New FrmSubZone With {.subZ = New ClsSubZona(dest) With {.SubDest = subDest}, .areaRes = 30}
+            f.Show()
+            Assert.Equal(modLeto.SsubDest(dest, subDest), f.cboSubDest.SelectedItem.ToString)
+            Assert.Equal(subDest, f.subZ.SubDest)
+        End Using
+    End Sub
+
     ''' <summary>FrmBve: with pre-heated air the typed supply temperature gives Bve = (θint − θsup)/(θint − θe).</summary>
     <Fact>
     Public Sub TemperaturaDiImmissioneScritta()
