@@ -147,6 +147,25 @@ Public Class RapportiTests
         Assert.Contains("36", x.Root.Descendants.Where(Function(e) e.Name.LocalName = "IDSistemaDiGenerazione").Select(Function(e) e.Value))
     End Sub
 
+    ''' <summary>The Emilia-Romagna XML of a heating plant partly fed by a PV system (FrmImpFV): the grid's non-renewable primary energy is that of the grid's share.</summary>
+    <Fact>
+    Public Sub XmlEmiliaRomagnaReteConFotovoltaico()
+        Dim cert = Certificato(0)
+        Dim fv As New ClsFotovolt With {.descr = "FV"}
+        fv.pannelli.Add(New ClsPannelloFV With {.TipoMod = 1, .TipoVent = 2, .BcalcWpv = 1, .Area = 0.02, .Beta = 30})
+        modLeto.Prog.edif.Fotovolt.Add(fv)
+        Dim imp = modLeto.Prog.edif.impRisc(0)
+        imp.IDimpFV = 1
+        Progetto.Calcola(modLeto.Prog)
+        Dim file = IO.Path.Combine(Avvio.Cartella, "apeER-fv.xml")
+        Using d As New Dialoghi(file)
+            ModXML_ER.XML_ER(cert)
+        End Using
+        Dim rete = XDocument.Load(file).Root.Descendants.First(Function(e) e.Name.LocalName = "FontiEnergeticheUtilizzate" AndAlso
+                                                                    e.Elements.Any(Function(y) y.Name.LocalName = "IDTipoFonteEnergetica" AndAlso y.Value = "2"))
+        Assert.Equal((imp.QelTot - imp.QelFVtot) * fPnr(0), Double.Parse(rete.Elements.First(Function(y) y.Name.LocalName = "EnergiaPrimariaRnen").Value, inv), 6)
+    End Sub
+
     ''' <summary>The technical report names the emitter of each zone the boiler's plant serves, the last zone's too.</summary>
     <Fact>
     Public Sub RelazioneConLEmissioneDiOgniZona()
