@@ -575,7 +575,7 @@ Partial Module modXML
                         End If
                     Next
                 Else    'se non ha impianto di raffrescamento
-                    Exit For
+                    Continue For
                 End If
                 If bT = 1 Then Exit For
             Next
@@ -604,7 +604,7 @@ Partial Module modXML
                         End If
                     Next
                 Else    'se non ha impianto di acs
-                    Exit For
+                    Continue For
                 End If
                 If bT = 1 Then Exit For
             Next
