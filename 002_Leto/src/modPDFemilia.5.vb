@@ -72,7 +72,7 @@ Partial Module modPDFemilia
         Riga(0).Format.Font.Italic = True
         ' The white left border here and the zero-width left border on the data rows below both
         ' hide the outer left edge of the label column.
-        Riga(0).Format.Borders.Left.Color = Colors.White
+        Riga(0).Borders.Left.Color = Colors.White
         ' Column 1 stays empty in every data row so the value can be written in by hand.
         Riga(1).AddParagraph("valore")
         Riga(2).AddParagraph("u.m.")
@@ -86,19 +86,19 @@ Partial Module modPDFemilia
         Riga = Tabella.AddRow
         Riga(0).AddParagraph("A - Fabbisogno di energia primaria annuo da fonti rinnovabili per la produzione di ACS")
         Riga(0).Format.Alignment = ParagraphAlignment.Left
-        Riga(0).Format.Borders.Left.Width = 0
+        Riga(0).Borders.Left.Width = 0
         Riga(2).AddParagraph("kWh")
 
         Riga = Tabella.AddRow
         Riga(0).AddParagraph("B - Fabbisogno di energia primaria annuo per la produzione di ACS")
         Riga(0).Format.Alignment = ParagraphAlignment.Left
-        Riga(0).Format.Borders.Left.Width = 0
+        Riga(0).Borders.Left.Width = 0
         Riga(2).AddParagraph("kWh")
 
         Riga = Tabella.AddRow
         Riga(0).AddParagraph("Percentuale di copertura del fabbisogno annuo (A / B)")
         Riga(0).Format.Alignment = ParagraphAlignment.Left
-        Riga(0).Format.Borders.Left.Width = 0
+        Riga(0).Borders.Left.Width = 0
         Riga(2).AddParagraph("%")
 
         ' This footnote explains the NA* tick box in the table just above. Each verification table
@@ -133,7 +133,7 @@ Partial Module modPDFemilia
         Riga(0).AddParagraph("Specifiche")
         Riga(0).Format.Alignment = ParagraphAlignment.Left
         Riga(0).Format.Font.Italic = True
-        Riga(0).Format.Borders.Left.Color = Colors.White
+        Riga(0).Borders.Left.Color = Colors.White
         Riga(1).AddParagraph("valore")
         Riga(2).AddParagraph("u.m.")
         Riga(3).MergeDown = 3
@@ -142,19 +142,19 @@ Partial Module modPDFemilia
         Riga = Tabella.AddRow
         Riga(0).AddParagraph("A - Fabbisogno di energia primaria annuo da fonti rinnovabili per la produzione di ACS, il riscaldamento e il raffrescamento")
         Riga(0).Format.Alignment = ParagraphAlignment.Left
-        Riga(0).Format.Borders.Left.Width = 0
+        Riga(0).Borders.Left.Width = 0
         Riga(2).AddParagraph("kWh")
 
         Riga = Tabella.AddRow
         Riga(0).AddParagraph("B - Fabbisogno totale annuo di energia primaria, da fonti rinnovabili e non rinnovabili, per la produzione di ACS, il riscaldamento e il raffrescamento")
         Riga(0).Format.Alignment = ParagraphAlignment.Left
-        Riga(0).Format.Borders.Left.Width = 0
+        Riga(0).Borders.Left.Width = 0
         Riga(2).AddParagraph("kWh")
 
         Riga = Tabella.AddRow
         Riga(0).AddParagraph("Percentuale di copertura del fabbisogno annuo (A / B)")
         Riga(0).Format.Alignment = ParagraphAlignment.Left
-        Riga(0).Format.Borders.Left.Width = 0
+        Riga(0).Borders.Left.Width = 0
         Riga(2).AddParagraph("%")
 
         sec.AddParagraph("* N.A. (non applicabile)").Format.Font.Size = 7
@@ -288,7 +288,7 @@ Partial Module modPDFemilia
         Riga(0).AddParagraph("Specifiche")
         Riga(0).Format.Alignment = ParagraphAlignment.Left
         Riga(0).Format.Font.Italic = True
-        Riga(0).Format.Borders.Left.Color = Colors.White
+        Riga(0).Borders.Left.Color = Colors.White
         Riga(1).AddParagraph("valore")
         Riga(2).AddParagraph("u.m.")
         ' Only two data rows follow here, so MergeDown is 2 rather than 3 as in the tables above.
@@ -299,13 +299,13 @@ Partial Module modPDFemilia
         Riga = Tabella.AddRow
         Riga(0).AddParagraph("Potenza elettrica da FER installata ").AddFormattedText("(se applicabile)", TextFormat.Italic)
         Riga(0).Format.Alignment = ParagraphAlignment.Left
-        Riga(0).Format.Borders.Left.Width = 0
+        Riga(0).Borders.Left.Width = 0
         Riga(2).AddParagraph("kW")
 
         Riga = Tabella.AddRow
         Riga(0).AddParagraph("Potenza elettrica da FER valore limite minimo")
         Riga(0).Format.Alignment = ParagraphAlignment.Left
-        Riga(0).Format.Borders.Left.Width = 0
+        Riga(0).Borders.Left.Width = 0
         Riga(2).AddParagraph("kW")
 
         sec.AddParagraph("* N.A. (non applicabile)").Format.Font.Size = 7
