@@ -17,8 +17,8 @@ Public Class RapportiTests
     ''' The building's certificate (0) with the data FrmDatiAttDM asks for (address, cadastre, a recommendation,
     ''' inspection), or the conventional one (-1) as FrmApe sets it: every service and every zone.
     ''' </summary>
-    Private Shared Function Certificato(idCert As Integer) As ClsCertificato
-        Dim edif = ServiziTests.Edificio().edif
+    Private Shared Function Certificato(idCert As Integer, Optional prog As ClsProgLeto = Nothing) As ClsCertificato
+        Dim edif = If(prog, ServiziTests.Edificio()).edif
         Dim cert = edif.certEdif
         If idCert = -1 Then
             cert = edif.certConv
@@ -112,6 +112,84 @@ Public Class RapportiTests
         Assert.Equal(cert.EPnrenRif.ToString("0.00", inv), Tag(x, "classificazioneNuovi", "epglnren"))
         Assert.Equal(ModAPE.EPglNrenENEA(cert).ToString("0.00", inv), Tag(x, "classificazioneEsistenti", "epglnren"))
         Assert.Equal("380.00", Tag(x, "volumeLordoRiscaldato"))
+    End Sub
+
+    ''' <summary>The full national XML of the building's certificate, job (a form's changes) applied to the made-up building and calculated again.</summary>
+    Private Shared Function XmlCompleto(job As Action(Of ClsProgLeto), nome As String) As XDocument
+        Dim p = ServiziTests.Edificio()
+        job(p)
+        Progetto.Calcola(p)
+        Dim cert = Certificato(0, p)
+        Dim file = IO.Path.Combine(Avvio.Cartella, nome & ".xml")
+        Using d As New Dialoghi(file)
+            modXML.XML(cert, 0)
+            Assert.Equal({"Esportazione completata"}, d.Messaggi)
+        End Using
+        Return XDocument.Load(file)
+    End Function
+
+    ''' <summary>
+    ''' FrmImpianto adds a second heating plant, FrmAssocZone moves the zone to it (the first serves none) and
+    ''' FrmPompaH gives it an air/water heat pump with its flow temperatures typed month by month.
+    ''' </summary>
+    Private Shared Function XmlConPompaNelSecondoImpianto(pdc As ClsPompaH, nome As String) As XDocument
+        Return XmlCompleto(Sub(p)
+                               With p.edif
+                                   .AggNuovoImp(0)
+                                   .zoneH(0).maxImpRisc(0) = 0
+                                   .zoneH(0).maxImpRisc(1) = 1
+                                   .impRisc(1).emiss(0).IDcat = 1
+                                   .impRisc(1).emiss(0).Btipo = 2
+                                   .impRisc(1).emiss(0).PhiPn = 10
+                                   .impRisc(1).regol(0).IDreg = 4
+                                   .impRisc(1).regol(0).CarReg = 1
+                                   .impRisc(1).generazione.generatori.Add(pdc)
+                               End With
+                               pdc.TipoGen = 1
+                               pdc.Bmod = 1
+                               pdc.IndElemIn = 1
+                               pdc.IndElemOut = 2
+                               For f = 1 To pdc.DimFrif
+                                   For c = 1 To pdc.DimCrif
+                                       pdc.PhiRif(f, c) = 4
+                                       pdc.COPrif(f, c) = 3
+                                   Next
+                               Next
+                               pdc.PhiPn = 4
+                               For m = 1 To 12 : pdc.ThetaOut(m) = 40 + m : Next
+                           End Sub, nome)
+    End Function
+
+    <Fact>
+    Public Sub XmlSpfDellaPompaNelSecondoImpianto()
+        Dim pdc As New ClsPompaH(0) With {.descr = "PdC"}
+        Dim x = XmlConPompaNelSecondoImpianto(pdc, "spf")
+        Assert.Equal(pdc.COPm.ToString("0.00", inv), Tag(x, "risultatiGenerali", "SPF"))
+    End Sub
+
+    <Fact>
+    Public Sub XmlTemperaturePozzoMeseDopoMese()
+        Dim pdc As New ClsPompaH(0) With {.descr = "PdC"}
+        Dim x = XmlConPompaNelSecondoImpianto(pdc, "pozzo")
+        Dim pozzo = x.Root.Descendants.First(Function(e) e.Name.LocalName = "temperaturePozzo").Elements.Select(Function(e) e.Value)
+        Assert.Equal(Enumerable.Range(1, 12).Select(Function(m) pdc.ThetaOut(m).ToString("0.0", inv)), pozzo)
+    End Sub
+
+    ''' <summary>FrmSolTerm: collectors in the hot-water plant; the useful hot-water energy is the hot-water subsystem's.</summary>
+    <Fact>
+    Public Sub XmlSolareTermicoEnergiaUtileAcs()
+        Dim st As New ClsSolTerm(1) With {.descr = "Solare"}
+        Dim x = XmlCompleto(Sub(p)
+                                p.edif.impAcs(0).generazione.generatori.Insert(0, st)
+                                st.TipoColl = 1
+                                st.Eta0 = 0.78 : st.A1 = 3.5 : st.A2 = 0.015 : st.IAM = 0.94
+                                st.EtaLoop = 0.9
+                                st.pannello.Beta = 45 : st.pannello.Gamma = 0
+                                st.Area = 4
+                            End Sub, "solare")
+        Assert.True(st.sttSistW.QoutTot > 0)
+        Dim annuo = x.Root.Descendants.First(Function(e) e.Name.LocalName = "superficieCollettori").Parent.Descendants.First(Function(e) e.Name.LocalName = "valoriAnnuali")
+        Assert.Equal(Math.Min(st.sttSistW.QoutTot, st.QoutTot), Double.Parse(annuo.Elements.First(Function(e) e.Name.LocalName = "energiaUtileW").Value, inv), 6)
     End Sub
 
     <Fact>
