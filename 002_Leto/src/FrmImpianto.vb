@@ -268,13 +268,17 @@ Public Class FrmImpianto
             For i = 0 To Prog.edif.impRisc.Count - 1
 
                 If z.maxImpRisc(i) = 0 Then
-                    ' Writing these cells raises GrdZone_CellValueChanged, which parses the text
-                    ' back into maxImpRisc.
-                    GrdZone.Rows(Index).Cells(4 + i).Value = ""
+                    s = ""
                 Else
                     ' Shares are stored as fractions and shown as percentages: 0.4 is shown as
                     ' "40".
-                    GrdZone.Rows(Index).Cells(4 + i).Value = (z.maxImpRisc(i) * 100).ToString
+                    s = (z.maxImpRisc(i) * 100).ToString
+                End If
+                ' Writing a cell raises GrdZone_CellValueChanged, which parses the text back into
+                ' maxImpRisc and calls AggiornaRiga again: a cell is written only when its text
+                ' changes, or the two would call each other without end.
+                If Not s.Equals(GrdZone.Rows(Index).Cells(4 + i).Value) Then
+                    GrdZone.Rows(Index).Cells(4 + i).Value = s
                 End If
 
             Next
