@@ -421,6 +421,21 @@ Public Class MainTests
         Assert.Empty(errori)
     End Sub
 
+    ''' <summary>FrmImpianto, heating, two plants: the first zone ticked and associated to plant 2, then a share of 40 typed for plant 1; each coverage cell shows its share.</summary>
+    <Fact>
+    Public Sub ZonaAssociataAlSecondoImpianto()
+        Dim e = modLeto.Prog.edif
+        main.trvProg.SelectedNode = Nodo("ndImp/ndRiscaldamento")
+        Application.DoEvents()
+        Dim f = Global.Leto.My.MyProject.Forms.FrmImpianto
+        f.GrdZone.Rows(0).Cells(3).Value = True
+        Clic(f.GrdImpianti, 6, 1)
+        f.GrdZone.Rows(0).Cells(4).Value = "40"
+        Assert.Equal({0.4, 1}, e.zoneH(0).maxImpRisc)
+        Assert.Equal({"40", "100"}, {f.GrdZone.Rows(0).Cells(4).Value, f.GrdZone.Rows(0).Cells(5).Value})
+        Assert.Empty(errori)
+    End Sub
+
     ''' <summary>FrmPompaH: a pump with declared COP factors (type 4) keeps its type when opened after an absorption pump and when its kind is picked again.</summary>
     <Fact>
     Public Sub PompaDiCaloreDichiarataTieneIlTipo()
