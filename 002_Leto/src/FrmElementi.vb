@@ -422,7 +422,7 @@ Public Class FrmElementi
             AddHandler Prog.edif.FinProg.CollectionChanged, AddressOf Prog.edif.FinProg_CollectionChanged
         End Try
 
-        GrdFin.CurrentCell = GrdFin.Rows(toIdx).Cells(0)
+        GrdFin.CurrentCell = GrdFin.Rows(blFin.IndexOf(item1)).Cells(0)
     End Sub
 
 
@@ -606,7 +606,7 @@ Public Class FrmElementi
             AddHandler Prog.edif.PonProg.CollectionChanged, AddressOf Prog.edif.PonProg_CollectionChanged
         End Try
 
-        GrdPon.CurrentCell = GrdPon.Rows(toIdx).Cells(0)
+        GrdPon.CurrentCell = GrdPon.Rows(blPon.IndexOf(item1)).Cells(0)
     End Sub
 
     Private Sub GrdPon_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles GrdPon.ColumnHeaderMouseClick
