@@ -105,7 +105,8 @@ Public Class FrmEmissDir
         If txtAnno.Text = "" Then
             ed.Anno = 0
         Else
-            ed.Anno = txtAnno.Text
+            Dim anno As Integer
+            If Integer.TryParse(txtAnno.Text, anno) Then ed.Anno = anno
         End If
         Aggiorna()
     End Sub
