@@ -126,7 +126,7 @@ Public Class FrmEmissDir
     Private Sub FrmEmissDir_Deactivate(sender As Object, e As EventArgs) Handles MyBase.Deactivate
         Dim r = DialogResult.Yes
         If bSalva = 0 Then
-            r = MessageBox.Show("Salvare le modifiche al generatore?", "Salva", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            r = MessageBox.Show("Salvare le modifiche al generatore?", "Salva", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
             If r = DialogResult.Cancel Then
                 Me.Show()
                 Exit Sub
