@@ -113,6 +113,7 @@ Public Class FrmEmissDir
 
     Private Sub TxtCatasto_TextChanged(sender As Object, e As EventArgs) Handles txtCatasto.TextChanged
         ed.catasto = txtCatasto.Text
+        bSalva = 0
     End Sub
 
     Private Sub FrmEmissDir_Load(sender As Object, e As EventArgs) Handles MyBase.Load
