@@ -450,6 +450,7 @@ Public Class FrmImpRaffrDistrW
             circW = Nothing
             grpTubiW.Visible = False
             CaricaCboDistrComW()
+            AggDistrW()
         End If
     End Sub
 
