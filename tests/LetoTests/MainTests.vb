@@ -253,6 +253,20 @@ Public Class MainTests
         ComeRicaricato()
     End Sub
 
+    ''' <summary>FrmImpFV: the first of two systems deleted, the question answered Yes: the fans served by the second are still served by it.</summary>
+    <Fact>
+    Public Sub FotovoltaicoEliminatoTieneILegamiDegliAltri()
+        Dim e = modLeto.Prog.edif
+        e.Fotovolt.Add(New ClsFotovolt With {.descr = "Fv 2"})
+        e.impVent.IDimpFV = 2
+        main.InitNodiFv()
+        main.trvProg.SelectedNode = Nodo("ndImp/ndFv")
+        Application.DoEvents()
+        ConSi(Sub() Clic(Global.Leto.My.MyProject.Forms.FrmImpFV.GrdImpFV, 6, 0))
+        Assert.Equal({"Fv 2"}, Testi("ndImp/ndFv"))
+        Assert.Equal(1, e.impVent.IDimpFV)
+    End Sub
+
     ''' <summary>frmVentilazione adds the node of a duplicated fan itself; FrmVent rebuilds the list.</summary>
     <Fact>
     Public Sub Ventilatori()
