@@ -267,6 +267,24 @@ Public Class MainTests
         Assert.Equal(1, e.impVent.IDimpFV)
     End Sub
 
+    ''' <summary>FrmCogen: only its year edited, then left through the tree, the question answered Yes: the generator keeps the year.</summary>
+    <Fact>
+    Public Sub CogeneratoreLasciatoTieneLAnno()
+        Dim gens = modLeto.Prog.edif.impRisc(0).generazione.generatori
+        gens.Add(New ClsCogeneratore(0) With {.descr = "Cogeneratore"})
+        main.InitNodiRiscGen(1)
+        main.trvProg.SelectedNode = Nodo("ndImp/ndRiscaldamento/1/ndRiscGenerazione/1")
+        Application.DoEvents()
+        Global.Leto.My.MyProject.Forms.FrmCogen.txtAnno.Text = "2015"
+        ' the user's click on the tree
+        main.trvProg.Focus()
+        ConSi(Sub()
+                  main.trvProg.SelectedNode = Nodo("ndInv")
+                  Application.DoEvents()
+              End Sub)
+        Assert.Equal(2015, gens(1).Anno)
+    End Sub
+
     ''' <summary>frmVentilazione adds the node of a duplicated fan itself; FrmVent rebuilds the list.</summary>
     <Fact>
     Public Sub Ventilatori()
