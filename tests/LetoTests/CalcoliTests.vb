@@ -105,6 +105,20 @@ Public Class CalcoliTests
         End Using
     End Sub
 
+    ''' <summary>FrmDatiAttDM on a unit: the address typed there is the unit's; the building keeps its own.</summary>
+    <Fact>
+    Public Sub IndirizzoDellUnita()
+        Dim p = Progetto.Nuovo()
+        p.edif.certEdif.datiCert.indirEdif = "Via Roma 1"
+        p.edif.UnitImm.Add(New ClsCertificato With {.Descr = "Alloggio"})
+        Using d As New Dialoghi, f As New FrmDatiAttDM With {.IDcert = 1}
+            f.Show()
+            Evento(f, "Activated", EventArgs.Empty)
+            f.txtIndir.Text = "Via Verdi 2"
+        End Using
+        Assert.Equal({"Via Roma 1", "Via Verdi 2"}, {p.edif.certEdif.datiCert.indirEdif, p.edif.UnitImm(0).datiCert.indirEdif})
+    End Sub
+
     ''' <summary>Risultati > Indici and the technical report's unit choice, with an empty unit before "Alloggio": picking "Alloggio" takes Alloggio.</summary>
     <Fact>
     Public Sub IndiciERelazioneDellUnitaScelta()
