@@ -119,6 +119,21 @@ Public Class CalcoliTests
         Assert.Equal({"Via Roma 1", "Via Verdi 2"}, {p.edif.certEdif.datiCert.indirEdif, p.edif.UnitImm(0).datiCert.indirEdif})
     End Sub
 
+    ''' <summary>FrmDatiAttDM on the building: a new postcode goes to the units that had the building's old one too.</summary>
+    <Fact>
+    Public Sub CapDellEdificioAlleUnita()
+        Dim p = Progetto.Nuovo()
+        p.edif.certEdif.datiCert.capEdif = "10100"
+        p.edif.UnitImm.Add(New ClsCertificato With {.Descr = "Alloggio"})
+        p.edif.UnitImm(0).datiCert.capEdif = "10100"
+        Using d As New Dialoghi, f As New FrmDatiAttDM With {.IDcert = 0}
+            f.Show()
+            Evento(f, "Activated", EventArgs.Empty)
+            f.TxtCap.Text = "10121"
+        End Using
+        Assert.Equal({"10121", "10121"}, {p.edif.certEdif.datiCert.capEdif, p.edif.UnitImm(0).datiCert.capEdif})
+    End Sub
+
     ''' <summary>Risultati > Indici and the technical report's unit choice, with an empty unit before "Alloggio": picking "Alloggio" takes Alloggio.</summary>
     <Fact>
     Public Sub IndiciERelazioneDellUnitaScelta()
