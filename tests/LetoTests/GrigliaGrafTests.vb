@@ -82,6 +82,20 @@ Public Class GrigliaGrafTests
         End Using
     End Sub
 
+    ''' <summary>A floor width typed, then undone: the ceiling, which took the width, takes the old one back too.</summary>
+    <Fact>
+    Public Sub AnnullaMisuraDelPavimentoAncheNelSoffitto()
+        Dim p = Progetto.Nuovo()
+        Using d As New Dialoghi, f = Grafica()
+            Dim graf = p.edif.zoneH(0).Graf, w = graf.Pavimento.W(0)
+            Digita(f.GrdSpessOrizz, 0, 0, "12")
+            ' the click on Undo (an MDI child of a hidden main window)
+            GetType(Button).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.BtnUndo, {EventArgs.Empty})
+            For i = 1 To 3 : Application.DoEvents() : Next
+            Assert.Equal({w, w}, {graf.Pavimento.W(0), graf.Soffitto.W(0)})
+        End Using
+    End Sub
+
     ''' <summary>Issue 22 (1): a project element handed to the drawing is not written back into its list (no "Modificare l'elemento" question, no change of FinProg).</summary>
     <Fact>
     Public Sub ElementoDelDisegnoNonModificaIlProgetto()
