@@ -495,16 +495,16 @@ Partial Public Class FrmCald
     End Sub
 
     Private Sub TxtAnno_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAnno.TextChanged
-        ' An empty box stores year 0. Digits beyond the Integer range make CInt throw.
-        If txtAnno.Text = "" Then
-            cald.Anno = 0
-        Else
-            cald.Anno = CInt(txtAnno.Text)
-        End If
+        ' An empty box, or text that is no whole number, stores year 0.
+        Dim iAnno As Integer
+        Integer.TryParse(txtAnno.Text, iAnno)
+        cald.Anno = iAnno
+        bSalva = 0
     End Sub
 
     Private Sub TxtCatasto_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCatasto.TextChanged
         cald.catasto = txtCatasto.Text
+        bSalva = 0
     End Sub
     Private Sub TxtThetaAcs_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtThetaAcs.KeyPress
         e.KeyChar = ZenvozoUtil.Reali(e.KeyChar)

@@ -167,12 +167,10 @@ Partial Public Class FrmCaldProg
     End Sub
 
     Private Sub TxtAnno_TextChanged(sender As Object, e As EventArgs) Handles txtAnno.TextChanged
-        ' An empty box becomes 0; any other text is converted implicitly.
-        If txtAnno.Text = "" Then
-            cald.Anno = 0
-        Else
-            cald.Anno = txtAnno.Text
-        End If
+        ' An empty box, or text that is no whole number, becomes 0.
+        Dim iAnno As Integer
+        Integer.TryParse(txtAnno.Text, iAnno)
+        cald.Anno = iAnno
     End Sub
 
     Private Sub TxtCatasto_TextChanged(sender As Object, e As EventArgs) Handles txtCatasto.TextChanged

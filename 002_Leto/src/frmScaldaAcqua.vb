@@ -122,9 +122,10 @@ Public Class FrmScaldaAcqua
     End Sub
 
     Private Sub txtAnno_TextChanged(sender As Object, e As EventArgs) Handles txtAnno.TextChanged
-        ' CInt would throw on empty text, so empty text means year 0.
-        If txtAnno.Text = "" Then scld.Anno = 0 : Exit Sub
-        scld.Anno = CInt(txtAnno.Text)
+        ' Empty text, or text that is no whole number, means year 0.
+        Dim iAnno As Integer
+        Integer.TryParse(txtAnno.Text, iAnno)
+        scld.Anno = iAnno
     End Sub
 
     Private Sub txtCatasto_TextChanged(sender As Object, e As EventArgs) Handles txtCatasto.TextChanged
