@@ -361,7 +361,7 @@ Public Class FrmPompaH
         ' bSalva is 1 after OK, -1 after Annulla or a fresh load, and 0 after any edit. Only 0
         ' asks the user.
         If bSalva = 0 Then
-            r = MessageBox.Show("Salvare le modifiche al generatore?", "Salva", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            r = MessageBox.Show("Salvare le modifiche al generatore?", "Salva", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
             If r = Windows.Forms.DialogResult.Cancel Then
                 Me.Show()
                 Return
