@@ -213,7 +213,10 @@ Module ModXML_ER
         Return DatiFoto
 
     End Function
-    Private Function RiduciFoto(ByVal img As Image, ByVal LatoX As Double, ByVal LatoY As Double, ByVal DimBidone As Double) As Image
+    ''' <summary>
+    ''' RidFoto, releasing the image it was given when it returns another one. modXML's photo uses it too.
+    ''' </summary>
+    Friend Function RiduciFoto(ByVal img As Image, ByVal LatoX As Double, ByVal LatoY As Double, ByVal DimBidone As Double) As Image
         Dim rid As Image = ZenvozoGraf.RidFoto(img, LatoX, LatoY, DimBidone)
         If rid IsNot img Then img.Dispose()
         Return rid

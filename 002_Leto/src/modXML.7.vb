@@ -599,9 +599,7 @@ Partial Module modXML
             Dim w As Double = 600
             Dim h As Double = 400
             Dim d As Double = 512
-            Dim r As System.Drawing.Image = torvemex.base.ZenvozoGraf.RidFoto(i, w, h, d)
-            If r IsNot i Then i.Dispose()
-            i = r
+            i = RiduciFoto(i, w, h, d)
             imageBase64 = torvemex.base.ZenvozoGraf.ImageToBase64(i)
             ' The limit is on base64 characters, not on image bytes. 250 * 1024 = 256000
             ' characters, which is about 192000 bytes of image because base64 uses 4 characters
@@ -615,9 +613,7 @@ Partial Module modXML
                     w = w * 0.9
                     h = h * 0.9
                     d = d * 0.9
-                    r = torvemex.base.ZenvozoGraf.RidFoto(i, w, h, d)
-                    If r IsNot i Then i.Dispose()
-                    i = r
+                    i = RiduciFoto(i, w, h, d)
                     imageBase64 = torvemex.base.ZenvozoGraf.ImageToBase64(i)
                 End While
             End If

@@ -556,8 +556,8 @@ Partial Module modXML
         'cerco pompa di calore impianto di raffrescamento
         If bT = 0 Then
             'determino primo impianto di raffrescamento indicato per il calcolo
-            indImp = 0
             For i As Integer = 1 To Prog.edif.impRaffr.Count
+                indImp = 0
                 For Each indZona In cert.indZone
                     zona = Prog.edif.zoneH(indZona - 1)
                     If zona.IDimpRaffr = i Then
@@ -584,8 +584,8 @@ Partial Module modXML
         'cerco pompa di calore impianto di ACS
         If bT = 0 Then
             'determino primo impianto di ACS indicato per il calcolo
-            indImp = 0
             For i As Integer = 1 To Prog.edif.impAcs.Count
+                indImp = 0
                 For Each indZona In cert.indZone
                     zona = Prog.edif.zoneH(indZona - 1)
                     If zona.IDimpAcs = i Then
