@@ -3,7 +3,7 @@
 # 127.0.0.1 and points the program's server settings at it; under xvfb-run when there is no DISPLAY.
 set -e
 cd "$(dirname "$0")"
-out=002_Leto/src/bin/Debug/net48
+out=Leto/src/bin/Debug/net48
 srv=stubs/servizi/bin/Debug/net48/servizi.exe
 [ -f "$out/Leto.exe" ] && [ -f "$srv" ] || dotnet build Leto.sln -nologo -v q -clp:NoSummary
 port=${LETO_PORT:-8765}
