@@ -4,7 +4,7 @@ Imports Xunit
 Imports Leto
 
 ''' <summary>
-''' Issue 16: under Xvfb with no window manager Mono raises no Activated for a window shown with Show and no
+''' Under Xvfb with no window manager Mono raises no Activated for a window shown with Show and no
 ''' Deactivate for a child left through the tree; the main window raises them where Mono did not.
 ''' </summary>
 Public Class AttivazioneTests

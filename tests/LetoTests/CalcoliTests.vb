@@ -4,7 +4,7 @@ Imports torvemex.base
 Imports Xunit
 Imports Leto
 
-''' <summary>Issues 20 and 21: the precalculated bridges' list, transport EP per item, the PV's other services, the APE's unit list.</summary>
+''' <summary>The precalculated bridges' list, transport EP per item, the PV's other services, the APE's unit list.</summary>
 Public Class CalcoliTests
     Public Sub New()
         Progetto.Avvia()

@@ -4,7 +4,7 @@ Imports Xunit
 Imports Leto
 
 ''' <summary>
-''' Issue 22 (3): on a display with no window manager Mono maximises no window; the main window takes the
+''' On a display with no window manager Mono maximises no window; the main window takes the
 ''' screen, so the graphic input (1161 px wide beside the tree) shows its vertical sizes grid.
 ''' </summary>
 Public Class FinestraTests

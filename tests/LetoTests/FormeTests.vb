@@ -5,7 +5,7 @@ Imports Xunit
 Imports Leto
 
 ''' <summary>
-''' Issue 13: behind the start, the main window opens every form of Leto and of the library, with a project of a
+''' Behind the start, the main window opens every form of Leto and of the library, with a project of a
 ''' heated and an unheated zone and a plant of each service: through each node of its tree and its menus, the rest
 ''' as their callers open them (index fields at 1, the project's objects). No form may throw or show an error.
 ''' </summary>

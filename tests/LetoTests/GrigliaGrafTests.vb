@@ -5,8 +5,8 @@ Imports Xunit
 Imports Leto
 
 ''' <summary>
-''' Issue 17: a value committed in a grid whose CellEndEdit rebuilds that grid (FrmParete's layers, FrmGraf's sizes).
-''' Issue 22: the graphic input's elements and walls (ClsElemGraf, ClsZonaGraf).
+''' A value committed in a grid whose CellEndEdit rebuilds that grid (FrmParete's layers, FrmGraf's sizes).
+''' The graphic input's elements and walls (ClsElemGraf, ClsZonaGraf).
 ''' </summary>
 Public Class GrigliaGrafTests
     Public Sub New()
@@ -96,7 +96,7 @@ Public Class GrigliaGrafTests
         End Using
     End Sub
 
-    ''' <summary>Issue 22 (1): a project element handed to the drawing is not written back into its list (no "Modificare l'elemento" question, no change of FinProg).</summary>
+    ''' <summary>A project element handed to the drawing is not written back into its list (no "Modificare l'elemento" question, no change of FinProg).</summary>
     <Fact>
     Public Sub ElementoDelDisegnoNonModificaIlProgetto()
         Dim p = Progetto.Nuovo()
@@ -109,7 +109,7 @@ Public Class GrigliaGrafTests
         Assert.Equal(0, cambi)
     End Sub
 
-    ''' <summary>Issue 22 (2): the four walls of a new drawing are walls 1 to 4.</summary>
+    ''' <summary>The four walls of a new drawing are walls 1 to 4.</summary>
     <Fact>
     Public Sub PareteDelNuovoDisegnoNumerate()
         Dim g As New ClsZonaGraf

@@ -3,7 +3,7 @@ Imports Xunit
 Imports Leto
 
 ''' <summary>
-''' Issue 11: the rules the plant forms rest on, through the model classes. Each job is added to the project of
+''' The rules the plant forms rest on, through the model classes. Each job is added to the project of
 ''' Progetto.Nuovo (a zone, a heating plant with a boiler, a hot-water plant with its own) as its form adds it.
 ''' </summary>
 Public Class ImpiantiTests

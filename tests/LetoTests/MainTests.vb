@@ -4,7 +4,7 @@ Imports Xunit
 Imports Leto
 
 ''' <summary>
-''' Issue 9, behind the start: the main window shown with a project of three heated zones, an unheated one, two
+''' Behind the start: the main window shown with a project of three heated zones, an unheated one, two
 ''' heating plants, a hot-water plant, a PV system and a fan; its tree as CaricaProg builds it, as the forms change
 ''' it through InitNodi*/NuovaZonaInTrv, and the form each node opens.
 ''' </summary>

@@ -5,7 +5,7 @@ Imports Xunit
 Imports Leto
 
 ''' <summary>
-''' Issues 18 and 19, behind the main window: a zone's data typed into FrmUte, and the primary-energy factors of a
+''' Behind the main window: a zone's data typed into FrmUte, and the primary-energy factors of a
 ''' project made with File > Nuovo.
 ''' </summary>
 Public Class NuovoProgTests
@@ -37,7 +37,7 @@ Public Class NuovoProgTests
         Next
     End Sub
 
-    ''' <summary>Issue 18: FrmUte keeps what is typed (a letter refused) while the height and the monthly gains follow.</summary>
+    ''' <summary>FrmUte keeps what is typed (a letter refused) while the height and the monthly gains follow.</summary>
     <Fact>
     Public Sub DatiDellaZonaDigitati()
         main.trvProg.SelectedNode = main.trvProg.Nodes(0).Nodes("ndInv").Nodes("ndZoneH").Nodes(0)
@@ -53,7 +53,7 @@ Public Class NuovoProgTests
         Assert.Equal(z.QHint(1).ToString("0"), f.grdQsens.Rows(0).Cells(0).Value)
     End Sub
 
-    ''' <summary>Issue 19: File > Nuovo, the factors unset as at the program's start: the building computes with the standard ones, as saved and reopened.</summary>
+    ''' <summary>File > Nuovo, the factors unset as at the program's start: the building computes with the standard ones, as saved and reopened.</summary>
     <Fact>
     Public Sub NuovoProgettoConIFattoriStandard()
         Array.Clear(fPnr, 0, fPnr.Length) : Array.Clear(fPr, 0, fPr.Length)

@@ -4,7 +4,7 @@ Imports torvemex.base
 Imports Xunit
 Imports Leto
 
-''' <summary>Issue 25: an element's layers, orientation and boundary edited in FrmParete, as FrmArchOpa's "Stratigrafia" opens it.</summary>
+''' <summary>An element's layers, orientation and boundary edited in FrmParete, as FrmArchOpa's "Stratigrafia" opens it.</summary>
 Public Class StratigrafiaTests
     Public Sub New()
         Progetto.Avvia()

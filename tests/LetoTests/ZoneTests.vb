@@ -6,7 +6,7 @@ Imports Xunit
 Imports Leto
 
 ''' <summary>
-''' Issue 10: the rules under the building, zone and envelope forms (FrmUte, FrmZone, FrmOpache, FrmStruttTerr,
+''' The rules under the building, zone and envelope forms (FrmUte, FrmZone, FrmOpache, FrmStruttTerr,
 ''' FrmElementi/FrmArchOpa, FrmVent/FrmSubZone, FrmBve, FrmIllum, FrmCarico), on the project of Progetto.Nuovo.
 ''' </summary>
 Public Class ZoneTests
