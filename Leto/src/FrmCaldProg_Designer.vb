@@ -1,4 +1,0 @@
-Partial Class FrmCaldProg
-    Inherits System.Windows.Forms.Form
-
-End Class
