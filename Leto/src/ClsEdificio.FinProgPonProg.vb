@@ -71,8 +71,8 @@ Partial Public Class ClsEdificio
             If MessageBox.Show("Modificare l'elemento '" & oldFin.Descr & "'?", "Modifica",
                                MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
 
-              RemoveHandler DirectCast(oldFin, ClsFinestra).PropertyChanged, AddressOf Fin_PropertyChanged
-              AddHandler DirectCast(newFin, ClsFinestra).PropertyChanged, AddressOf Fin_PropertyChanged
+              RemoveHandler oldFin.PropertyChanged, AddressOf Fin_PropertyChanged
+              AddHandler newFin.PropertyChanged, AddressOf Fin_PropertyChanged
               Fin_PropertyChanged(newFin, New System.ComponentModel.PropertyChangedEventArgs("Descr"))
             Else
               ano = True
@@ -114,7 +114,7 @@ Partial Public Class ClsEdificio
             If MessageBox.Show("Elemento '" & oldFin.Descr & "' utilizzato nel progetto, eliminarlo ovunque?", "Elimina",
                                MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
 
-              RemoveHandler DirectCast(oldFin, ClsFinestra).PropertyChanged, AddressOf Fin_PropertyChanged
+              RemoveHandler oldFin.PropertyChanged, AddressOf Fin_PropertyChanged
 
               ' *** elimina finestre da tutte le strutture 
               zoneH.Concat(zoneU).ToList.ForEach(Sub(zo)
@@ -146,7 +146,7 @@ Partial Public Class ClsEdificio
                                MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
               ' If the window is unused, only its handler is released; no structure refers to it
               ' by name.
-              RemoveHandler DirectCast(oldFin, ClsFinestra).PropertyChanged, AddressOf Fin_PropertyChanged
+              RemoveHandler oldFin.PropertyChanged, AddressOf Fin_PropertyChanged
 
             Else
               ano = True
@@ -262,8 +262,8 @@ Partial Public Class ClsEdificio
             If MessageBox.Show("Modificare l'elemento '" & oldPon.Descr & "'?", "Modifica",
                                MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
 
-              RemoveHandler DirectCast(oldPon, ClsGiunto).PropertyChanged, AddressOf Pon_PropertyChanged
-              AddHandler DirectCast(newPon, ClsGiunto).PropertyChanged, AddressOf Pon_PropertyChanged
+              RemoveHandler oldPon.PropertyChanged, AddressOf Pon_PropertyChanged
+              AddHandler newPon.PropertyChanged, AddressOf Pon_PropertyChanged
               Pon_PropertyChanged(newPon, New System.ComponentModel.PropertyChangedEventArgs("Descr"))
             Else
               ano = True
@@ -306,7 +306,7 @@ Partial Public Class ClsEdificio
             If MessageBox.Show("Elemento '" & oldPon.Descr & "' utilizzato nel progetto, eliminarlo ovunque?", "Elimina",
                                MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
 
-              RemoveHandler DirectCast(oldPon, ClsGiunto).PropertyChanged, AddressOf Pon_PropertyChanged
+              RemoveHandler oldPon.PropertyChanged, AddressOf Pon_PropertyChanged
 
               ' *** elimina giunti da tutte le strutture 
               zoneH.Concat(zoneU).ToList.ForEach(Sub(zo)
@@ -330,7 +330,7 @@ Partial Public Class ClsEdificio
             ' *** nessun elemento utilizzato, eliminazione senza chiedere 
             If MessageBox.Show("Eliminare l'elemento '" & oldPon.Descr & "'?", "Elimina",
                                MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-              RemoveHandler DirectCast(oldPon, ClsGiunto).PropertyChanged, AddressOf Pon_PropertyChanged
+              RemoveHandler oldPon.PropertyChanged, AddressOf Pon_PropertyChanged
 
             Else
               ano = True

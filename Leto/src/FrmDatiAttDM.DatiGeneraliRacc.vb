@@ -349,13 +349,13 @@ Partial Public Class FrmDatiAttDM
             For Each edifCorr In Prog.edif.UnitImm
                 ' Matching uses dc.nrApp after its earlier clamp, so a unit holding 0 from a
                 ' previous edit no longer matches once dc holds 1.
-                If edifCorr.datiCert.nrApp = dc.nrApp Then edifCorr.datiCert.nrApp = ZenvozoUtil.Val(txtNrUI.Text.ToString)
+                If edifCorr.datiCert.nrApp = dc.nrApp Then edifCorr.datiCert.nrApp = ZenvozoUtil.Val(txtNrUI.Text)
             Next
         End If
 
         ' The units above receive the parsed value before this clamp. Only dc is raised to at
         ' least 1, so an entry of 0 leaves dc.nrApp at 1.
-        dc.nrApp = ZenvozoUtil.Val(txtNrUI.Text.ToString)
+        dc.nrApp = ZenvozoUtil.Val(txtNrUI.Text)
         If dc.nrApp < 1 Then
             dc.nrApp = 1
         End If

@@ -65,7 +65,7 @@ Public Class FrmUteU
         ' Saved before the radio loop: checking a button raises RbtAria_CheckedChanged, which
         ' rewrites txtRicAria and so zona.vent.Nnat. The saved value is written back at the end,
         ' so the stored air changes survive.
-        Dim ric As Double = CDbl(zona.vent.Nnat)
+        Dim ric As Double = zona.vent.Nnat
         'Verifica dell'aria 
         For Each ctrl As Control In grpAria.Controls
             If ctrl.GetType.Name = "RadioButton" Then

@@ -1162,7 +1162,7 @@ Public Class ClsCarico
                 If cert.Sup = 0 Then
                     mqVleakATD = 0
                 Else
-                    mqVleakATD = mqvLeakZ * CType(zona, ClsZona).Sup / cert.Sup
+                    mqVleakATD = mqvLeakZ * zona.Sup / cert.Sup
                 End If
             Else
                 ' With mechanical ventilation, the unit envelope flow is split between the air
@@ -1174,7 +1174,7 @@ Public Class ClsCarico
                 If cert.Sup = 0 Then
                     mqVleakATD = 0
                 Else
-                    mqVleakATD = mqvLeakZ * CType(zona, ClsZona).Sup / cert.Sup
+                    mqVleakATD = mqvLeakZ * zona.Sup / cert.Sup
                 End If
                 If zona.Batd = 1 Then
                     somaZtra = 0
