@@ -984,7 +984,7 @@ Public Class ClsCogeneratore
             If mQout(m) = 0 Then
                 mBetaHW(m) = 0
             Else
-                If mBservizio = 0 Then
+                If mBservizio = enumServ.risc Then
                     mBetaHW(m) = 24 * Prog.Clima.Risc(m) * mPhiPn / mQout(m)
                 Else
                     mBetaHW(m) = 24 * GiorniMese(m) * mPhiPn / mQout(m)

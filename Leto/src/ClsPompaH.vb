@@ -1280,7 +1280,7 @@ Public Class ClsPompaH
 
     End Function
     ''' <summary>
-    ''' Same correction along the source temperature at a fixed thetaC. Subtracting -273.15 converts
+    ''' Same correction along the source temperature at a fixed thetaC. Subtracting zeroAss converts
     ''' to kelvin.
     ''' </summary>
     Private Function CorrCOPf(thetaC As Double, thetaF As Double, thetaF1 As Double, thetaF2 As Double, COP1 As Double, COP2 As Double) As Double
@@ -1288,14 +1288,14 @@ Public Class ClsPompaH
         Dim PCOPc1 As Double
         Dim COPf As Double
 
-        Pcop1 = COP1 * (thetaC - thetaF1) / (thetaC - -273.15)
-        Pcop2 = COP2 * (thetaC - thetaF2) / (thetaC - -273.15)
+        Pcop1 = COP1 * (thetaC - thetaF1) / (thetaC - zeroAss)
+        Pcop2 = COP2 * (thetaC - thetaF2) / (thetaC - zeroAss)
         If mTipoGen = 2 Then
             If mThetaGen <> thetaF1 Then
-                Pcop1 = Pcop1 * (mThetaGen - -273.15) / (mThetaGen - thetaF1)
+                Pcop1 = Pcop1 * (mThetaGen - zeroAss) / (mThetaGen - thetaF1)
             End If
             If mThetaGen <> thetaF2 Then
-                Pcop2 = Pcop2 * (mThetaGen - -273.15) / (mThetaGen - thetaF2)
+                Pcop2 = Pcop2 * (mThetaGen - zeroAss) / (mThetaGen - thetaF2)
             End If
         End If
         If thetaF >= thetaF1 And thetaF <= thetaF2 Then
@@ -1308,10 +1308,10 @@ Public Class ClsPompaH
         If thetaC = thetaF Then
             COPf = 0
         Else
-            COPf = PCOPc1 * (thetaC - -273.15) / (thetaC - thetaF)
+            COPf = PCOPc1 * (thetaC - zeroAss) / (thetaC - thetaF)
         End If
         If mTipoGen = 2 Then
-            COPf = COPf * (mThetaGen - thetaF) / (mThetaGen - -273.15)
+            COPf = COPf * (mThetaGen - thetaF) / (mThetaGen - zeroAss)
         End If
         Return COPf
     End Function
