@@ -359,13 +359,13 @@ Partial Public Class ClsEdificio
 
   ' *** gestisce nome unico addFin  **************
   Private Sub Pon_PropertyChanged(ByVal sender As Object, ByVal e As System.ComponentModel.PropertyChangedEventArgs)
-    Dim newFin As ClsGiunto = DirectCast(sender, ClsGiunto)
+    Dim newPon As ClsGiunto = DirectCast(sender, ClsGiunto)
     If e.PropertyName.Equals("Descr") Then
       ' Same uniqueness rule as Fin_PropertyChanged, applied to PonProg.
-      If PonProg.Where(Function(x) x.Descr.Equals(newFin.Descr)).Count > 1 Then
-        RemoveHandler newFin.PropertyChanged, AddressOf Pon_PropertyChanged
-        newFin.Descr = ZenvozoStringhe.GetUniqueName(PonProg, newFin.Descr)
-        AddHandler newFin.PropertyChanged, AddressOf Pon_PropertyChanged
+      If PonProg.Where(Function(x) x.Descr.Equals(newPon.Descr)).Count > 1 Then
+        RemoveHandler newPon.PropertyChanged, AddressOf Pon_PropertyChanged
+        newPon.Descr = ZenvozoStringhe.GetUniqueName(PonProg, newPon.Descr)
+        AddHandler newPon.PropertyChanged, AddressOf Pon_PropertyChanged
       End If
 
     End If
@@ -408,12 +408,12 @@ Partial Public Class ClsEdificio
     Class412 = Sclass412(zoneH(0).DestUso)
 
     For i = 1 To zoneH.Count - 1
-      Dim uguale As Boolean = True
+      Dim diverso As Boolean = True
       For j = 0 To i - 1
-        ' A match with any earlier zone clears uguale, so repeated labels are not appended.
-        If Sclass412(zoneH(i).DestUso) = Sclass412(zoneH(j).DestUso) Then uguale = False
+        ' A match with any earlier zone clears diverso, so repeated labels are not appended.
+        If Sclass412(zoneH(i).DestUso) = Sclass412(zoneH(j).DestUso) Then diverso = False
       Next
-      If uguale Then Class412 = Class412 & ", " & Sclass412(zoneH(i).DestUso)
+      If diverso Then Class412 = Class412 & ", " & Sclass412(zoneH(i).DestUso)
     Next
   End Function
   Public Sub CalcAreaTot()

@@ -72,8 +72,8 @@ Public Class FrmTrasporto
                     End If
 
                 Case 6
-                    Dim Raf As ClsTrasporto = Prog.edif.trasporti(id - 1).Clone
-                    Prog.edif.trasporti.Add(Raf)
+                    Dim trasp As ClsTrasporto = Prog.edif.trasporti(id - 1).Clone
+                    Prog.edif.trasporti.Add(trasp)
 
                 Case 7
                     If MessageBox.Show("Eliminare " & Prog.edif.trasporti(id - 1).descr & "?", "Elimina",
