@@ -379,9 +379,9 @@ Public Class ClsDatiCert
     End Sub
 
     Private Sub CreaTabella(ByRef cnn As OleDb.OleDbConnection)
-        Dim test As String
+        Dim sql As String
         ' Dates are TEXT columns, matching the ToShortDateString values written by Salva.
-        test = "CREATE TABLE daticert (
+        sql = "CREATE TABLE daticert (
         IDcert INTEGER DEFAULT 0,
 	    logo TEXT,
 	    codAPE TEXT,
@@ -414,7 +414,7 @@ Public Class ClsDatiCert
         tipoOmbre TEXT)"
 
         Dim cmd As OleDb.OleDbCommand
-        cmd = New OleDb.OleDbCommand(test, cnn)
+        cmd = New OleDb.OleDbCommand(sql, cnn)
         ' Errors are ignored here. If creation fails, the INSERT that follows in Salva raises its
         ' own error.
         Try

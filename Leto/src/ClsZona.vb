@@ -2339,9 +2339,9 @@ Public Class ClsZona
             ' After the swap Q1 is the lower boundary and Q2 the upper one, so the branches
             ' below do not depend on whether gamma rises or falls through the month.
             If Q1 > Q2 Then
-                Dim sss As Double = Q1
+                Dim scambio As Double = Q1
                 Q1 = Q2
-                Q2 = sss
+                Q2 = scambio
             End If
 
 
@@ -2483,9 +2483,9 @@ Public Class ClsZona
             ' Here the swap leaves Q1 as the larger boundary and Q2 as the smaller, which
             ' matches the reciprocal tests below.
             If Q1 < Q2 Then
-                Dim sss As Double = Q1
+                Dim scambio As Double = Q1
                 Q1 = Q2
-                Q2 = sss
+                Q2 = scambio
             End If
 
 
@@ -3429,9 +3429,9 @@ Public Class ClsZona
                     Q2 = (vG(indMese) + vG(indMese + 1)) / 2
                 End If
                 If Q1 > Q2 Then
-                    Dim sss As Double = Q1
+                    Dim scambio As Double = Q1
                     Q1 = Q2
-                    Q2 = sss
+                    Q2 = scambio
                 End If
                 If Q2 < mGammaHlimRif Then
                     Q3 = 1
@@ -3545,9 +3545,9 @@ Public Class ClsZona
                     Q2 = 2 / (1 / vG(indMese) + 1 / vG(indMese + 1))
                 End If
                 If Q1 < Q2 Then
-                    Dim sss As Double = Q1
+                    Dim scambio As Double = Q1
                     Q1 = Q2
-                    Q2 = sss
+                    Q2 = scambio
                 End If
                 If 1 / Q2 <= 1 / mGammaClimRif Then
                     Q3 = 1

@@ -165,9 +165,9 @@ Public Class FrmElementi
         ' header row, does nothing.
         If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 6 Then
 
-            Dim utgf As ClsPareteLeto = DirectCast(GrdOpa.Rows(e.RowIndex).DataBoundItem, ClsPareteLeto)
+            Dim elem As ClsPareteLeto = DirectCast(GrdOpa.Rows(e.RowIndex).DataBoundItem, ClsPareteLeto)
             ' Uses the position in ParProg, not the grid row, since the grid may be sorted.
-            Dim nr As Integer = Prog.edif.ParProg.IndexOf(utgf)
+            Dim nr As Integer = Prog.edif.ParProg.IndexOf(elem)
 
             Select Case e.ColumnIndex
 
@@ -176,7 +176,7 @@ Public Class FrmElementi
                     With FrmArchOpa
                         ' The dialog edits a copy. The original stays unchanged unless OK replaces
                         ' it at its project position.
-                        .parete = utgf.Clone
+                        .parete = elem.Clone
                         If .ShowDialog = Windows.Forms.DialogResult.OK Then
                             Prog.edif.ParProg(nr) = .parete
                         End If
@@ -185,11 +185,11 @@ Public Class FrmElementi
                 ' DUPLICA
                 Case 8
                     ' The copy goes to the end of the project list, whatever the grid sort.
-                    Prog.edif.ParProg.Add(utgf.Clone)
+                    Prog.edif.ParProg.Add(elem.Clone)
 
                 ' ELIMINA
                 Case 9
-                    Prog.edif.ParProg.Remove(utgf)
+                    Prog.edif.ParProg.Remove(elem)
 
                 Case Else
 
@@ -358,15 +358,15 @@ Public Class FrmElementi
         ' The buttons are in columns 6 to 8 here, one index lower than in the opaque grid.
         If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 6 Then
 
-            Dim utgf As ClsFinestra = DirectCast(GrdFin.Rows(e.RowIndex).DataBoundItem, ClsFinestra)
-            Dim nr As Integer = Prog.edif.FinProg.IndexOf(utgf)
+            Dim elem As ClsFinestra = DirectCast(GrdFin.Rows(e.RowIndex).DataBoundItem, ClsFinestra)
+            Dim nr As Integer = Prog.edif.FinProg.IndexOf(elem)
 
             Select Case e.ColumnIndex
 
                 ' MODIFICA
                 Case 6
                     With FrmArchFin
-                        .finestra = utgf.Clone
+                        .finestra = elem.Clone
                         If .ShowDialog = Windows.Forms.DialogResult.OK Then
                             Prog.edif.FinProg(nr) = .finestra
                         End If
@@ -374,11 +374,11 @@ Public Class FrmElementi
 
                 ' DUPLICA
                 Case 7
-                    Prog.edif.FinProg.Add(utgf.Clone)
+                    Prog.edif.FinProg.Add(elem.Clone)
 
                 ' ELIMINA
                 Case 8
-                    Prog.edif.FinProg.Remove(utgf)
+                    Prog.edif.FinProg.Remove(elem)
 
                 Case Else
 
@@ -545,15 +545,15 @@ Public Class FrmElementi
         ' The buttons are in columns 3 to 5 in this grid.
         If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 3 Then
 
-            Dim utgf As ClsGiunto = DirectCast(GrdPon.Rows(e.RowIndex).DataBoundItem, ClsGiunto)
-            Dim nr As Integer = Prog.edif.PonProg.IndexOf(utgf)
+            Dim elem As ClsGiunto = DirectCast(GrdPon.Rows(e.RowIndex).DataBoundItem, ClsGiunto)
+            Dim nr As Integer = Prog.edif.PonProg.IndexOf(elem)
 
             Select Case e.ColumnIndex
 
                 ' MODIFICA
                 Case 3
                     With FrmArchPon
-                        .ponte = utgf.Clone
+                        .ponte = elem.Clone
                         If .ShowDialog = Windows.Forms.DialogResult.OK Then
                             Prog.edif.PonProg(nr) = .ponte
                         End If
@@ -561,11 +561,11 @@ Public Class FrmElementi
 
                 ' DUPLICA
                 Case 4
-                    Prog.edif.PonProg.Add(utgf.Clone)
+                    Prog.edif.PonProg.Add(elem.Clone)
 
                 ' ELIMINA
                 Case 5
-                    Prog.edif.PonProg.Remove(utgf)
+                    Prog.edif.PonProg.Remove(elem)
 
                 Case Else
 
