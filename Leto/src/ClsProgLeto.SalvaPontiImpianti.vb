@@ -13,11 +13,11 @@ Partial Public Class ClsProgLeto
     Private Sub SalvaPonti(ByVal cnn As OleDbConnection)
         Dim Cmd As New OleDbCommand("", cnn)
         Dim n As Integer = 0
-        For Each pSc As torvemex.base.ClsGiunto In Me.edif.PonProg
+        For Each pon As torvemex.base.ClsGiunto In Me.edif.PonProg
             n += 1
             ' Project-level bridges are numbered 1, 2, … here. The counter is then restarted for
             ' the zone bridges below.
-            pSc.Salva(cnn, n, 0, "ponti", 0)
+            pon.Salva(cnn, n, 0, "ponti", 0)
             Try
                 ' The ProgressBar.Value setter throws when the value passes Maximum. The exception
                 ' is swallowed so an undersized bar never stops the save.
@@ -30,17 +30,17 @@ Partial Public Class ClsProgLeto
         ' From here n runs across all zones and structures without restarting, so each zone bridge
         ' gets a distinct sequence number.
         n = 0
-        Dim tfa, tfz As Integer
-        Dim vert As ClsZona
-        Dim orizz As ClsStrutt
-        tfa = Me.edif.zoneH.Count
-        For tfz = 1 To tfa
-            vert = Me.edif.zoneH(tfz - 1)
-            orizz = vert.struttEst
-            For Each pSc As torvemex.base.ClsGiunto In orizz.ponti
+        Dim nZoneH, idZ As Integer
+        Dim zona As ClsZona
+        Dim strutt As ClsStrutt
+        nZoneH = Me.edif.zoneH.Count
+        For idZ = 1 To nZoneH
+            zona = Me.edif.zoneH(idZ - 1)
+            strutt = zona.struttEst
+            For Each pon As torvemex.base.ClsGiunto In strutt.ponti
                 n += 1
                 ' Structure index 0 stands for the external envelope.
-                SalvaPonProg(cnn, pSc, tfz, 0, n)
+                SalvaPonProg(cnn, pon, idZ, 0, n)
                 Try
                     FrmMainLeto.prgSalva.Value += 1
                 Catch ex As Exception
@@ -50,10 +50,10 @@ Partial Public Class ClsProgLeto
             ' Index i (1 to zoneU.Count) is the internal structure facing unheated zone i.
             ' struttInt must hold at least zoneU.Count items, or Item(i - 1) throws.
             For i As Integer = 1 To Me.edif.zoneU.Count
-                orizz = vert.struttInt.Item(i - 1)
-                For Each pSc As torvemex.base.ClsGiunto In orizz.ponti
+                strutt = zona.struttInt.Item(i - 1)
+                For Each pon As torvemex.base.ClsGiunto In strutt.ponti
                     n += 1
-                    SalvaPonProg(cnn, pSc, tfz, i, n)
+                    SalvaPonProg(cnn, pon, idZ, i, n)
                     Try
                         FrmMainLeto.prgSalva.Value += 1
                     Catch ex As Exception
@@ -61,13 +61,13 @@ Partial Public Class ClsProgLeto
                     System.Windows.Forms.Application.DoEvents()
                 Next
             Next
-            For ti As Integer = 0 To vert.divInt.Count - 1
-                orizz = vert.divInt.Item(ti)
-                For Each pSc As torvemex.base.ClsGiunto In orizz.ponti
+            For ti As Integer = 0 To zona.divInt.Count - 1
+                strutt = zona.divInt.Item(ti)
+                For Each pon As torvemex.base.ClsGiunto In strutt.ponti
                     n += 1
                     ' Internal divisions follow the struttInt indices. With 2 unheated zones,
                     ' divInt item 0 is saved as index 3.
-                    SalvaPonProg(cnn, pSc, tfz, Me.edif.zoneU.Count + 1 + ti, n)
+                    SalvaPonProg(cnn, pon, idZ, Me.edif.zoneU.Count + 1 + ti, n)
                     Try
                         FrmMainLeto.prgSalva.Value += 1
                     Catch ex As Exception
@@ -77,21 +77,21 @@ Partial Public Class ClsProgLeto
             Next
             ' With BsemplTerr = 1 the ground contact is stored as two fixed structures, indices -1
             ' and -2. Otherwise each ground-contact element i is stored as -i.
-            If vert.BsemplTerr = 1 Then
-                orizz = vert.struttTerr
-                For Each pSc As torvemex.base.ClsGiunto In orizz.ponti
+            If zona.BsemplTerr = 1 Then
+                strutt = zona.struttTerr
+                For Each pon As torvemex.base.ClsGiunto In strutt.ponti
                     n += 1
-                    SalvaPonProg(cnn, pSc, tfz, -1, n)
+                    SalvaPonProg(cnn, pon, idZ, -1, n)
                     Try
                         FrmMainLeto.prgSalva.Value += 1
                     Catch ex As Exception
                     End Try
                     System.Windows.Forms.Application.DoEvents()
                 Next
-                orizz = vert.struttVesp
-                For Each pSc As torvemex.base.ClsGiunto In orizz.ponti
+                strutt = zona.struttVesp
+                For Each pon As torvemex.base.ClsGiunto In strutt.ponti
                     n += 1
-                    SalvaPonProg(cnn, pSc, tfz, -2, n)
+                    SalvaPonProg(cnn, pon, idZ, -2, n)
                     Try
                         FrmMainLeto.prgSalva.Value += 1
                     Catch ex As Exception
@@ -99,12 +99,12 @@ Partial Public Class ClsProgLeto
                     System.Windows.Forms.Application.DoEvents()
                 Next
             Else
-                For i As Integer = 1 To vert.controterra.Count
-                    For Each pSc As torvemex.base.ClsGiunto In vert.controterra(i - 1).ponti
+                For i As Integer = 1 To zona.controterra.Count
+                    For Each pon As torvemex.base.ClsGiunto In zona.controterra(i - 1).ponti
                         n += 1
                         ' These negative indices match the i that SalvaControterra passes for the
                         ' same element.
-                        SalvaPonProg(cnn, pSc, tfz, -i, n)
+                        SalvaPonProg(cnn, pon, idZ, -i, n)
                         Try
                             FrmMainLeto.prgSalva.Value += 1
                         Catch ex As Exception
@@ -114,33 +114,33 @@ Partial Public Class ClsProgLeto
                 Next
             End If
         Next
-        For tfz = 1 To Me.edif.zoneU.Count
-            vert = Me.edif.zoneU(tfz - 1)
-            orizz = vert.struttEst
-            For Each pSc As torvemex.base.ClsGiunto In orizz.ponti
+        For idZ = 1 To Me.edif.zoneU.Count
+            zona = Me.edif.zoneU(idZ - 1)
+            strutt = zona.struttEst
+            For Each pon As torvemex.base.ClsGiunto In strutt.ponti
                 n += 1
-                SalvaPonProg(cnn, pSc, tfz + Me.edif.zoneH.Count, 0, n)
+                SalvaPonProg(cnn, pon, idZ + Me.edif.zoneH.Count, 0, n)
                 Try
                     FrmMainLeto.prgSalva.Value += 1
                 Catch ex As Exception
                 End Try
                 System.Windows.Forms.Application.DoEvents()
             Next
-            If vert.BsemplTerr = 1 Then
-                orizz = vert.struttTerr
-                For Each pSc As torvemex.base.ClsGiunto In orizz.ponti
+            If zona.BsemplTerr = 1 Then
+                strutt = zona.struttTerr
+                For Each pon As torvemex.base.ClsGiunto In strutt.ponti
                     n += 1
-                    SalvaPonProg(cnn, pSc, tfz + Me.edif.zoneH.Count, -1, n)
+                    SalvaPonProg(cnn, pon, idZ + Me.edif.zoneH.Count, -1, n)
                     Try
                         FrmMainLeto.prgSalva.Value += 1
                     Catch ex As Exception
                     End Try
                     System.Windows.Forms.Application.DoEvents()
                 Next
-                orizz = vert.struttVesp
-                For Each pSc As torvemex.base.ClsGiunto In orizz.ponti
+                strutt = zona.struttVesp
+                For Each pon As torvemex.base.ClsGiunto In strutt.ponti
                     n += 1
-                    SalvaPonProg(cnn, pSc, tfz + Me.edif.zoneH.Count, -2, n)
+                    SalvaPonProg(cnn, pon, idZ + Me.edif.zoneH.Count, -2, n)
                     Try
                         FrmMainLeto.prgSalva.Value += 1
                     Catch ex As Exception
@@ -148,10 +148,10 @@ Partial Public Class ClsProgLeto
                     System.Windows.Forms.Application.DoEvents()
                 Next
             Else
-                For i As Integer = 1 To vert.controterra.Count
-                    For Each pSc As torvemex.base.ClsGiunto In vert.controterra(i - 1).ponti
+                For i As Integer = 1 To zona.controterra.Count
+                    For Each pon As torvemex.base.ClsGiunto In zona.controterra(i - 1).ponti
                         n += 1
-                        SalvaPonProg(cnn, pSc, tfz + Me.edif.zoneH.Count, -i, n)
+                        SalvaPonProg(cnn, pon, idZ + Me.edif.zoneH.Count, -i, n)
                         Try
                             FrmMainLeto.prgSalva.Value += 1
                         Catch ex As Exception
@@ -164,15 +164,15 @@ Partial Public Class ClsProgLeto
     End Sub
 
     Private Sub SalvaControterra(ByVal cnn As OleDbConnection)
-        Dim vert As ClsZona
-        Dim tfz As Integer
-        For tfz = 1 To Me.edif.zoneH.Count
-            vert = Me.edif.zoneH(tfz - 1)
+        Dim zona As ClsZona
+        Dim idZ As Integer
+        For idZ = 1 To Me.edif.zoneH.Count
+            zona = Me.edif.zoneH(idZ - 1)
             ' Ground-contact elements are saved only when BsemplTerr = 0, the same condition under
             ' which SalvaPonti uses their -i indices.
-            If vert.BsemplTerr = 0 Then
-                For i As Integer = 1 To vert.controterra.Count
-                    vert.controterra.Item(i - 1).Salva(cnn, tfz, i)
+            If zona.BsemplTerr = 0 Then
+                For i As Integer = 1 To zona.controterra.Count
+                    zona.controterra.Item(i - 1).Salva(cnn, idZ, i)
                     Try
                         FrmMainLeto.prgSalva.Value += 1
                     Catch ex As Exception
@@ -181,11 +181,11 @@ Partial Public Class ClsProgLeto
                 Next
             End If
         Next
-        For tfz = 1 To Me.edif.zoneU.Count
-            vert = Me.edif.zoneU(tfz - 1)
-            If vert.BsemplTerr = 0 Then
-                For i As Integer = 1 To vert.controterra.Count
-                    vert.controterra.Item(i - 1).Salva(cnn, tfz + Me.edif.zoneH.Count, i)
+        For idZ = 1 To Me.edif.zoneU.Count
+            zona = Me.edif.zoneU(idZ - 1)
+            If zona.BsemplTerr = 0 Then
+                For i As Integer = 1 To zona.controterra.Count
+                    zona.controterra.Item(i - 1).Salva(cnn, idZ + Me.edif.zoneH.Count, i)
                     Try
                         FrmMainLeto.prgSalva.Value += 1
                     Catch ex As Exception
