@@ -294,8 +294,8 @@ Public Class ClsCogeneratore
     ''' are rebuilt from both, and FCmin comes after the last TipoGen, whose setter overwrites it.
     ''' </summary>
     Public Function Clone() As ClsCogeneratore
-        Dim boiler As New ClsCogeneratore(mBservizio)
-        With boiler
+        Dim cog As New ClsCogeneratore(mBservizio)
+        With cog
             .descr = descr
             .Anno = mAnno
             .catasto = catasto
@@ -319,7 +319,7 @@ Public Class ClsCogeneratore
             .TipoGen = mTipoGen
             .FCmin = mFCmin
         End With
-        Return boiler
+        Return cog
     End Function
 
     Public ReadOnly Property AlphaW As Double

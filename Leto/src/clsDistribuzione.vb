@@ -347,8 +347,8 @@ Public Class ClsDistribuzione
     Public Overloads Function Clone() As ClsDistribuzione
         ' The constructor sets the service and type first, so the setters below compute with the
         ' right service.
-        Dim EmRh As New ClsDistribuzione(mBservizio, mTipoDistr)
-        With EmRh
+        Dim distr As New ClsDistribuzione(mBservizio, mTipoDistr)
+        With distr
             .BcalcSempl = mBcalcSempl
             .Eta = mEta
             .TipoImp = mTipoImp
@@ -389,7 +389,7 @@ Public Class ClsDistribuzione
             .Fve = mFve
         End With
 
-        Clone = EmRh
+        Clone = distr
 
     End Function
 

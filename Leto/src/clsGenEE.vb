@@ -176,8 +176,8 @@ Public Class ClsTelerisc
     End Property
 
     Public Function Clone() As Leto.ClsTelerisc
-        Dim ass As New ClsTelerisc(mBservizio)
-        With ass
+        Dim telerisc As New ClsTelerisc(mBservizio)
+        With telerisc
             .descr = descr
             .PhiPn = mPhiPn
             .PhiPnTot = mPhiPnTot
@@ -203,7 +203,7 @@ Public Class ClsTelerisc
                 .QWout(m) = mQWout(m)
             Next
         End With
-        Return ass
+        Return telerisc
     End Function
 
     Property Kss As Double
