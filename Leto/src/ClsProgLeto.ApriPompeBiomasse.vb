@@ -64,11 +64,11 @@ Partial Public Class ClsProgLeto
                 pdc.ThetaCutOff = CDbl(rdr("thetaCutOff"))
                 pdc.ThetaGen = CDbl(rdr("thetaGen"))
                 'gestione compatibilita'
-                Dim volth50 As Double = pdc.PhiPn
+                Dim phiPn As Double = pdc.PhiPn
                 pdc.IndPnF = CInt(rdr("indPnF"))
                 pdc.IndPnC = CInt(rdr("indPnC"))
                 'gestione compatibilita'
-                pdc.PhiPn = volth50
+                pdc.PhiPn = phiPn
                 'potenze ausiliarie
                 pdc.Wint = CDbl(rdr("Wint"))
                 pdc.Waux = CDbl(rdr("Waux"))
@@ -270,9 +270,9 @@ Partial Public Class ClsProgLeto
                     Catch ex As Exception
                     End Try
                     'gestione compatibilita'
-                    Dim volth50 As Double = .PhiPn
+                    Dim phiPn As Double = .PhiPn
                     'gestione compatibilita'
-                    .PhiPn = volth50
+                    .PhiPn = phiPn
                     'potenze ausiliarie
                     .Wint = CDbl(rdr("Wint"))
                     .Waux = CDbl(rdr("Waux"))

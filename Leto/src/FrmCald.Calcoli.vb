@@ -484,9 +484,9 @@ Partial Public Class FrmCald
                     Dim dthmin As Double = .DeltaThetaWflmin
                     If .BetaPmin = 1 Then rbtEtaPmin1.Checked = True Else rbtEtaPmin0.Checked = True
                     txtDeltaWflMin.Text = dthmin.ToString
-                    Dim dth0min As Double = .O2flDryMin
+                    Dim o2min As Double = .O2flDryMin
                     If .BmodGas = 1 Then rbtModGas.Checked = True Else rbtModAria.Checked = True
-                    txtO2flDryMin.Text = dth0min.ToString
+                    txtO2flDryMin.Text = o2min.ToString
                 End If
             Else
                 chkCond.Checked = False

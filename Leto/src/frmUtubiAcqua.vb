@@ -19,7 +19,7 @@ Public Class frmUtubiAcqua
 
             txtDescr.Text = .descr
 
-            Dim umis As Double = .Psi
+            Dim psi As Double = .Psi
             Dim lInf As Double = .PsiNiso
             Dim krh As Double = .Krh
 
@@ -99,7 +99,7 @@ Public Class frmUtubiAcqua
             ' again after it.
             aggiorna()
 
-            txtPsi.Text = umis.ToString("0.000")
+            txtPsi.Text = psi.ToString("0.000")
 
         End With
 
