@@ -5,7 +5,7 @@ Public Class FrmAssocTubiAria
     Public bEstraz As Byte
     Private risc As ClsImpianto
 
-    Private Sub FrmAssocTubiAria_Activated(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub FrmAssocTubiAria_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Runs once when the form loads, so the grid is built from the saved links. IDimp is 1-based.
         risc = Prog.edif.impRisc(IDimp - 1)
         Carica()

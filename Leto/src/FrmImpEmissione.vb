@@ -20,7 +20,7 @@ Public Class FrmImpEmissione
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub FrmImpRiscEmissione_Activated(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+    Private Sub FrmImpEmissione_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         Dim Impianto As ClsImpianto
         Dim i As Integer
         Dim k As Integer

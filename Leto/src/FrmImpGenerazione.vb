@@ -140,7 +140,7 @@ Public Class FrmImpGenerazione
       r.Cells(2).Value = ChkSel.Checked
     Next
   End Sub
-  Private Sub GrdImpianti_CellContentClick(ByVal sender As Object, ByVal e As EventArgs) Handles GrdImpianti.CellFormatting
+  Private Sub GrdImpianti_CellFormatting(ByVal sender As Object, ByVal e As EventArgs) Handles GrdImpianti.CellFormatting
     Call ZenvozoForm.DisegnaChkSelInGrd(ChkSel, GrdImpianti, 0)
   End Sub
 

@@ -20,7 +20,7 @@ Public Class FrmImpRegolazione
     ''' This runs each time the form is shown, not on every activation. It creates reg and emi for
     ''' the service and loads the grid and lists.
     ''' </summary>
-    Private Sub FrmImpRiscEmissione_Activated(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+    Private Sub FrmImpRegolazione_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         If Not Visible Then Exit Sub
         reg = New ClsRegolazione(bServizio)
         emi = New ClsEmissione(bServizio)

@@ -1,7 +1,7 @@
 Public Class FrmSalva
     Public descr As String
 
-    Private Sub FrmSalva_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
+    Private Sub FrmSalva_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
         If Me.Visible Then
             Me.txtDescr.Text = Me.descr
         End If
