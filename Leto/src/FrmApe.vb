@@ -14,7 +14,7 @@ Public Class FrmApe
     ''' Runs every time the form is activated, including on return from the data forms, so the ANTE
     ''' services and the zone selection of the conventional certificate are reset each time.
     ''' </summary>
-    Private Sub FrmApeConv_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FrmApe_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' *** Calcolo iterativo
         Dim EpOld As Double = Prog.edif.EPtot
         Dim DeltaEP As Double = 1

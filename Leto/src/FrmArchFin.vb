@@ -55,7 +55,7 @@ Public Class FrmArchFin
     End Sub
 
 
-    Private Sub FrmArchTrasp_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmArchFin_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' All buttons are cleared first so the matching one always changes to True and raises
         ' RbtDato_CheckedChanged, which shows the right panel and calls Carica.
         GrpDato.Controls.OfType(Of RadioButton).ToList().ForEach(Sub(x) x.Checked = False)

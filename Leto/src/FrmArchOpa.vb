@@ -3,7 +3,7 @@ Imports torvemex.base
 Public Class FrmArchOpa
     Public parete As ClsPareteLeto
 
-    Private Sub FrmNuovaOpa_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmArchOpa_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' All buttons are cleared first, so that re-checking one always raises CheckedChanged and
         ' loads its panel. A new element, with an empty Descr, starts with no source chosen.
         GrpDato.Controls.OfType(Of RadioButton).ToList.ForEach(Sub(ByVal x As RadioButton)

@@ -36,7 +36,7 @@ Public Class FrmArchPon
         Me.DialogResult = DialogResult.Cancel
         Me.Close()
     End Sub
-    Private Sub FrmArchPonti_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmArchPon_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         GrpDato.Controls.OfType(Of RadioButton).ToList.ForEach(
                     Sub(x)
                         x.Checked = False

@@ -4,7 +4,7 @@ Public Class FrmAuxDistrAcs
     Public aux As New ClsAuxDistr(0)
     Public indImp As Integer
 
-    Private Sub FrmAuxDistr_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmAuxDistrAcs_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         cboGen.Items.Clear()
         ' indImp is 1-based and must be set before the form loads. cboGen is filled before Carica
         ' so that IndGen - 1 selects an existing item.

@@ -59,7 +59,7 @@ Public Class FrmCalcPortate
         End If
     End Sub
 
-    Private Sub FrmQvOpen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmCalcPortate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
     Private Sub Carica()
@@ -202,7 +202,7 @@ Public Class FrmCalcPortate
         e.KeyChar = Reali(e.KeyChar)
     End Sub
 
-    Private Sub FrmQvOpen_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FrmCalcPortate_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' Reloads every field from carico each time the form is activated, so carico must be set
         ' before the form is first shown. Setting the text boxes here fires their TextChanged
         ' handlers, which write the values back into carico.

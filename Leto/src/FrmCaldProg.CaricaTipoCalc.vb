@@ -13,7 +13,7 @@ Partial Public Class FrmCaldProg
         Prog.ColForm(Me)
     End Sub
 
-    Private Sub FrmCald_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub FrmCaldProg_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         txtDescr.Text = cald.Descr
 
         cboGener1.Visible = False

@@ -52,7 +52,7 @@ Public Class FrmCogenProg
     ''' again. Setting them fires the TextChanged and CheckedChanged handlers, which write the same
     ''' values back into cog.
     ''' </summary>
-    Private Sub FrmCogen_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FrmCogenProg_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Carica()
     End Sub
     Public Sub New()

@@ -121,7 +121,7 @@ Public Class FrmDatiApeConv
         End With
         CaricaCatasto()
     End Sub
-    Private Sub FrmDatiAttCert_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub FrmDatiApeConv_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         ' The certificate type is saved here and restored after the possible copy below, so
         ' reseeding datiCert from the building certificate never changes tipoCert.
         Dim t As Byte = Prog.edif.certConv.datiCert.tipoCert

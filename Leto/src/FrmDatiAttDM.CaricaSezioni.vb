@@ -336,7 +336,7 @@ Partial Public Class FrmDatiAttDM
         End If
     End Sub
 
-    Private Sub FrmDatiAttCert_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
+    Private Sub FrmDatiAttDM_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
         ' IDcert 0 edits the building certificate. IDcert n edits unit UnitImm(n - 1). This runs
         ' on every activation, so the fields reload each time the form regains focus.
         If IDcert = 0 Then

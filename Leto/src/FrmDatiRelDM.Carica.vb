@@ -7,7 +7,7 @@ Partial Public Class FrmDatiRelDM
     ''' currently chosen building or unit. datiRel must be set before any Carica routine runs,
     ''' because they all read from it.
     ''' </summary>
-    Private Sub FrmDatiRel_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FrmDatiRelDM_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' IDui 0 means the whole building. A nonzero IDui picks a unit, counted from 1, while
         ' UnitImm is indexed from 0. For example, IDui 1 reads UnitImm(0).
         If IDui = 0 Then

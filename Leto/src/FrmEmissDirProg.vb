@@ -27,7 +27,7 @@ Public Class FrmEmissDirProg
     ''' Activated runs on every show, so the controls are reloaded from ed each time, and their
     ''' TextChanged handlers write the same values back.
     ''' </summary>
-    Private Sub FrmEmissDir_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
+    Private Sub FrmEmissDirProg_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
         Carica()
     End Sub
     Private Sub Carica()
@@ -73,7 +73,7 @@ Public Class FrmEmissDirProg
         End If
     End Sub
 
-    Private Sub FrmEmissDir_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmEmissDirProg_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
 

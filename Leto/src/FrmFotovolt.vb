@@ -28,7 +28,7 @@ Public Class FrmFotovolt
             Next
         End With
     End Sub
-    Private Sub FrmRinnov_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub FrmFotovolt_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         If IDfv <> 0 Then
             ' The system is reloaded on every activation. IDfv is 1-based, and 0 means no system
             ' is bound, so nothing is loaded.

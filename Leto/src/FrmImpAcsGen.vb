@@ -14,7 +14,7 @@ Public Class FrmImpAcsGen
         ZenvozoForm.MesiGrd(grdQw, 1)
     End Sub
     '-----------------------------------------------------------------------------------------------------------------------
-    Private Sub FrmAcs_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FrmImpAcsGen_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' Runs on every activation, not only the first, so that edits made in the child generator
         ' forms show up when this form comes back. indImp is 1-based.
         acs = Prog.edif.impAcs.Item(indImp - 1)

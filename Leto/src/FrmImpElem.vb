@@ -38,7 +38,7 @@ Public Class FrmImpElem
     ''' Reloads both tabs each time the form is activated, including when a modal editor opened by
     ''' ModGen closes. CboEmiss is cleared there, so its selection does not survive activation.
     ''' </summary>
-    Private Sub FrmImp_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub FrmImpElem_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         Carica()
         Grd_Resize(GrdEmissArch, Nothing)
         Grd_Resize(GrdEmissProg, Nothing)

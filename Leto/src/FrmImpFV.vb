@@ -3,7 +3,7 @@ Public Class FrmImpFV
     ''' Runs every time the form comes back into focus, including the return from FrmFotovolt after
     ''' Me.Hide, so edits made there show up here.
     ''' </summary>
-    Private Sub FrmImpRisc_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub FrmImpFV_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         Aggiorna()
     End Sub
 

@@ -21,7 +21,7 @@ Public Class FrmImpGenerazione
   ''' This runs on every activation, so the lists are reloaded and all system check boxes reset to
   ''' False.
   ''' </summary>
-  Private Sub FrmImpRiscEmissione_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+  Private Sub FrmImpGenerazione_Activated(sender As Object, e As EventArgs) Handles Me.Activated
     Carica()
   End Sub
 

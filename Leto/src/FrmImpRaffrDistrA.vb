@@ -234,7 +234,7 @@ Public Class FrmImpRaffrDistrA
     ''' Activated fires each time the form regains focus, so zone and plant loads are recalculated
     ''' and the screen reloaded every time, not only when it first opens.
     ''' </summary>
-    Private Sub FrmImp_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
+    Private Sub FrmImpRaffrDistrA_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
         Carica()
     End Sub
     Private Sub Carica()

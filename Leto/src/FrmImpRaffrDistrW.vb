@@ -290,7 +290,7 @@ Public Class FrmImpRaffrDistrW
     ''' Activated fires again whenever the form regains focus, including after each modal dialog
     ''' closes. Every time, all zones are recomputed and the current section is reloaded.
     ''' </summary>
-    Private Sub FrmImp_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub FrmImpRaffrDistrW_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         Carica()
     End Sub
 

@@ -95,7 +95,7 @@ Public Class FrmImpRiscAcc
 
     End Sub
 
-    Private Sub FrmImp_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub FrmImpRiscAcc_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         ' indImp is 1-based; Activated also runs on return from the tank window, so edits show
         ' here.
         risc = Prog.edif.impRisc(indImp - 1)

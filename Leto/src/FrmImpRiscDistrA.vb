@@ -608,7 +608,7 @@ Public Class FrmImpRiscDistrA
 
 #End Region
 
-    Private Sub FrmImp_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
+    Private Sub FrmImpRiscDistrA_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
 
         ' indImp is 1-based, so plant 1 is impRisc(0). This replaces the ClsImpianto(0) created
         ' with the form on every activation.

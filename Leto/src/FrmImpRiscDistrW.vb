@@ -627,7 +627,7 @@ Public Class FrmImpRiscDistrW
 
     End Sub
 
-    Private Sub FrmImp_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FrmImpRiscDistrW_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' risc and the zone loads are refreshed on every activation, because other forms may have
         ' changed them. Zone loads must be recalculated before CalcQimpHacs and before the
         ' distribution is loaded.

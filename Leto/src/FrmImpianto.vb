@@ -16,7 +16,7 @@ Public Class FrmImpianto
     ''' Recalculates and reloads on every activation so the figures reflect changes made in other
     ''' windows.
     ''' </summary>
-    Private Sub FrmImpRisc_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
+    Private Sub FrmImpianto_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
         Prog.edif.Calcola()
         Carica()
     End Sub

@@ -89,7 +89,7 @@ Public Class FrmLocIllum
         Aggiorna()
     End Sub
 
-    Private Sub FrmSubZone_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmLocIllum_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' indZona is 1-based and counts the zoneH zones first, then the zoneU zones. With 3 zoneH
         ' zones, indZona 5 selects zoneU(1).
         If indZona > Prog.edif.zoneH.Count Then

@@ -112,7 +112,7 @@ Partial Public Class FrmPompaC
 
 #Region "Form"
 
-    Private Sub FrmPompa_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FrmPompaC_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' Loaded once per showing, so a return to the form keeps pdcV and the pending edits.
         If bCaricato Then Exit Sub
         bCaricato = True
@@ -126,7 +126,7 @@ Partial Public Class FrmPompaC
         bSalva = 1
     End Sub
 
-    Private Sub FrmPompa_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+    Private Sub FrmPompaC_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         If Not Me.Visible Then bCaricato = False
     End Sub
 
@@ -161,7 +161,7 @@ Partial Public Class FrmPompaC
         FrmMainLeto.trvProg.Nodes(0).Nodes("ndImp").Nodes("ndRaffrescamento").Nodes(indImp).Nodes("ndRaffrGenerazione").Expand()
     End Sub
 
-    Private Sub FrmPompa_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmPompaC_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         bLoading = False
     End Sub
 

@@ -77,7 +77,7 @@ Partial Public Class FrmPompaCprog
     ''' Carica runs on every activation, so the controls always reload from pdc. Setting the combos
     ''' fires their handlers, which write the same values back.
     ''' </summary>
-    Private Sub FrmPompa_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FrmPompaCprog_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Carica()
     End Sub
     Private Sub CboTipo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboTipo.SelectedIndexChanged

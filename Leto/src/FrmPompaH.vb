@@ -337,7 +337,7 @@ Public Class FrmPompaH
     ''' <summary>
     ''' Reloads everything on each activation from the 1-based plant and generator indexes.
     ''' </summary>
-    Private Sub FrmPompa_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FrmPompaH_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         If bServizio = 1 Then
             imp = Prog.edif.impAcs(indImp - 1)
         Else
@@ -395,7 +395,7 @@ Public Class FrmPompaH
         End If
     End Sub
 
-    Private Sub FrmPompa_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmPompaH_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The initial True only covers construction. Carica sets it again for each load.
         bLoading = False
     End Sub

@@ -282,7 +282,7 @@ Public Class FrmPompaHprog
 
     End Sub
 
-    Private Sub FrmPompa_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FrmPompaHprog_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
 
         Carica()
 

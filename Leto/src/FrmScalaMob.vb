@@ -16,7 +16,7 @@ Public Class FrmScalaMob
     ''' each time the window regains focus. IDtrasp is 1-based: a value of 1 reads trasporti(0), and
     ''' 0 or less starts a new transport of type "S".
     ''' </summary>
-    Private Sub FrmAscens_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FrmScalaMob_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
 
         If IDtrasp > 0 Then
             trsp = Prog.edif.trasporti(IDtrasp - 1)

@@ -74,7 +74,7 @@ Public Class FrmScaldaAcquaProg
     ''' Runs on every activation, so the fields are reloaded from scld each time the dialog is shown
     ''' again after Hide.
     ''' </summary>
-    Private Sub FrmScaldaAcqua_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub FrmScaldaAcquaProg_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         Carica()
     End Sub
 

@@ -81,7 +81,7 @@ Public Class FrmSerbRaffr
         serb.descr = Me.txtDescr.Text.Trim
     End Sub
 
-    Private Sub FrmSerb_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+    Private Sub FrmSerbRaffr_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         ' indImp and indSerb are 1-based. This runs on every activation, so Annulla restores the
         ' tank as it was when the window last gained focus.
         serb = Prog.edif.impRaffr(indImp - 1).accumulo.serbatoi(indSerb - 1)

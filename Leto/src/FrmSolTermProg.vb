@@ -14,7 +14,7 @@ Public Class FrmSolTermProg
     ''' This runs on every activation, not just once: each control is reloaded from st, and its
     ''' TextChanged or CheckedChanged handler writes the value straight back into st.
     ''' </summary>
-    Private Sub FrmSolTerm_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub FrmSolTermProg_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         Call Carica()
     End Sub
     Private Sub TxtBeta_TextChanged(sender As Object, e As EventArgs) Handles txtBeta.TextChanged

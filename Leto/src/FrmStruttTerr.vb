@@ -30,7 +30,7 @@ Class FrmStruttTerr
     ''' Runs each time the form gets focus, so the zone and structure are looked up again and the
     ''' grids reloaded.
     ''' </summary>
-    Private Sub FrmStrutt_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub FrmStruttTerr_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         If bU = 1 Then
             ' indZona is 1-based; bU = 1 picks zoneU, otherwise zoneH.
             zona = Prog.edif.zoneU(indZona - 1)
@@ -217,7 +217,7 @@ Class FrmStruttTerr
     Private Sub grpFin_Enter(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub FrmStrutt_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmStruttTerr_Load(sender As Object, e As EventArgs) Handles MyBase.Load
     End Sub
 
     Private Sub RbtBvesp_CheckedChanged(sender As Object, e As EventArgs) Handles RbtBvesp1.CheckedChanged, RbtBvesp0.CheckedChanged

@@ -8,7 +8,7 @@ Public Class FrmTeleRiscProg
     ''' Runs on every activation, so the fields are reloaded from tr each time the hidden form is
     ''' shown again.
     ''' </summary>
-    Private Sub FrmTeleRisc_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FrmTeleRiscProg_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Call Carica()
 
     End Sub

@@ -246,7 +246,7 @@ Public Class FrmUI
         End If
     End Sub
 
-    Private Sub FrmCertif_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+    Private Sub FrmUI_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         ' Every resize rebuilds all unit lists and text boxes from Prog.edif, so no state may live
         ' only in the controls.
         CreaLsv()
@@ -266,7 +266,7 @@ Public Class FrmUI
         Me.Dispose()
     End Sub
 
-    Private Sub FrmCertif_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub FrmUI_Load(sender As Object, e As EventArgs) Handles Me.Load
         Carica()
     End Sub
 

@@ -121,7 +121,7 @@ Public Class FrmUtubiAria
         Me.Hide()
     End Sub
 
-    Private Sub FrmUtubi_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub FrmUtubiAria_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         With cboUbic
             ' Items are removed from the end down to index 1, so indices do not shift. Index 0,
             ' the outdoor entry, is always kept. The zone list is rebuilt on every activation.

@@ -6,7 +6,7 @@ Public Class FrmVentilatore
     Dim vent As New ClsVentilatore
     Dim indSub As Integer
 
-    Private Sub FrmVent_Activated(ByVal sender As Object,
+    Private Sub FrmVentilatore_Activated(ByVal sender As Object,
                                  ByVal e As System.EventArgs) Handles Me.Activated
         ' Reloads the fan from the building's list every time the form is activated, so the fields
         ' always show the stored object. indVent is 1-based.

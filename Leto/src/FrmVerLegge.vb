@@ -1,7 +1,7 @@
 Public Class FrmVerLegge
     Dim cert As New ClsCertificato
     Dim IDcert As Integer
-    Private Sub FrmVerDM_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FrmVerLegge_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Dim oldEP As Double
         Dim delta As Double
 

@@ -174,7 +174,7 @@ Public Class FrmImpRiscUta
 
     End Sub
 
-    Private Sub FrmImp_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
+    Private Sub FrmImpRiscUta_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
 
         ' indImp counts from 1. Every activation reloads the plant and recalculates, so edits made
         ' on other forms show up here.

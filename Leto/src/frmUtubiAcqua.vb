@@ -293,7 +293,7 @@ Public Class frmUtubiAcqua
     ''' Runs on every activation, so the zone list and all controls are reloaded from tubo each
     ''' time.
     ''' </summary>
-    Private Sub frmUtubi_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+    Private Sub frmUtubiAcqua_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
 
         With cboUbic
             If Prog.edif.zoneU.Count = 0 Then

@@ -3,7 +3,7 @@ Public Class frmVentilazione
     ''' <summary>
     ''' Both grids are rebuilt on every activation so that changes made in other forms show here.
     ''' </summary>
-    Private Sub FrmAcs_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub frmVentilazione_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         CaricaZone()
         CaricaVent()
     End Sub

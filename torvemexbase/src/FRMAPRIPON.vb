@@ -21,7 +21,7 @@ Public Class FrmApriPon
 
     End Sub
 
-    Private Sub FrmApriPonte_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub FrmApriPon_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
         If cat = "" Then
             CaricaCatPon(CboCat, 0)

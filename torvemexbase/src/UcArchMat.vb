@@ -237,7 +237,7 @@ Public Class UcArchMat
         ' Aggiungere le eventuali istruzioni di inizializzazione dopo la chiamata a InitializeComponent().
         ZenvozoUtil.BindMathLogic(Me)
     End Sub
-    Private Sub FrmArchMat_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub UcArchMat_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Exits in the designer or without open connections, leaving both combo boxes empty.
         If System.ComponentModel.LicenseManager.UsageMode = System.ComponentModel.LicenseUsageMode.Designtime Then Exit Sub
         If ZenvozoIO.Prog Is Nothing Then Exit Sub

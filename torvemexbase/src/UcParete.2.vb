@@ -38,7 +38,7 @@ Public Class UcParete
         picOverlay.Image = New Bitmap(picOverlay.Width, picOverlay.Height)
     End Sub
 
-    Private Sub FrmParete_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub UcParete_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' The designer and a not-yet-configured host skip all database access.
         If LicenseManager.UsageMode = LicenseUsageMode.Designtime Then Return
         If Prog Is Nothing Then Return
