@@ -96,11 +96,11 @@ Public Class ClsAnagr
     ''' failing.
     ''' </summary>
     Private Sub Apri(DR As IDataReader)
-        committente = CStr(DR("committente").ToString)
-        indirizzo = CStr(DR("indirizzo").ToString)
-        telefono = CStr(DR("telefono").ToString)
-        email = CStr(DR("email").ToString)
-        esecutore = CStr(DR("esecutore").ToString())
-        commento = CStr(DR("commento").ToString())
+        committente = DR("committente").ToString
+        indirizzo = DR("indirizzo").ToString
+        telefono = DR("telefono").ToString
+        email = DR("email").ToString
+        esecutore = DR("esecutore").ToString()
+        commento = DR("commento").ToString()
     End Sub
 End Class

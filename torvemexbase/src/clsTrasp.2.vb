@@ -45,7 +45,7 @@ Public Class ClsTrasp
         Next
         For Nr As Integer = 1 To 2
             IntGas(Nr) = New ClsIntercGas
-            With CType(IntGas(Nr), ClsIntercGas)
+            With IntGas(Nr)
                 .Descr = "Intercapedine"
             End With
         Next
