@@ -267,14 +267,12 @@ Public Class ClsCarDina
     End Sub
     Public ReadOnly Property LambdaP() As Double
         Get
-            Dim Lam As Double = mLambdaP
-            Return Lam
+            Return mLambdaP
         End Get
     End Property
     Public Property LambdaD() As Double
         Get
-            Dim Lam As Double = mLambdaD
-            Return Lam
+            Return mLambdaD
         End Get
         Set(value As Double)
             mLambdaD = value
@@ -284,8 +282,7 @@ Public Class ClsCarDina
     End Property
     Public Property Tipo() As Integer
         Get
-            Dim tp As Integer = mTipo
-            Return tp
+            Return mTipo
         End Get
         Set(value As Integer)
             mTipo = value
@@ -294,20 +291,17 @@ Public Class ClsCarDina
     End Property
     Public ReadOnly Property W50 As Double
         Get
-            Dim wv As Double = mW50
-            Return wv
+            Return mW50
         End Get
     End Property
     Public ReadOnly Property W80 As Double
         Get
-            Dim wv As Double = mW80
-            Return wv
+            Return mW80
         End Get
     End Property
     Public Property W100 As Double
         Get
-            Dim wv As Double = mW100
-            Return wv
+            Return mW100
         End Get
         Set(value As Double)
             mW100 = value
@@ -315,8 +309,7 @@ Public Class ClsCarDina
     End Property
     Public Property UrProg() As Double
         Get
-            Dim ur As Double = mURprog
-            Return ur
+            Return mURprog
         End Get
         Set(value As Double)
             mURprog = value
@@ -330,8 +323,7 @@ Public Class ClsCarDina
     End Property
     Public Property UrRif() As Double
         Get
-            Dim ur As Double = mURrif
-            Return ur
+            Return mURrif
         End Get
         Set(value As Double)
             mURrif = value
@@ -339,8 +331,7 @@ Public Class ClsCarDina
     End Property
     Public Property Wrif() As Double
         Get
-            Dim wv As Double = mWrif
-            Return wv
+            Return mWrif
         End Get
         Set(value As Double)
             mWrif = value
@@ -348,8 +339,7 @@ Public Class ClsCarDina
     End Property
     Public Property TipoUM() As Byte
         Get
-            Dim tm As Byte = mTipoUM
-            Return tm
+            Return mTipoUM
         End Get
         Set(value As Byte)
             mTipoUM = value
@@ -357,8 +347,7 @@ Public Class ClsCarDina
     End Property
     Public Property Fw() As Double
         Get
-            Dim p As Double = mFw
-            Return p
+            Return mFw
         End Get
         Set(value As Double)
             mFw = value
@@ -418,8 +407,7 @@ Public Class ClsCarDina
     End Sub
     Public Property Tprog() As Double
         Get
-            Dim T As Double = mTprog
-            Return T
+            Return mTprog
         End Get
         Set(value As Double)
             mTprog = value
@@ -432,8 +420,7 @@ Public Class ClsCarDina
     End Property
     Public Property Ft() As Double
         Get
-            Dim p As Double = mFt
-            Return p
+            Return mFt
         End Get
         Set(value As Double)
             mFt = value

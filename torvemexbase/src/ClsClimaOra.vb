@@ -1247,8 +1247,7 @@ Public Class ClsClimaOra
         Else
             Gamma = 0
         End If
-        Dim Pos = {Alpha, Gamma, Omega}
-        Return Pos
+        Return {Alpha, Gamma, Omega}
     End Function
 
     ''' <summary>

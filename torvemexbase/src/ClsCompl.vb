@@ -18,8 +18,7 @@ Public Class ClsCompl
         Return a
     End Function
     Function Modulo() As Double
-        Dim mod_ As Double = Sqrt(Re * Re + Im * Im)
-        Return mod_
+        Return Sqrt(Re * Re + Im * Im)
     End Function
     ''' <summary>
     ''' The result lies between −π/2 and π/2. Re = 0 always gives π/2, including for zero.
@@ -52,9 +51,7 @@ Public Class ClsCompl
     ''' coth z = (e^z + e^−z)/(e^z − e^−z). For example, z = 1 gives about 1.313.
     ''' </summary>
     Function CotgH() As ClsCompl
-        Dim ris As New ClsCompl(0, 0)
-        ris = DivCompl(SommaCompl(Espon, Opposto.Espon), SommaCompl(Espon, Opposto.Espon.Opposto))
-        Return ris
+        Return DivCompl(SommaCompl(Espon, Opposto.Espon), SommaCompl(Espon, Opposto.Espon.Opposto))
     End Function
     ''' <summary>
     ''' arcoth z = ½·ln((z+1)/(z−1)). For example, z = 2 gives ½·ln 3 ≈ 0.549.
