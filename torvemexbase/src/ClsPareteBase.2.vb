@@ -402,7 +402,7 @@ Public Class ClsPareteBase
         Dim cmd As New SQLiteCommand("SELECT * FROM pareti WHERE descr=@descr", cnn)
         cmd.Parameters.AddWithValue("@descr", Descr)
         Dim DR As SQLiteDataReader
-        Dim xTipoSalva As Integer = 1
+        Dim IDpar As Integer = 1
         Try
             DR = cmd.ExecuteReader
             If DR.HasRows Then
@@ -432,10 +432,10 @@ Public Class ClsPareteBase
                 ' The existing entry's IDpar is reused. Its row and layers are deleted before
                 ' the new insert.
                 DR.Read()
-                xTipoSalva = CInt(DR("IDpar"))
+                IDpar = CInt(DR("IDpar"))
                 DR.Close()
 
-                Elimina(cnn, xTipoSalva, "pareti", "IDpar")
+                Elimina(cnn, IDpar, "pareti", "IDpar")
             Else
                 DR.Close()
                 cmd.Parameters.Clear()
@@ -443,7 +443,7 @@ Public Class ClsPareteBase
                 Try
                     ' MAX returns NULL on an empty table and the conversion throws, so the
                     ' first wall keeps IDpar 1.
-                    xTipoSalva = CInt(cmd.ExecuteScalar()) + 1
+                    IDpar = CInt(cmd.ExecuteScalar()) + 1
                 Catch
 
                 End Try
@@ -457,7 +457,7 @@ Public Class ClsPareteBase
         End Try
 
         ' Nothing passes 0 for ID, so archive rows are told apart by IDpar alone.
-        Salva(cnn, "pareti", "paretiMat", Nothing, xTipoSalva)
+        Salva(cnn, "pareti", "paretiMat", Nothing, IDpar)
     End Sub
 
     Public Overrides Sub Elimina(cnn As SQLiteConnection, ID As Integer, Optional tabella As String = "", Optional sPrimaryKey As String = "")
