@@ -1517,7 +1517,7 @@ Public Class ClsClima
         ' Equals 1.204 × (1 − 0.00651·alt/288)^4.255. At 0 m this is 1.204, and at 1000 m about
         ' 1.092 kg/m3. At about 44,240 m or above, the logarithm's argument reaches zero or below
         ' and the result is not a number.
-        mRhoA = 1.204 * Math.Exp(4.255 * Math.Log(1 - 0.00651 * mAlt / 288))
+        mRhoA = rhoAria * Math.Exp(4.255 * Math.Log(1 - 0.00651 * mAlt / 288))
     End Sub
     Private Sub LeggiTempPress(ByVal IDp As Integer)
         Dim ClTemp As String = "temper"

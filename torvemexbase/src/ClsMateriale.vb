@@ -128,7 +128,7 @@ Public Class ClsMateriale
         ' eps is 1 without a width B. Example: thickness equal to B gives 2/(1 + 1.414 - 1) ≈
         ' 1.414.
         If Me.mB > 0 Then eps = 2.0# / (1.0# + Math.Sqrt(1.0# + (mSpess ^ 2.0#) / Me.mB ^ 2.0) - mSpess / Me.mB)
-        ' 2.268E-07 equals the 4 * 0.0000000567 used in the Vent 2 branch. Worked example: T 10,
+        ' 2.268E-07 equals the 4 * sigma used in the Vent 2 branch. Worked example: T 10,
         ' both emissivities 0.9, eps 1 gives 2.268E-07*283^3/1.222 ≈ 4.21.
         hr = 2.268E-07 * (T + 273.0#) ^ 3.0# / (1.0# / Me.mEpsEst + 1.0# / Me.mEpsInt - 2.0# + eps)
 
@@ -156,7 +156,7 @@ Public Class ClsMateriale
         ' With Vent 2, hr uses only the inner emissivity and hc takes a fixed value by flow
         ' direction, ignoring the floor above.
         If v = 2 Then '--- veneziana esterna in ventilazione forte 
-            hr = Me.mEpsInt * 4 * 0.0000000567 * (T + 273) ^ 3
+            hr = Me.mEpsInt * 4 * sigma * (T + 273) ^ 3
             Select Case fl
                 Case Is = 0
                     hc = 5
@@ -215,7 +215,7 @@ Public Class ClsMateriale
                 Me.mDiff = Me.mLambda / (Me.mRho * Me.mC)
                 ' Worked example: Spess 0.2, Rho 2000, C 1000, Lambda 1 gives P =
                 ' sqrt(pi*0.04*2000*1000/86400) = sqrt(2.909) ≈ 1.706.
-                Me.mP = Math.Sqrt(Math.PI * Me.mSpess * Me.mSpess * Me.mRho * Me.mC / (86400.0# * Me.mLambda))
+                Me.mP = Math.Sqrt(Math.PI * Me.mSpess * Me.mSpess * Me.mRho * Me.mC / (PeriodoH24 * Me.mLambda))
 
                 Me.mMatr.Z11.Re = Math.Cos(Me.mP) * Me.Ch(Me.mP)
                 Me.mMatr.Z11.Im = Math.Sin(Me.mP) * Me.Sh(Me.mP)

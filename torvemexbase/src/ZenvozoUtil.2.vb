@@ -300,12 +300,12 @@ Public Module ZenvozoUtil
     Public Function UmidAss(ByVal press As Double) As Double 'kg/ kg; Pa
         ' The 622 factor returns grams per kilogram of dry air at a fixed 101325 Pa. Example: 2337
         ' Pa gives about 14.7; press = 101325 divides by zero.
-        Return (622.0 * press / (101325.0 - press))
+        Return (622.0 * press / (Patm - press))
     End Function
 
     Public Function InvUmidAss(ByVal x As Double) As Double 'kg/ kg; Pa
         ' Inverse of UmidAss: x = 14.7 gives back about 2337 Pa.
-        Return (101325.0 * x / (622.0 + x))
+        Return (Patm * x / (622.0 + x))
     End Function
 
     Public Function InvPressSat(ByVal press As Double) As Double ' Pa; temperatura in gradi centigradi

@@ -479,7 +479,7 @@ Public Class ClsPareteTermica
         ' Radiative coefficient 4·eps·σ·T³, using the Stefan–Boltzmann constant. Example: eps 0.9
         ' and Tm 10 °C give about 4.63. On the outside with vv 4, Rconv is 20 and the result is
         ' 1/24.63 ≈ 0.041.
-        Dim Rrad As Double = eps * 4 * 5.67E-08 * ((Tm + 273.15) ^ 3)
+        Dim Rrad As Double = eps * 4 * sigma * ((Tm + 273.15) ^ 3)
         Dim Rconv As Double
         If bInt = 0 Then
             Rconv = 4 + 4 * vv

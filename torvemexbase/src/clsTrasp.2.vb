@@ -282,7 +282,7 @@ Public Class ClsTrasp
                     ' Gaps with IDgas 0 are not recalculated, but their existing R still enters
                     ' the sums below.
                     If IntGas(i).IDgas > 0 Then
-                        D = 9.81 * IntGas(i).Spess ^ 3 * Ti(i) * IntGas(i).Rho ^ 2 / (T0 * IntGas(i).Mu ^ 2)
+                        D = g * IntGas(i).Spess ^ 3 * Ti(i) * IntGas(i).Rho ^ 2 / (T0 * IntGas(i).Mu ^ 2)
                         ' Nu holds Mu * C / Lambda of the gas, which is multiplied with D below.
                         Nu = IntGas(i).Mu * IntGas(i).C / IntGas(i).Lambda
                         Tm = a * (D * Nu) ^ n
