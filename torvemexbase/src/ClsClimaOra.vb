@@ -12,26 +12,26 @@ Public Class ClsClimaOra
 
     Private mBeta As Double
     Private mGamma As Double
-    Private mRadOra(8760) As Double
-    Private mRadVora(8760, 8) As Double
-    Private mRadDiffVora(8760) As Double
-    Private mRadDirHora(8760) As Double
-    Private mRadDiffHora(8760) As Double
-    Private mRadDirBora(8760) As Double
+    Private mRadOra(Nt) As Double
+    Private mRadVora(Nt, 8) As Double
+    Private mRadDiffVora(Nt) As Double
+    Private mRadDirHora(Nt) As Double
+    Private mRadDiffHora(Nt) As Double
+    Private mRadDirBora(Nt) As Double
     Public bRad As Byte
-    Private mTeOra(8760) As Double
-    Private mTeOraRif(8760) As Double
-    Private mUrOra(8760) As Double
-    Private mTeRm(8760) As Double
-    Private mTeTerraOra(8760) As Double
-    Private mPressOra(8760) As Double
-    Private mPressOraRif(8760) As Double
-    Private mVventOra(8760) As Double
-    Private mPioggiaOra(8760) As Double
-    Private mOrientVentOra(8760) As Double
-    Private mAlphaS(8760) As Double
-    Private mGammaS(8760) As Double
-    Private mOmegaS(8760) As Double
+    Private mTeOra(Nt) As Double
+    Private mTeOraRif(Nt) As Double
+    Private mUrOra(Nt) As Double
+    Private mTeRm(Nt) As Double
+    Private mTeTerraOra(Nt) As Double
+    Private mPressOra(Nt) As Double
+    Private mPressOraRif(Nt) As Double
+    Private mVventOra(Nt) As Double
+    Private mPioggiaOra(Nt) As Double
+    Private mOrientVentOra(Nt) As Double
+    Private mAlphaS(Nt) As Double
+    Private mGammaS(Nt) As Double
+    Private mOmegaS(Nt) As Double
     Private mConnStrOraCTI As String
     ''' <summary>
     ''' Selects between two sets of formulas: declination, equation of time, hour-angle sign,
@@ -95,7 +95,7 @@ Public Class ClsClimaOra
 
         mTeRm(0) = Te
 
-        For i As Integer = 1 To 8760
+        For i As Integer = 1 To Nt
             mTeRm(i) = (1 - Alpha) * mTeOra(i - 1) + Alpha * mTeRm(i - 1)
         Next
     End Sub
@@ -107,16 +107,16 @@ Public Class ClsClimaOra
     Private Sub CalcTeTerra()
         ' dei 31 gg di dicembre prendo gli ultimi 30
         Dim TeMed As Double
-        For i As Integer = 8041 To 8760
+        For i As Integer = 8041 To Nt
             TeMed += mTeOra(i)
         Next
         ' Divides by the 720 values of hours 8041 to 8760.
         TeMed /= 720
 
         mTeTerraOra(0) = (TeMed + mTme) / 2
-        For i As Integer = 1 To 8760
+        For i As Integer = 1 To Nt
             Dim j = i - 720
-            If j < 0 Then j += 8760
+            If j < 0 Then j += Nt
             ' Adds the new hour and drops the one 720 hours back, each weighted 1/1440 (half of
             ' 1/720). This keeps the value equal to (sliding 720-hour mean + mTme)/2. For i = 1, j
             ' wraps to 8041, the first hour of the starting window, so the window slides one hour
@@ -174,10 +174,10 @@ Public Class ClsClimaOra
     ''' </summary>
     ''' <param name="indOrient">indice orientamento 0-8 (0 = orizzontale)</param>
     Public Sub CalcRadOrientamento(ByVal indOrient As Integer)
-        Dim tRad(8760) As Double
+        Dim tRad(Nt) As Double
         If indOrient = 0 Then
             tRad = CalcRadDir(0, 0)
-            For i As Integer = 0 To 8760
+            For i As Integer = 0 To Nt
                 ' The horizontal diffuse already holds the circumsolar part added by CalcRadDir.
                 tRad(i) += mRadDiffHora(i) - If(mBnormaRad = 1, RadCircum(0, 0, i), 0)
             Next
@@ -197,7 +197,7 @@ Public Class ClsClimaOra
             End If
             tRad = CalcRadDir(PI / 2, Gamma)
 
-            For i As Integer = 0 To 8760
+            For i As Integer = 0 To Nt
                 tRad(i) += mRadDiffVora(i)
             Next
 
@@ -205,7 +205,7 @@ Public Class ClsClimaOra
 
         ' Damps isolated sunrise and sunset hours. A lone first sunny hour larger than the next
         ' becomes half of the next, and likewise at sunset, so 0, 300, 200 becomes 0, 100, 200.
-        For i As Integer = 1 To 8760
+        For i As Integer = 1 To Nt
             If tRad(i) > 0 Then
                 If tRad(i - 1) = 0 AndAlso tRad(i) > tRad(i + 1) Then
                     tRad(i) = tRad(i + 1) / 2
@@ -216,7 +216,7 @@ Public Class ClsClimaOra
             End If
         Next
 
-        For i As Integer = 0 To 8760
+        For i As Integer = 0 To Nt
             mRadVora(i, indOrient) = tRad(i)
         Next
 
@@ -259,14 +259,14 @@ Public Class ClsClimaOra
         Get
             ' Returns a fresh copy of one orientation; changes reach the instance only through the
             ' setter.
-            Dim oo(8760) As Double
-            For i As Integer = 0 To 8760
+            Dim oo(Nt) As Double
+            For i As Integer = 0 To Nt
                 oo(i) = mRadVora(i, indOrient)
             Next
             Return oo
         End Get
         Set(ByVal value As Double())
-            For i As Integer = 0 To 8760
+            For i As Integer = 0 To Nt
                 mRadVora(i, indOrient) = value(i)
             Next
         End Set
@@ -366,7 +366,7 @@ Public Class ClsClimaOra
                 While .Read
                     ' At most 8761 rows are read; with fewer, the remaining slots keep earlier
                     ' values.
-                    If i > 8760 Then Exit While
+                    If i > Nt Then Exit While
                     With Me
                         mTeOra(i) = rd("temp")
                         mTeOraRif(i) = mTeOra(i)
@@ -443,7 +443,7 @@ Public Class ClsClimaOra
         MyBase.CalcUrel(0)
         Dim pSat As Double
         If Index = 0 Then
-            For i As Integer = 0 To 8760
+            For i As Integer = 0 To Nt
                 pSat = ZenvozoUtil.PressSat(mTeOraRif(i), 0)
                 mUrOra(i) = mPressOraRif(i) / pSat
                 pSat = ZenvozoUtil.PressSat(mTeOra(i), 0)
@@ -550,7 +550,7 @@ Public Class ClsClimaOra
     ''' settings.
     ''' </summary>
     Private Function CalcRadDiff(ByVal be As Double) As Double()
-        Dim r(8760) As Double
+        Dim r(Nt) As Double
         If mBnormaRad = 0 Then
             Dim g As Double
             Dim io As Double
@@ -579,7 +579,7 @@ Public Class ClsClimaOra
         mRadOra = CalcRadDir(be, ga)
         Dim r As Double()
         r = CalcRadDiff(mBeta)
-        For i As Integer = 1 To 8760
+        For i As Integer = 1 To Nt
             mRadOra(i) += r(i)
         Next
     End Sub
@@ -589,7 +589,7 @@ Public Class ClsClimaOra
     ''' </summary>
     Private Function CalcRadDir(ByVal be As Double, ByVal ga As Double) As Double()
         Dim i As Integer
-        Dim r(8760) As Double
+        Dim r(Nt) As Double
         Dim rd As Double = (1 + Math.Cos(be)) / 2
         Dim ri As Double = (1 - Math.Cos(be)) / 2
 
@@ -606,7 +606,7 @@ Public Class ClsClimaOra
             Next
         Next
         If mBnormaRad = 1 Then
-            For i = 0 To 8760
+            For i = 0 To Nt
                 Dim rr As Double = RadCircum(be, ga, i)
                 r(i) += rr
             Next
@@ -620,7 +620,7 @@ Public Class ClsClimaOra
     ''' which also avoids dividing by sin ≤ 0.
     ''' </summary>
     Public Sub CalcRadDirBH(bDirBNoto As Boolean)
-        For i = 0 To 8760
+        For i = 0 To Nt
             If mAlphaS(i) <= 0 Then
                 mRadDirHora(i) = 0
                 mRadDirBora(i) = 0
@@ -638,7 +638,7 @@ Public Class ClsClimaOra
     ''' is not known and clamps at 0; a zero total zeroes both.
     ''' </summary>
     Public Sub CalcRadDiffDir(bDirNoto As Boolean)
-        For i = 0 To 8760
+        For i = 0 To Nt
             If mRadVora(i, 0) = 0 Then
                 mRadDirHora(i) = 0
                 mRadDiffHora(i) = 0
@@ -661,7 +661,7 @@ Public Class ClsClimaOra
     Private Sub CalcRadDirBH(ByVal BradB As Byte)
         Dim i As Integer
         If BradB = 0 Then
-            For i = 0 To 8760
+            For i = 0 To Nt
                 If mAlphaS(i) = 0 Then
                     mRadDirBora(i) = 0
                 Else
@@ -669,7 +669,7 @@ Public Class ClsClimaOra
                 End If
             Next
         Else
-            For i = 0 To 8760
+            For i = 0 To Nt
                 mRadDirHora(i) = mRadDirBora(i) * System.Math.Sin(mAlphaS(i))
             Next
         End If
@@ -726,7 +726,7 @@ Public Class ClsClimaOra
         Dim alfaD As Double
         Dim BetaD As Double
         Dim Ib As Double
-        Dim kt(8760) As Double
+        Dim kt(Nt) As Double
         Dim i As Integer = 0
 
         For i1 As Integer = 1 To 365
@@ -747,7 +747,7 @@ Public Class ClsClimaOra
         Next
         Dim Alpha As Double = -5.0
         Dim Beta As Double = 8.6
-        For i = 1 To 8760
+        For i = 1 To Nt
             If kt(i) <= 0 Or kt(i) > 1 Then
                 mRadDiffHora(i) = mRadVora(i, 0)
             Else
@@ -1468,7 +1468,7 @@ Public Class ClsClimaOra
         Dim k As Integer
         prg.Value = 0
         ' One progress step per stored value, 8760 per selected column.
-        prg.Maximum = 8760 * colAct.Count
+        prg.Maximum = Nt * colAct.Count
 
         For Each c In colAct
             Dim s As String
@@ -1486,7 +1486,7 @@ Public Class ClsClimaOra
             ' Slot 8760 repeats the first imported row, so the series wraps to the start of the
             ' year.
             s = dt.Rows(importIni - 1)(c.col - 1).ToString
-            c.Item2.Invoke(8760, ZenvozoUtil.Val(s))
+            c.Item2.Invoke(Nt, ZenvozoUtil.Val(s))
         Next
 
         ' A failure while deriving stops before anything is saved and restores the cursor.
@@ -1559,7 +1559,7 @@ Public Class ClsClimaOra
             Sub(i As Integer) mUrOra(i) = mPressOraRif(i) / ZenvozoUtil.PressSat(mTeOraRif(i), 0), _
             Sub(i As Integer) mPressOraRif(i) = mUrOra(i) * ZenvozoUtil.PressSat(mTeOraRif(i), 0))
 
-        For i As Integer = 0 To 8760
+        For i As Integer = 0 To Nt
             act(i)
         Next
     End Sub
@@ -1590,10 +1590,10 @@ Public Class ClsClimaOra
             If Not mSalvaUteOk Then Exit Sub
 
             prg.Value = 0
-            prg.Maximum = 8760
-            For i As Integer = 0 To 8760 Step 50
+            prg.Maximum = Nt
+            For i As Integer = 0 To Nt Step 50
                 prg.Value = i
-                lbl.Text = $"Salvataggio {100 * i / 8760:0}%"
+                lbl.Text = $"Salvataggio {100 * i / Nt:0}%"
                 Application.DoEvents()
             Next
             prg.Value = prg.Maximum
@@ -1687,7 +1687,7 @@ Public Class ClsClimaOra
                 New DataColumn("pioggia", GetType(Double))})
 
             ' ora runs 0 to 8760, matching the slots read back by ApriUte.
-            For i As Integer = 0 To 8760
+            For i As Integer = 0 To Nt
                 dt.Rows.Add(ID, i, mTeOraRif(i), mRadDiffHora(i), mRadDirHora(i), mPressOraRif(i),
                             mUrOra(i) * 100, mVventOra(i), mRadVora(i, 1), mRadVora(i, 2), mRadVora(i, 3),
                             mRadVora(i, 4), mRadVora(i, 5), mRadVora(i, 6), mRadVora(i, 7), mRadVora(i, 8),
@@ -1745,7 +1745,7 @@ Public Class ClsClimaOra
         Dim i As Integer
         With rdr
             While .Read
-                If i > 8760 Then Exit While
+                If i > Nt Then Exit While
                 With Me
                     mTeOraRif(i) = rdr("temp")
                     mTeOra(i) = mTeOraRif(i)

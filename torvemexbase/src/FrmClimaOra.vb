@@ -14,7 +14,7 @@ Public Class FrmClimaOra
     ''' <summary>
     ''' Sized 0..8760 so hours can be indexed 1..8760, like the hourly climate vectors.
     ''' </summary>
-    Protected y_ora_tempAvg(8760) As Double
+    Protected y_ora_tempAvg(Nt) As Double
     Dim IDorient As Integer
 
     ReadOnly col_temp As Color = Color.FromArgb(0, 100, 255)  'azzurro
@@ -274,7 +274,7 @@ Public Class FrmClimaOra
         Dim clima = DirectCast(ZenvozoIO.Prog.Clima, ClsClimaOra)
 
         'grafico orario
-        ZenvozoGraf.DisegnaArea(ChrTemp.ChartAreas!areaTemp, DtpIni.Value, DtpFin.Value, clima.TeOra.Skip(1).Take(8760).Min(), clima.TeOra.Skip(1).Take(8760).Max())
+        ZenvozoGraf.DisegnaArea(ChrTemp.ChartAreas!areaTemp, DtpIni.Value, DtpFin.Value, clima.TeOra.Skip(1).Take(Nt).Min(), clima.TeOra.Skip(1).Take(Nt).Max())
         ZenvozoGraf.DisegnaVett(ChrTemp.Series!serieTemp, DtpIni.Value, DtpFin.Value, clima.TeOra, 1)
         ZenvozoGraf.DisegnaVett(ChrTemp.Series!serieTempAvg, DtpIni.Value, DtpFin.Value, y_ora_tempAvg, 1)
         ZenvozoGraf.DisegnaVett(ChrTemp.Series!serieTempTerra, DtpIni.Value, DtpFin.Value, clima.TeTerraOra, 1)
@@ -285,7 +285,7 @@ Public Class FrmClimaOra
 
         ' The Y range covers the yearly maximum of direct and oriented total irradiance. Diffuse
         ' irradiance does not widen it.
-        ZenvozoGraf.DisegnaArea(ChrRad.ChartAreas!areaRad, DtpIni.Value, DtpFin.Value, 0, Math.Max(clima.RadDirHora.Max(), Enumerable.Range(1, 8760).Max(Function(i) clima(i, IDorient))))
+        ZenvozoGraf.DisegnaArea(ChrRad.ChartAreas!areaRad, DtpIni.Value, DtpFin.Value, 0, Math.Max(clima.RadDirHora.Max(), Enumerable.Range(1, Nt).Max(Function(i) clima(i, IDorient))))
         ' Only checked series are redrawn. Unchecking a box clears its series in
         ' ChkRad_CheckedChanged.
         If ChkRadDiff.Checked Then ZenvozoGraf.DisegnaVett(ChrRad.Series!serieRadDiff, DtpIni.Value, DtpFin.Value, clima.RadDiffHora, 1)

@@ -66,7 +66,7 @@ Public Class FrmImportaExcel
             MessageBox.Show("Selezionare le grandezze e indicare per ciascuna una colonna del foglio (A, B, ...).", "Importa")
             Return
         End If
-        Dim nRighe As Integer = If(TypeOf Clima Is ClsClimaOra, 8760, 12)
+        Dim nRighe As Integer = If(TypeOf Clima Is ClsClimaOra, Nt, 12)
         If NudRiga.Value - 1 + nRighe > dt.Rows.Count Then
             MessageBox.Show($"Dalla riga {NudRiga.Value} servono {nRighe} righe di dati.", "Importa")
             Return

@@ -125,7 +125,7 @@ Public NotInheritable Class ZenvozoDina
             ' right border.
             ig.dx = CSng((dimX - 2 * ig.bordoX) / 8759)
             ig.iIni = 1
-            ig.iFin = 8760
+            ig.iFin = Nt
         ElseIf indGiorno = 0 Then
             ig.iIni = 1
             If bOrdMese = 1 Then

@@ -235,7 +235,7 @@ Public Module ZenvozoGraf
             For hour = 1 To 24
                 ' Indices wrap at 8760, so Vett must hold at least 8760 values and hours past the
                 ' end continue from index 0.
-                ora = ora Mod 8760
+                ora = ora Mod Nt
 
                 serie.Points.AddXY(data.AddHours(hour - 1).ToOADate(),
                                    Vett(ora) * molt)

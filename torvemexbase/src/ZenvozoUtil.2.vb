@@ -78,7 +78,7 @@ Public Module ZenvozoUtil
     Public Function OraToData(ore As Integer) As Date
         ' Hours wrap to one 8760-hour year and count from 2015, a non-leap year. Example: 0 gives
         ' Jan 1 01:00; 8759 gives Jan 1 2016 00:00.
-        ore = ore Mod 8760 + 1
+        ore = ore Mod Nt + 1
         Return New Date(2015, 1, 1).AddHours(ore)
     End Function
 

@@ -9,9 +9,9 @@ Public Class clsInterfOra
     ''' Bounds 0 to 8760 give 8761 entries: index 0 plus 8760 hourly values. An index outside that
     ''' range throws.
     ''' </summary>
-    Private mTemp(8760) As Double
-    Private mPress(8760) As Double
-    Private mMa(8760) As Double
+    Private mTemp(Nt) As Double
+    Private mPress(Nt) As Double
+    Private mMa(Nt) As Double
     ''' <summary>
     ''' This is the default property, so obj(i) reads or writes the temperature.
     ''' </summary>
