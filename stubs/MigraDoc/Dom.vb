@@ -642,7 +642,7 @@ Namespace MigraDoc.DocumentObjectModel
         End Function
     End Class
 
-    ''' <summary>The content of a section, header, footer, cell or text frame.</summary>
+    ''' <summary>The content of a section, header, footer or cell.</summary>
     Public Class DocumentElements
         Inherits DocumentObject
         Friend Items As New List(Of DocumentObject)
@@ -667,11 +667,6 @@ Namespace MigraDoc.DocumentObjectModel
             Add(i)
             Return i
         End Function
-        Public Function AddTextFrame() As Shapes.TextFrame
-            Dim t As New Shapes.TextFrame
-            Add(t)
-            Return t
-        End Function
         Friend Function Clone() As DocumentElements
             Dim c = DirectCast(MemberwiseClone(), DocumentElements)
             Dim l As New List(Of DocumentObject)
@@ -685,7 +680,7 @@ Namespace MigraDoc.DocumentObjectModel
         End Function
     End Class
 
-    ''' <summary>Something that holds DocumentElements (section, header/footer, cell, text frame).</summary>
+    ''' <summary>Something that holds DocumentElements (section, header/footer, cell).</summary>
     Public MustInherit Class ElementContainer
         Inherits DocumentObject
         Private _elements As DocumentElements

@@ -166,7 +166,7 @@ Namespace MigraDoc.Rendering
         Private Shared ReadOnly sizes As New Dictionary(Of Byte(), XSize?)
     End Class
 
-    ''' <summary>Where blocks are laid: a page of the body (breaks allowed) or a box (cell, frame, header).</summary>
+    ''' <summary>Where blocks are laid: a page of the body (breaks allowed) or a box (cell, header).</summary>
     Friend Class Flow
         Public Ops As New List(Of Op)
         Public Left, Width, Y, Top, Bottom, MaxY As Double
@@ -249,8 +249,6 @@ Namespace MigraDoc.Rendering
                     If f.BreakPage IsNot Nothing Then f.BreakPage()
                 ElseIf TypeOf o Is Image Then
                     LayBlockImage(DirectCast(o, Image), f, ResolveFormat(Nothing, style, formats).Alignment)
-                ElseIf TypeOf o Is TextFrame Then
-                    LayFrame(DirectCast(o, TextFrame), f)
                 End If
             Next
         End Sub
@@ -480,7 +478,7 @@ Namespace MigraDoc.Rendering
             Next
         End Sub
 
-        ' ---- images and frames ----
+        ' ---- images ----
 
         Private Shared Function ImageSize(img As Image, maxW As Double) As XSize
             Dim nat = ImageSource.NaturalSize(img.Name)
@@ -512,23 +510,6 @@ Namespace MigraDoc.Rendering
             Dim x = f.Left + If(align = ParagraphAlignment.Center, (f.Width - sz.Width) / 2, If(align = ParagraphAlignment.Right, f.Width - sz.Width, 0))
             AddImageOps(f.Ops, img.Name, x, f.Y, sz.Width, sz.Height)
             If img.WrapFormat.Style = WrapStyle.Through Then f.MaxY = Math.Max(f.MaxY, f.Y + sz.Height) Else f.Advance(sz.Height)
-        End Sub
-
-        Private Sub LayFrame(tf As TextFrame, f As Flow)
-            Dim w = If(tf.Width.IsEmpty, f.Width, tf.Width.Point)
-            Dim inner = LayBox(tf.Elements, w, "Normal", Nothing, f.Page)
-            Dim h = If(tf.Height.IsEmpty, inner.MaxY, tf.Height.Point)
-            If Not f.Fits(h) Then f.BreakPage()
-            Dim x = f.Left + If(tf.Left.ShapePosition = ShapePosition.Right, f.Width - w, If(tf.Left.ShapePosition = ShapePosition.Center, (f.Width - w) / 2, 0))
-            Dim y = f.Y + tf.Top.Point
-            If tf.FillFormat.Visible AndAlso Not tf.FillFormat.Color.IsEmpty Then f.Ops.Add(New Op With {.Kind = OpKind.Rect, .X = x, .Y = y, .X2 = w, .Y2 = h, .Color = tf.FillFormat.Color})
-            For Each o In inner.Ops
-                f.Ops.Add(o.Moved(x, y))
-            Next
-            If tf.LineFormat.Visible AndAlso (Not tf.LineFormat.Width.IsEmpty OrElse Not tf.LineFormat.Color.IsEmpty) Then
-                DrawBox(f.Ops, x, y, x + w, y + h, If(tf.LineFormat.Width.IsEmpty, 0.5, tf.LineFormat.Width.Point), If(tf.LineFormat.Color.IsEmpty, Colors.Black, tf.LineFormat.Color))
-            End If
-            If tf.WrapFormat.Style = WrapStyle.Through Then f.MaxY = Math.Max(f.MaxY, y + h) Else f.Advance(h + tf.Top.Point)
         End Sub
 
         Private Shared Sub DrawBox(ops As List(Of Op), x1 As Double, y1 As Double, x2 As Double, y2 As Double, w As Double, c As Color)

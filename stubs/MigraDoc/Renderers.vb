@@ -242,11 +242,6 @@ Namespace MigraDoc.DocumentObjectModel.IO
                 ElseIf TypeOf o Is Shapes.Image Then
                     Dim n = DirectCast(o, Shapes.Image).Name
                     sb.AppendLine(ind & "\image(""" & Esc(If(n.StartsWith("base64:"), "base64:…", n)) & """)")
-                ElseIf TypeOf o Is Shapes.TextFrame Then
-                    sb.AppendLine(ind & "\textframe")
-                    sb.AppendLine(ind & "{")
-                    WriteElements(sb, DirectCast(o, Shapes.TextFrame).Elements, ind & "  ")
-                    sb.AppendLine(ind & "}")
                 ElseIf TypeOf o Is Tables.Table Then
                     Dim t = DirectCast(o, Tables.Table)
                     sb.AppendLine(ind & "\table")

@@ -99,8 +99,6 @@ Namespace MigraDoc.RtfRendering
                     sb.Append("\pard\plain\page\par").AppendLine()
                 ElseIf TypeOf o Is Shapes.Image Then
                     sb.Append("\pard\plain" & If(inCell, "\intbl ", " ")) : Picture(sb, DirectCast(o, Shapes.Image)) : sb.Append("\par").AppendLine()
-                ElseIf TypeOf o Is Shapes.TextFrame Then
-                    Elements(sb, DirectCast(o, Shapes.TextFrame).Elements, style, formats, inCell)
                 ElseIf TypeOf o Is Table AndAlso Not inCell Then
                     Table(sb, DirectCast(o, Table))
                 End If

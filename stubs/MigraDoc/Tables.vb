@@ -256,65 +256,20 @@ Namespace MigraDoc.DocumentObjectModel.Shapes
         None
         Through
     End Enum
-    Public Enum ShapePosition
-        Undefined
-        Left
-        Right
-        Center
-    End Enum
-    Public Enum RelativeHorizontal
-        Character
-        Column
-        Margin
-        Page
-    End Enum
-    Public Enum RelativeVertical
-        Line
-        Margin
-        Page
-        Paragraph
-    End Enum
 
     Public Class WrapFormat
         Public Property Style As WrapStyle
     End Class
 
-    Public Class LineFormat
-        Public Property Visible As Boolean = True
-        Public Property Width As Unit
-        Public Property Color As Color
-    End Class
-
-    ''' <summary>A horizontal position given as a ShapePosition.</summary>
-    Public Structure LeftPosition
-        Friend ShapePosition As ShapePosition
-        Public Shared Widening Operator CType(p As ShapePosition) As LeftPosition
-            Return New LeftPosition With {.ShapePosition = p}
-        End Operator
-    End Structure
-
-    Public Class FillFormat
-        Public Property Visible As Boolean = True
-        Public Property Color As Color
-    End Class
-
     Public MustInherit Class Shape
-        Inherits ElementContainer
+        Inherits DocumentObject
         Public Property Width As Unit
         Public Property Height As Unit
-        Public Property Left As LeftPosition
-        Public Property Top As Unit
-        Public Property RelativeHorizontal As RelativeHorizontal
-        Public Property RelativeVertical As RelativeVertical
         Public Property WrapFormat As New WrapFormat
-        Public Property LineFormat As New LineFormat
-        Public Property FillFormat As New FillFormat
         Public Property LockAspectRatio As Boolean
         Friend Overrides Function CloneObject() As DocumentObject
             Dim c = DirectCast(MyBase.CloneObject(), Shape)
             c.WrapFormat = New WrapFormat With {.Style = WrapFormat.Style}
-            c.LineFormat = New LineFormat With {.Visible = LineFormat.Visible, .Width = LineFormat.Width, .Color = LineFormat.Color}
-            c.FillFormat = New FillFormat With {.Visible = FillFormat.Visible, .Color = FillFormat.Color}
             Return c
         End Function
     End Class
@@ -326,10 +281,6 @@ Namespace MigraDoc.DocumentObjectModel.Shapes
         Public Sub New(name As String)
             Me.Name = name
         End Sub
-    End Class
-
-    Public Class TextFrame
-        Inherits Shape
     End Class
 
 End Namespace
