@@ -940,7 +940,7 @@ Public Class ClsFinestra
                     FSavePrg2Arch.ShowDialog()
                     bSalva = FSavePrg2Arch.DR
                     If bSalva < 0 Then DR.Close() : Exit Sub
-                ElseIf bSalva = 0 Then
+                ElseIf bSalva = ZenvozoIO.Salva.Nessuna Then
                     If MessageBox.Show(String.Format("Elemento '{0}' già presente, sovrascrivere?", Descr), _
                                         "Salva", MessageBoxButtons.YesNo, _
                                         MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then

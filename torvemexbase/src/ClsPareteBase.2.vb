@@ -420,7 +420,7 @@ Public Class ClsPareteBase
                         DR.Close()
                         Exit Sub
                     End If
-                ElseIf bSalva = 0 Then
+                ElseIf bSalva = ZenvozoIO.Salva.Nessuna Then
                     If MessageBox.Show(String.Format("Elemento '{0}' già presente, sovrascrivere?", Descr), "Salva", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         DR.Close()
                         Exit Sub

@@ -583,7 +583,7 @@ Public Class ClsTrasp
                         dr.Close()
                         Exit Sub
                     End If
-                ElseIf bSalva = 0 Then
+                ElseIf bSalva = ZenvozoIO.Salva.Nessuna Then
                     If MessageBox.Show(String.Format("Elemento '{0}' già presente, sovrascrivere?", Descr), "Salva", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         dr.Close()
                         Exit Sub
