@@ -30,7 +30,7 @@ Public Module ZenvozoIO
     Public Enum TipoConn
         OleDb = 1
         Sqlite = 2
-        Access = OleDb ' the name Leto's modIO.2 uses
+        Access = OleDb ' the name Leto's FrmArch (left out of the build) uses
     End Enum
     ''' <summary>
     ''' Application folder; its DATI subfolder holds the reference database and the templates copied
