@@ -1025,11 +1025,11 @@ Public Class ClsCarico
             mqVopenFac12th = 0
         Else
             'portata d'aria in ingresso per effetto camino a pian terreno
-            mqVopenFac1th = mu * mAopenFac1 * Math.Sqrt(9.81 * mh1 * (zona.TintC - Prog.edif.Tprog) / (Prog.edif.Tprog + 273)) * 3600 / 3
+            mqVopenFac1th = mu * mAopenFac1 * Math.Sqrt(g * mh1 * (zona.TintC - Prog.edif.Tprog) / (Prog.edif.Tprog + 273)) * 3600 / 3
             'portata d'aria in uscita per effetto camino ai piani alti
-            mqVopenFac2th = mu * mAopenFac2 * Math.Sqrt(9.81 * mh2 * (zona.TintC - Prog.edif.Tprog) / (Prog.edif.Tprog + 273)) * 3600 / 3
+            mqVopenFac2th = mu * mAopenFac2 * Math.Sqrt(g * mh2 * (zona.TintC - Prog.edif.Tprog) / (Prog.edif.Tprog + 273)) * 3600 / 3
             'portata d'aria equivalente per effetto vento
-            mqVopenFac12th = mu * mAeff * Math.Sqrt(2 * 9.81 * mh12 * (zona.TintC - Prog.edif.Tprog) / (Prog.edif.Tprog + 273)) * 3600
+            mqVopenFac12th = mu * mAeff * Math.Sqrt(2 * g * mh12 * (zona.TintC - Prog.edif.Tprog) / (Prog.edif.Tprog + 273)) * 3600
         End If
         ' CalcVfac must run before the wind terms, which read mVfac.
         CalcVfac()
