@@ -333,7 +333,7 @@ Public Class ClsCircuito
                 ' equals the flow temperature, which also avoids dividing by zero. Example:
                 ' ThetaWf 70, PhiAvg 2.32, Vavg 100 gives 1000*2.32/116 = 20, so ThetaWr 50 and
                 ' ThetaAvg 60.
-                mThetaWr(i) = mThetaWf(i) - 1000 * mPhiAvg(i) / (mVavg(i) * 1.16)
+                mThetaWr(i) = mThetaWf(i) - 1000 * mPhiAvg(i) / (mVavg(i) * calSpecAcqua)
             End If
             mThetaAvg(i) = (mThetaWf(i) + mThetaWr(i)) / 2
         Next
@@ -385,7 +385,7 @@ Public Class ClsCircuito
                             ' out of 24. Example: L 10, D 0.02 gives 0.25*0.0004*π*10*1000 ≈ 3.14,
                             ' then ×1.16×3/24 ≈ 0.456 per degree, so about 18.2 at a 40 degree
                             ' difference.
-                            T.PhiL(i) = T.L * 0.25 * T.D * T.D * Math.PI * 1000 * 1.16 * ore / 24 * (mThetaAvg(i) - T.ThetaA(i))
+                            T.PhiL(i) = T.L * 0.25 * T.D * T.D * Math.PI * 1000 * calSpecAcqua * ore / 24 * (mThetaAvg(i) - T.ThetaA(i))
                         Else
                             T.PhiL(i) = (T.fStaff * T.L * T.Psi + T.Leq * T.PsiNiso) * (mThetaAvg(i) - T.ThetaA(i))
                         End If

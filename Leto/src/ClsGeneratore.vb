@@ -412,7 +412,7 @@ Public Class ClsGeneratore
                     ' Wh/(l·K) is the heat capacity of water, so with Vavg in l/h the result is a
                     ' lift in K. Example: Qout 1000 kWh, Vavg 1000, 30 days gives 1e6 /
                     ' (1000·1.16·720) ≈ 1.2 K above return.
-                    mThetaWf(Index) = mThetaWr(Index) + 1000 * mQout(Index) / (mVavg(Index) * 1.16 * 24 * mGiorniAtt(Index))
+                    mThetaWf(Index) = mThetaWr(Index) + 1000 * mQout(Index) / (mVavg(Index) * calSpecAcqua * 24 * mGiorniAtt(Index))
                 Else
                     mThetaWf(Index) = mThetaWr(Index)
                 End If
@@ -420,7 +420,7 @@ Public Class ClsGeneratore
                 ' With a rated power set, the lift uses PhiPn scaled by the month's load factor
                 ' instead of energy. Example: PhiPn 24 kW, FC 0.5, Vavg 1000 gives 12000 / 1160 ≈
                 ' 10.3 K.
-                mThetaWf(Index) = mThetaWr(Index) + 1000 * mPhiPn * mFC(Index) / (mVavg(Index) * 1.16)
+                mThetaWf(Index) = mThetaWr(Index) + 1000 * mPhiPn * mFC(Index) / (mVavg(Index) * calSpecAcqua)
             End If
         End If
         mThetaWavg(Index) = (mThetaWf(Index) + mThetaWr(Index)) / 2

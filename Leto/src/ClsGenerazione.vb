@@ -324,11 +324,11 @@ Public Class ClsGenerazione
                 ' The return is lowered and then the flow is raised until their spread is at least
                 ' the mean load over flow times 1.16, the volumetric heat capacity of water in
                 ' kWh/(m³·K).
-                If mThetaWr(i) < mThetaWf(i) - qa / (mVdes * 1.16) Then
-                    mThetaWr(i) = mThetaWf(i) - qa / (mVdes * 1.16)
+                If mThetaWr(i) < mThetaWf(i) - qa / (mVdes * calSpecAcqua) Then
+                    mThetaWr(i) = mThetaWf(i) - qa / (mVdes * calSpecAcqua)
                 End If
-                If mThetaWf(i) < mThetaWr(i) + qa / (mVdes * 1.16) Then
-                    mThetaWf(i) = mThetaWr(i) + qa / (mVdes * 1.16)
+                If mThetaWf(i) < mThetaWr(i) + qa / (mVdes * calSpecAcqua) Then
+                    mThetaWf(i) = mThetaWr(i) + qa / (mVdes * calSpecAcqua)
                 End If
 
                 ' Bypass on the primary side: flow and return are both raised by the same
