@@ -1366,7 +1366,7 @@ Public Class ClsImpianto
             ' days, Qv = 23.12 × 100 × 1.204 × 24 × 31 / 3600 ≈ 575.3. Any H below about 43 gives
             ' a negative value, which is clamped to 0.
             mQvmh(n) = 1.361 * prog.Clima.H(n) - 58.54
-            mQv(n) = mQvmh(n) * mqve * 1.204 * 24 * mGiorniAtt(n) / 3600
+            mQv(n) = mQvmh(n) * mqve * rhoAria * 24 * mGiorniAtt(n) / 3600
             If mQv(n) < 0 Then
 
                 mQv(n) = 0
