@@ -988,7 +988,7 @@ Public Class ClsVent
             mQCwvVe(M) = 3062.976 * mQve(M) * (hwiest - hve) * 0.024 * GiorniMese(M)
 
             ' For example, Gwv=250 over 30 days gives 2544*250*0.024*30/3600≈127.2.
-            mQwvInt(M) = 2544 * mGwv * 0.024 * GiorniMese(M) / 3600
+            mQwvInt(M) = hwv * mGwv * 0.024 * GiorniMese(M) / 3600
             mQHhum(M) = mQHwvVe(M) - mQwvInt(M)
             If mQHhum(M) < 0 Then mQHhum(M) = 0
             mQChum(M) = mQwvInt(M) - mQCwvVe(M)

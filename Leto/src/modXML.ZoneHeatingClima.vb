@@ -587,7 +587,7 @@ Partial Module modXML
 
         Tag(f, "caricoSensibile", zo.PhiInt, "0.0000000000000000")
         ' Latent load is derived from vapour production; Gwv 1.8 gives 1.8 * 2544 / 3600 = 1.272.
-        Tag(f, "caricoLatente", zo.vent.Gwv * 2544 / 3600, "0.0000000000000000")
+        Tag(f, "caricoLatente", zo.vent.Gwv * hwv / 3600, "0.0000000000000000")
         Tag(f, "produzioneVapore", zo.vent.Gwv, "0.0000000000000000")
 
         f.WriteLine("</apportiInterni>")
