@@ -134,7 +134,7 @@ Public Class ClsUta
             mQndTot -= mQnd(j)
             ' Example: QveImm=100, Fve=1, ThetaImm-ThetaOutRe=10, 30 days gives
             ' 1200*100*10*0.024*30/3600 = 240.
-            mQnd(j) = 1200 * mQveImm * mFve * (mThetaImm(j) - mThetaOutRe(j)) * 0.024 * mGiorniAtt(j) / 3600 'WhConv
+            mQnd(j) = capAriaJ * mQveImm * mFve * (mThetaImm(j) - mThetaOutRe(j)) * 0.024 * mGiorniAtt(j) / 3600 'WhConv
             mQndTot += mQnd(j)
         Next
         CalcQp()

@@ -2612,9 +2612,9 @@ Public Class ClsZona
     Public Function CalcQve(ByVal indMese As Integer, ByVal Ti As Double, ByVal Te As Double,
         ByVal nGiorni As Integer, ByVal bRif As Byte) As Double
         If bRif = 1 Then
-            Return 1200 * vent.QveRif * (Ti - Te) * 0.024 * nGiorni
+            Return capAriaJ * vent.QveRif * (Ti - Te) * 0.024 * nGiorni
         Else
-            Return 1200 * vent.Qve(indMese) * (Ti - Te) * 0.024 * nGiorni
+            Return capAriaJ * vent.Qve(indMese) * (Ti - Te) * 0.024 * nGiorni
         End If
     End Function
     ''' <summary>
@@ -2902,7 +2902,7 @@ Public Class ClsZona
     ''' </summary>
     Public Sub CalcHV()
         '=1200*Qve_rif
-        mHV = 1200 * vent.QveRif
+        mHV = capAriaJ * vent.QveRif
         CalcAlpha()
         vent.CalcQhum()
     End Sub
