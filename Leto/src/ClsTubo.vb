@@ -684,14 +684,14 @@ Public Class ClsTubo
         Dim E As Double
         ' E is the share of the inlet-to-ambient difference left at the outlet; Qve = 0 means no
         ' loss. Example: Psi 1, L 10, Qve 100 give E = exp(−10/34) ≈ 0.745.
-        If mQve = 0 Then E = 1 Else E = Exp(-mPsi * mL / (0.34 * mQve))
+        If mQve = 0 Then E = 1 Else E = Exp(-mPsi * mL / (capAriaWh * mQve))
         ' Inverse of CalcThetaOut. ThetaOut 32.35, ThetaA 10 and E 0.745 give back 40.
         mThetaIn(Index) = (mThetaOut(Index) - mThetaA(Index) * (1 - E)) / E
     End Sub
 
     Public Sub CalcThetaOut(Index As Integer)
         Dim E As Double
-        If mQve = 0 Then E = 1 Else E = Exp(-mPsi * mL / (0.34 * mQve))
+        If mQve = 0 Then E = 1 Else E = Exp(-mPsi * mL / (capAriaWh * mQve))
         ' Example: ThetaIn 40, ThetaA 10, E 0.745 give 29.8 + 2.55 ≈ 32.35.
         mThetaOut(Index) = mThetaIn(Index) * E + mThetaA(Index) * (1 - E)
     End Sub

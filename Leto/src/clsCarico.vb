@@ -964,7 +964,7 @@ Public Class ClsCarico
         ' Simplified mode uses only QvMin and returns before the mechanical and transfer terms
         ' are added.
         If mBventSempl = 1 Then
-            mPhiV = 0.34 * QvMin * (zona.TintC - Prog.edif.Tprog)
+            mPhiV = capAriaWh * QvMin * (zona.TintC - Prog.edif.Tprog)
             mPhiVz = CzCorr * mPhiV
             Exit Sub
         Else
@@ -974,10 +974,10 @@ Public Class ClsCarico
             ' Ventilation takes the larger of envelope-plus-opening infiltration and the
             ' minimum flow not already covered by mechanical air. Example: 40 + 20 against 100
             ' − 50 gives 60 m3/h, and at ΔT 25 that is 0.34 × 60 × 25 = 510.
-            mPhiV = 0.34 * Math.Max(mqVenv + mqVopen, QvMin - mqVtechn) * (zona.TintC - Prog.edif.Tprog)
+            mPhiV = capAriaWh * Math.Max(mqVenv + mqVopen, QvMin - mqVtechn) * (zona.TintC - Prog.edif.Tprog)
             ' PhiVz uses the zone's leak share instead of mqVenv and applies CzCorr to QvMin.
             ' The supply and transfer terms below are added to mPhiV only.
-            mPhiVz = 0.34 * Math.Max(mqVleakATD + mqVopen, CzCorr * QvMin - mqVtechn) * (zona.TintC - Prog.edif.Tprog)
+            mPhiVz = capAriaWh * Math.Max(mqVleakATD + mqVopen, CzCorr * QvMin - mqVtechn) * (zona.TintC - Prog.edif.Tprog)
         End If
 
         If zona.vent.TipoVent > 0 Then
@@ -993,7 +993,7 @@ Public Class ClsCarico
             ' 1224.
             Dim ThuRec As Double = Prog.edif.Tprog * (1 - nuH) + zona.TintC * nuH
 
-            mPhiV += 0.34 * QvSup * (zona.TintC - ThuRec)
+            mPhiV += capAriaWh * QvSup * (zona.TintC - ThuRec)
 
         End If
 
@@ -1001,7 +1001,7 @@ Public Class ClsCarico
 
             ' Each row is {flow, source temperature}; air arriving warmer than TintC gives a
             ' negative term.
-            mPhiV += 0.34 * riga(0) * (zona.TintC - riga(1))
+            mPhiV += capAriaWh * riga(0) * (zona.TintC - riga(1))
 
         Next
 
