@@ -696,7 +696,7 @@ Partial Module ModRel
             ' This is the mean power over the 8760 hours of a year, with FsolTot taken as a
             ' fraction. Example: Area 5 and Qtot 1752 give 5 × 1752 / 8760 = 1.00 kW, and FsolTot
             ' 0.6 prints "60.0%".
-            row(1).AddParagraph("Potenza installata (media annua):" & ((solTerm(xx).Area * solTerm(xx).pannello.Qtot) / 8760).ToString("0.00") & "kW e percentuale di copertura del fabbisogno annuo: " & (100 * solTerm(xx).FsolTot).ToString("0.0") & "%")
+            row(1).AddParagraph("Potenza installata (media annua):" & ((solTerm(xx).Area * solTerm(xx).pannello.Qtot) / Nt).ToString("0.00") & "kW e percentuale di copertura del fabbisogno annuo: " & (100 * solTerm(xx).FsolTot).ToString("0.0") & "%")
             sec.AddParagraph()
         Next
 
