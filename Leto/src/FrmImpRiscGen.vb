@@ -10,7 +10,7 @@ Public Class FrmImpRiscGen
 
     Private risc As ClsImpianto
     Private indGen As Integer ' indice del generatore che viene modificato
-    ' The last entries of CboGen add a new generator of these categories (enum_CatGen codes).
+    ' The last entries of CboGen add a new generator of these categories (ClsGeneratore.EnumCatGen codes).
     Private ReadOnly nuovi As String() = {"Nuova caldaia", "Nuova pompa di calore", "Nuovo generatore a biomassa", "Nuovo cogeneratore",
                                           "Nuovo teleriscaldamento", "Nuovo solare termico", "Nuovo generatore a emissione diretta"}
     Private ReadOnly catNuovi As Integer() = {1, 2, 3, 4, 5, 6, 7}
