@@ -129,13 +129,26 @@ Friend NotInheritable Class Dialoghi
     Friend File As String
     Private ReadOnly timer As New Windows.Forms.Timer With {.Interval = 50}
     Private ReadOnly contesto As SynchronizationContext = SynchronizationContext.Current
+    Private ReadOnly principale As Windows.Forms.Form
 
     Friend Sub New(Optional file As String = Nothing)
         Me.File = file
         SynchronizationContext.SetSynchronizationContext(New Windows.Forms.WindowsFormsSynchronizationContext)
-        Dim h = Global.Leto.My.MyProject.Forms.FrmMainLeto.Handle
+        principale = Global.Leto.My.MyProject.Forms.FrmMainLeto
+        Dim h = principale.Handle
         AddHandler timer.Tick, AddressOf Rispondi
         timer.Start()
+        AddHandler Windows.Forms.Application.Idle, AddressOf Sblocca
+    End Sub
+
+    ' A dialog that makes itself a child of the main window in Activated (FrmAssocZone in a plant's mode) leaves
+    ' Application.OpenForms under Mono, so Rispondi misses it: it is ended when the loop is idle, with Hide as its
+    ' own buttons end it.
+    Private Sub Sblocca(sender As Object, e As EventArgs)
+        If principale.IsDisposed Then Exit Sub
+        For Each f In principale.MdiChildren.Where(Function(x) x.Modal AndAlso x.Visible)
+            f.Hide()
+        Next
     End Sub
 
     Private Shared Function Controlli(c As Windows.Forms.Control) As IEnumerable(Of Windows.Forms.Control)
@@ -169,6 +182,7 @@ Friend NotInheritable Class Dialoghi
 
     Public Sub Dispose() Implements IDisposable.Dispose
         timer.Dispose()
+        RemoveHandler Windows.Forms.Application.Idle, AddressOf Sblocca
         SynchronizationContext.SetSynchronizationContext(contesto)
     End Sub
 End Class
