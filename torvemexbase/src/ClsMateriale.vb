@@ -420,7 +420,7 @@ Public Class ClsMateriale
             Me.mC = Value
             ' Values below 10 are scaled by 4184. Salva stores C / 4184, so a reload scales it
             ' back. Example: 0.24 becomes 1004.16.
-            If Me.mC < 10 Then Me.mC *= 4184
+            If Me.mC < 10 Then Me.mC *= CalToJ
             Me.mChi = Me.mRho * Me.mC * Me.mSpess / 1000.0
             Call CalcMatr()
             Call CalcNd()
@@ -577,7 +577,7 @@ Public Class ClsMateriale
         Me.mRho = DR("rho")
         Me.mC = DR("C")
         ' Same scaling as the C setter. The stored column holds C / 4184.
-        If Me.mC < 10 Then Me.mC *= 4184
+        If Me.mC < 10 Then Me.mC *= CalToJ
         Me.mMu = DR("mu")
         ' Air layers never read the lambda column. Their conductivity is derived by ModSpess
         ' through ResInterc.
@@ -647,7 +647,7 @@ Public Class ClsMateriale
         Try
             STM = String.Format("INSERT INTO {0} (ID,IDpar,nr,cat,descr,spess,rho,lambda,mu,C) VALUES ({1},{2},{3},'{4}','{5}',{6},{7},{8},{9},{10})", tabella, ID, IDpar, nr, ZenvozoUtil.Apo2(cat),
                                 ZenvozoUtil.Apo2(Descr), ZenvozoUtil.VirgPunto(Me.Spess.ToString), ZenvozoUtil.VirgPunto(Me.Rho.ToString),
-                                     ZenvozoUtil.VirgPunto(Me.Lambda.ToString), ZenvozoUtil.VirgPunto(Me.Mu.ToString), ZenvozoUtil.VirgPunto((Me.C / 4184.0).ToString))
+                                     ZenvozoUtil.VirgPunto(Me.Lambda.ToString), ZenvozoUtil.VirgPunto(Me.Mu.ToString), ZenvozoUtil.VirgPunto((Me.C / CalToJ).ToString))
             OCMD.CommandText = STM : OCMD.ExecuteNonQuery()
         Catch ex As Exception
             ' These branches match exception text, so they depend on the language of the
@@ -672,7 +672,7 @@ Public Class ClsMateriale
             Try
                 OCMD.CommandText = String.Format("INSERT INTO {0} (ID,IDpar,nr,cat,descr,spess,rho,lambda,mu,C) VALUES ({1},{2},{3},'{4}','{5}',{6},{7},{8},{9},{10})", tabella, ID, IDpar, nr, ZenvozoUtil.Apo2(cat),
                                 ZenvozoUtil.Apo2(Descr), ZenvozoUtil.VirgPunto(Me.Spess.ToString), ZenvozoUtil.VirgPunto(Me.Rho.ToString),
-                                     ZenvozoUtil.VirgPunto(Me.Lambda.ToString), ZenvozoUtil.VirgPunto(Me.Mu.ToString), ZenvozoUtil.VirgPunto((Me.C / 4184.0).ToString))
+                                     ZenvozoUtil.VirgPunto(Me.Lambda.ToString), ZenvozoUtil.VirgPunto(Me.Mu.ToString), ZenvozoUtil.VirgPunto((Me.C / CalToJ).ToString))
                 OCMD.ExecuteNonQuery()
             Catch ex1 As Exception
                 MessageBox.Show(ex1.Message)
@@ -833,7 +833,7 @@ Public Class ClsMateriale
             .AddWithValue("@lambda", Lambda)
             .AddWithValue("@mu", Mu)
             ' Stored divided by 4184, matching the scaling applied on load.
-            .AddWithValue("@C", C / 4184.0)
+            .AddWithValue("@C", C / CalToJ)
         End With
         Try
 

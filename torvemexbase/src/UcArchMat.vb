@@ -47,7 +47,7 @@ Public Class UcArchMat
                     ' 4184 J per kcal converts the stored J/kgK value to kcal/kgK, e.g. 1004 /
                     ' 4184 = 0.240. Writing txtC/txtCJ here does not fire their Validated
                     ' handlers, so materiale.C keeps the loaded value.
-                    txtC.Text = (.C / 4184.0).ToString("0.000")
+                    txtC.Text = (.C / CalToJ).ToString("0.000")
                     txtCJ.Text = .C.ToString("0")
                     materiale = caricato
                     RaiseEvent Visualizza()
@@ -99,16 +99,16 @@ Public Class UcArchMat
         If txtC.Text = "" Then
             materiale.C = ZenvozoUtil.Val(txtCJ.Text)
         Else
-            materiale.C = ZenvozoUtil.Val(txtC.Text) * 4184.0
+            materiale.C = ZenvozoUtil.Val(txtC.Text) * CalToJ
             txtCJ.Text = materiale.C.ToString("0")
         End If
     End Sub
     Private Sub TxtCJ_Validated(sender As Object, e As EventArgs) Handles txtCJ.Validated
         If txtCJ.Text = "" Then
-            materiale.C = ZenvozoUtil.Val(txtC.Text) * 4184.0
+            materiale.C = ZenvozoUtil.Val(txtC.Text) * CalToJ
         Else
             materiale.C = ZenvozoUtil.Val(txtCJ.Text)
-            txtC.Text = (materiale.C / 4184.0).ToString("0.000")
+            txtC.Text = (materiale.C / CalToJ).ToString("0.000")
         End If
     End Sub
     Private Sub BtnSalva_Click(sender As Object, e As EventArgs) Handles btnSalva.Click
