@@ -440,11 +440,11 @@ Public Class FrmMainLeto
             Case "ndIllum" : FrmIllum.indZona = z : Return FrmIllum
             Case "ndGraf" : FrmGraf.IDzona = z : Return FrmGraf
             Case "ndImp", "ndRisImp" : Return FrmRisImp
-            Case "ndRiscaldamento" : FrmImpianto.bServizio = 0 : Return FrmImpianto
-            Case "ndAcquaCalda" : FrmImpianto.bServizio = 1 : Return FrmImpianto
-            Case "ndRaffrescamento" : FrmImpianto.bServizio = 3 : Return FrmImpianto
+            Case "ndRiscaldamento" : FrmImpianto.bServizio = ClsGeneratore.enumServ.risc : Return FrmImpianto
+            Case "ndAcquaCalda" : FrmImpianto.bServizio = ClsGeneratore.enumServ.acs : Return FrmImpianto
+            Case "ndRaffrescamento" : FrmImpianto.bServizio = ClsGeneratore.enumServ.raffr : Return FrmImpianto
             Case "ndGenProg"
-                FrmImpGenerazione.bServizio = If(nd.Parent.Name = "ndAcquaCalda", 1, If(nd.Parent.Name = "ndRaffrescamento", 3, 0))
+                FrmImpGenerazione.bServizio = If(nd.Parent.Name = "ndAcquaCalda", ClsGeneratore.enumServ.acs, If(nd.Parent.Name = "ndRaffrescamento", ClsGeneratore.enumServ.raffr, ClsGeneratore.enumServ.risc))
                 Return FrmImpGenerazione
             Case "ndImpRisc" : FrmAssocZone.tipoAss = 6 : FrmAssocZone.IDimp = k : Return FrmAssocZone
             Case "ndImpAcs" : FrmAssocZone.tipoAss = 0 : FrmAssocZone.IDimp = k : Return FrmAssocZone
@@ -495,13 +495,13 @@ Public Class FrmMainLeto
     ''' </summary>
     Friend Function FormGen(cat As Integer, bServizio As Byte, indImp As Integer, indGen As Integer) As Form
         Select Case cat
-            Case 1, 3 : FrmCald.bServizio = bServizio : FrmCald.indImp = indImp : FrmCald.indGen = indGen : Return FrmCald
-            Case 2 : FrmPompaH.bServizio = bServizio : FrmPompaH.indImp = indImp : FrmPompaH.indGen = indGen : Return FrmPompaH
-            Case 4 : FrmCogen.bServizio = bServizio : FrmCogen.indImp = indImp : FrmCogen.indGen = indGen : Return FrmCogen
-            Case 5 : FrmTeleRisc.bServizio = bServizio : FrmTeleRisc.indImp = indImp : FrmTeleRisc.indGen = indGen : Return FrmTeleRisc
-            Case 6 : FrmSolTerm.bServizio = bServizio : FrmSolTerm.indImp = indImp : FrmSolTerm.indGen = indGen : Return FrmSolTerm
-            Case 7 : FrmEmissDir.indImp = indImp : FrmEmissDir.indGen = indGen : Return FrmEmissDir
-            Case -1 : FrmScaldaAcqua.indImp = indImp : FrmScaldaAcqua.indGen = indGen : Return FrmScaldaAcqua
+            Case ClsGeneratore.EnumCatGen.caldaia, ClsGeneratore.EnumCatGen.biomasse : FrmCald.bServizio = bServizio : FrmCald.indImp = indImp : FrmCald.indGen = indGen : Return FrmCald
+            Case ClsGeneratore.EnumCatGen.PompaCalore : FrmPompaH.bServizio = bServizio : FrmPompaH.indImp = indImp : FrmPompaH.indGen = indGen : Return FrmPompaH
+            Case ClsGeneratore.EnumCatGen.cogeneratore : FrmCogen.bServizio = bServizio : FrmCogen.indImp = indImp : FrmCogen.indGen = indGen : Return FrmCogen
+            Case ClsGeneratore.EnumCatGen.Telerisc : FrmTeleRisc.bServizio = bServizio : FrmTeleRisc.indImp = indImp : FrmTeleRisc.indGen = indGen : Return FrmTeleRisc
+            Case ClsGeneratore.EnumCatGen.SolTerm : FrmSolTerm.bServizio = bServizio : FrmSolTerm.indImp = indImp : FrmSolTerm.indGen = indGen : Return FrmSolTerm
+            Case ClsGeneratore.EnumCatGen.EmissDir : FrmEmissDir.indImp = indImp : FrmEmissDir.indGen = indGen : Return FrmEmissDir
+            Case ClsGeneratore.EnumCatGen.ScaldaAcqua : FrmScaldaAcqua.indImp = indImp : FrmScaldaAcqua.indGen = indGen : Return FrmScaldaAcqua
         End Select
         ' A hot-water generator shared with a heating plant is edited in the plant's list.
         FrmImpAcsGen.indImp = indImp
