@@ -259,11 +259,11 @@ Public Class ClsClimaOra
         Get
             ' Returns a fresh copy of one orientation; changes reach the instance only through the
             ' setter.
-            Dim oo(Nt) As Double
+            Dim radOrient(Nt) As Double
             For i As Integer = 0 To Nt
-                oo(i) = mRadVora(i, indOrient)
+                radOrient(i) = mRadVora(i, indOrient)
             Next
-            Return oo
+            Return radOrient
         End Get
         Set(ByVal value As Double())
             For i As Integer = 0 To Nt
@@ -552,13 +552,13 @@ Public Class ClsClimaOra
     Private Function CalcRadDiff(ByVal be As Double) As Double()
         Dim r(Nt) As Double
         If mBnormaRad = 0 Then
-            Dim g As Double
-            Dim io As Double
-            g = (1 + Math.Cos(be)) / 2
-            io = (1 - Math.Cos(be)) / 2
+            Dim fCielo As Double
+            Dim fSuolo As Double
+            fCielo = (1 + Math.Cos(be)) / 2
+            fSuolo = (1 - Math.Cos(be)) / 2
             For i As Integer = 0 To 8759
                 If mAlphaS(i) > 0 Then
-                    r(i) = g * mRadDiffHora(i) + io * mAlbedo * (mRadDirHora(i) + mRadDiffHora(i))
+                    r(i) = fCielo * mRadDiffHora(i) + fSuolo * mAlbedo * (mRadDirHora(i) + mRadDiffHora(i))
                 End If
             Next
         Else
@@ -1131,13 +1131,13 @@ Public Class ClsClimaOra
             mDeclMedia(i) /= ZenvozoUtil.GiorniMese(i)
             ' 100 exceeds any gap between declinations in radians; the strict < keeps the earliest
             ' day on ties.
-            Dim ss As Double = 100
+            Dim scartoMin As Double = 100
             ' Rewinds n to the first day of the month for the second pass.
             n -= ZenvozoUtil.GiorniMese(i)
             For ii As Integer = 1 To ZenvozoUtil.GiorniMese(i)
                 n += 1
-                If Math.Abs(mDeclinazione(n) - mDeclMedia(i)) < ss Then
-                    ss = Math.Abs(mDeclinazione(n) - mDeclMedia(i))
+                If Math.Abs(mDeclinazione(n) - mDeclMedia(i)) < scartoMin Then
+                    scartoMin = Math.Abs(mDeclinazione(n) - mDeclMedia(i))
                     mGiornoDeclMedia(i) = ii
                 End If
             Next

@@ -364,8 +364,8 @@ Public Class ClsFinestra
             ' cannot be told apart from no override. IndQ 1 gives 1, IndQ 4 gives 2.5, IndQ 13
             ' gives 10; IndQ 0 or above 13 gives 1.
             If mQ <> 1 Then Return mQ
-            Dim qq() As Double = {1, 2, 2, 2.5, 3.5, 3.5, 4, 4.5, 6, 10, 10, 10, 10}
-            If IndQ >= 1 AndAlso IndQ <= qq.Length Then Return qq(IndQ - 1) Else Return 1
+            Dim valoriQ() As Double = {1, 2, 2, 2.5, 3.5, 3.5, 4, 4.5, 6, 10, 10, 10, 10}
+            If IndQ >= 1 AndAlso IndQ <= valoriQ.Length Then Return valoriQ(IndQ - 1) Else Return 1
         End Get
         Set(ByVal value As Double)
             mQ = value

@@ -120,23 +120,23 @@ Public Class ClsMatSost
     ''' </summary>
     Public Function Clone() As ClsMatSost
         Dim i As Integer, j As Integer
-        Dim aa As New ClsMatSost
+        Dim copia As New ClsMatSost
 
-        aa.TipoUnitDich = TipoUnitDich
-        aa.ValUnitDich = ValUnitDich
+        copia.TipoUnitDich = TipoUnitDich
+        copia.ValUnitDich = ValUnitDich
         For i = 0 To 12
             For j = 0 To 18
-                aa.Valori(i, j) = Valori(i, j)
+                copia.Valori(i, j) = Valori(i, j)
             Next
         Next
         For i = 0 To 12
-            aa.Bindicatori(i) = Bindicatori(i)
+            copia.Bindicatori(i) = Bindicatori(i)
         Next
         For j = 0 To 18
-            aa.Bmoduli(j) = Bmoduli(j)
+            copia.Bmoduli(j) = Bmoduli(j)
         Next
-        aa.Bagg = Bagg
-        Return aa
+        copia.Bagg = Bagg
+        Return copia
     End Function
 
     Sub Apri(ByVal cnn As SQLite.SQLiteConnection, ID As Integer, Optional IDpar As Integer = 0, Optional nr As Integer = 0)
