@@ -35,19 +35,19 @@ Public Class ClsCarDinaMat
 		End With
 	End Function
 	Public Sub Apri(ByRef cnn As SQLite.SQLiteConnection, cat As String, IDpar As Integer, IDmat As Integer)
-		Dim srqlQuery As String
+		Dim sqlQuery As String
 		Dim rsData As SQLite.SQLiteDataReader
 
-		srqlQuery = "SELECT * FROM carDinaMat WHERE cat=@cat AND IDpar = " & IDpar & " AND IDmat = " & IDmat
-		Dim cmd = New SQLite.SQLiteCommand(srqlQuery, cnn)
+		sqlQuery = "SELECT * FROM carDinaMat WHERE cat=@cat AND IDpar = " & IDpar & " AND IDmat = " & IDmat
+		Dim cmd = New SQLite.SQLiteCommand(sqlQuery, cnn)
 		cmd.Parameters.AddWithValue("@cat", cat)
 		Try
 			rsData = cmd.ExecuteReader
 		Catch ex As Exception
 			' The fallback reads materiali by ID and keeps the @cat parameter already bound.
 			If ex.Message Like "*no such table*" Then
-				srqlQuery = "SELECT * FROM materiali WHERE cat=@cat AND ID = " & IDmat
-				cmd.CommandText = srqlQuery
+				sqlQuery = "SELECT * FROM materiali WHERE cat=@cat AND ID = " & IDmat
+				cmd.CommandText = sqlQuery
 				Try
 					rsData = cmd.ExecuteReader
 				Catch exx As Exception
@@ -83,17 +83,17 @@ Public Class ClsCarDinaMat
 
 	End Sub
 	Public Sub Apri(ByRef cnn As OleDb.OleDbConnection, cat As String, IDpar As Integer, IDmat As Integer)
-		Dim srqlQuery As String
+		Dim sqlQuery As String
 		Dim rsData As OleDb.OleDbDataReader
 
-		srqlQuery = "SELECT * FROM carDinaMat WHERE cat=? AND IDpar = " & IDpar & " AND IDmat = " & IDmat
-		Dim cmd = New OleDb.OleDbCommand(srqlQuery, cnn)
+		sqlQuery = "SELECT * FROM carDinaMat WHERE cat=? AND IDpar = " & IDpar & " AND IDmat = " & IDmat
+		Dim cmd = New OleDb.OleDbCommand(sqlQuery, cnn)
 		cmd.Parameters.AddWithValue("@cat", cat)
 		Try
 			rsData = cmd.ExecuteReader
 		Catch ex As Exception
-			srqlQuery = "SELECT * FROM materiali WHERE cat=? AND ID = " & IDmat
-			cmd.CommandText = srqlQuery
+			sqlQuery = "SELECT * FROM materiali WHERE cat=? AND ID = " & IDmat
+			cmd.CommandText = sqlQuery
 			Try
 				rsData = cmd.ExecuteReader
 			Catch exx As Exception
