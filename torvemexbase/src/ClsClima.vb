@@ -1725,7 +1725,7 @@ Public Class ClsClima
         For k = 1 To 12
             Mesi(k).Tsky = 18 - 51.6 * Math.Exp(-Mesi(k).Press / 1000)
             ' Radiative term with 5.67e-8 W/m²K⁴. Te 10 °C and Tsky −10 °C give about 92 W/m².
-            mHr(k) = (5.67 * 10 ^ -8) * ((Mesi(k).Te + 273) ^ 4 - (Mesi(k).Tsky + 273) ^ 4)
+            mHr(k) = sigma * ((Mesi(k).Te + 273) ^ 4 - (Mesi(k).Tsky + 273) ^ 4)
         Next k
     End Sub
     Public ReadOnly Property Hr(indMese As Integer) As Double
