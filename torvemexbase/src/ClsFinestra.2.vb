@@ -167,12 +167,12 @@ Public Class ClsFinestra
     ''' Area of one window multiplied by its count in orientation i. AreaTot adds the 9
     ''' orientations: Area 1.8 with counts 2 and 3 gives 9.0 m².
     ''' </summary>
-    Private Function fr(ByVal i As Integer) As Double
+    Private Function AreaOrient(ByVal i As Integer) As Double
         Return Area * Me(i)
     End Function
     Public ReadOnly Property AreaTot() As Double
         Get
-            Return Enumerable.Range(0, 9).Sum(AddressOf fr)
+            Return Enumerable.Range(0, 9).Sum(AddressOf AreaOrient)
         End Get
     End Property
 
@@ -191,12 +191,12 @@ Public Class ClsFinestra
         End Set
     End Property
 
-    Private Function fs(ByVal i As Integer) As Integer
+    Private Function NrOrient(ByVal i As Integer) As Integer
         Return Me(i)
     End Function
     Public ReadOnly Property NrTot() As Integer
         Get
-            Return Enumerable.Range(0, 9).Sum(AddressOf fs)
+            Return Enumerable.Range(0, 9).Sum(AddressOf NrOrient)
         End Get
     End Property
 
