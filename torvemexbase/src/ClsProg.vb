@@ -218,10 +218,10 @@ Public MustInherit Class ClsProg
 
     Public ReadOnly Property BUbonus() As Boolean
         Get
-            Dim mProg_TipoInterv As Integer = TipoInterv Mod 10
+            Dim ultimaCifra As Integer = TipoInterv Mod 10
             ' Deductions apply only to private use with last digit 2, 3 or 4. The same test
             ' decides whether ScriviDatiEdif prints the deduction row.
-            Return (DestUsoIsPriv = 1 AndAlso mProg_TipoInterv >= 2 AndAlso mProg_TipoInterv <= 4)
+            Return (DestUsoIsPriv = 1 AndAlso ultimaCifra >= 2 AndAlso ultimaCifra <= 4)
         End Get
     End Property
 
