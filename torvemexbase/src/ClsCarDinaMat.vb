@@ -433,21 +433,21 @@ Public Class ClsCarDinaMat
 	End Function
 
 	Public Function Dw(ByVal ur As Double, ByVal rhoMat As Double) As Double
-		Dim mW As Double
-		' This local shadows the field, so the scaling below never changes the stored W100.
-		Dim mW100 As Double
+		Dim wp As Double
+		' A copy of the field, so the scaling below never changes the stored W100.
+		Dim wp100 As Double
 
-		mW = W(ur)
-		mW100 = Me.mW100
+		wp = W(ur)
+		wp100 = mW100
 		If mTipoUM = 1 Then
-			mW *= rhoMat
-			mW100 *= rhoMat
+			wp *= rhoMat
+			wp100 *= rhoMat
 		Else
-			mW *= 1000
-			mW100 *= 1000
+			wp *= 1000
+			wp100 *= 1000
 		End If
 		' Defaults: A 0.1, w100 250 and w 40 give 3.8·(0.1/250)²·1000^(−0.84) ≈ 1.8e-9.
-		Return (3.8 * (mA / mW100) ^ 2 * 1000 ^ (mW / mW100 - 1))
+		Return (3.8 * (mA / wp100) ^ 2 * 1000 ^ (wp / wp100 - 1))
 
 	End Function
 
