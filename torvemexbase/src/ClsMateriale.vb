@@ -234,11 +234,11 @@ Public Class ClsMateriale
         If Me.cat = "INA" Or Me.cat = "LZR" Then
             ' Maps orientation for the outer resistance: 0 becomes -1 and -1 becomes 0, while 1
             ' and above stay as they are. For example, mOrient -2 gives 1.
-            Dim mOr As Integer = Me.mOrient
-            If mOr < 1 Then mOr = -1 - Me.mOrient
+            Dim orientEst As Integer = Me.mOrient
+            If orientEst < 1 Then orientEst = -1 - Me.mOrient
             ' mResEst is computed first at 27 so that the call at 10 runs last and leaves mLambda
             ' at its value.
-            Me.mResEst = ResInterc(27, mOr, Me.mVent) ' Sostituito con UNI 10351 20161018
+            Me.mResEst = ResInterc(27, orientEst, Me.mVent) ' Sostituito con UNI 10351 20161018
             Me.mRes = ResInterc(10, Me.mOrient, Me.mVent)
         End If
     End Sub
@@ -272,9 +272,9 @@ Public Class ClsMateriale
         ' Example: Rho 2000, C 1000, Spess 0.2 gives 400.
         Me.mChi = Me.mRho * Me.mC * Me.mSpess / 1000.0
         If Me.cat = "INA" Or Me.cat = "LZR" Then
-            Dim mOrient As Integer = Me.mOrient
-            If mOrient < 1 Then mOrient = -1 - Me.mOrient
-            Me.mResEst = ResInterc(27, mOrient, Me.mVent) ' Sostituito con UNI 10351 20161018
+            Dim orientEst As Integer = Me.mOrient
+            If orientEst < 1 Then orientEst = -1 - Me.mOrient
+            Me.mResEst = ResInterc(27, orientEst, Me.mVent) ' Sostituito con UNI 10351 20161018
             Me.mRes = ResInterc(10, Me.mOrient, Me.mVent)
         Else
             ' When lambda is zero or negative, the previous mRes is kept.
