@@ -492,8 +492,8 @@ Public Class ClsCarDina
             wp *= rhoMat
             wp100 *= rhoMat
         Else
-            wp *= 1000.0
-            wp100 *= 1000.0
+            wp *= rhoW
+            wp100 *= rhoW
         End If
         ' The exponent uses only the ratio w/w100, so the factor runs from 1/1000 at w = 0 to 1 at
         ' w = w100.

@@ -443,8 +443,8 @@ Public Class ClsCarDinaMat
 			wp *= rhoMat
 			wp100 *= rhoMat
 		Else
-			wp *= 1000
-			wp100 *= 1000
+			wp *= rhoW
+			wp100 *= rhoW
 		End If
 		' Defaults: A 0.1, w100 250 and w 40 give 3.8·(0.1/250)²·1000^(−0.84) ≈ 1.8e-9.
 		Return (3.8 * (mA / wp100) ^ 2 * 1000 ^ (wp / wp100 - 1))
