@@ -273,18 +273,18 @@ Public Module ZenvozoGraf
         ' Invalid Base64 text throws here.
         Dim imageBytes As Byte() = Convert.FromBase64String(base64String)
 
-        Dim br As Image = Nothing
+        Dim img As Image = Nothing
         Using ms As MemoryStream = New MemoryStream(imageBytes, 0, imageBytes.Length)
 
             ' Convert byte[] to Image
             ms.Write(imageBytes, 0, imageBytes.Length)
             Using orig As Image = Image.FromStream(ms, True)
-                br = CType(orig.Clone(), Image)
+                img = CType(orig.Clone(), Image)
             End Using
             ms.Close()
         End Using
 
-        Return br
+        Return img
     End Function
 
     Public Function RidFoto(Img As Image, maxW As Double, maxH As Double, maxQuadr As Double) As Image
