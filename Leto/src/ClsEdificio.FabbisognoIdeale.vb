@@ -421,7 +421,7 @@ Partial Public Class ClsEdificio
                                         For indR = 0 To 8
                                             ' Each wall is cast to ClsPareteTermica, so any other
                                             ' wall type throws InvalidCastException here.
-                                            scambioRad += irr(indR) * Ost.Ombre.Fsh(indR, indMese) * CType(Ost, ClsPareteTermica).SupEst.Alpha * Ost.AreeOrient(indR) * nGiorni
+                                            scambioRad += irr(indR) * Ost.Ombre.Fsh(indR, indMese) * Ost.SupEst.Alpha * Ost.AreeOrient(indR) * nGiorni
                                         Next
                                         'Calcolo linee 8 e 9 della norma (SSg -> SsolW)
                                         If indZ = Index Then
@@ -435,7 +435,7 @@ Partial Public Class ClsEdificio
                             'Calcolo componente radiativo solare partizione zona HetU
                             For Each Opaco As ClsPareteLeto In zoneU.Item(i).divInt.Item(0).pareti
                                 For indR = 0 To 8
-                                    scambioRad += irr(indR) * Opaco.Ombre.Fsh(indR, indMese) * CType(Opaco, ClsPareteTermica).SupEst.Alpha * Opaco.AreeOrient(indR) * nGiorni
+                                    scambioRad += irr(indR) * Opaco.Ombre.Fsh(indR, indMese) * Opaco.SupEst.Alpha * Opaco.AreeOrient(indR) * nGiorni
                                 Next
 
                             Next
@@ -443,21 +443,21 @@ Partial Public Class ClsEdificio
                                 'Terraterra: Scambio con il terrapieno e vespaio
                                 For Each Opaco As ClsPareteLeto In zoneU.Item(i).struttTerr.pareti
                                     For indR = 0 To 8
-                                        scambioRad += irr(indR) * Opaco.Ombre.Fsh(indR, indMese) * CType(Opaco, ClsPareteTermica).SupEst.Alpha * Opaco.AreeOrient(indR) * nGiorni
+                                        scambioRad += irr(indR) * Opaco.Ombre.Fsh(indR, indMese) * Opaco.SupEst.Alpha * Opaco.AreeOrient(indR) * nGiorni
                                     Next
                                 Next
                                 For Each Opaco As ClsPareteLeto In zoneU.Item(i).struttVesp.pareti
                                     For indR = 0 To 8
-                                        scambioRad += irr(indR) * Opaco.Ombre.Fsh(indR, indMese) * CType(Opaco, ClsPareteTermica).SupEst.Alpha * Opaco.AreeOrient(indR) * nGiorni
+                                        scambioRad += irr(indR) * Opaco.Ombre.Fsh(indR, indMese) * Opaco.SupEst.Alpha * Opaco.AreeOrient(indR) * nGiorni
                                     Next
                                 Next
                             Else
                                 'Con piano di galleggiamento: Scambio con il terreno
                                 For Each ctrt As ClsTerra In zoneU.Item(i).controterra
                                     If ctrt.Bvesp = 1 Then
-                                        scambioRad += irr(0) * CType(ctrt.PavSosp, ClsPareteTermica).Alpha * CType(ctrt.PavSosp, ClsPareteTermica).Area * nGiorni
+                                        scambioRad += irr(0) * ctrt.PavSosp.Alpha * ctrt.PavSosp.Area * nGiorni
                                     Else
-                                        scambioRad += irr(0) * CType(ctrt.Pavimento, ClsPareteTermica).Alpha * CType(ctrt.Pavimento, ClsPareteTermica).Area * nGiorni
+                                        scambioRad += irr(0) * ctrt.Pavimento.Alpha * ctrt.Pavimento.Area * nGiorni
                                     End If
                                 Next
                             End If

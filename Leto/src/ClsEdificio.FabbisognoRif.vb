@@ -693,7 +693,7 @@ Partial Public Class ClsEdificio
                                     For iOrient = 0 To 8
                                         ' Each wall in these lists must be a ClsPareteTermica;
                                         ' otherwise CType throws InvalidCastException.
-                                        qOmb = irr(iOrient) * parete.Ombre.Fsh(iOrient, indMese) * CType(parete, ClsPareteTermica).SupEst.Alpha * parete.AreeOrient(iOrient) * nGiorni
+                                        qOmb = irr(iOrient) * parete.Ombre.Fsh(iOrient, indMese) * parete.SupEst.Alpha * parete.AreeOrient(iOrient) * nGiorni
                                         qApLna += qOmb
                                     Next
                                     '   Solo per la stanza stessa aggiunge il contributo dell'area di parete opaca verso esterno
@@ -709,7 +709,7 @@ Partial Public Class ClsEdificio
                         '   Contributo dell'area di solar nel L.N.A.
                         For Each parete As ClsPareteLeto In zoneU(iz).divInt(0).pareti
                             For iOrient = 0 To 8
-                                qOmb = irr(iOrient) * parete.Ombre.Fsh(iOrient, indMese) * CType(parete, ClsPareteTermica).SupEst.Alpha * parete.AreeOrient(iOrient) * nGiorni
+                                qOmb = irr(iOrient) * parete.Ombre.Fsh(iOrient, indMese) * parete.SupEst.Alpha * parete.AreeOrient(iOrient) * nGiorni
                                 qApLna += qOmb
                             Next
                         Next
@@ -721,14 +721,14 @@ Partial Public Class ClsEdificio
                             '   Pavimento a terra (schemi reali)
                             For Each parete As ClsPareteLeto In zoneU(iz).struttTerr.pareti
                                 For iOrient = 0 To 8
-                                    qOmb = irr(iOrient) * parete.Ombre.Fsh(iOrient, indMese) * CType(parete, ClsPareteTermica).SupEst.Alpha * parete.AreeOrient(iOrient) * nGiorni
+                                    qOmb = irr(iOrient) * parete.Ombre.Fsh(iOrient, indMese) * parete.SupEst.Alpha * parete.AreeOrient(iOrient) * nGiorni
                                     qApLna += qOmb
                                 Next
                             Next
                             '   Pavimento di divisione con vespaio (schemi reali)
                             For Each parete As ClsPareteLeto In zoneU(iz).struttVesp.pareti
                                 For iOrient = 0 To 8
-                                    qOmb = irr(iOrient) * parete.Ombre.Fsh(iOrient, indMese) * CType(parete, ClsPareteTermica).SupEst.Alpha * parete.AreeOrient(iOrient) * nGiorni
+                                    qOmb = irr(iOrient) * parete.Ombre.Fsh(iOrient, indMese) * parete.SupEst.Alpha * parete.AreeOrient(iOrient) * nGiorni
                                     qApLna += qOmb
                                 Next
                             Next
@@ -737,11 +737,11 @@ Partial Public Class ClsEdificio
                             For Each terra As ClsTerra In zoneU(iz).controterra
                                 If terra.Bvesp = 1 Then
                                     '   Pavimento di divisione con vespaio 
-                                    qApLna += irr(0) * CType(terra.PavSosp, ClsPareteTermica).Alpha * CType(terra.PavSosp, ClsPareteTermica).Area * nGiorni
+                                    qApLna += irr(0) * terra.PavSosp.Alpha * terra.PavSosp.Area * nGiorni
 
                                 Else
                                     '   Pavimento a terra
-                                    qApLna += irr(0) * CType(terra.Pavimento, ClsPareteTermica).Alpha * CType(terra.Pavimento, ClsPareteTermica).Area * nGiorni
+                                    qApLna += irr(0) * terra.Pavimento.Alpha * terra.Pavimento.Area * nGiorni
                                 End If
                             Next
                         End If

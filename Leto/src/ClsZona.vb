@@ -2803,11 +2803,11 @@ Public Class ClsZona
         Else
             For Each ct As ClsTerra In controterra
                 If ct.Bvesp = 1 Then
-                    mSup += DirectCast(ct.PavSosp, ClsPareteTermica).Area
+                    mSup += ct.PavSosp.Area
                 Else
                     ' A ground element with Bvesp = 1 adds its suspended floor area; any other
                     ' adds its floor area plus Z*P.
-                    mSup += DirectCast(ct.Pavimento, ClsPareteTermica).Area + ct.Z * ct.P
+                    mSup += ct.Pavimento.Area + ct.Z * ct.P
                 End If
 
             Next

@@ -257,7 +257,7 @@ Partial Module ModRel
                 If pare.tipoInv < 6 Then
                     ' Each element must actually be a ClsInvolucro and ClsPareteTermica. Otherwise
                     ' DirectCast throws and the report is not produced.
-                    pr = sec.AddParagraph(DirectCast(pare, ClsInvolucro).Descr)
+                    pr = sec.AddParagraph(pare.Descr)
                     pr.Format.Font.Bold = True
                     sec.AddParagraph("  -   Tipo involucro: " & StipoInv(pare.tipoInv))
                     sec.AddParagraph()
@@ -317,13 +317,13 @@ Partial Module ModRel
                     rw(0).MergeRight = 2
                     rw(0).AddParagraph("  -   Trasmittanza post operam")
                     rw(3).MergeRight = 1
-                    rw(3).AddParagraph(DirectCast(pare, ClsPareteTermica).U.ToString("0.000") & " W/m²K")
+                    rw(3).AddParagraph(pare.U.ToString("0.000") & " W/m²K")
 
                     rw = tab.AddRow()
                     rw(0).MergeRight = 2
                     rw(0).AddParagraph("  -   Trasmittanza periodica Yie (p.o.)")
                     rw(3).MergeRight = 1
-                    rw(3).AddParagraph(DirectCast(pare, ClsPareteTermica).Yie.ToString("0.000") & " W/m²K")
+                    rw(3).AddParagraph(pare.Yie.ToString("0.000") & " W/m²K")
 
 
                     sec.AddParagraph()
@@ -396,12 +396,12 @@ Partial Module ModRel
             For Each pare In Prog.edif.ParProg
                 If pare.tipoInv = 7 Then
 
-                    pr = sec.AddParagraph(DirectCast(pare, ClsInvolucro).Descr)
+                    pr = sec.AddParagraph(pare.Descr)
                     pr.Format.Font.Bold = True
-                    pr = sec.AddParagraph("U = " & DirectCast(pare, ClsPareteTermica).U.ToString("0.000"))
+                    pr = sec.AddParagraph("U = " & pare.U.ToString("0.000"))
                     ' The limit is 0.8 W/m²K, and only values strictly below it are shown as "<
                     ' 0.8". A U of exactly 0.800 prints ">= 0.8".
-                    If DirectCast(pare, ClsPareteTermica).U < 0.8 Then
+                    If pare.U < 0.8 Then
                         pr.AddText(" < 0.8")
                     Else
                         pr.AddText(" >= 0.8")
@@ -416,10 +416,10 @@ Partial Module ModRel
                 If pare.tipoInv = 6 Then
 
 
-                    pr = sec.AddParagraph(DirectCast(pare, ClsInvolucro).Descr)
+                    pr = sec.AddParagraph(pare.Descr)
                     pr.Format.Font.Bold = True
-                    pr = sec.AddParagraph("U = " & DirectCast(pare, ClsPareteTermica).U.ToString("0.000"))
-                    If DirectCast(pare, ClsPareteTermica).U < 0.8 Then
+                    pr = sec.AddParagraph("U = " & pare.U.ToString("0.000"))
+                    If pare.U < 0.8 Then
                         pr.AddText(" < 0.8")
                     Else
                         pr.AddText(" >= 0.8")

@@ -648,15 +648,15 @@ Public Class ClsCarico
                 With elTerra
                     ' With Bvesp 1 the loss is the suspended floor's U times the floor's area.
                     If .Bvesp = 1 Then
-                        mHTig += CType(.PavSosp, ClsPareteTermica).U * CType(.Pavimento, ClsPareteTermica).Area
-                        mAUig += CType(.PavSosp, ClsPareteTermica).U * CType(.Pavimento, ClsPareteTermica).Area
+                        mHTig += .PavSosp.U * .Pavimento.Area
+                        mAUig += .PavSosp.U * .Pavimento.Area
                     Else
                         ' Otherwise the loss adds 1.45 per unit of Ls. mAUig adds
                         ' floor U × area plus each wall's U × P × Z.
                         mHTig += 1.45 * elTerra.Ls
-                        mAUig += CType(elTerra.Pavimento, ClsPareteTermica).U * CType(elTerra.Pavimento, ClsPareteTermica).Area
+                        mAUig += elTerra.Pavimento.U * elTerra.Pavimento.Area
                         For Each muro As ClsElemTerra In elTerra.Muri
-                            mAUig += CType(muro, ClsPareteTermica).U * muro.P * muro.Z
+                            mAUig += muro.U * muro.P * muro.Z
                         Next
                     End If
                 End With

@@ -523,9 +523,9 @@ Public Class ClsCertificato
         For Each indZona As Integer In indZone
             With Prog.edif.zoneH(indZona - 1)
                 For Each par As ClsPareteLeto In .struttEst.pareti
-                    If CType(par, ClsPareteTermica).Orient = 0 Then
+                    If par.Orient = 0 Then
                         A += par.AreeOrient(0)
-                        UA += par.AreeOrient(0) * CType(par, ClsPareteTermica).U
+                        UA += par.AreeOrient(0) * par.U
                     End If
                 Next
             End With
@@ -561,25 +561,25 @@ Public Class ClsCertificato
             With Prog.edif.zoneH(indZona - 1)
                 If .BsemplTerr = 1 Then
                     For Each par As ClsPareteLeto In .struttTerr.pareti
-                        If CType(par, ClsPareteTermica).Orient = -1 Then
+                        If par.Orient = -1 Then
                             A += par.AreeOrient(0)
-                            UA += par.AreeOrient(0) * CType(par, ClsPareteTermica).U
+                            UA += par.AreeOrient(0) * par.U
                         End If
                     Next
                     For Each par As ClsPareteLeto In .struttVesp.pareti
-                        If CType(par, ClsPareteTermica).Orient = -1 Then
+                        If par.Orient = -1 Then
                             A += par.AreeOrient(0)
-                            UA += par.AreeOrient(0) * CType(par, ClsPareteTermica).U
+                            UA += par.AreeOrient(0) * par.U
                         End If
                     Next
                 Else
                     For Each controt As ClsTerra In .controterra
                         If controt.Bvesp = 1 Then
-                            A += CType(controt.PavSosp, ClsPareteTermica).Area
-                            UA += CType(controt.PavSosp, ClsPareteTermica).Area * CType(controt.PavSosp, ClsPareteTermica).U
+                            A += controt.PavSosp.Area
+                            UA += controt.PavSosp.Area * controt.PavSosp.U
                         Else
-                            A += CType(controt.Pavimento, ClsPareteTermica).Area
-                            UA += CType(controt.Pavimento, ClsPareteTermica).Area * CType(controt.Pavimento, ClsPareteTermica).U
+                            A += controt.Pavimento.Area
+                            UA += controt.Pavimento.Area * controt.Pavimento.U
                         End If
                     Next
                 End If
