@@ -1121,7 +1121,7 @@ Module ModXML_ER
         For j = 1 To NrDati
             Dim dato As ClsCatasto = cert.datiCert.Catasto(j - 1)
             f.WriteLine("<DatoCatastale>")
-            Tag(f, "IDDatiCatastali", CInt(j))
+            Tag(f, "IDDatiCatastali", j)
             Tag(f, "Foglio", dato.foglio)
             Tag(f, "Mappatura", dato.particella)
             Tag(f, "SubMappatura", dato.subalterni(1))

@@ -456,7 +456,7 @@ Partial Module modXML
                 If Prog.edif.zoneH(z - 1).maxImpRisc(i - 1) > 0 Then bUsaImp = 1 : Exit For
             Next
             If bUsaImp = 1 Then
-                TagImpianto(f, 0, CInt(i), cert)
+                TagImpianto(f, 0, i, cert)
                 nImp += 1
             End If
         Next
@@ -469,7 +469,7 @@ Partial Module modXML
                 If Prog.edif.zoneH(z - 1).IDimpRaffr = i Then bUsaImp = 1 : Exit For
             Next
             If bUsaImp = 1 Then
-                TagImpianto(f, 3, CInt(i), cert)
+                TagImpianto(f, 3, i, cert)
                 nImp += 1
             End If
         Next
@@ -481,7 +481,7 @@ Partial Module modXML
                 If Prog.edif.zoneH(z - 1).IDimpAcs = i Then bUsaImp = 1 : Exit For
             Next
             If bUsaImp = 1 Then
-                TagImpianto(f, 1, CInt(i), cert)
+                TagImpianto(f, 1, i, cert)
                 nImp += 1
             End If
         Next
