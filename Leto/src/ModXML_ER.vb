@@ -893,20 +893,20 @@ Module ModXML_ER
                         ' For an instantaneous exchanger, the source comes from the heating
                         ' generator it refers to. IndImpH and IndGenH are both 1-based here. An
                         ' index out of range is caught and gives 0.
-                        Dim gentest As ClsGeneratore = Prog.edif.impRisc(gen.IndImpH - 1).generazione.generatori(gen.IndGenH - 1)
-                        If gentest.CatGen = 6 Then
+                        Dim genRisc As ClsGeneratore = Prog.edif.impRisc(gen.IndImpH - 1).generazione.generatori(gen.IndGenH - 1)
+                        If genRisc.CatGen = 6 Then
                             'F.E. utilizzate in pompe di calore aria-acqua
                             Return 45
                         Else
-                            Select Case gentest.IndCombust
+                            Select Case genRisc.IndCombust
                                 Case 0 To 2
-                                    Return gentest.IndCombust + 36
+                                    Return genRisc.IndCombust + 36
                                 Case 3 To 4
                                     Return 40
                                 Case 5
                                     Return 39
                                 Case 6 To 7
-                                    Return gentest.IndCombust + 35
+                                    Return genRisc.IndCombust + 35
                                 Case 8
                                     Return 1
                                 Case 9
