@@ -13,7 +13,7 @@ Public Class ClsBiomasse
     Public Sub New(ByVal bs As Byte)
         MyBase.New(bs)
         ' The two energy factors add up to 1.
-        mcatGen = 3
+        mcatGen = EnumCatGen.biomasse
         mIndCombust = 6
         mFPnren = 0.3
         mFPren = 0.7

@@ -1504,7 +1504,7 @@ Public Class ClsCaldaia
         Set(ByVal value As Double)
             ' Category 3 refreshes only the auxiliary energy; otherwise method 2 is recomputed.
             mPhiPint = value
-            If mCatGen = 3 Then
+            If mCatGen = EnumCatGen.biomasse Then
                 CalcQaux()
             Else
                 CalcQin2()
@@ -2784,7 +2784,7 @@ Public Class ClsCaldaia
 
         If mPhiPn > 0 Then
 
-            If mCatGen = 3 Then
+            If mCatGen = EnumCatGen.biomasse Then
                 ' Category 3 sets intermediate power to 0.7 Pn for types below 3 and type 5, and
                 ' to 0.3 Pn otherwise.
                 If mTipoGen < 3 Or mTipoGen = 5 Then
@@ -2971,7 +2971,7 @@ Public Class ClsCaldaia
         Dim i As Integer
         Select Case mTipoCalc
             Case 1
-                If mCatGen = 3 Then
+                If mCatGen = EnumCatGen.biomasse Then
                     For i = 1 To 12
                         ' Linear from (0, P0) through (Pint, WauxPint) to (Pn, WauxPn), capped at
                         ' WauxPn.
@@ -3041,7 +3041,7 @@ Public Class ClsCaldaia
 
         Select Case mTipoCalc
             Case 1
-                If mCatGen = 3 Then
+                If mCatGen = EnumCatGen.biomasse Then
                     Select Case mTipoGen
                         Case 1
                             'FanCoil
@@ -3239,7 +3239,7 @@ Public Class ClsCaldaia
         Dim fattore As Double
         Select Case mTipoCalc
             Case 1
-                If mCatGen = 3 Then
+                If mCatGen = EnumCatGen.biomasse Then
                     For i As Integer = 1 To 12
                         ' FC is capped at 1, so above full load the auxiliaries run for every
                         ' hour. Example: WauxPx 60 W, P0 15 W, FC 0.5 over 31 days give (30 + 7.5)
@@ -3304,7 +3304,7 @@ Public Class ClsCaldaia
     Public Sub New(ByVal bs As Byte)
         MyBase.New(bs)
 
-        mCatGen = 1
+        mCatGen = EnumCatGen.caldaia
 
         If mBservizio = 1 Then
             mTipoCalc = 3

@@ -39,9 +39,9 @@ Partial Public Class ClsEdificio
                 G.CalcUsoCombust()
                 ' District-heating and cogeneration generators are booked by QinTot, not by
                 ' UsoCombust.
-                If G.CatGen = 6 Then
+                If G.CatGen = ClsGeneratore.EnumCatGen.SolTerm Then
                     mUsoCombust(12) += G.QinTot  'Teleriscaldamento
-                ElseIf G.CatGen = 5 Then
+                ElseIf G.CatGen = ClsGeneratore.EnumCatGen.Telerisc Then
                     mUsoCombust(9) += G.QinTot   'Cogenerazione
                 Else
                     ' Slot 0 is filled only from the system electric balances, never from a
@@ -61,7 +61,7 @@ Partial Public Class ClsEdificio
         For Each impA As ClsImpianto In impAcs
             For Each G As ClsGeneratore In impA.generazione.generatori
                 G.CalcUsoCombust()
-                If G.CatGen = 6 Then
+                If G.CatGen = ClsGeneratore.EnumCatGen.SolTerm Then
                     mUsoCombust(12) += G.QinTot  'Teleriscaldamento
                 ElseIf G.IndCombust <> 0 And G.CatGen <> 0 Then
                     mUsoCombust(G.IndCombust) += G.UsoCombust

@@ -239,7 +239,7 @@ Partial Public Class ClsEdificio
             Dim QcgFpNren As Double = 0
             For Each R As ClsImpianto In impRisc
                 For Each G As ClsGeneratore In R.generazione.generatori
-                    If G.CatGen = 4 Then
+                    If G.CatGen = ClsGeneratore.EnumCatGen.cogeneratore Then
                         ' This cast requires every generator with CatGen 4 to be a
                         ' ClsCogeneratore, otherwise it throws.
                         Dim gen As ClsCogeneratore = G
@@ -256,7 +256,7 @@ Partial Public Class ClsEdificio
             Next
             For Each A As ClsImpianto In impAcs
                 For Each G As ClsGeneratore In A.generazione.generatori
-                    If G.CatGen = 4 Then
+                    If G.CatGen = ClsGeneratore.EnumCatGen.cogeneratore Then
                         Dim gen As ClsCogeneratore = G
                         For i As Integer = 1 To 12
                             ElettrRes.Qprod(i) += gen.Qel(i)

@@ -7,7 +7,7 @@ Public Class ClsEmissDir
     Public Sub New()
         MyBase.New(0)
         mEta = 1.0#
-        mCatGen = 7
+        mCatGen = EnumCatGen.EmissDir
     End Sub
 
     Public Function Clone() As ClsEmissDir

@@ -355,7 +355,7 @@ Public Class ClsGenerazione
 
         mPhiPn = 0
         For Each gen2 In generatori
-            If gen2.CatGen = 3 And generatori.Count > 0 Then
+            If gen2.CatGen = ClsGeneratore.EnumCatGen.biomasse And generatori.Count > 0 Then
                 mPhiPn += DirectCast(gen2, ClsBiomasse).Quota * gen2.PhiPn
             Else
                 mPhiPn += gen2.PhiPn
@@ -372,7 +372,7 @@ Public Class ClsGenerazione
             'priorità di cascata
             For i = 1 To c
                 gen = generatori(i - 1)
-                If gen.CatGen = 3 Then
+                If gen.CatGen = ClsGeneratore.EnumCatGen.biomasse Then
                     q = DirectCast(gen, ClsBiomasse).Quota
                 Else
                     q = 1
@@ -391,7 +391,7 @@ Public Class ClsGenerazione
                     ' A biomass unit that is not last in the list is capped at Quota times the
                     ' total load, and the excess goes to the next generator. With Quota 0.6 and a
                     ' load of 100, it covers up to 60 and passes 40 on.
-                    If gen.CatGen = 3 And i < generatori.Count Then
+                    If gen.CatGen = ClsGeneratore.EnumCatGen.biomasse And i < generatori.Count Then
                         If gen.Qout(j) > q * mQout(j) Then
                             qunsat(j) = gen.Qout(j) - q * mQout(j)
                             gen.Qout(j) = q * mQout(j)
@@ -461,7 +461,7 @@ Public Class ClsGenerazione
                         gen2.Qout(j) = mQout(j) / generatori.Count
                     Next
                 Else
-                    If gen2.CatGen = 3 And generatori.Count > 0 Then
+                    If gen2.CatGen = ClsGeneratore.EnumCatGen.biomasse And generatori.Count > 0 Then
                         q = DirectCast(gen2, ClsBiomasse).Quota
                     Else
                         q = 1
@@ -683,7 +683,7 @@ Public Class ClsGenerazione
         Dim qunsat(12) As Double
         mPhiPn = 0
         For Each gen2 As ClsGeneratore In generatori
-            If gen2.CatGen = 3 And generatori.Count > 0 Then
+            If gen2.CatGen = ClsGeneratore.EnumCatGen.biomasse And generatori.Count > 0 Then
                 mPhiPn += DirectCast(gen2, ClsBiomasse).Quota * gen2.PhiPn
             Else
                 mPhiPn += gen2.PhiPn
@@ -694,7 +694,7 @@ Public Class ClsGenerazione
             Dim c As Integer = generatori.Count
             For i As Integer = 1 To c
                 Dim gen As ClsGeneratore = generatori(i - 1)
-                If gen.CatGen = 3 Then
+                If gen.CatGen = ClsGeneratore.EnumCatGen.biomasse Then
                     q = DirectCast(gen, ClsBiomasse).Quota
                 Else
                     q = 1
@@ -728,7 +728,7 @@ Public Class ClsGenerazione
                         gen2.QoutRif(j) = QoutRif(j) / generatori.Count
                     Next
                 Else
-                    If gen2.CatGen = 3 And generatori.Count > 0 Then
+                    If gen2.CatGen = ClsGeneratore.EnumCatGen.biomasse And generatori.Count > 0 Then
                         q = DirectCast(gen2, ClsBiomasse).Quota
                     Else
                         q = 1

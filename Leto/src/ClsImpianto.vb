@@ -1684,12 +1684,12 @@ Public Class ClsImpianto
             ' Only generators with IndCombust 0 count, and CatGen 5 is left out. For service 0, a
             ' generator whose own service is 2 adds only its QHin. CatGen -1 goes to the Joule
             ' total.
-            If g.IndCombust = 0 And g.CatGen <> 5 Then
+            If g.IndCombust = 0 And g.CatGen <> ClsGeneratore.EnumCatGen.Telerisc Then
                 If mBservizio = 0 And g.Bservizio = 2 Then
                     For n As Integer = 1 To 12
                         mQel(n) += g.QHin(n)
                     Next
-                ElseIf g.CatGen = -1 Then
+                ElseIf g.CatGen = ClsGeneratore.EnumCatGen.ScaldaAcqua Then
                     For n As Integer = 1 To 12
                         mQelJoule(n) += g.Qin(n)
                     Next
@@ -2065,8 +2065,8 @@ Public Class ClsImpianto
         Next
 
         For Each g As ClsGeneratore In generazione.generatori
-            If g.IndCombust = 0 And g.CatGen <> 5 Then
-                If g.CatGen = -1 Then
+            If g.IndCombust = 0 And g.CatGen <> ClsGeneratore.EnumCatGen.Telerisc Then
+                If g.CatGen = ClsGeneratore.EnumCatGen.ScaldaAcqua Then
                     For n As Integer = 1 To 12
                         QelJouleRif(n) += g.QinRif(n)
                     Next

@@ -1190,7 +1190,7 @@ Public Class ClsPompaC
         MyBase.New(3)
         Dim i As Integer
 
-        mCatGen = 2
+        mCatGen = EnumCatGen.PompaCalore
         For i = 1 To 12
             ' When CalcEta1 exits early for missing source or sink types, Eta1 stays 1 and the EER
             ' is used unscaled.

@@ -1462,7 +1462,7 @@ Public Class ClsPompaH
                 mThetaWr(i) = mThetaAcs
             Next
         End If
-        mCatGen = 2
+        mCatGen = EnumCatGen.PompaCalore
         CrF.Add(1) : fCop.Add(1)
     End Sub
     ''' <summary>

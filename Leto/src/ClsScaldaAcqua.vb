@@ -254,7 +254,7 @@ Public Class ClsScaldaAcqua
 
     Public Sub New()
         MyBase.New(1)
-        mCatGen = -1
+        mCatGen = EnumCatGen.ScaldaAcqua
         mBservizio = 1
 
     End Sub

@@ -39,19 +39,19 @@ Partial Module ModRel
         r.Cells(3).AddParagraph("si")
         r.Cells(6).AddParagraph("no")
         ' CatGen 3 ticks "si" and CatGen 1 ticks "no". Any other value leaves both boxes unticked.
-        If cald.CatGen = 3 Then
+        If cald.CatGen = ClsGeneratore.EnumCatGen.biomasse Then
             r.Cells(2).AddImage(ZenvozoIO.percorsoAppl & "\Resources\check.png")
         Else
             r.Cells(2).AddImage(ZenvozoIO.percorsoAppl & "\Resources\ncheck.png")
         End If
-        If cald.CatGen = 1 Then
+        If cald.CatGen = ClsGeneratore.EnumCatGen.caldaia Then
             r.Cells(5).AddImage(ZenvozoIO.percorsoAppl & "\Resources\check.png")
         Else
             r.Cells(5).AddImage(ZenvozoIO.percorsoAppl & "\Resources\ncheck.png")
         End If
         ' The note on minimum efficiency classes is printed only for CatGen 3, the same value that
         ' ticks "si" above.
-        If cald.CatGen = 3 Then
+        If cald.CatGen = ClsGeneratore.EnumCatGen.biomasse Then
             sec.AddParagraph("Verificare il rispetto del valore del rendimento termico utile nominale in relazione alle classi minime di cui alle pertinenti norme UNI-EN di prodotto. ")
         End If
         sec.AddParagraph("Combustibile utilizzato: " & Scombust(cald.IndCombust))

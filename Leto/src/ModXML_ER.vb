@@ -523,7 +523,7 @@ Module ModXML_ER
         ' For services 0 to 2, any CatGen 6 generator turns the result into 12.
         If imp.Bservizio < 3 Then
             For Each gen As ClsGeneratore In imp.generazione.generatori
-                If gen.CatGen = 6 Then
+                If gen.CatGen = ClsGeneratore.EnumCatGen.SolTerm Then
                     Return 12
                 End If
             Next
@@ -546,7 +546,7 @@ Module ModXML_ER
                     Case 2
                         ' A second generator with CatGen 1 takes precedence over the first
                         ' generator's TipoGen.
-                        If imp.generazione.generatori.Count > 1 AndAlso imp.generazione.generatori(1).CatGen = 1 Then
+                        If imp.generazione.generatori.Count > 1 AndAlso imp.generazione.generatori(1).CatGen = ClsGeneratore.EnumCatGen.caldaia Then
                             IDs = 22
                         ElseIf imp.generazione.generatori(0).TipoGen = 2 Then
                             IDs = 21
@@ -572,7 +572,7 @@ Module ModXML_ER
                                 Case 1
                                     IDs = 36
                                 Case 2
-                                    If .generazione.generatori.Count > 1 AndAlso .generazione.generatori(1).CatGen = 1 Then
+                                    If .generazione.generatori.Count > 1 AndAlso .generazione.generatori(1).CatGen = ClsGeneratore.EnumCatGen.caldaia Then
                                         IDs = 39
                                     ElseIf .generazione.generatori(0).TipoGen = 2 Then
                                         IDs = 38
@@ -590,7 +590,7 @@ Module ModXML_ER
                     Case 1
                         IDs = 29
                     Case 2
-                        If imp.generazione.generatori.Count > 1 AndAlso imp.generazione.generatori(1).CatGen = 1 Then
+                        If imp.generazione.generatori.Count > 1 AndAlso imp.generazione.generatori(1).CatGen = ClsGeneratore.EnumCatGen.caldaia Then
                             IDs = 32
                         ElseIf imp.generazione.generatori(0).TipoGen = 2 Then
                             IDs = 31
@@ -707,7 +707,7 @@ Module ModXML_ER
             Tag(f, "Potenza", imp.PhiPn, "0.0000000000000000")
             Tag(f, "Rendimento", imp.EtaGlTot, "0.0000000000000000")
             ' A CatGen 2 generator must be a ClsPompa, or the cast throws.
-            If imp.generazione.generatori(0).CatGen = 2 Then Tag(f, "Cop", CType(imp.generazione.generatori(0), ClsPompa).COPm, "0.0000000000000000")
+            If imp.generazione.generatori(0).CatGen = ClsGeneratore.EnumCatGen.PompaCalore Then Tag(f, "Cop", CType(imp.generazione.generatori(0), ClsPompa).COPm, "0.0000000000000000")
         End If
 
         Dim QNDimp As Double = 0
@@ -863,7 +863,7 @@ Module ModXML_ER
 
         Select Case gen.Bservizio
             Case 0
-                If gen.CatGen = 6 Then
+                If gen.CatGen = ClsGeneratore.EnumCatGen.SolTerm Then
                     'F.E. utilizzate in pompe di calore aria-acqua
                     Return 11
                 Else
@@ -884,7 +884,7 @@ Module ModXML_ER
                     End Select
                 End If
             Case 1
-                If gen.CatGen = 6 Then
+                If gen.CatGen = ClsGeneratore.EnumCatGen.SolTerm Then
                     'F.E. utilizzate in pompe di calore aria-acqua
                     Return 32
                 ElseIf gen.CatGen = 0 Then
@@ -894,7 +894,7 @@ Module ModXML_ER
                         ' generator it refers to. IndImpH and IndGenH are both 1-based here. An
                         ' index out of range is caught and gives 0.
                         Dim genRisc As ClsGeneratore = Prog.edif.impRisc(gen.IndImpH - 1).generazione.generatori(gen.IndGenH - 1)
-                        If genRisc.CatGen = 6 Then
+                        If genRisc.CatGen = ClsGeneratore.EnumCatGen.SolTerm Then
                             'F.E. utilizzate in pompe di calore aria-acqua
                             Return 45
                         Else

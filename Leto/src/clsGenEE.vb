@@ -334,7 +334,7 @@ Public Class ClsTelerisc
         MyBase.New(bs)
         mThetaW = 70
         protocollo = ""
-        mCatGen = 5
+        mCatGen = EnumCatGen.Telerisc
         mFpNren = 1.5
         mFpRen = 0
         etaRif = 0.97

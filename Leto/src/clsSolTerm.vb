@@ -955,7 +955,7 @@ Public Class ClsSolTerm
     '----------------------------------------------------------------------------
     Public Sub New(ByVal bs As Byte)
         MyBase.New(bs)
-        mCatGen = 6
+        mCatGen = EnumCatGen.SolTerm
         mIndCombust = -1
         ' Uses the set for NrAcc not zero, consistent with mNrAcc starting at 1.
         a = 1.029

@@ -617,7 +617,7 @@ Partial Module modXML
         Dim n As Integer = gen.IndCombust
 
         ' Electric water heaters always report vector 11, whatever IndCombust holds.
-        If gen.CatGen = 5 Then n = 11
+        If gen.CatGen = ClsGeneratore.EnumCatGen.Telerisc Then n = 11
         TagVettoriEnergeticiUtilizzati(f, n)
 
         ' The larger of the two nominal powers is reported.

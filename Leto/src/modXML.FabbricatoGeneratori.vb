@@ -295,7 +295,7 @@ Partial Module modXML
         f.WriteLine("<risultati>")
         ' Only CatGen 2 gets SPF. For cooling the object must be a ClsPompaC, otherwise a
         ' ClsPompaH, or CType throws InvalidCastException.
-        If gen.CatGen = 2 Then
+        If gen.CatGen = ClsGeneratore.EnumCatGen.PompaCalore Then
             If gen.Bservizio = 3 Then
                 Tag(f, "SPF", CType(gen, ClsPompaC).COPm, "0.0000000000000000")
             Else
@@ -694,14 +694,14 @@ Partial Module modXML
             If ge.CatGen = 0 Then ' collegamento diretto a impianto riscaldamento
                 Try
 
-                    If Prog.edif.impRisc(ge.indImpH - 1).generazione.generatori(ge.indGenH - 1).CatGen <> 6 Then
+                    If Prog.edif.impRisc(ge.indImpH - 1).generazione.generatori(ge.indGenH - 1).CatGen <> ClsGeneratore.EnumCatGen.SolTerm Then
                         n += 1
                     End If
                 Catch ex As Exception
 
                 End Try
             Else
-                If ge.CatGen <> 6 Then n += 1
+                If ge.CatGen <> ClsGeneratore.EnumCatGen.SolTerm Then n += 1
             End If
         Next
         If n <> 0 Then
@@ -713,9 +713,9 @@ Partial Module modXML
                 For Each ge As ClsGeneratore In generazione.generatori
                     If ge.CatGen = 0 Then ' collegamento diretto a impianto riscaldamento
                         Dim gest As ClsGeneratore = Prog.edif.impRisc(ge.indImpH - 1).generazione.generatori(ge.indGenH - 1)
-                        If gest.CatGen <> 6 Then TagGeneratore(f, gest, fluido)
+                        If gest.CatGen <> ClsGeneratore.EnumCatGen.SolTerm Then TagGeneratore(f, gest, fluido)
                     Else
-                        If ge.CatGen <> 6 Then TagGeneratore(f, ge, fluido)
+                        If ge.CatGen <> ClsGeneratore.EnumCatGen.SolTerm Then TagGeneratore(f, ge, fluido)
                     End If
                 Next
                 f.WriteLine("</listaGeneratori>")
@@ -723,13 +723,13 @@ Partial Module modXML
                 For Each ge As ClsGeneratore In generazione.generatori
                     If ge.CatGen = 0 Then ' collegamento diretto a impianto riscaldamento
                         Dim gest As ClsGeneratore = Prog.edif.impRisc(ge.indImpH - 1).generazione.generatori(ge.indGenH - 1)
-                        If gest.CatGen <> 6 Then
+                        If gest.CatGen <> ClsGeneratore.EnumCatGen.SolTerm Then
                             f.WriteLine("<listaGeneratori>")
                             TagGeneratore(f, gest, fluido)
                             f.WriteLine("</listaGeneratori>")
                         End If
                     Else
-                        If ge.CatGen <> 6 Then
+                        If ge.CatGen <> ClsGeneratore.EnumCatGen.SolTerm Then
                             f.WriteLine("<listaGeneratori>")
                             TagGeneratore(f, ge, fluido)
                             f.WriteLine("</listaGeneratori>")

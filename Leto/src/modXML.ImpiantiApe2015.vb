@@ -397,7 +397,7 @@ Partial Module modXML
             If bServ = 0 Then TagUTA(f, imp.uta)
             For Each gen As ClsGeneratore In imp.generazione.generatori
                 ' Only generators with CatGen 6 are written as solar thermal.
-                If gen.CatGen = 6 Then TagSolareTermico(f, gen)
+                If gen.CatGen = ClsGeneratore.EnumCatGen.SolTerm Then TagSolareTermico(f, gen)
             Next
             Dim nCircuiti As Integer = 0
             For Each c As ClsCircuito In imp.distrUtenza.circAcqua

@@ -538,7 +538,7 @@ Partial Module modXML
             If indImp > 0 Then
                 imp = Prog.edif.impRisc(indImp - 1)
                 For Each gen As ClsGeneratore In imp.generazione.generatori
-                    If gen.CatGen = 2 Then  'se pompa di calore
+                    If gen.CatGen = ClsGeneratore.EnumCatGen.PompaCalore Then  'se pompa di calore
                         bT = 1
                         ' Heating and ACS heat pumps are cast to ClsPompaH and cooling ones to
                         ' ClsPompaC. A CatGen = 2 generator of another type raises an
@@ -568,7 +568,7 @@ Partial Module modXML
                 If indImp > 0 Then
                     imp = Prog.edif.impRaffr(indImp - 1)
                     For Each gen As ClsGeneratore In imp.generazione.generatori
-                        If gen.CatGen = 2 Then  'se pompa di calore
+                        If gen.CatGen = ClsGeneratore.EnumCatGen.PompaCalore Then  'se pompa di calore
                             bT = 1
                             cop = CType(gen, ClsPompaC).COPm
                             Exit For
@@ -597,7 +597,7 @@ Partial Module modXML
                 If indImp > 0 Then
                     imp = Prog.edif.impAcs(indImp - 1)
                     For Each gen As ClsGeneratore In imp.generazione.generatori
-                        If gen.CatGen = 2 Then  'se pompa di calore
+                        If gen.CatGen = ClsGeneratore.EnumCatGen.PompaCalore Then  'se pompa di calore
                             bT = 1
                             cop = CType(gen, ClsPompaH).COPm
                             Exit For
