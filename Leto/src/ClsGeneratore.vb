@@ -345,10 +345,10 @@ Public Class ClsGeneratore
         ' mCatGen must match the runtime subclass, or DirectCast throws InvalidCastException.
         ' Category 2 picks the class by service: 3 is ClsPompaC, any other is ClsPompaH.
         Select Case mCatGen
-            Case 1
+            Case EnumCatGen.caldaia
                 mGen = New ClsCaldaia(mBservizio)
                 mGen = DirectCast(Me, ClsCaldaia).Clone
-            Case 2
+            Case EnumCatGen.PompaCalore
                 If mBservizio = 3 Then
                     mGen = New ClsPompaC
                     mGen = DirectCast(Me, ClsPompaC).Clone
@@ -356,22 +356,22 @@ Public Class ClsGeneratore
                     mGen = New ClsPompaH(mBservizio)
                     mGen = DirectCast(Me, ClsPompaH).Clone
                 End If
-            Case 3
+            Case EnumCatGen.biomasse
                 mGen = New ClsBiomasse(mBservizio)
                 mGen = DirectCast(Me, ClsBiomasse).Clone
-            Case 4
+            Case EnumCatGen.cogeneratore
                 mGen = New ClsCogeneratore(mBservizio)
                 mGen = DirectCast(Me, ClsCogeneratore).Clone
-            Case 5
+            Case EnumCatGen.Telerisc
                 mGen = New ClsTelerisc(mBservizio)
                 mGen = DirectCast(Me, ClsTelerisc).Clone
-            Case 6
+            Case EnumCatGen.SolTerm
                 mGen = New ClsSolTerm(mBservizio)
                 mGen = DirectCast(Me, ClsSolTerm).Clone
-            Case -1
+            Case EnumCatGen.ScaldaAcqua
                 mGen = New ClsScaldaAcqua
                 mGen = DirectCast(Me, ClsScaldaAcqua).Clone
-            Case 7
+            Case EnumCatGen.EmissDir
                 mGen = New ClsEmissDir
                 mGen = DirectCast(Me, ClsEmissDir).Clone
             Case Else

@@ -55,27 +55,27 @@ Public Class ClsGenerazione
             ' order for Apri.
             ind = ind + 1 'numero progressivo del generatore
             Select Case gen2.CatGen
-                Case 1
+                Case ClsGeneratore.EnumCatGen.caldaia
                     DirectCast(gen2, ClsCaldaia).Salva(cnn, IDimp, ind, 0)
-                Case 2 'pompa
+                Case ClsGeneratore.EnumCatGen.PompaCalore 'pompa
                     If mBservizio = 3 Then 'fri
                         DirectCast(gen2, ClsPompaC).Salva(cnn, IDimp, ind)
                     Else
                         DirectCast(gen2, ClsPompaH).Salva(cnn, IDimp, ind)
                     End If
-                Case 3 'caldaia a biomassa
+                Case ClsGeneratore.EnumCatGen.biomasse 'caldaia a biomassa
                     DirectCast(gen2, ClsBiomasse).Salva(cnn, IDimp, ind)
-                Case 4 'cogeneratore
+                Case ClsGeneratore.EnumCatGen.cogeneratore 'cogeneratore
                     DirectCast(gen2, ClsCogeneratore).Salva(cnn, IDimp, ind)
-                Case 5 'termocamino
+                Case ClsGeneratore.EnumCatGen.Telerisc 'termocamino
                     DirectCast(gen2, ClsTelerisc).Salva(cnn, IDimp, ind)
-                Case 6 'solare termico
+                Case ClsGeneratore.EnumCatGen.SolTerm 'solare termico
                     DirectCast(gen2, ClsSolTerm).Salva(cnn, IDimp, ind)
-                Case 7 'emissione diretta
+                Case ClsGeneratore.EnumCatGen.EmissDir 'emissione diretta
                     DirectCast(gen2, ClsEmissDir).Salva(cnn, IDimp, ind)
-                Case -1 'scaldaacqua
+                Case ClsGeneratore.EnumCatGen.ScaldaAcqua 'scaldaacqua
                     DirectCast(gen2, ClsScaldaAcqua).Salva(cnn, IDimp, ind)
-                Case 0
+                Case ClsGeneratore.EnumCatGen.Generic
                     gen2.Salva(cnn, IDimp, ind)
             End Select
 
@@ -257,10 +257,10 @@ Public Class ClsGenerazione
         ' boilers A, B come back as B, A.
         For k As Integer = generatori.Count - 1 To 0 Step -1
             Select Case generatori(k).CatGen
-                Case 1
+                Case ClsGeneratore.EnumCatGen.caldaia
                     Dim cal As ClsCaldaia = DirectCast(generatori(k), ClsCaldaia).Clone
                     lst.Add(cal)
-                Case 2 'pompa
+                Case ClsGeneratore.EnumCatGen.PompaCalore 'pompa
                     If mBservizio = 3 Then
                         Dim cal As ClsPompaC = DirectCast(generatori(k), ClsPompaC).Clone
                         lst.Add(cal)
@@ -268,16 +268,16 @@ Public Class ClsGenerazione
                         Dim cal As ClsPompaH = DirectCast(generatori(k), ClsPompaH).Clone
                         lst.Add(cal)
                     End If
-                Case 3
+                Case ClsGeneratore.EnumCatGen.biomasse
                     Dim cal As ClsBiomasse = DirectCast(generatori(k), ClsBiomasse).Clone
                     lst.Add(cal)
-                Case 4
+                Case ClsGeneratore.EnumCatGen.cogeneratore
                     Dim cal As ClsCogeneratore = DirectCast(generatori(k), ClsCogeneratore).Clone
                     lst.Add(cal)
-                Case 5
+                Case ClsGeneratore.EnumCatGen.Telerisc
                     Dim cal As ClsTelerisc = DirectCast(generatori(k), ClsTelerisc).Clone
                     lst.Add(cal)
-                Case 6
+                Case ClsGeneratore.EnumCatGen.SolTerm
                     Dim cal As ClsSolTerm = DirectCast(generatori(k), ClsSolTerm).Clone
                     lst.Add(cal)
             End Select
@@ -414,9 +414,9 @@ Public Class ClsGenerazione
                 ' Category 0 has no case here, so its CalcQin is never run and its values are left
                 ' out of the sums below.
                 Select Case gen.CatGen
-                    Case 1
+                    Case ClsGeneratore.EnumCatGen.caldaia
                         DirectCast(gen, ClsCaldaia).CalcQin()
-                    Case 2 'pompa
+                    Case ClsGeneratore.EnumCatGen.PompaCalore 'pompa
                         If mBservizio = 3 Then
                             DirectCast(gen, ClsPompaC).CalcQin()
                         Else
@@ -425,17 +425,17 @@ Public Class ClsGenerazione
                                 mQsuppl(j) += DirectCast(gen, ClsPompaH).Qsuppl(j)
                             Next
                         End If
-                    Case 3
+                    Case ClsGeneratore.EnumCatGen.biomasse
                         DirectCast(gen, ClsBiomasse).CalcQin()
-                    Case 4
+                    Case ClsGeneratore.EnumCatGen.cogeneratore
                         DirectCast(gen, ClsCogeneratore).CalcQin()
-                    Case 5
+                    Case ClsGeneratore.EnumCatGen.Telerisc
                         DirectCast(gen, ClsTelerisc).CalcQin()
-                    Case 6
+                    Case ClsGeneratore.EnumCatGen.SolTerm
                         DirectCast(gen, ClsSolTerm).CalcQin()
-                    Case 7 'emissione diretta
+                    Case ClsGeneratore.EnumCatGen.EmissDir 'emissione diretta
                         DirectCast(gen, ClsEmissDir).CalcQin()
-                    Case -1 'scaldaacqua
+                    Case ClsGeneratore.EnumCatGen.ScaldaAcqua 'scaldaacqua
                         DirectCast(gen, ClsScaldaAcqua).CalcQin()
                 End Select
             Next
@@ -489,9 +489,9 @@ Public Class ClsGenerazione
                     gen2.CalcThetaW(j)
                 Next
                 Select Case gen2.CatGen
-                    Case 1
+                    Case ClsGeneratore.EnumCatGen.caldaia
                         DirectCast(gen2, ClsCaldaia).CalcQin()
-                    Case 2 'pompa
+                    Case ClsGeneratore.EnumCatGen.PompaCalore 'pompa
                         If mBservizio = 3 Then
                             DirectCast(gen2, ClsPompaC).CalcQin()
                         Else
@@ -500,17 +500,17 @@ Public Class ClsGenerazione
                                 mQsuppl(j) += DirectCast(gen2, ClsPompaH).Qsuppl(j)
                             Next
                         End If
-                    Case 3
+                    Case ClsGeneratore.EnumCatGen.biomasse
                         DirectCast(gen2, ClsBiomasse).CalcQin()
-                    Case 4
+                    Case ClsGeneratore.EnumCatGen.cogeneratore
                         DirectCast(gen2, ClsCogeneratore).CalcQin()
-                    Case 5
+                    Case ClsGeneratore.EnumCatGen.Telerisc
                         DirectCast(gen2, ClsTelerisc).CalcQin()
-                    Case 6
+                    Case ClsGeneratore.EnumCatGen.SolTerm
                         DirectCast(gen2, ClsSolTerm).CalcQin()
-                    Case 7
+                    Case ClsGeneratore.EnumCatGen.EmissDir
                         DirectCast(gen2, ClsEmissDir).CalcQin()
-                    Case -1 'scaldaacqua
+                    Case ClsGeneratore.EnumCatGen.ScaldaAcqua 'scaldaacqua
                         DirectCast(gen2, ClsScaldaAcqua).CalcQin()
                 End Select
 
@@ -709,9 +709,9 @@ Public Class ClsGenerazione
                 Next
 
                 Select Case gen.CatGen
-                    Case 6 'solare termico
+                    Case ClsGeneratore.EnumCatGen.SolTerm 'solare termico
                         DirectCast(gen, ClsSolTerm).CalcQinRif()
-                    Case 0
+                    Case ClsGeneratore.EnumCatGen.Generic
                         ' A category 0 generator with a reference efficiency of exactly 0.3 keeps
                         ' its reference input as it is.
                         If gen.etaRif <> 0.3 Then
@@ -739,9 +739,9 @@ Public Class ClsGenerazione
                 End If
 
                 Select Case gen2.CatGen
-                    Case 6 'solare termico
+                    Case ClsGeneratore.EnumCatGen.SolTerm 'solare termico
                         DirectCast(gen2, ClsSolTerm).CalcQinRif()
-                    Case 0
+                    Case ClsGeneratore.EnumCatGen.Generic
                         If gen2.etaRif <> 0.3 Then
                             gen2.CalcQinRif()
                         End If

@@ -219,19 +219,19 @@ Partial Public Class ClsProgLeto
             i += 1
             'Salva i generatori
             Select Case gen.CatGen
-                Case 1
+                Case ClsGeneratore.EnumCatGen.caldaia
                     CType(gen, ClsCaldaia).Salva(cnn, 0, i, 0)
-                Case 2
+                Case ClsGeneratore.EnumCatGen.PompaCalore
                     CType(gen, ClsPompaH).Salva(cnn, 0, i)
-                Case 3
+                Case ClsGeneratore.EnumCatGen.biomasse
                     CType(gen, ClsBiomasse).Salva(cnn, 0, i, 1)
-                Case 4
+                Case ClsGeneratore.EnumCatGen.cogeneratore
                     CType(gen, ClsCogeneratore).Salva(cnn, 0, i)
-                Case 5
+                Case ClsGeneratore.EnumCatGen.Telerisc
                     CType(gen, ClsTelerisc).Salva(cnn, 0, i)
-                Case 6
+                Case ClsGeneratore.EnumCatGen.SolTerm
                     CType(gen, ClsSolTerm).Salva(cnn, 0, i)
-                Case 7
+                Case ClsGeneratore.EnumCatGen.EmissDir
                     CType(gen, ClsEmissDir).Salva(cnn, 0, i)
             End Select
         Next
@@ -248,20 +248,20 @@ Partial Public Class ClsProgLeto
             i += 1
             'Salva i generatori
             Select Case gen.CatGen
-                Case 1
+                Case ClsGeneratore.EnumCatGen.caldaia
                     CType(gen, ClsCaldaia).Salva(cnn, 0, i, 0)
-                Case 2
+                Case ClsGeneratore.EnumCatGen.PompaCalore
                     CType(gen, ClsPompaH).Salva(cnn, 0, i)
-                Case 3
+                Case ClsGeneratore.EnumCatGen.biomasse
                     CType(gen, ClsBiomasse).Salva(cnn, 0, i, 1)
-                Case 4
+                Case ClsGeneratore.EnumCatGen.cogeneratore
                     CType(gen, ClsCogeneratore).Salva(cnn, 0, i)
-                Case 5
+                Case ClsGeneratore.EnumCatGen.Telerisc
                     CType(gen, ClsTelerisc).Salva(cnn, 0, i)
-                Case 6
+                Case ClsGeneratore.EnumCatGen.SolTerm
                     CType(gen, ClsSolTerm).Salva(cnn, 0, i)
                 ' Category -1 exists only for hot-water generators.
-                Case -1
+                Case ClsGeneratore.EnumCatGen.ScaldaAcqua
                     CType(gen, ClsScaldaAcqua).Salva(cnn, 0, i)
             End Select
         Next

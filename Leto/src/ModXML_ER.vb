@@ -541,9 +541,9 @@ Module ModXML_ER
         Select Case imp.Bservizio
             Case 0
                 Select Case imp.generazione.generatori(0).CatGen
-                    Case 1
+                    Case ClsGeneratore.EnumCatGen.caldaia
                         IDs = 19
-                    Case 2
+                    Case ClsGeneratore.EnumCatGen.PompaCalore
                         ' A second generator with CatGen 1 takes precedence over the first
                         ' generator's TipoGen.
                         If imp.generazione.generatori.Count > 1 AndAlso imp.generazione.generatori(1).CatGen = ClsGeneratore.EnumCatGen.caldaia Then
@@ -553,25 +553,25 @@ Module ModXML_ER
                         Else
                             IDs = 20
                         End If
-                    Case 4
+                    Case ClsGeneratore.EnumCatGen.cogeneratore
                         IDs = 25
-                    Case 5
+                    Case ClsGeneratore.EnumCatGen.Telerisc
                         IDs = 24
-                    Case 7
+                    Case ClsGeneratore.EnumCatGen.EmissDir
                         IDs = 23
                     Case Else
                         IDs = 1
                 End Select
             Case 1
                 Select Case imp.generazione.generatori(0).CatGen
-                    Case 0
+                    Case ClsGeneratore.EnumCatGen.Generic
                         ' A hot water CatGen 0 generator takes its code from a heating plant;
                         ' IndImpH is 1-based.
                         With Prog.edif.impRisc(imp.generazione.generatori(0).IndImpH - 1)
                             Select Case .generazione.generatori(imp.generazione.generatori(0).IndGenH - 1).CatGen
-                                Case 1
+                                Case ClsGeneratore.EnumCatGen.caldaia
                                     IDs = 36
-                                Case 2
+                                Case ClsGeneratore.EnumCatGen.PompaCalore
                                     If .generazione.generatori.Count > 1 AndAlso .generazione.generatori(1).CatGen = ClsGeneratore.EnumCatGen.caldaia Then
                                         IDs = 39
                                     ElseIf .generazione.generatori(0).TipoGen = 2 Then
@@ -579,17 +579,17 @@ Module ModXML_ER
                                     Else
                                         IDs = 37
                                     End If
-                                Case 4
+                                Case ClsGeneratore.EnumCatGen.cogeneratore
                                     IDs = 41
-                                Case 5
+                                Case ClsGeneratore.EnumCatGen.Telerisc
                                     IDs = 40
                                 Case Else
                                     IDs = 1
                             End Select
                         End With
-                    Case 1
+                    Case ClsGeneratore.EnumCatGen.caldaia
                         IDs = 29
-                    Case 2
+                    Case ClsGeneratore.EnumCatGen.PompaCalore
                         If imp.generazione.generatori.Count > 1 AndAlso imp.generazione.generatori(1).CatGen = ClsGeneratore.EnumCatGen.caldaia Then
                             IDs = 32
                         ElseIf imp.generazione.generatori(0).TipoGen = 2 Then
@@ -597,11 +597,11 @@ Module ModXML_ER
                         Else
                             IDs = 30
                         End If
-                    Case 4
+                    Case ClsGeneratore.EnumCatGen.cogeneratore
                         IDs = 34
-                    Case 5
+                    Case ClsGeneratore.EnumCatGen.Telerisc
                         IDs = 33
-                    Case -1
+                    Case ClsGeneratore.EnumCatGen.ScaldaAcqua
                         IDs = 35
                     Case Else
                         IDs = 1

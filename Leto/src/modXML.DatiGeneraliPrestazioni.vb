@@ -560,7 +560,7 @@ Partial Module modXML
 
         ' A CatGen not listed here leaves tipoImp at 0.
         Select Case gen.CatGen
-            Case 1
+            Case ClsGeneratore.EnumCatGen.caldaia
                 ' generatore a fiamma diretta
                 tipoImp = 0
                 Select Case gen.TipoCalc
@@ -571,7 +571,7 @@ Partial Module modXML
                     Case 3  ' ufficiale
                         If CType(gen, ClsCaldaia).Bcond = 1 Then tipoImp = 1
                 End Select
-            Case 2
+            Case ClsGeneratore.EnumCatGen.PompaCalore
                 ' pompa di calore
                 g = gen.TipoGen
                 ' TipoGen 4 is coded the same as 1.
@@ -584,19 +584,19 @@ Partial Module modXML
                 Else
                     tipoImp = 4 * g + 2 * (DirectCast(gen, ClsPompaH).IndElemIn - 1) + DirectCast(gen, ClsPompaH).IndElemOut - 1
                 End If
-            Case 3
+            Case ClsGeneratore.EnumCatGen.biomasse
                 ' caldaia elettrica
                 tipoImp = 2
-            Case 4
+            Case ClsGeneratore.EnumCatGen.cogeneratore
                 ' scaldacqua a gas
                 tipoImp = 18
-            Case 5
+            Case ClsGeneratore.EnumCatGen.Telerisc
                 ' scaldacqua elettrico
                 tipoImp = 19
-            Case 6
+            Case ClsGeneratore.EnumCatGen.SolTerm
                 ' cogenerazione
                 tipoImp = 16
-            Case -1  ' termostufa gas/GPL
+            Case ClsGeneratore.EnumCatGen.ScaldaAcqua  ' termostufa gas/GPL
                 tipoImp = 31
         End Select
 

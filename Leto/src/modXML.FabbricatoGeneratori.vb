@@ -480,17 +480,17 @@ Partial Module modXML
             TagMacchinaFrigorifera(f, CType(gen, ClsPompaC))
         Else
             Select Case gen.CatGen
-                Case 1, 3
+                Case ClsGeneratore.EnumCatGen.caldaia, ClsGeneratore.EnumCatGen.biomasse
                     TagGeneratoreCombustione(f, CType(gen, ClsCaldaia))
-                Case 2
+                Case ClsGeneratore.EnumCatGen.PompaCalore
                     TagPompaDiCalore(f, CType(gen, ClsPompaH))
-                Case 4
+                Case ClsGeneratore.EnumCatGen.cogeneratore
                     TagCogeneratore(f, CType(gen, ClsCogeneratore))
-                Case 5
+                Case ClsGeneratore.EnumCatGen.Telerisc
                     TagTeleriscaldamento(f, CType(gen, ClsTelerisc))
-                Case 7
+                Case ClsGeneratore.EnumCatGen.EmissDir
                     TagResistenzaElettrica(f, gen.phiPn)
-                Case -1
+                Case ClsGeneratore.EnumCatGen.ScaldaAcqua
                     If gen.TipoGen < 3 Then
                         TagScaldaAcquaGas(f, CType(gen, ClsScaldaAcqua))
                     Else
