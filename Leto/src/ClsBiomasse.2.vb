@@ -354,7 +354,7 @@ Public Class ClsBiomasse
     Private Sub CalcQuota()
         Select Case mTipoGen
             Case 1        'Caldaia a pellets
-                If mBservizio = 1 Then
+                If mBservizio = enumServ.acs Then
                     mQuota = 0.5
                 Else
                     If mBaccInerz = 1 Then
@@ -364,7 +364,7 @@ Public Class ClsBiomasse
                     End If
                 End If
             Case 2      'Caldaia a legna
-                If mBservizio = 1 Then
+                If mBservizio = enumServ.acs Then
                     mQuota = 0.5
                 Else
                     If mBaccInerz = 1 Then
@@ -411,7 +411,7 @@ Public Class ClsBiomasse
             ' zero.
             If mBaccInerz = 1 Then
                 mF1 = 1
-            ElseIf mBservizio = 1 Then
+            ElseIf mBservizio = enumServ.acs Then
                 mF1 = 1
             ElseIf mPhiProg > 0 Then
                 mF1 = mPhiPn / mPhiProg

@@ -640,7 +640,7 @@ Public Class ClsCaldaia
         End Get
         Set(ByVal value As Byte)
             mBservizio = value
-            If mBservizio = 1 Then
+            If mBservizio = enumServ.acs Then
                 For mese As Integer = 1 To 12
                     mThetaWavg(mese) = mThetaAcs
                     mThetaWr(mese) = mThetaAcs
@@ -914,7 +914,7 @@ Public Class ClsCaldaia
 
 
             'Determinazione F1
-            If mBservizio = 1 Then
+            If mBservizio = enumServ.acs Then
                 ' A non-heating service sets the design power to 0, which makes F1 = 1.
                 mPhiProg = 0
             Else
@@ -1444,7 +1444,7 @@ Public Class ClsCaldaia
         ' when that loss is negative.
         For mese = 1 To 12
             mQlRh(mese) = 0.25 * mQaux(mese) * mFrh
-            If mBservizio = 0 Then
+            If mBservizio = enumServ.risc Then
                 mQlRh(mese) += mPhiLP0corr(mese) * mFrh * mPenv * 0.024 * Prog.Clima.Risc(mese)
             Else
                 mQlRh(mese) += mPhiLP0corr(mese) * mFrh * mPenv * 0.024 * ZenvozoUtil.GiorniMese(mese)
@@ -2858,7 +2858,7 @@ Public Class ClsCaldaia
                 mVairStDry = 9.52
                 mVflStDry = 8.52
                 mMH2Ost = 1.65
-                If mBservizio = 1 Then
+                If mBservizio = enumServ.acs Then
                     etaRif = 0.85
                 Else
                     etaRif = 0.95
@@ -2870,7 +2870,7 @@ Public Class ClsCaldaia
                 mVairStDry = 25.62
                 mVflStDry = 23.49
                 mMH2Ost = 3.49
-                If mBservizio = 1 Then
+                If mBservizio = enumServ.acs Then
                     etaRif = 0.85
                 Else
                     etaRif = 0.95
@@ -2883,7 +2883,7 @@ Public Class ClsCaldaia
                 mVflStDry = 10.49
                 mMH2Ost = 1.18
                 If mTipoGen > 2 Then mFcorrPn = 0.1
-                If mBservizio = 1 Then
+                If mBservizio = enumServ.acs Then
                     etaRif = 0.8
                 Else
                     etaRif = 0.82
@@ -2899,7 +2899,7 @@ Public Class ClsCaldaia
                 mVairStDry = 11.23
                 mVflStDry = 10.49
                 mMH2Ost = 1.18
-                If mBservizio = 1 Then
+                If mBservizio = enumServ.acs Then
                     etaRif = 0.8
                 Else
                     etaRif = 0.82
@@ -2912,7 +2912,7 @@ Public Class ClsCaldaia
                 mVairStDry = 0
                 mVflStDry = 0
                 mMH2Ost = 0
-                If mBservizio = 1 Then
+                If mBservizio = enumServ.acs Then
                     etaRif = 0.7
                 Else
                     etaRif = 0.72
@@ -2924,7 +2924,7 @@ Public Class ClsCaldaia
                 mVairStDry = 2.5
                 mVflStDry = 2.27
                 mMH2Ost = 0.25
-                If mBservizio = 1 Then
+                If mBservizio = enumServ.acs Then
                     etaRif = 0.65
                 Else
                     etaRif = 0.72
@@ -2936,7 +2936,7 @@ Public Class ClsCaldaia
                 mVairStDry = 2.5
                 mVflStDry = 2.27
                 mMH2Ost = 0.25
-                If mBservizio = 1 Then
+                If mBservizio = enumServ.acs Then
                     etaRif = 0.75
                 Else
                     etaRif = 0.82
@@ -3306,7 +3306,7 @@ Public Class ClsCaldaia
 
         mCatGen = EnumCatGen.caldaia
 
-        If mBservizio = 1 Then
+        If mBservizio = enumServ.acs Then
             mTipoCalc = 3
         End If
 

@@ -349,7 +349,7 @@ Public Class ClsGeneratore
                 mGen = New ClsCaldaia(mBservizio)
                 mGen = DirectCast(Me, ClsCaldaia).Clone
             Case EnumCatGen.PompaCalore
-                If mBservizio = 3 Then
+                If mBservizio = enumServ.raffr Then
                     mGen = New ClsPompaC
                     mGen = DirectCast(Me, ClsPompaC).Clone
                 Else
@@ -426,7 +426,7 @@ Public Class ClsGeneratore
         mThetaWavg(Index) = (mThetaWf(Index) + mThetaWr(Index)) / 2
         ' Service 1 never runs below ThetaAcs. Flow, return and average are all raised to it
         ' together.
-        If mBservizio = 1 Then
+        If mBservizio = enumServ.acs Then
             If mThetaWavg(Index) < mThetaAcs Then
                 mThetaWavg(Index) = mThetaAcs
                 mThetaWf(Index) = mThetaAcs
@@ -673,7 +673,7 @@ Public Class ClsGeneratore
             mFC(i) = 1
         Next
         ' Service 1 starts with all temperatures at ThetaAcs, the same floor CalcThetaW enforces.
-        If mBservizio = 1 Then
+        If mBservizio = enumServ.acs Then
             For i = 1 To 12
                 mThetaWavg(i) = mThetaAcs
                 mThetaWf(i) = mThetaAcs

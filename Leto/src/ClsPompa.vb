@@ -514,7 +514,7 @@ Public Class ClsPompa
                 ' Only service 1 with the machine in an indoor location follows the heating
                 ' months. Months with Risc(I) > 0 get Tint and the rest get TintE. Every other
                 ' case takes the monthly Te.
-                If mBservizio = 1 And mBariaInt = 1 Then
+                If mBservizio = enumServ.acs And mBariaInt = 1 Then
                     For I = 1 To 12
                         If Prog.Clima.Risc(I) > 0 Then
                             mThetaIn(I) = Prog.Clima.Tint
@@ -552,7 +552,7 @@ Public Class ClsPompa
             If mIndElemOut = 1 Then
                 ' Service 3 takes TintE for every month. Every other service takes Tint for every
                 ' month.
-                If mBservizio = 3 Then
+                If mBservizio = enumServ.raffr Then
                     For I = 1 To 12
                         mThetaOut(I) = Prog.Clima.TintE
                     Next

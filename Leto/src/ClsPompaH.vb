@@ -883,7 +883,7 @@ Public Class ClsPompaH
             Else
                 indTC1 = ind - 1
             End If
-            If mIndElemIn = 1 And Not (mBservizio = 1 And mBariaInt = 1) Then
+            If mIndElemIn = 1 And Not (mBservizio = enumServ.acs And mBariaInt = 1) Then
                 ' The month is reset here because the bin loop accumulates with +=.
                 mQin(i) = 0
                 mQHin(i) = 0
@@ -896,7 +896,7 @@ Public Class ClsPompaH
                 mQsuppl(i) = 0
                 If mBservizio > 0 Or Prog.Clima.Risc(i) > 0 Then
                     sum = 0
-                    If mBservizio = 0 Then
+                    If mBservizio = enumServ.risc Then
                         WoraAcqua = mThetaOffH
                     Else
                         WoraAcqua = mThetaOffW
@@ -905,7 +905,7 @@ Public Class ClsPompaH
                     ' capped at BinMax so Qout stays inside its bounds.
                     If WoraAcqua > Prog.Clima.BinMax Then WoraAcqua = Prog.Clima.BinMax
                     For bin = Prog.Clima.BinMin To WoraAcqua
-                        If mBservizio = 0 Then
+                        If mBservizio = enumServ.risc Then
                             ' A bin's weight is its hours times its distance to the switch-off
                             ' temperature: 100 h at 5 °C for heating gives 100 * 15 = 1500. Each
                             ' bin then receives Qout(i) * weight / sum.
@@ -957,7 +957,7 @@ Public Class ClsPompaH
                             mPhi(i) += xr(6) * (Prog.Clima.TbinW(i, bin - Prog.Clima.BinMin) - DentroRegimazione(7)) + DentroRegimazione(6) * DentroRegimazione(7)
                         Else
                             Qoutvar = mQout(i) * Qout(bin - Prog.Clima.BinMin) / sum
-                            If mBservizio = 0 Then
+                            If mBservizio = enumServ.risc Then
                                 xr = CalcQinBin(Qoutvar, bin, mThetaOut(i), Prog.Clima.TbinH(i, bin - Prog.Clima.BinMin), indTC1, ind, indTF2, indTF1)
                             Else
                                 xr = CalcQinBin(Qoutvar, bin, mThetaOut(i), Prog.Clima.TbinW(i, bin - Prog.Clima.BinMin), indTC1, ind, indTF2, indTF1)
@@ -966,7 +966,7 @@ Public Class ClsPompaH
                             mQaux(i) += xr(1)
                             mQelettr(i) += xr(2)
                             mQres(i) += xr(3)
-                            If mBservizio = 0 Then
+                            If mBservizio = enumServ.risc Then
                                 mCR(i) += xr(4) * Prog.Clima.TbinH(i, bin - Prog.Clima.BinMin)
                                 mCOP(i) += xr(5) * Prog.Clima.TbinH(i, bin - Prog.Clima.BinMin)
                                 mPhi(i) += xr(6) * Prog.Clima.TbinH(i, bin - Prog.Clima.BinMin)
@@ -1017,7 +1017,7 @@ Public Class ClsPompaH
                     mCOP(i) = (xr(5) * (24 * Prog.Clima.Risc(i) - DentroRegimazione(7)) + DentroRegimazione(5) * DentroRegimazione(7)) / (24 * ZenvozoUtil.GiorniMese(i))
                     mPhi(i) = (xr(6) * (24 * Prog.Clima.Risc(i) - DentroRegimazione(7)) + DentroRegimazione(6) * DentroRegimazione(7)) / (24 * ZenvozoUtil.GiorniMese(i))
                 Else
-                    If mBservizio = 1 Then
+                    If mBservizio = enumServ.acs Then
                         ' Water service runs over all hours of the month; heating runs only over
                         ' the heating-day hours 24 * Risc(i).
                         xr = CalcQinBin(mQout(i), mThetaIn(i), mThetaOut(i), 24 * ZenvozoUtil.GiorniMese(i), indTC1, ind, indTF2, indTF1)
@@ -1455,7 +1455,7 @@ Public Class ClsPompaH
     Public Sub New(bs As Byte)
         MyBase.New(bs)
         mThetaAcs = 45
-        If mBservizio = 1 Then
+        If mBservizio = enumServ.acs Then
             For i = 1 To 12
                 mThetaWavg(i) = mThetaAcs
                 mThetaWf(i) = mThetaAcs
@@ -1779,7 +1779,7 @@ Public Class ClsPompaH
                 mIndCombust = 0
                 mFpNren = fPnr(0)
                 mFpRen = fPr(0)
-                If mBservizio = 1 Then
+                If mBservizio = enumServ.acs Then
                     etaRif = 2.5
                 Else
                     etaRif = 3
@@ -1790,14 +1790,14 @@ Public Class ClsPompaH
                     End If
                 End If
             Case 2
-                If mBservizio = 1 Then
+                If mBservizio = enumServ.acs Then
                     etaRif = 1.1
                 Else
                     etaRif = 1.2
                 End If
             Case 3
                 mbCdUte = 1
-                If mBservizio = 1 Then
+                If mBservizio = enumServ.acs Then
                     etaRif = 1.05
                 Else
                     etaRif = 1.15

@@ -255,7 +255,7 @@ Public Class ClsScaldaAcqua
     Public Sub New()
         MyBase.New(1)
         mCatGen = EnumCatGen.ScaldaAcqua
-        mBservizio = 1
+        mBservizio = enumServ.acs
 
     End Sub
 

@@ -276,13 +276,13 @@ Public Class ClsTelerisc
             End If
             ' Heating service (0) counts heating days from the climate; other services count
             ' calendar days.
-            If mBservizio = 0 Then
+            If mBservizio = enumServ.risc Then
                 mQl(m) = QL * 24 * Prog.Clima.Risc(m)
             Else
                 mQl(m) = QL * 24 * ZenvozoUtil.GiorniMese(m)
             End If
 
-            If mBservizio = 0 Then
+            If mBservizio = enumServ.risc Then
                 ' Months without heating days get FC = 0 instead of dividing by zero.
                 If Prog.Clima.Risc(m) = 0 OrElse mQout(m) = 0 Then
                     FC = 0

@@ -807,7 +807,7 @@ Public Class ClsSolTerm
 
             ' For hot water only, and in months where Prog.Clima.Risc is zero, all losses count.
             ' Otherwise the share mFrh is treated as recovered.
-            If mBservizio = 1 Then
+            If mBservizio = enumServ.acs Then
                 mQin(i) = mQout(i) + mQl(i) - mKaux * mQaux(i)
             ElseIf Prog.Clima.Risc(i) = 0 Then
                 mQin(i) = mQout(i) + mQl(i) - mKaux * mQaux(i)
