@@ -21,7 +21,7 @@ Public Class ClsPompaH
     ''' Physical source temperatures are never below this default, so by default the pump is never
     ''' cut off.
     ''' </summary>
-    Private mThetaCutOff As Double = -273.15
+    Private mThetaCutOff As Double = zeroAss
     Private mThetaOffH As Double = 20
     Private mThetaOffW As Double = 55
     Private mCcr As Double
