@@ -957,7 +957,7 @@ Public Class ClsCogeneratore
             End Select
 
             'salto termico max TwMax-Tr
-            mQs(m) = 4.184 * mVol * (mThetaWmax - mThetaWr(m)) / 3600
+            mQs(m) = cw * mVol * (mThetaWmax - mThetaWr(m)) / 3600
             ' mQsDes può essere 0
             ' per non fare errore aggiungo if..else
             ' 05/12/2014
