@@ -184,7 +184,7 @@ Public Class FrmArchOpa
         ' This call is required by the designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
-        Prog.ColForm(CType(Me, Form))
+        Prog.ColForm(Me)
 
     End Sub
 
@@ -287,7 +287,7 @@ Public Class FrmArchOpa
         Using frm As FrmParete = New FrmParete()
             ' The dialog edits a clone. On Cancel the field keeps the earlier object, and Using
             ' still disposes the dialog.
-            frm.Parete = CType(parete.Clone, ClsPareteTermica)
+            frm.Parete = parete.Clone
             frm.CallNewParete = Function() New ClsPareteLeto(Prog.Clima)
             If frm.ShowDialog = System.Windows.Forms.DialogResult.Cancel Then Exit Sub
             parete = CType(frm.Parete, ClsPareteLeto)

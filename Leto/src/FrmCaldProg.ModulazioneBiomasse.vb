@@ -98,7 +98,7 @@ Partial Public Class FrmCaldProg
 
         ' The cast fails at run time unless cald holds a ClsBiomasse, so this handler and the
         ' biomass ones below need that object type.
-        txtEtaBase.Text = CType(CObj(cald), ClsBiomasse).EtaBase.ToString("0.000")
+        txtEtaBase.Text = CType(cald, ClsBiomasse).EtaBase.ToString("0.000")
         ' Runs after TipoGen is assigned, so it sees the new type.
         ScriviPnPintP0bm()
 
@@ -110,18 +110,18 @@ Partial Public Class FrmCaldProg
     ''' EtaBase.
     ''' </summary>
     Private Sub TxtEtaBase_KeyUp(sender As Object, e As KeyEventArgs) Handles txtEtaBase.KeyUp
-        CType(CObj(cald), ClsBiomasse).EtaBase = ZenvozoUtil.Val(ZenvozoUtil.VirgPunto(txtEtaBase.Text))
+        CType(cald, ClsBiomasse).EtaBase = ZenvozoUtil.Val(ZenvozoUtil.VirgPunto(txtEtaBase.Text))
         AggGen1()
     End Sub
 
     Private Sub ChkSerbInerz_CheckedChanged(sender As Object, e As EventArgs) Handles chkSerbInerz.CheckedChanged
         If chkSerbInerz.Checked Then
-            CType(CObj(cald), ClsBiomasse).BaccInerz = 1
+            CType(cald, ClsBiomasse).BaccInerz = 1
         Else
-            CType(CObj(cald), ClsBiomasse).BaccInerz = 0
+            CType(cald, ClsBiomasse).BaccInerz = 0
         End If
         ' EtaBase is shown again after the flag changes.
-        txtEtaBase.Text = CType(CObj(cald), ClsBiomasse).EtaBase.ToString("0.000")
+        txtEtaBase.Text = CType(cald, ClsBiomasse).EtaBase.ToString("0.000")
 
         AggGen1()
     End Sub

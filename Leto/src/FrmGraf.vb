@@ -739,7 +739,7 @@ Public Class FrmGraf
               .HeaderCell.Value = (i + 1).ToString
               .Cells(0).Value = Prog.edif.ParProg(i).Descr
               .Cells(1).Value = Prog.edif.ParProg(i).U
-              .Cells(2).Value = CType(Prog.edif.ParProg(i), ClsPareteBase).Spess
+              .Cells(2).Value = Prog.edif.ParProg(i).Spess
               .Cells(3).Value = "Cambia colore"
               .Cells(3).Style.BackColor = Prog.edif.ParProg(i).Colore
 

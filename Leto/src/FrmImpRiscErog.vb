@@ -127,7 +127,7 @@ Public Class FrmImpRiscErog
         If CboEmiss.SelectedIndex < 0 OrElse emi Is Nothing Then Exit Sub
         If Not bCarica Then emi.IDcat = CByte(CboEmiss.SelectedIndex + 1)
         CboTipo.Items.Clear()
-        CboTipo.Items.AddRange(Elenco("SELECT * FROM emissTipo WHERE IDcat=? AND (bRisc0=1 OR bRisc1=1) ORDER BY IDtipo", "descr", CInt(CboEmiss.SelectedIndex + 1)))
+        CboTipo.Items.AddRange(Elenco("SELECT * FROM emissTipo WHERE IDcat=? AND (bRisc0=1 OR bRisc1=1) ORDER BY IDtipo", "descr", CboEmiss.SelectedIndex + 1))
         CboTipo.Visible = CboTipo.Items.Count > 0
         If bCarica Then Exit Sub
         ' IDcat resets the exponent n; the fan or generator size sets Waux again.

@@ -251,7 +251,7 @@ Public Class FrmPompaHprog
         Catch ex As Exception
 
         End Try
-        txtPhiPn.Text = CType(pdc, ClsGeneratore).PhiPn.ToString
+        txtPhiPn.Text = pdc.PhiPn.ToString
 
         ' potenze ausiliari
         txtWint.Text = pdc.Wint.ToString
@@ -506,8 +506,8 @@ Public Class FrmPompaHprog
                 ' When the edited power is the cell chosen as nominal, PhiPn and its box follow
                 ' it.
                 If pdc.IndPnF = indRig And pdc.IndPnC = indCol Then
-                    CType(pdc, ClsGeneratore).PhiPn = pdc.PhiRif(indRig, indCol)
-                    txtPhiPn.Text = CType(pdc, ClsGeneratore).PhiPn.ToString
+                    pdc.PhiPn = pdc.PhiRif(indRig, indCol)
+                    txtPhiPn.Text = pdc.PhiPn.ToString
                 End If
             Else
 
