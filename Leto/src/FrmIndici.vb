@@ -52,14 +52,14 @@ Public Class FrmIndici
 
     Private Sub FrmIndici_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' Recalculates the building until two passes in a row give an EPtot that differs by no
-        ' more than 0.0001. dbl2 starts at 1 so that Calcola always runs at least once. The loop
+        ' more than 0.0001. deltaEP starts at 1 so that Calcola always runs at least once. The loop
         ' has no pass limit, so it ends only when EPtot settles.
-        Dim dbl As Double = Prog.edif.EPtot
-        Dim dbl2 As Double = 1
-        While dbl2 > 0.0001
+        Dim EPold As Double = Prog.edif.EPtot
+        Dim deltaEP As Double = 1
+        While deltaEP > 0.0001
             Prog.edif.Calcola()
-            dbl2 = Math.Abs(Prog.edif.EPtot - dbl)
-            dbl = Prog.edif.EPtot
+            deltaEP = Math.Abs(Prog.edif.EPtot - EPold)
+            EPold = Prog.edif.EPtot
         End While
 
         With cboCertif.Items

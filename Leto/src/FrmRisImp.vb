@@ -60,18 +60,18 @@ Partial Public Class FrmRisImp
 
         ' Runs on every activation, so the calculation repeats each time the form regains focus,
         ' not only when it first opens.
-        Dim errore_old, errore_last As Double
+        Dim EPold, errore_last As Double
         ' The first pass compares against the EPtot stored before any Calcola call. Starting
         ' errore_last at 1 makes the loop run at least once.
-        errore_old = Prog.edif.EPtot
+        EPold = Prog.edif.EPtot
         errore_last = 1
         ' There is no iteration limit: the loop ends only when two consecutive EPtot values differ
         ' by at most 0.0001 (for example 120.00050 then 120.00058 gives 0.00008 and stops). A NaN
         ' difference also ends it, since a comparison with NaN is False.
         While errore_last > 0.0001
             Call Prog.edif.Calcola()
-            errore_last = Math.Abs(Prog.edif.EPtot - errore_old)
-            errore_old = Prog.edif.EPtot
+            errore_last = Math.Abs(Prog.edif.EPtot - EPold)
+            EPold = Prog.edif.EPtot
         End While
 
         With Me.CboRisc

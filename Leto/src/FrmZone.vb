@@ -527,19 +527,19 @@ Public Class FrmZone
 
     Private Sub BtnElimCert_Click(sender As System.Object, e As System.EventArgs) Handles BtnElimCert.Click
         'elimina tutte le unità immobiliari vuote
-        Dim trip As Boolean
+        Dim trovato As Boolean
         ' This runs from the last unit down, so removing unit i - 1 only shifts units already
         ' checked. A unit is kept when at least one heated zone has IDcert equal to its 1-based
         ' position.
         For i As Integer = Prog.edif.UnitImm.Count To 1 Step -1
-            trip = False
+            trovato = False
             For Each z As ClsZona In Prog.edif.zoneH
                 If z.IDcert = i Then
-                    trip = True
+                    trovato = True
                     Exit For
                 End If
             Next
-            If Not trip Then Prog.edif.RemoveUI(i - 1)
+            If Not trovato Then Prog.edif.RemoveUI(i - 1)
         Next
         CaricaUI()
         CaricaZoneH()
