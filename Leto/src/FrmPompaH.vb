@@ -194,9 +194,9 @@ Public Class FrmPompaH
             cboCombustET.SelectedIndex = pdc0.IndCombust - 1
         End If
 
-        ' -273.15 marks "no cut-off" and is shown as an empty box. The TextChanged handler maps an
-        ' empty box back to -273.15.
-        If pdc0.ThetaCutOff = -273.15 Then
+        ' zeroAss marks "no cut-off" and is shown as an empty box. The TextChanged handler maps an
+        ' empty box back to zeroAss.
+        If pdc0.ThetaCutOff = zeroAss Then
             txtThetaCutOff.Text = ""
         Else
             txtThetaCutOff.Text = pdc0.ThetaCutOff.ToString
@@ -650,7 +650,7 @@ Public Class FrmPompaH
 
     Private Sub TxtThetaCutOff_TextChanged(sender As Object, e As EventArgs) Handles txtThetaCutOff.TextChanged
         If txtThetaCutOff.Text = "" Then
-            pdc.ThetaCutOff = -273.15
+            pdc.ThetaCutOff = zeroAss
         Else
             pdc.ThetaCutOff = ZenvozoUtil.Val(ZenvozoUtil.VirgPunto(txtThetaCutOff.Text))
         End If

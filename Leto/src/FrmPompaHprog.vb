@@ -132,8 +132,8 @@ Public Class FrmPompaHprog
             End If
 
             ' temperatura di cutoff
-            If .ThetaCutOff = -273.15 Then
-                ' -273.15 marks no cut-off and shows as an empty box; TxtThetaCutOff_TextChanged
+            If .ThetaCutOff = zeroAss Then
+                ' zeroAss marks no cut-off and shows as an empty box; TxtThetaCutOff_TextChanged
                 ' maps empty back to it.
                 txtThetaCutOff.Text = ""
             Else
@@ -534,7 +534,7 @@ Public Class FrmPompaHprog
     Private Sub TxtThetaCutOff_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtThetaCutOff.TextChanged
 
         If txtThetaCutOff.Text = "" Then
-            pdc.ThetaCutOff = -273.15
+            pdc.ThetaCutOff = zeroAss
             Exit Sub
         End If
         pdc.ThetaCutOff = ZenvozoUtil.Val(ZenvozoUtil.VirgPunto(txtThetaCutOff.Text))
