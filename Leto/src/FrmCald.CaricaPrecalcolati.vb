@@ -36,7 +36,7 @@ Partial Public Class FrmCald
         Else
             imp = Prog.edif.impRisc(indImp - 1)
         End If
-        If imp.generazione.generatori(indGen - 1).CatGen = 3 _
+        If imp.generazione.generatori(indGen - 1).CatGen = ClsGeneratore.EnumCatGen.biomasse _
         Then
             '2024-11-13
             cald = CType(imp.generazione.generatori(indGen - 1), ClsBiomasse)
@@ -52,7 +52,7 @@ Partial Public Class FrmCald
         cboGener1bm.Visible = False
         pnlCombust.Visible = False
         pnlCombustBio.Visible = False
-        If cald.CatGen = 3 Then
+        If cald.CatGen = ClsGeneratore.EnumCatGen.biomasse Then
             cboGener1bm.Visible = True
             pnlCombustBio.Visible = True
             grdQgn1.Columns("colQren").Visible = True
@@ -290,7 +290,7 @@ Partial Public Class FrmCald
         ' below is set. Each of those settings can fire a change handler that writes into cald, so
         ' the saved values are put back or shown afterwards.
         With cald
-            If .CatGen = 3 Then
+            If .CatGen = ClsGeneratore.EnumCatGen.biomasse Then
                 PhiPint = .PhiPint
                 WauxPn = .WauxPn
                 WauxPint = .WauxPint
@@ -298,11 +298,11 @@ Partial Public Class FrmCald
             End If
             P1gnEnv = cald.P1gnEnv
             txtPhiPn.Text = .PhiPn.ToString()
-            If cald.CatGen = 3 Then
+            If cald.CatGen = ClsGeneratore.EnumCatGen.biomasse Then
                 eta = CType(cald, ClsBiomasse).EtaBase
             End If
 
-            If .CatGen = 3 Then
+            If .CatGen = ClsGeneratore.EnumCatGen.biomasse Then
                 cboGener1bm.SelectedIndex = .TipoGen - 1
             Else
                 cboGener1.SelectedIndex = .TipoGen - 1
@@ -349,7 +349,7 @@ Partial Public Class FrmCald
                 chkBpo.Checked = False
             End If
             lblFC.Text = Prog.Clima.FC.ToString("0.00")
-            If cald.CatGen = 3 Then
+            If cald.CatGen = ClsGeneratore.EnumCatGen.biomasse Then
                 CType(cald, ClsBiomasse).EtaBase = eta
                 txtEtaBase.Text = eta.ToString("0.000")
                 '2025-03-07

@@ -16,7 +16,7 @@ Private Sub CaricaGen1()
         Dim EtaBase As Double
         Dim PhiPint, WauxPn, WauxPint, WauxP0 As Double
 
-        If .CatGen = 3 Then
+        If .CatGen = ClsGeneratore.EnumCatGen.biomasse Then
             '- TRUCCO PER EVITARE IL RICALCOLO DI PHIPINT E WAUAUX
             ' DOVUTO ALL´EVENTO TextChanged O TextUpdate DELLO CBO cboGener1BM
             PhiPint = .PhiPint
@@ -28,12 +28,12 @@ Private Sub CaricaGen1()
         ' the model and not one produced by the change events.
         Dim P1gnEnv = cald.P1gnEnv
         txtPhiPn.Text = .PhiPn.ToString()
-        If cald.CatGen = 3 Then
+        If cald.CatGen = ClsGeneratore.EnumCatGen.biomasse Then
             ' EtaBase is read before cboGener1bm is set and written back afterwards, so it
             ' survives the selection events like the values saved above.
             EtaBase = CType(cald, ClsBiomasse).EtaBase
         End If
-        If .CatGen = 3 Then
+        If .CatGen = ClsGeneratore.EnumCatGen.biomasse Then
             cboGener1bm.SelectedIndex = .TipoGen - 1
         Else
             cboGener1.SelectedIndex = .TipoGen - 1
@@ -58,7 +58,7 @@ Private Sub CaricaGen1()
         If .Bpo = 1 Then chkBpo.Checked = True Else chkBpo.Checked = False
         lblFC.Text = Prog.Clima.FC.ToString("0.00")
 
-        If cald.CatGen = 3 Then
+        If cald.CatGen = ClsGeneratore.EnumCatGen.biomasse Then
             CType(cald, ClsBiomasse).EtaBase = EtaBase
             txtEtaBase.Text = EtaBase.ToString("0.000")
             If CType(cald, ClsBiomasse).BaccInerz = 1 Then chkSerbInerz.Checked = True Else chkSerbInerz.Checked = False

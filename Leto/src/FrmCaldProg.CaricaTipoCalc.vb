@@ -21,7 +21,7 @@ Partial Public Class FrmCaldProg
         pnlCombust.Visible = False
         pnlCombustBio.Visible = False
 
-        If cald.CatGen = 3 Then
+        If cald.CatGen = ClsGeneratore.EnumCatGen.biomasse Then
             cboGener1bm.Visible = True
 
             pnlCombustBio.Visible = True

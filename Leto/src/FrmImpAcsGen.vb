@@ -316,7 +316,7 @@ Public Class FrmImpAcsGen
             Case Is = 8
                 Select Case acs.generazione.generatori(indGen - 1).CatGen
                     ' Boilers and biomass generators share the same editor.
-                    Case 1, 3
+                    Case ClsGeneratore.EnumCatGen.caldaia, ClsGeneratore.EnumCatGen.biomasse
                         With FrmCald
                             .indImp = indImp
                             .bServizio = 1
@@ -324,7 +324,7 @@ Public Class FrmImpAcsGen
                             Me.Hide()
                             .Show()
                         End With
-                    Case 2
+                    Case ClsGeneratore.EnumCatGen.PompaCalore
                         With FrmPompaH
                             .indImp = indImp
                             .bServizio = 1
@@ -332,7 +332,7 @@ Public Class FrmImpAcsGen
                             Me.Hide()
                             .Show()
                         End With
-                    Case 4
+                    Case ClsGeneratore.EnumCatGen.cogeneratore
                         With FrmCogen
                             .indImp = indImp
                             .bServizio = 1
@@ -340,7 +340,7 @@ Public Class FrmImpAcsGen
                             Me.Hide()
                             .Show()
                         End With
-                    Case 5
+                    Case ClsGeneratore.EnumCatGen.Telerisc
                         With FrmTeleRisc
                             .indImp = indImp
                             .bServizio = 1
@@ -348,7 +348,7 @@ Public Class FrmImpAcsGen
                             Me.Hide()
                             .Show()
                         End With
-                    Case 6
+                    Case ClsGeneratore.EnumCatGen.SolTerm
                         With FrmSolTerm
                             .indImp = indImp
                             .bServizio = 1
@@ -356,7 +356,7 @@ Public Class FrmImpAcsGen
                             Me.Hide()
                             .Show()
                         End With
-                    Case -1  'scaldaacqua
+                    Case ClsGeneratore.EnumCatGen.ScaldaAcqua  'scaldaacqua
                         With FrmScaldaAcqua
                             .indImp = indImp
                             .indGen = indGen

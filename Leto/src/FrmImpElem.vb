@@ -800,9 +800,9 @@ Public Class FrmImpElem
     ''' </summary>
     Private Sub ModGen(ByRef gen As ClsGeneratore)
         Select Case gen.CatGen
-            Case 1, 3 'Caldaia
+            Case ClsGeneratore.EnumCatGen.caldaia, ClsGeneratore.EnumCatGen.biomasse 'Caldaia
                 With FrmCaldProg
-                    If gen.CatGen = 3 Then
+                    If gen.CatGen = ClsGeneratore.EnumCatGen.biomasse Then
                         .cald = CType(gen, ClsBiomasse).Clone
                     Else
                         .cald = CType(gen, ClsCaldaia).Clone
@@ -811,7 +811,7 @@ Public Class FrmImpElem
                     If .cald.descr = "" Then
                         gen.descr = ""
                     Else
-                        If gen.CatGen = 3 Then
+                        If gen.CatGen = ClsGeneratore.EnumCatGen.biomasse Then
                             gen = (CType(.cald, ClsBiomasse).Clone)
                         Else
                             gen = .cald.Clone
@@ -822,7 +822,7 @@ Public Class FrmImpElem
                     .Close()
                     .Dispose()
                 End With
-            Case 2 'PDC
+            Case ClsGeneratore.EnumCatGen.PompaCalore 'PDC
                 If bServizio = 3 Then
                     With FrmPompaCprog
                         .pdc = CType(gen, ClsPompaC).Clone
@@ -849,7 +849,7 @@ Public Class FrmImpElem
                     End With
                 End If
 
-            Case 4
+            Case ClsGeneratore.EnumCatGen.cogeneratore
                 With FrmCogenProg
                     .cog = CType(gen, ClsCogeneratore).Clone
                     .ShowDialog()
@@ -862,7 +862,7 @@ Public Class FrmImpElem
                     .Dispose()
                 End With
 
-            Case 5 'TeleRisc
+            Case ClsGeneratore.EnumCatGen.Telerisc 'TeleRisc
                 With FrmTeleRiscProg
                     .tr = CType(gen, ClsTelerisc).Clone
                     .ShowDialog()
@@ -875,7 +875,7 @@ Public Class FrmImpElem
                     .Dispose()
                 End With
 
-            Case 6
+            Case ClsGeneratore.EnumCatGen.SolTerm
                 With FrmSolTermProg
                     .st = CType(gen, ClsSolTerm).Clone
                     .ShowDialog()
@@ -887,7 +887,7 @@ Public Class FrmImpElem
                     .Close()
                     .Dispose()
                 End With
-            Case 7
+            Case ClsGeneratore.EnumCatGen.EmissDir
                 With FrmEmissDirProg
                     .ed = CType(gen, ClsEmissDir).Clone
                     .ShowDialog()
@@ -899,7 +899,7 @@ Public Class FrmImpElem
                     .Close()
                     .Dispose()
                 End With
-            Case -1 'Scaldaacqua
+            Case ClsGeneratore.EnumCatGen.ScaldaAcqua 'Scaldaacqua
                 With FrmScaldaAcquaProg
                     .scld = CType(gen, ClsScaldaAcqua).Clone
                     .ShowDialog()
@@ -1053,25 +1053,25 @@ Public Class FrmImpElem
                     End If
 
                     Select Case gen.CatGen
-                        Case 1 'Caldaia
+                        Case ClsGeneratore.EnumCatGen.caldaia 'Caldaia
                             CType(gen, ClsCaldaia).Salva(connUte, 0, id, 0)
-                        Case 2
+                        Case ClsGeneratore.EnumCatGen.PompaCalore
                             If bServizio = 3 Then 'Pdc
                                 CType(gen, ClsPompaC).Salva(connUte, 0, id)
                             Else
                                 CType(gen, ClsPompaH).Salva(connUte, 0, id)
                             End If
-                        Case 3 'Biomasse
+                        Case ClsGeneratore.EnumCatGen.biomasse 'Biomasse
                             CType(gen, ClsBiomasse).Salva(connUte, 0, id, 1)
-                        Case 4
+                        Case ClsGeneratore.EnumCatGen.cogeneratore
                             CType(gen, ClsCogeneratore).Salva(connUte, 0, id)
-                        Case 5
+                        Case ClsGeneratore.EnumCatGen.Telerisc
                             CType(gen, ClsTelerisc).Salva(connUte, 0, id)
-                        Case 6
+                        Case ClsGeneratore.EnumCatGen.SolTerm
                             CType(gen, ClsSolTerm).Salva(connUte, 0, id)
-                        Case 7
+                        Case ClsGeneratore.EnumCatGen.EmissDir
                             CType(gen, ClsEmissDir).Salva(connUte, 0, id)
-                        Case -1
+                        Case ClsGeneratore.EnumCatGen.ScaldaAcqua
                             CType(gen, ClsScaldaAcqua).Salva(connUte, 0, id)
                     End Select
                 End If
@@ -1132,25 +1132,25 @@ Public Class FrmImpElem
                     End Try
 
                     Select Case gen.CatGen
-                        Case 1 'Caldaia
+                        Case ClsGeneratore.EnumCatGen.caldaia 'Caldaia
                             CType(gen, ClsCaldaia).Salva(connUte, 0, id, 0)
-                        Case 2
+                        Case ClsGeneratore.EnumCatGen.PompaCalore
                             If bServizio = 3 Then 'Pdc
                                 CType(gen, ClsPompaC).Salva(connUte, 0, id)
                             Else
                                 CType(gen, ClsPompaH).Salva(connUte, 0, id)
                             End If
-                        Case 3 'Biomasse
+                        Case ClsGeneratore.EnumCatGen.biomasse 'Biomasse
                             CType(gen, ClsBiomasse).Salva(connUte, 0, id, 1)
-                        Case 4
+                        Case ClsGeneratore.EnumCatGen.cogeneratore
                             CType(gen, ClsCogeneratore).Salva(connUte, 0, id)
-                        Case 5
+                        Case ClsGeneratore.EnumCatGen.Telerisc
                             CType(gen, ClsTelerisc).Salva(connUte, 0, id)
-                        Case 6
+                        Case ClsGeneratore.EnumCatGen.SolTerm
                             CType(gen, ClsSolTerm).Salva(connUte, 0, id)
-                        Case 7
+                        Case ClsGeneratore.EnumCatGen.EmissDir
                             CType(gen, ClsEmissDir).Salva(connUte, 0, id)
-                        Case -1
+                        Case ClsGeneratore.EnumCatGen.ScaldaAcqua
                             CType(gen, ClsScaldaAcqua).Salva(connUte, 0, id)
                     End Select
 
