@@ -475,7 +475,7 @@ Partial Public Class FrmCald
         End If
 
         ' The tree branch is rebuilt and expanded only when the element is kept.
-        If bServizio = 1 Then
+        If bServizio = ClsGeneratore.enumServ.acs Then
             FrmMainLeto.InitNodiAcsGen(indImp)
             FrmMainLeto.trvProg.Nodes(0).Nodes("ndImp").Nodes("ndAcquaCalda").Nodes(indImp).Nodes("ndAcsGenerazione").Expand()
         Else

@@ -30,7 +30,7 @@ Partial Public Class FrmCald
 
         ' indImp and indGen are 1-based. Bservizio 1 selects the impAcs list, and any other value
         ' selects impRisc.
-        If bServizio = 1 _
+        If bServizio = ClsGeneratore.enumServ.acs _
         Then
             imp = Prog.edif.impAcs(indImp - 1)
         Else
@@ -208,7 +208,7 @@ Partial Public Class FrmCald
         End If
         Me.Hide()
         ' Control returns to the generator list of the same service, passing indImp back.
-        If bServizio = 1 _
+        If bServizio = ClsGeneratore.enumServ.acs _
         Then
             FrmImpAcsGen.indImp = indImp
             FrmImpAcsGen.Show()

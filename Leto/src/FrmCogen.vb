@@ -66,7 +66,7 @@ Public Class FrmCogen
     End Sub
 
     Private Sub FrmCogen_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
-        If bServizio = 1 Then
+        If bServizio = ClsGeneratore.enumServ.acs Then
             imp = Prog.edif.impAcs(indImp - 1)
         Else
             imp = Prog.edif.impRisc(indImp - 1)
@@ -117,7 +117,7 @@ Public Class FrmCogen
             End If
 
             ' indImp and indGen are 1-based; list access subtracts 1.
-            If bServizio = 1 Then
+            If bServizio = ClsGeneratore.enumServ.acs Then
                 FrmMainLeto.InitNodiAcsGen(indImp)
                 FrmMainLeto.trvProg.Nodes(0).Nodes("ndImp").Nodes("ndAcquaCalda").Nodes(indImp).Nodes("ndAcsGenerazione").Expand()
             Else
@@ -405,7 +405,7 @@ Public Class FrmCogen
         End If
 
         Me.Hide()
-        If bServizio = 1 Then
+        If bServizio = ClsGeneratore.enumServ.acs Then
             FrmImpAcsGen.indImp = indImp
             FrmImpAcsGen.Show()
         Else

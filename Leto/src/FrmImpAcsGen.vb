@@ -235,7 +235,7 @@ Public Class FrmImpAcsGen
                 acs.generazione.CalcQin()
                 With FrmCald
                     .indImp = indImp
-                    .bServizio = 1
+                    .bServizio = ClsGeneratore.enumServ.acs
                     .indGen = acs.generazione.generatori.Count
                     Me.Hide()
                     .Show()
@@ -247,7 +247,7 @@ Public Class FrmImpAcsGen
                 acs.generazione.CalcQin()
                 With FrmPompaH
                     .indImp = indImp
-                    .bServizio = 1
+                    .bServizio = ClsGeneratore.enumServ.acs
                     .indGen = acs.generazione.generatori.Count
                     Me.Hide()
                     .Show()
@@ -258,7 +258,7 @@ Public Class FrmImpAcsGen
                 acs.generazione.CalcQin()
                 With FrmCald
                     .indImp = indImp
-                    .bServizio = 1
+                    .bServizio = ClsGeneratore.enumServ.acs
                     .indGen = acs.generazione.generatori.Count
                     Me.Hide()
                     .Show()
@@ -269,7 +269,7 @@ Public Class FrmImpAcsGen
                 acs.generazione.CalcQin()
                 With FrmCogen
                     .indImp = indImp
-                    .bServizio = 1
+                    .bServizio = ClsGeneratore.enumServ.acs
                     .indGen = acs.generazione.generatori.Count
                     Me.Hide()
                     .Show()
@@ -280,7 +280,7 @@ Public Class FrmImpAcsGen
                 acs.generazione.CalcQin()
                 With FrmTeleRisc
                     .indImp = indImp
-                    .bServizio = 1
+                    .bServizio = ClsGeneratore.enumServ.acs
                     .indGen = acs.generazione.generatori.Count
                     Me.Hide()
                     .Show()
@@ -291,7 +291,7 @@ Public Class FrmImpAcsGen
                 acs.generazione.CalcQin()
                 With FrmSolTerm
                     .indImp = indImp
-                    .bServizio = 1
+                    .bServizio = ClsGeneratore.enumServ.acs
                     .indGen = acs.generazione.generatori.Count
                     Me.Hide()
                     .Show()
@@ -319,7 +319,7 @@ Public Class FrmImpAcsGen
                     Case ClsGeneratore.EnumCatGen.caldaia, ClsGeneratore.EnumCatGen.biomasse
                         With FrmCald
                             .indImp = indImp
-                            .bServizio = 1
+                            .bServizio = ClsGeneratore.enumServ.acs
                             .indGen = indGen
                             Me.Hide()
                             .Show()
@@ -327,7 +327,7 @@ Public Class FrmImpAcsGen
                     Case ClsGeneratore.EnumCatGen.PompaCalore
                         With FrmPompaH
                             .indImp = indImp
-                            .bServizio = 1
+                            .bServizio = ClsGeneratore.enumServ.acs
                             .indGen = indGen
                             Me.Hide()
                             .Show()
@@ -335,7 +335,7 @@ Public Class FrmImpAcsGen
                     Case ClsGeneratore.EnumCatGen.cogeneratore
                         With FrmCogen
                             .indImp = indImp
-                            .bServizio = 1
+                            .bServizio = ClsGeneratore.enumServ.acs
                             .indGen = indGen
                             Me.Hide()
                             .Show()
@@ -343,7 +343,7 @@ Public Class FrmImpAcsGen
                     Case ClsGeneratore.EnumCatGen.Telerisc
                         With FrmTeleRisc
                             .indImp = indImp
-                            .bServizio = 1
+                            .bServizio = ClsGeneratore.enumServ.acs
                             .indGen = indGen
                             Me.Hide()
                             .Show()
@@ -351,7 +351,7 @@ Public Class FrmImpAcsGen
                     Case ClsGeneratore.EnumCatGen.SolTerm
                         With FrmSolTerm
                             .indImp = indImp
-                            .bServizio = 1
+                            .bServizio = ClsGeneratore.enumServ.acs
                             .indGen = indGen
                             Me.Hide()
                             .Show()

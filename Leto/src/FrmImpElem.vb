@@ -757,7 +757,7 @@ Public Class FrmImpElem
                 gen = New ClsCaldaia(bServizio)
 
             Case 2
-                If bServizio = 3 Then
+                If bServizio = ClsGeneratore.enumServ.raffr Then
                     gen = New ClsPompaC
                 Else
                     gen = New ClsPompaH(bServizio)
@@ -823,7 +823,7 @@ Public Class FrmImpElem
                     .Dispose()
                 End With
             Case ClsGeneratore.EnumCatGen.PompaCalore 'PDC
-                If bServizio = 3 Then
+                If bServizio = ClsGeneratore.enumServ.raffr Then
                     With FrmPompaCprog
                         .pdc = CType(gen, ClsPompaC).Clone
                         .ShowDialog()
@@ -955,7 +955,7 @@ Public Class FrmImpElem
                     gen = New ClsCaldaia(bServizio)
                     CType(gen, ClsCaldaia).Apri(connUte, 0, id, 0)
                 Case 2 'PDC
-                    If bServizio = 3 Then
+                    If bServizio = ClsGeneratore.enumServ.raffr Then
                         gen = New ClsPompaC
                         CType(gen, ClsPompaC).Apri(connUte, 0, id)
                     Else
@@ -1056,7 +1056,7 @@ Public Class FrmImpElem
                         Case ClsGeneratore.EnumCatGen.caldaia 'Caldaia
                             CType(gen, ClsCaldaia).Salva(connUte, 0, id, 0)
                         Case ClsGeneratore.EnumCatGen.PompaCalore
-                            If bServizio = 3 Then 'Pdc
+                            If bServizio = ClsGeneratore.enumServ.raffr Then 'Pdc
                                 CType(gen, ClsPompaC).Salva(connUte, 0, id)
                             Else
                                 CType(gen, ClsPompaH).Salva(connUte, 0, id)
@@ -1135,7 +1135,7 @@ Public Class FrmImpElem
                         Case ClsGeneratore.EnumCatGen.caldaia 'Caldaia
                             CType(gen, ClsCaldaia).Salva(connUte, 0, id, 0)
                         Case ClsGeneratore.EnumCatGen.PompaCalore
-                            If bServizio = 3 Then 'Pdc
+                            If bServizio = ClsGeneratore.enumServ.raffr Then 'Pdc
                                 CType(gen, ClsPompaC).Salva(connUte, 0, id)
                             Else
                                 CType(gen, ClsPompaH).Salva(connUte, 0, id)

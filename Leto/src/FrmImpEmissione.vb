@@ -30,7 +30,7 @@ Public Class FrmImpEmissione
 
         If Not Visible Then Exit Sub
         If indImp > 0 Then
-            If bServizio = 3 Then ' raffrescamento
+            If bServizio = ClsGeneratore.enumServ.raffr Then ' raffrescamento
                 Impianto = Prog.edif.impRaffr(indImp - 1)
             Else ' riscaldamento
                 Impianto = Prog.edif.impRisc(indImp - 1)
@@ -41,7 +41,7 @@ Public Class FrmImpEmissione
         GrdZone.Rows.Clear()
 
         ' se estivo
-        If bServizio = 3 Then
+        If bServizio = ClsGeneratore.enumServ.raffr Then
             ' Nascondo colonne inverno
             GrdZone.Columns(1).Visible = False
             GrdZone.Columns(3).Visible = False
@@ -62,7 +62,7 @@ Public Class FrmImpEmissione
             ' Slot 0 is never used, so a length of 1 means no system serves this zone and no row
             ' is added. Each later slot holds a 1-based system index.
             ReDim IsSelected(0)
-            If bServizio = 3 Then ' raffrescamento
+            If bServizio = ClsGeneratore.enumServ.raffr Then ' raffrescamento
                 If indImp = 0 Then      ' se impianto non specificato
                     If Prog.edif.zoneH(i).IDimpRaffr > 0 Then
                         ReDim IsSelected(1)
@@ -108,7 +108,7 @@ Public Class FrmImpEmissione
                 riga.Cells(0).Value = Prog.edif.zoneH(i).Descr
 
                 ' emettitore
-                If bServizio = 3 Then
+                If bServizio = ClsGeneratore.enumServ.raffr Then
                     Impianto = Prog.edif.impRaffr(IsSelected(k) - 1)
                 Else
                     Impianto = Prog.edif.impRisc(IsSelected(k) - 1)
@@ -160,7 +160,7 @@ Public Class FrmImpEmissione
         GrdTerminali.Rows.Clear()
 
         Dim EmissList As List(Of ClsEmissione)
-        If bServizio = 3 Then
+        If bServizio = ClsGeneratore.enumServ.raffr Then
             EmissList = Prog.edif.EmissRaffr
         Else
             EmissList = Prog.edif.EmissRisc
@@ -202,7 +202,7 @@ Public Class FrmImpEmissione
         If e.RowIndex >= 0 AndAlso e.ColumnIndex = 7 Then
             indZo = CInt(GrdZone.Rows(e.RowIndex).HeaderCell.Value)
             indImp = CInt(GrdZone.Rows(e.RowIndex).Cells(8).Value)
-            If bServizio = 3 Then ' risorsa elettrica per il raffrescamento
+            If bServizio = ClsGeneratore.enumServ.raffr Then ' risorsa elettrica per il raffrescamento
                 ' Apro form inserimento impianto di raffrescamento
                 My.Forms.FrmImpRaffrErog.indImp = indImp
                 My.Forms.FrmImpRaffrErog.indZona = indZo
@@ -238,7 +238,7 @@ Public Class FrmImpEmissione
         ' Gestisco la modifica della grid terminali nel progetto
         If e.RowIndex >= 0 AndAlso e.ColumnIndex = 5 Then
             ' identifico il terminale
-            If bServizio = 3 Then ' risorsa elettrica per il raffrescamento
+            If bServizio = ClsGeneratore.enumServ.raffr Then ' risorsa elettrica per il raffrescamento
                 IndEmiss = CInt(GrdTerminali.Rows(e.RowIndex).HeaderCell.Value)
                 Emissione = Prog.edif.EmissRaffr(IndEmiss - 1)
             Else ' ricerco terminale fonti termiche riscaldamento
@@ -255,7 +255,7 @@ Public Class FrmImpEmissione
                 If CBool(GrdZone.Rows(indZo).Cells(4).Value) = True Then
                     zonaIndice = CInt(GrdZone.Rows(indZo).HeaderCell.Value)
                     ImpIndice = CInt(GrdZone.Rows(indZo).Cells(8).Value)
-                    If bServizio = 3 Then ' risorsa elettrica per il raffrescamento
+                    If bServizio = ClsGeneratore.enumServ.raffr Then ' risorsa elettrica per il raffrescamento
                         Impianto = Prog.edif.impRaffr(ImpIndice - 1)
                     Else ' ricerco terminale fonti termiche riscaldamento
                         ' Identifico il terminale nella lista

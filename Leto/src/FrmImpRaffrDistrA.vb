@@ -257,7 +257,7 @@ Public Class FrmImpRaffrDistrA
 
     Private Sub BtnAggTuboA_Click(sender As Object, e As EventArgs) Handles BtnAggTuboA.Click
         With FrmUtubiAria
-            .bServizio = 3
+            .bServizio = ClsGeneratore.enumServ.raffr
             .tubo = New ClsTubo(1, 3)
             .ShowDialog()
             ' A Psi of zero means the dialog was abandoned. A clone is stored so the list does not
@@ -382,7 +382,7 @@ Public Class FrmImpRaffrDistrA
         Select Case e.ColumnIndex
             Case 5
                 With FrmUtubiAria
-                    .bServizio = 3
+                    .bServizio = ClsGeneratore.enumServ.raffr
                     ' The dialog edits a copy, so the stored duct is replaced only when Psi > 0.
                     .tubo = circA.tubazioni(id - 1).Clone
                     .ShowDialog()

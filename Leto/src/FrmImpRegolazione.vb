@@ -37,7 +37,7 @@ Public Class FrmImpRegolazione
 
         Dim imp As ClsImpianto
         If indImp > 0 Then
-            If bServizio = 3 Then
+            If bServizio = ClsGeneratore.enumServ.raffr Then
                 imp = Prog.edif.impRaffr(indImp - 1)
             Else
                 imp = Prog.edif.impRisc(indImp - 1)
@@ -50,7 +50,7 @@ Public Class FrmImpRegolazione
             ' Slot 0 is a placeholder and real plant numbers start at slot 1, so the row loop
             ' starts at 1.
             Dim aImp() As Integer = New Integer() {0}
-            If bServizio = 3 Then
+            If bServizio = ClsGeneratore.enumServ.raffr Then
                 If indImp = 0 Then
                     'TUTTI GLI IMPIANTI
                     If Prog.edif.zoneH(i).IDimpRaffr > 0 Then
@@ -96,7 +96,7 @@ Public Class FrmImpRegolazione
 
                         .Cells(0).Value = Prog.edif.zoneH(i).Descr
 
-                        If bServizio = 3 Then
+                        If bServizio = ClsGeneratore.enumServ.raffr Then
                             imp = Prog.edif.impRaffr(aImp(j) - 1)
                         Else
                             imp = Prog.edif.impRisc(aImp(j) - 1)
@@ -145,7 +145,7 @@ Public Class FrmImpRegolazione
         reader.Close()
 
         ' Metering is offered only for heating.
-        If bServizio = 3 Then
+        If bServizio = ClsGeneratore.enumServ.raffr Then
             ChkContab.Visible = False
         Else
             ChkContab.Visible = True
@@ -161,7 +161,7 @@ Public Class FrmImpRegolazione
             Dim indZona As Integer = Me.GrdZone.Rows(e.RowIndex).HeaderCell.Value
             Dim indImp As Integer = Me.GrdZone.Rows(e.RowIndex).Cells(5).Value()
 
-            If bServizio = 3 Then
+            If bServizio = ClsGeneratore.enumServ.raffr Then
                 ' These are working copies, so edits change nothing stored until the insert button
                 ' is pressed.
                 reg = Prog.edif.impRaffr(indImp - 1).regol(indZona - 1).Clone
@@ -178,7 +178,7 @@ Public Class FrmImpRegolazione
     Private Sub CaricaReg()
 
         'carichiamo le informazioni sulla regolazione
-        If bServizio = 3 Then
+        If bServizio = ClsGeneratore.enumServ.raffr Then
             ' Cooling IDs start at 1 and heating IDs at 0 in the list position, so the offset
             ' differs by service. Keep it in step with CboReg_SelectedIndexChanged.
             Me.CboReg.SelectedIndex = reg.IDreg - 1
@@ -237,7 +237,7 @@ Public Class FrmImpRegolazione
         If Me.CboReg.SelectedIndex < 0 Then Exit Sub
 
         'cambiata la regolazione
-        If bServizio = 3 Then
+        If bServizio = ClsGeneratore.enumServ.raffr Then
             reg.IDreg = Me.CboReg.SelectedIndex + 1
             Me.PnlReg.Visible = True
         Else
@@ -363,7 +363,7 @@ Public Class FrmImpRegolazione
                     Dim indZona As Integer = .Rows(i).HeaderCell.Value
                     Dim indImp As Integer = .Rows(i).Cells(5).Value
                     Dim imp As ClsImpianto
-                    If bServizio = 3 Then
+                    If bServizio = ClsGeneratore.enumServ.raffr Then
                         imp = Prog.edif.impRaffr(indImp - 1)
                     Else
                         imp = Prog.edif.impRisc(indImp - 1)

@@ -338,7 +338,7 @@ Public Class FrmPompaH
     ''' Reloads everything on each activation from the 1-based plant and generator indexes.
     ''' </summary>
     Private Sub FrmPompaH_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        If bServizio = 1 Then
+        If bServizio = ClsGeneratore.enumServ.acs Then
             imp = Prog.edif.impAcs(indImp - 1)
         Else
             imp = Prog.edif.impRisc(indImp - 1)
@@ -385,7 +385,7 @@ Public Class FrmPompaH
                 End If
             End If
 
-            If bServizio = 1 Then
+            If bServizio = ClsGeneratore.enumServ.acs Then
                 FrmMainLeto.InitNodiAcsGen(indImp)
                 FrmMainLeto.trvProg.Nodes(0).Nodes("ndImp").Nodes("ndAcquaCalda").Nodes(indImp).Nodes("ndAcsGenerazione").Expand()
             Else
@@ -563,7 +563,7 @@ Public Class FrmPompaH
         End If
 
         Me.Hide()
-        If bServizio = 1 Then
+        If bServizio = ClsGeneratore.enumServ.acs Then
             FrmImpAcsGen.indImp = indImp
             FrmImpAcsGen.Show()
         Else

@@ -32,7 +32,7 @@ Public Class FrmSolTerm
     End Sub
 
     Private Sub FrmSolTerm_Activated(sender As Object, e As EventArgs) Handles Me.Activated
-        If bServizio = 1 Then
+        If bServizio = ClsGeneratore.enumServ.acs Then
             ' indImp and indGen are 1-based. Bservizio 1 selects the hot-water systems, any other
             ' value the heating systems.
             imp = Prog.edif.impAcs(indImp - 1)
@@ -456,7 +456,7 @@ Public Class FrmSolTerm
 
         ' After saving, the generation nodes for this system are rebuilt and expanded in the
         ' project tree.
-        If bServizio = 1 Then
+        If bServizio = ClsGeneratore.enumServ.acs Then
             FrmMainLeto.InitNodiAcsGen(indImp)
             FrmMainLeto.trvProg.Nodes(0).Nodes("ndImp").Nodes("ndAcquaCalda").Nodes(indImp).Nodes("ndAcsGenerazione").Expand()
         Else
@@ -484,7 +484,7 @@ Public Class FrmSolTerm
         End If
 
         Me.Hide()
-        If bServizio = 1 Then
+        If bServizio = ClsGeneratore.enumServ.acs Then
             FrmImpAcsGen.indImp = indImp
             FrmImpAcsGen.Show()
         Else

@@ -14,7 +14,7 @@ Public Class FrmTeleRisc
     ''' is shown. indImp and indGen are 1-based indexes into the project lists.
     ''' </summary>
     Private Sub FrmTeleRisc_Activated(sender As Object, e As EventArgs) Handles Me.Activated
-        If bServizio = 1 Then
+        If bServizio = ClsGeneratore.enumServ.acs Then
             imp = Prog.edif.impAcs(indImp - 1)
         Else
             imp = Prog.edif.impRisc(indImp - 1)
@@ -148,7 +148,7 @@ Public Class FrmTeleRisc
                 Exit Sub
             End If
         End If
-        If bServizio = 1 Then
+        If bServizio = ClsGeneratore.enumServ.acs Then
             FrmMainLeto.InitNodiAcsGen(indImp)
             FrmMainLeto.trvProg.Nodes(0).Nodes("ndImp").Nodes("ndAcquaCalda").Nodes(indImp).Nodes("ndAcsGenerazione").Expand()
         Else
@@ -190,7 +190,7 @@ Public Class FrmTeleRisc
             End If
         End If
         Me.Hide()
-        If bServizio = 1 Then
+        If bServizio = ClsGeneratore.enumServ.acs Then
             FrmImpAcsGen.indImp = indImp
             FrmImpAcsGen.Show()
         Else

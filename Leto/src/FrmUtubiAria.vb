@@ -38,7 +38,7 @@ Public Class FrmUtubiAria
             txtLambda.Text = .LambdaIso.ToString
             .Psi = Psi
             txtPsi.Text = .Psi.ToString("0.000")
-            If bServizio = 3 Then
+            If bServizio = ClsGeneratore.enumServ.raffr Then
                 If .Bsol = 1 Then
                     chkSol.Checked = True
                 Else
@@ -143,7 +143,7 @@ Public Class FrmUtubiAria
         End With
         ' With bServizio 3 the airflow, duct temperature and duct-type controls are hidden and
         ' only solar exposure is offered.
-        If bServizio = 3 Then
+        If bServizio = ClsGeneratore.enumServ.raffr Then
             pnlPortata.Visible = False
             grpThetaA.Visible = False
             pnlBestraz.Visible = False
