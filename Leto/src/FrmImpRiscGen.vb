@@ -107,7 +107,7 @@ Public Class FrmImpRiscGen
     ''' Opens the form of generator indGen, hiding this one.
     ''' </summary>
     Private Sub ApriGen(indGen As Integer)
-        Dim f As Form = FrmMainLeto.FormGen(risc.generazione.generatori(indGen - 1).CatGen, 0, indImp, indGen)
+        Dim f As Form = FrmMainLeto.FormGen(risc.generazione.generatori(indGen - 1).CatGen, ClsGeneratore.enumServ.risc, indImp, indGen)
         Me.Hide()
         f.Show()
     End Sub

@@ -461,9 +461,9 @@ Public Class FrmMainLeto
             Case "ndRiscAcc" : FrmImpRiscAcc.indImp = k : Return FrmImpRiscAcc
             Case "ndSerbRisc" : FrmSerbRisc.indImp = k : FrmSerbRisc.indSerb = nd.Index + 1 : Return FrmSerbRisc
             Case "ndRiscGenerazione" : FrmImpRiscGen.indImp = k : Return FrmImpRiscGen
-            Case "ndGenRisc" : Return FormGen(Prog.edif.impRisc(k - 1).generazione.generatori(nd.Index).CatGen, 0, k, nd.Index + 1)
+            Case "ndGenRisc" : Return FormGen(Prog.edif.impRisc(k - 1).generazione.generatori(nd.Index).CatGen, ClsGeneratore.enumServ.risc, k, nd.Index + 1)
             Case "ndAcsGenerazione" : FrmImpAcsGen.indImp = k : Return FrmImpAcsGen
-            Case "ndGenAcs" : Return FormGen(Prog.edif.impAcs(k - 1).generazione.generatori(nd.Index).CatGen, 1, k, nd.Index + 1)
+            Case "ndGenAcs" : Return FormGen(Prog.edif.impAcs(k - 1).generazione.generatori(nd.Index).CatGen, ClsGeneratore.enumServ.acs, k, nd.Index + 1)
             Case "ndRaffrDistrW" : FrmImpRaffrDistrW.indImp = k : FrmImpRaffrDistrW.distrW = Livello(Prog.edif.impRaffr(k - 1), nd) : Return FrmImpRaffrDistrW
             Case "ndRaffrDistrA" : FrmImpRaffrDistrA.indImp = k : FrmImpRaffrDistrA.distrA = Livello(Prog.edif.impRaffr(k - 1), nd) : Return FrmImpRaffrDistrA
             Case "ndRaffrAcc" : FrmImpRaffrAcc.indImp = k : Return FrmImpRaffrAcc
