@@ -117,11 +117,11 @@ Public Class FrmElementi
             ' Only the first line is read, to tell the file format. The reader is closed before
             ' the database connection opens the same file.
             Dim sr As IO.StreamReader = New IO.StreamReader(fdlg.FileName)
-            Dim temp As String = sr.ReadLine()
+            Dim primaRiga As String = sr.ReadLine()
             sr.Close()
             ' SQLite database files start with the "SQLite format 3" header; any other file is
             ' opened as an MDB through OLE DB.
-            If temp.StartsWith("SQLite") Then
+            If primaRiga.StartsWith("SQLite") Then
 
                 ' versione tabelle associate file con SQLite
                 Dim conn As New Data.SQLite.SQLiteConnection
@@ -285,8 +285,8 @@ Public Class FrmElementi
     Private Sub GrdOpa_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles GrdOpa.DataBindingComplete
         ' Aggiorna i numeri di riga dopo il binding
         For i As Integer = 0 To GrdOpa.Rows.Count - 1
-            Dim wi As ClsPareteLeto = CType(GrdOpa.Rows(i).DataBoundItem, ClsPareteLeto)
-            Dim realIdx As Integer = Prog.edif.ParProg.IndexOf(wi)
+            Dim parete As ClsPareteLeto = CType(GrdOpa.Rows(i).DataBoundItem, ClsPareteLeto)
+            Dim realIdx As Integer = Prog.edif.ParProg.IndexOf(parete)
             ' The row header shows the position in the project list plus one, so numbering stays
             ' in project order when the grid is sorted.
             GrdOpa.Rows(i).HeaderCell.Value = (realIdx + 1).ToString()
@@ -317,10 +317,10 @@ Public Class FrmElementi
         If fdlg.ShowDialog <> Windows.Forms.DialogResult.Cancel Then
 
             Dim sr As IO.StreamReader = New IO.StreamReader(fdlg.FileName)
-            Dim temp As String = sr.ReadLine()
+            Dim primaRiga As String = sr.ReadLine()
             sr.Close()
             ' Uses the same format test and connection lifetime as the opaque-element import.
-            If temp.StartsWith("SQLite") Then
+            If primaRiga.StartsWith("SQLite") Then
 
                 ' versione tabelle associate file con SQLite
                 Dim conn As New Data.SQLite.SQLiteConnection
@@ -466,8 +466,8 @@ Public Class FrmElementi
     Private Sub GrdFin_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles GrdFin.DataBindingComplete
         ' Aggiorna i numeri di riga dopo il binding
         For i As Integer = 0 To GrdFin.Rows.Count - 1
-            Dim wi As ClsFinestra = CType(GrdFin.Rows(i).DataBoundItem, ClsFinestra)
-            Dim realIdx As Integer = Prog.edif.FinProg.IndexOf(wi)
+            Dim finestra As ClsFinestra = CType(GrdFin.Rows(i).DataBoundItem, ClsFinestra)
+            Dim realIdx As Integer = Prog.edif.FinProg.IndexOf(finestra)
             GrdFin.Rows(i).HeaderCell.Value = (realIdx + 1).ToString()
         Next
         ' Rimuove selezione dopo il binding
@@ -499,9 +499,9 @@ Public Class FrmElementi
         If fdlg.ShowDialog <> Windows.Forms.DialogResult.Cancel Then
 
             Dim sr As IO.StreamReader = New IO.StreamReader(fdlg.FileName)
-            Dim temp As String = sr.ReadLine()
+            Dim primaRiga As String = sr.ReadLine()
             sr.Close()
-            If temp.StartsWith("SQLite") Then
+            If primaRiga.StartsWith("SQLite") Then
 
                 ' versione tabelle associate file con SQLite
                 Dim conn As New Data.SQLite.SQLiteConnection
@@ -646,8 +646,8 @@ Public Class FrmElementi
     Private Sub GrdPon_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles GrdPon.DataBindingComplete
         ' Aggiorna i numeri di riga dopo il binding
         For i As Integer = 0 To GrdPon.Rows.Count - 1
-            Dim wi As ClsGiunto = CType(GrdPon.Rows(i).DataBoundItem, ClsGiunto)
-            Dim realIdx As Integer = Prog.edif.PonProg.IndexOf(wi)
+            Dim ponte As ClsGiunto = CType(GrdPon.Rows(i).DataBoundItem, ClsGiunto)
+            Dim realIdx As Integer = Prog.edif.PonProg.IndexOf(ponte)
             GrdPon.Rows(i).HeaderCell.Value = (realIdx + 1).ToString()
         Next
         ' Rimuove selezione dopo il binding
