@@ -173,15 +173,15 @@ Public Class FrmGraf
 
     ' GrdStrutt has floor and ceiling plus one row per wall: rows are added or removed to match, and
     ' all are reloaded (the form may show another zone, the project other elements).
-    Dim no As Integer = GrdStrutt.Rows.Count - 2
-    If no < graf.Muri.Count Then
-      For iP As Integer = no + 1 To graf.Muri.Count
+    Dim nRigheMuri As Integer = GrdStrutt.Rows.Count - 2
+    If nRigheMuri < graf.Muri.Count Then
+      For iP As Integer = nRigheMuri + 1 To graf.Muri.Count
         GrdStrutt.Rows.Add("Parete " & iP)
       Next
     Else
       ' Removes surplus wall rows from the bottom. Example: 6 rows and 2 walls removes rows 5 and
       ' 4.
-      For iP As Integer = no + 1 To graf.Muri.Count + 2 Step -1
+      For iP As Integer = nRigheMuri + 1 To graf.Muri.Count + 2 Step -1
         GrdStrutt.Rows.RemoveAt(iP)
       Next
     End If
