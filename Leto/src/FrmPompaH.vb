@@ -238,7 +238,7 @@ Public Class FrmPompaH
 
         ' "Aria interna" is offered only when Bservizio is 1 and the cold source is index 1
         ' (Aria).
-        If pdc0.Bservizio = 1 And pdc0.IndElemIn = 1 Then
+        If pdc0.Bservizio = 1 And pdc0.IndElemIn = ClsGeneratore.SorgenteFredda.Aria Then
             chkAriaInt.Visible = True
         Else
             chkAriaInt.Visible = False
@@ -376,7 +376,7 @@ Public Class FrmPompaH
             imp.generazione.generatori(indGen - 1) = pdcV.Clone
             imp.generazione.CalcQin()
         Else
-            If pdc.descr = "" Or pdc.TipoGen = 0 Or pdc.IndElemIn = 0 Or pdc.IndElemOut = 0 Then
+            If pdc.descr = "" Or pdc.TipoGen = ClsGeneratore.TipoPompaH.daDefinire Or pdc.IndElemIn = ClsGeneratore.SorgenteFredda.DaDefinire Or pdc.IndElemOut = ClsGeneratore.PozzoCaldo.DaDefinire Then
                 r = MessageBox.Show("Elemento non valido, salvare comunque?", "Salva", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 If r = Windows.Forms.DialogResult.No Then
                     imp.generazione.generatori(indGen - 1) = pdcV.Clone
@@ -497,7 +497,7 @@ Public Class FrmPompaH
             ' typed are left as they are.
             If pdc.BthetaDef = 1 Then ScriviGrdTemp()
 
-            If pdc.IndElemIn = 1 And pdc.Bservizio = 1 Then
+            If pdc.IndElemIn = ClsGeneratore.SorgenteFredda.Aria And pdc.Bservizio = 1 Then
                 chkAriaInt.Visible = True
             Else
                 chkAriaInt.Visible = False
@@ -543,19 +543,19 @@ Public Class FrmPompaH
                 Return
             End If
 
-            If pdc.TipoGen = 0 Then
+            If pdc.TipoGen = ClsGeneratore.TipoPompaH.daDefinire Then
                 MessageBox.Show("Selezionare il tipo di pompa di calore")
                 cboTipo.Focus()
                 Return
             End If
 
-            If pdc.IndElemIn = 0 Then
+            If pdc.IndElemIn = ClsGeneratore.SorgenteFredda.DaDefinire Then
                 MessageBox.Show("Selezionare la sorgente fredda")
                 cboSorgFd.Focus()
                 Return
             End If
 
-            If pdc.IndElemOut = 0 Then
+            If pdc.IndElemOut = ClsGeneratore.PozzoCaldo.DaDefinire Then
                 MessageBox.Show("Selezionare il pozzo caldo")
                 cboPozzoCd.Focus()
                 Return
