@@ -22,7 +22,7 @@ Public Class FrmCogen
             txtDescr.Text = .descr
             ' Setting these controls fires their TextChanged and CheckedChanged handlers, which
             ' write back into cog and call Aggiorna, so the order of assignments matters.
-            If .TipoCalc = 2 Then
+            If .TipoCalc = ClsGeneratore.enumCalcGen.noCti Then
                 rbtTipoCalc2.Checked = True
             Else
                 rbtTipoCalc1.Checked = True
@@ -211,7 +211,7 @@ Public Class FrmCogen
         'calcola le caratteristche del generatore accumulo e della rete
         cog.CalcQin()
 
-        If cog.TipoCalc = 2 Then
+        If cog.TipoCalc = ClsGeneratore.enumCalcGen.noCti Then
             Aggiorna2()
         Else
             Aggiorna1()
@@ -318,7 +318,7 @@ Public Class FrmCogen
             cog.TipoCalc = CByte(rbt.Tag)
             grpCalc1.Visible = False
             grpCalc2.Visible = False
-            If cog.TipoCalc = 2 Then
+            If cog.TipoCalc = ClsGeneratore.enumCalcGen.noCti Then
                 grpCalc2.Visible = True
             Else
                 grpCalc1.Visible = True
@@ -437,7 +437,7 @@ Public Class FrmCogen
         txtFCmin.Text = cog.FCmin.ToString
 
         ' For the Stirling type, the unit count is shown from the model and cannot be edited.
-        If cog.TipoGen = 3 Then
+        If cog.TipoGen = ClsGeneratore.enumGen.stirling Then
             'stirling
             txtNrUnit.Text = cog.NrUnit.ToString
             txtNrUnit.ReadOnly = True

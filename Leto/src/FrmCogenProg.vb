@@ -5,7 +5,7 @@ Public Class FrmCogenProg
         With cog
             txtDescr.Text = .descr
 
-            If .TipoCalc = 2 Then
+            If .TipoCalc = ClsGeneratore.enumCalcGen.noCti Then
                 rbtTipoCalc2.Checked = True
             Else
                 rbtTipoCalc1.Checked = True
@@ -184,7 +184,7 @@ Public Class FrmCogenProg
             ' After the type changes, the FCmin box is refreshed from cog. Type 3 shows cog.NrUnit
             ' and locks the field.
             txtFCmin.Text = cog.FCmin.ToString
-            If cog.TipoGen = 3 Then
+            If cog.TipoGen = ClsGeneratore.enumGen.stirling Then
                 txtNrUnit.Text = cog.NrUnit.ToString
                 txtNrUnit.ReadOnly = True
             Else
