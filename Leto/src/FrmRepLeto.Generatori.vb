@@ -97,7 +97,7 @@ Partial Public Class FrmRepLeto
                 For Each ge As ClsGeneratore In .generazione.generatori
                     Select Case ge.CatGen
                         Case 1, 3
-                            Scrivi5cald(sec, CType(ge, ClsCaldaia), 1)
+                            Scrivi5cald(sec, CType(ge, ClsCaldaia), i)
                         Case 2
                             Scrivi5pompaH(sec, CType(ge, ClsPompaH))
                         Case 4
