@@ -262,7 +262,7 @@ Partial Module modXML
         Tag(f, "tipoEmettitore", CInt(AppID))
 
         Tag(f, "potenzaTermica", emi.PhiPn, "0.0000000000000000")
-        Tag(f, "potenzaElettrica", emi.QauxTot, "0.0000000000000000")
+        Tag(f, "potenzaElettrica", emi.Waux, "0.0000000000000000")
 
         f.WriteLine("</emissione>")
 

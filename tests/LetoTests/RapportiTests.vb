@@ -192,6 +192,13 @@ Public Class RapportiTests
         Assert.Equal(Math.Min(st.sttSistW.QoutTot, st.QoutTot), Double.Parse(annuo.Elements.First(Function(e) e.Name.LocalName = "energiaUtileW").Value, inv), 6)
     End Sub
 
+    ''' <summary>FrmImpElem: the auxiliaries' index sets the emitter's electrical power (60 W), which the zone's emissione carries.</summary>
+    <Fact>
+    Public Sub XmlPotenzaElettricaDellEmissione()
+        Dim x = XmlCompleto(Sub(p) p.edif.impRisc(0).emiss(0).IndAux = 3, "emissione")
+        Assert.Equal("60.0000000000000000", Tag(x, "zonaH", "emissione", "potenzaElettrica"))
+    End Sub
+
     <Fact>
     Public Sub XmlEmiliaRomagnaConIValoriCalcolati()
         Dim cert = Certificato(0)
