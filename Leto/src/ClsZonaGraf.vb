@@ -229,6 +229,7 @@ Public Class ClsZonaGraf
             z.Muri.Add(m.Clone)
         Next
         z.H = mH
+        z.Azimut = mAzimut
         ' Copies each index array so that changes to the clone's list don't reach this zone.
         For Each d As Integer() In DivInt
             z.DivInt.Add({d(0), d(1), d(2)})

@@ -465,5 +465,14 @@ Public Class ZoneTests
         p.edif.DuplZonaH(0)
         Assert.Equal(22.0, p.edif.zoneH(1).TintI)
     End Sub
+
+    ''' <summary>FrmGraf: a zone turned by three eighths (Azimut), then duplicated in FrmZone: the copy faces the same way.</summary>
+    <Fact>
+    Public Sub ZonaDuplicataConIlSuoAzimut()
+        Dim p = Progetto.Nuovo()
+        p.edif.zoneH(0).Graf.Azimut = 3
+        p.edif.DuplZonaH(0)
+        Assert.Equal(3, p.edif.zoneH(1).Graf.Azimut)
+    End Sub
 #End Region
 End Class
