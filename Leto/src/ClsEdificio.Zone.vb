@@ -219,21 +219,21 @@ Partial Public Class ClsEdificio
         Dim T As Double
         For Each zU As ClsZona In Me.zoneU
             T = zU.illum.pZonaH(IndZona)
-            zU.illum.pZonaH(IndZona) = zU.illum.pZonaH(IndZona + Npos)
-            zU.illum.pZonaH(IndZona + Npos) = T
+            zU.illum.pZonaH.RemoveAt(IndZona)
+            zU.illum.pZonaH.Insert(IndZona + Npos, T)
 
         Next
         Dim bT As Byte
         For Each tr As ClsTrasporto In Me.trasporti
             bT = tr.bZona(IndZona)
-            tr.bZona(IndZona) = tr.bZona(IndZona + Npos)
-            tr.bZona(IndZona + Npos) = bT
+            tr.bZona.RemoveAt(IndZona)
+            tr.bZona.Insert(IndZona + Npos, bT)
             T = tr.pMill(IndZona)
-            tr.pMill(IndZona) = tr.pMill(IndZona + Npos)
-            tr.pMill(IndZona + Npos) = T
+            tr.pMill.RemoveAt(IndZona)
+            tr.pMill.Insert(IndZona + Npos, T)
             T = tr.pPiano(IndZona)
-            tr.pPiano(IndZona) = tr.pPiano(IndZona + Npos)
-            tr.pPiano(IndZona + Npos) = T
+            tr.pPiano.RemoveAt(IndZona)
+            tr.pPiano.Insert(IndZona + Npos, T)
         Next
 
         Dim C As ClsCarico = Me.CarichiZo(IndZona)

@@ -381,6 +381,25 @@ Public Class ZoneTests
         End With
     End Sub
 
+    ''' <summary>The first of three zones moved two places down: the unheated zone's lighting shares and the lift's thousandths follow the zones.</summary>
+    <Fact>
+    Public Sub ZonaSpostataDiDuePosti()
+        Dim p = Progetto.Nuovo()
+        With p.edif
+            .AddZonaU()
+            .AddZonaH()
+            .AddZonaH()
+            .trasporti.Add(New ClsTrasporto("A"))
+            For i = 0 To 2
+                .zoneU(0).illum.pZonaH(i) = i + 1
+                .trasporti(0).pMill(i) = i + 1
+            Next
+            .SpostaZonaH(0, 2)
+            Assert.Equal({2.0, 3.0, 1.0}, .zoneU(0).illum.pZonaH)
+            Assert.Equal({2.0, 3.0, 1.0}, .trasporti(0).pMill)
+        End With
+    End Sub
+
     ''' <summary>FrmUte on a duplicated shop whose users come from its area (chkCalcNu): a new area reworks its hot water as it does the original's.</summary>
     <Fact>
     Public Sub AcquaCaldaDellaZonaDuplicata()
