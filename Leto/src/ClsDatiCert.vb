@@ -473,6 +473,42 @@ Public Class ClsDatiCert
             .tipoTelaio = tipoTelaio
             .tipoVetro = tipoVetro
             .tipoOmbre = tipoOmbre
+            .IDtipoInterv = IDtipoInterv
+            .Proprietario = Proprietario
+            .OrigDati = OrigDati
+            .SistElab = SistElab
+            .IDtitoloAbil = IDtitoloAbil
+            .NrTitoloAbil = NrTitoloAbil
+            .DataTitoloAbil = DataTitoloAbil
+            .CaratteristicheEdilizie = CaratteristicheEdilizie
+            .DotazioneBacs = DotazioneBacs
+            .AltriDispositiviEnergetici = AltriDispositiviEnergetici
+            .CaratteristicheSistemaImpiantiInvernale = CaratteristicheSistemaImpiantiInvernale
+            .CaratteristicheSistemaImpiantiEstivo = CaratteristicheSistemaImpiantiEstivo
+            .CaratteristicheImpiantoAcs = CaratteristicheImpiantoAcs
+            .FonteCaratteristicheSistemaImpiantiInvernale = FonteCaratteristicheSistemaImpiantiInvernale
+            .FonteCaratteristicheSistemaImpiantiEstivo = FonteCaratteristicheSistemaImpiantiEstivo
+            .FonteCaratteristicheImpiantoAcs = FonteCaratteristicheImpiantoAcs
+            .CaratteristicheImpiantoIlluminazione = CaratteristicheImpiantoIlluminazione
+            .IDtipoOrigDati = IDtipoOrigDati
+            .IDtipoEdilER = IDtipoEdilER
+            .IDcarEdil = IDcarEdil
+            .IDchiusureVert = IDchiusureVert
+            .IDchiusureCopert = IDchiusureCopert
+            .IDchiusureBasam = IDchiusureBasam
+            .IDchiusureTrasp = IDchiusureTrasp
+            .AltroVert = AltroVert
+            .AltroCopert = AltroCopert
+            .AltroBasam = AltroBasam
+            .AltroTrasp = AltroTrasp
+            .Miglioramento = Miglioramento
+            .ProgArch = ProgArch.Clone
+            .ProgElettr = ProgElettr.Clone
+            .ProgMecc = ProgMecc.Clone
+            .Direttore = Direttore.Clone
+            For Each prop In Proprietari
+                .Proprietari.Add(prop.Clone)
+            Next
 
         End With
         Return copia

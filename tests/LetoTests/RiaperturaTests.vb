@@ -43,6 +43,17 @@ Public Class RiaperturaTests
         Assert.Equal("12", Riapri("civico.leto").edif.certEdif.datiCert.nrCivico)
     End Sub
 
+    ''' <summary>FrmDatiApeConv reseeds the conventional APE's data from the building's (Clone): its ER data and persons go too, and are saved.</summary>
+    <Fact>
+    Public Sub DatiERDelCertificatoConvenzionaleRiaperti()
+        Dim p = Progetto.Nuovo()
+        p.edif.certEdif.datiCert.Proprietario = "Rossi"
+        p.edif.certEdif.datiCert.Direttore.Cognome = "Bianchi"
+        p.edif.certConv.datiCert = p.edif.certEdif.datiCert.Clone
+        Dim dc = Riapri("convenzionale.leto").edif.certConv.datiCert
+        Assert.Equal({"Rossi", "Bianchi"}, {dc.Proprietario, dc.Direttore.Cognome})
+    End Sub
+
     ''' <summary>A heating plant whose emission and regulation are left as made (0: regulation "Manuale").</summary>
     <Fact>
     Public Sub RegolazioneLasciataAZeroRiapertaUguale()
