@@ -1459,7 +1459,7 @@ Public Class ClsCaldaia
                 mQres(mese) = 0
             Else
                 mQin(mese) = mQout(mese) / mFC(mese) + mQl(mese) - mQlRh(mese)
-                mQres(mese) = mQout(mese) * (PhiPx(mese) - 1) / PhiPx(mese)
+                mQres(mese) = mQout(mese) * (mFC(mese) - 1) / mFC(mese)
             End If
 
         Next mese

@@ -156,4 +156,16 @@ Public Class CalcoliTests
             Assert.Equal(2, dati.IDui)
         End Using
     End Sub
+
+    ''' <summary>FrmCald, a 2 kW boiler for the uninsulated zone: in January (FC above 1) Qres is the share of Qout above what it gives, Qout × (FC − 1) / FC.</summary>
+    <Theory>
+    <InlineData(2)>
+    Public Sub CaldaiaSottodimensionataQres(metodo As Byte)
+        Dim p = Progetto.Nuovo(isol:=0)
+        Dim c = CType(p.edif.impRisc(0).generazione.generatori(0), ClsCaldaia)
+        c.TipoCalc = metodo : c.TipoGen = 1 : c.PhiPn = 2
+        Progetto.Calcola(p)
+        Assert.True(c.FC(1) > 1, "FC " & c.FC(1))
+        Assert.Equal(c.Qout(1) * (c.FC(1) - 1) / c.FC(1), c.Qres(1), 6)
+    End Sub
 End Class
