@@ -2484,7 +2484,7 @@ Public Class ClsCaldaia
                     Else
                         mQin(mese) = mPhiPn * 24 * ZenvozoUtil.GiorniMese(mese)
                         mQbr(mese) = 0.8 * ModWbrMin * 24 * ZenvozoUtil.GiorniMese(mese)
-                        mQres(mese) = mQout(mese) * (PhiPx(mese) - 1) / PhiPx(mese)
+                        mQres(mese) = mQout(mese) * (mFC(mese) - 1) / mFC(mese)
                     End If
                 ElseIf Prog.Clima.Risc(mese) > 0 And mQout(mese) > 0 Then
 
@@ -2495,7 +2495,7 @@ Public Class ClsCaldaia
                     Else
                         mQin(mese) = mPhiPn * 24 * Prog.Clima.Risc(mese)
                         mQbr(mese) = 0.8 * ModWbrMin * 24 * Prog.Clima.Risc(mese)
-                        mQres(mese) = mQout(mese) * (PhiPx(mese) - 1) / PhiPx(mese)
+                        mQres(mese) = mQout(mese) * (mFC(mese) - 1) / mFC(mese)
                     End If
                 Else
                     mQbr(mese) = 0

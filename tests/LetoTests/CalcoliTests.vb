@@ -160,6 +160,7 @@ Public Class CalcoliTests
     ''' <summary>FrmCald, a 2 kW boiler for the uninsulated zone: in January (FC above 1) Qres is the share of Qout above what it gives, Qout × (FC − 1) / FC.</summary>
     <Theory>
     <InlineData(2)>
+    <InlineData(3)>
     Public Sub CaldaiaSottodimensionataQres(metodo As Byte)
         Dim p = Progetto.Nuovo(isol:=0)
         Dim c = CType(p.edif.impRisc(0).generazione.generatori(0), ClsCaldaia)
