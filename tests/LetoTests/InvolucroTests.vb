@@ -70,4 +70,12 @@ Public Class InvolucroTests
         dt = 0.3 + 2 / 0.3
         Assert.Equal(2 / (0.457 * 5 + dt), t.Ubf, 6)
     End Sub
+
+    <Fact>
+    Public Sub CondSupClonataTieneLoStessoBtrImpostoAMano()
+        Dim cs As New ClsCondSup(ClimaTests.Comune("TO", 1)) With {.BsupE = 1, .TipoAmbNrisc = 2, .Btr = 0.3}
+        Dim c = cs.Clone
+        Assert.Equal(0.3, c.Btr, 6)
+        Assert.Equal(cs.Te(1), c.Te(1), 6)
+    End Sub
 End Class

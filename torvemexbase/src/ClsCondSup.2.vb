@@ -92,7 +92,7 @@ Public Class ClsCondSup
         Dim nc As New ClsCondSup(mClima) With {.Bcc = mBcc,
             .TipoCalcSup = mTipoCalcSup, .IndClass = mIndClass, .Tint = mTint, .PhiI = mPhiI, .G = mG, .Vol = mVol, .Nconst = mNconst,
             .RicAria = mRicAria, .RicAria0 = mRicAria0, .RicAria1 = mRicAria1, .BsupI = mBsupI, .BsupE = mBsupE, .Orient = mOrient, .Up = mUp,
-            .Btr = mBtr, .TipoAmbNrisc = mTipoAmbNrisc, .controTerra = controTerra.Clone}
+            .TipoAmbNrisc = mTipoAmbNrisc, .Btr = mBtr, .controTerra = controTerra.Clone}
         Return nc
     End Function
 
