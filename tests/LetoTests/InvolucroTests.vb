@@ -78,4 +78,12 @@ Public Class InvolucroTests
         Assert.Equal(0.3, c.Btr, 6)
         Assert.Equal(cs.Te(1), c.Te(1), 6)
     End Sub
+
+    <Fact>
+    Public Sub CondSupClonataVersoTerrenoUsaIlSuoTerreno()
+        Dim cs As New ClsCondSup(ClimaTests.Comune("TO", 1)) With {.BsupE = 2}
+        cs.controTerra.TipoTerr = 3
+        cs.Up = 0.5
+        Assert.Equal(cs.Te(1), cs.Clone.Te(1), 6)
+    End Sub
 End Class

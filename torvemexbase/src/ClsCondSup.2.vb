@@ -93,6 +93,7 @@ Public Class ClsCondSup
             .TipoCalcSup = mTipoCalcSup, .IndClass = mIndClass, .Tint = mTint, .PhiI = mPhiI, .G = mG, .Vol = mVol, .Nconst = mNconst,
             .RicAria = mRicAria, .RicAria0 = mRicAria0, .RicAria1 = mRicAria1, .BsupI = mBsupI, .BsupE = mBsupE, .Orient = mOrient, .Up = mUp,
             .TipoAmbNrisc = mTipoAmbNrisc, .Btr = mBtr, .controTerra = controTerra.Clone}
+        nc.CalcFattTemp()
         Return nc
     End Function
 
