@@ -67,7 +67,11 @@ Public Class FrmApriPar
             For Each item As DataGridViewRow In grdPar.Rows.Cast(Of DataGridViewRow)().Where(Function(x) CBool(x.Cells("colChk").Value))
                 Dim ID As Integer = CInt(DirectCast(item.DataBoundItem, DataRowView).Row(0))
                 Dim p As ClsPareteTermica = CallNewParete?.Invoke()
-                p.Elimina(connUte, ID, "pareti", "IDpar")
+                If My.Application.Info.ProductName = "Apollo" Then
+                    p.Elimina(connUte, ID, "pannelli", "ID")
+                Else
+                    p.Elimina(connUte, ID, "pareti", "IDpar")
+                End If
             Next
             Carica()
         End If
