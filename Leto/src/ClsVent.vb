@@ -58,6 +58,11 @@ Public Class ClsVent
             cmd.CommandText = "UPDATE vent SET bRaffr=" & mBraffr & " WHERE IDzona=" & CStr(IDzo)
             cmd.ExecuteNonQuery()
 
+            ' The zone's old monthly rows go first, as its vent row does above.
+            cmd.CommandText = "DELETE FROM ventMese WHERE IDzona=?"
+            cmd.Parameters.AddWithValue("@IDzona", IDzo)
+            cmd.ExecuteNonQuery()
+            cmd.Parameters.Clear()
             ' One row per month, 1 to 12, matching the indexes that Apri reads back.
             For M = 1 To 12
                 cmd.CommandText = "INSERT INTO ventMese (IDzona,mese,thetaSup) VALUES (" & CStr(IDzo) & "," & CStr(M) & "," &

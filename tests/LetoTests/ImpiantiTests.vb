@@ -411,4 +411,18 @@ Public Class ImpiantiTests
         Assert.True(pieno > 0)
         Assert.Equal(0.5 * pieno, imp.uta.QauxTot, 9)
     End Sub
+
+    ''' <summary>ClsVent.Salva run twice on the one zone of a project file: its twelve monthly supply temperatures are written once.</summary>
+    <Fact>
+    Public Sub VentilazioneSalvataDueVolteUnaRigaAlMese()
+        Dim v = Progetto.Nuovo().edif.zoneH(0).vent
+        Dim f = IO.Path.Combine(Avvio.Cartella, "ventMese.leto")
+        IO.File.Copy(IO.Path.Combine(ZenvozoIO.percorsoAppl, "PROG", "progLeto.mdb"), f, True)
+        Using cnn As New OleDb.OleDbConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.OleDb, f))
+            cnn.Open()
+            v.Salva(cnn, 1, 0)
+            v.Salva(cnn, 1, 0)
+            Assert.Equal(12, CInt(New OleDb.OleDbCommand("SELECT COUNT(*) FROM ventMese WHERE IDzona=1", cnn).ExecuteScalar()))
+        End Using
+    End Sub
 End Class
