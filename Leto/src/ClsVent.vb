@@ -141,8 +141,9 @@ Public Class ClsVent
             If Not dr Is Nothing Then
                 If Not dr.IsClosed Then
                     Do While dr.Read
-                        ' The mese column indexes the 1-to-12 month arrays directly.
-                        mThetaSupPreRisc(dr("mese")) = dr("thetaSup")
+                        ' The mese column indexes the 1-to-12 months. The setter also sets the
+                        ' supply temperature when BpreRisc is 1.
+                        Me.ThetaSupPreRisc(dr("mese")) = dr("thetaSup")
                     Loop
                     dr.Close()
                 End If
@@ -251,7 +252,7 @@ Public Class ClsVent
             If Not dr Is Nothing Then
                 If Not dr.IsClosed Then
                     Do While dr.Read
-                        mThetaSupPreRisc(dr("mese")) = dr("thetaSup")
+                        Me.ThetaSupPreRisc(dr("mese")) = dr("thetaSup")
                     Loop
                     dr.Close()
                 End If

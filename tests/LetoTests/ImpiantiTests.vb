@@ -425,4 +425,21 @@ Public Class ImpiantiTests
             Assert.Equal(12, CInt(New OleDb.OleDbCommand("SELECT COUNT(*) FROM ventMese WHERE IDzona=1", cnn).ExecuteScalar()))
         End Using
     End Sub
+
+    ''' <summary>ClsVent.Apri on an SQLite project file, air pre-heated (bPreRisc 1) to 14 °C in January: the zone's supply temperature and Bve follow.</summary>
+    <Fact>
+    Public Sub VentilazionePreriscaldataAperta()
+        Dim p = Progetto.Nuovo()
+        Dim v = p.edif.zoneH(0).vent, te = p.Clima.Mesi(1).Te
+        Using cnn As New SQLite.SQLiteConnection("Data Source=:memory:")
+            cnn.Open()
+            Dim cmd As New SQLite.SQLiteCommand("CREATE TABLE vent (IDzona INTEGER DEFAULT 0, tipoVent BYTE DEFAULT 0, bResMono BYTE DEFAULT 0, perm BYTE DEFAULT 0, scherm BYTE DEFAULT 0, bEsp BYTE DEFAULT 0, nNat DOUBLE DEFAULT 0, qVeRif DOUBLE DEFAULT 0, qVeSup DOUBLE DEFAULT 0, qVeExt DOUBLE DEFAULT 0, bFreeCool BYTE DEFAULT 0, qVeNight DOUBLE DEFAULT 0, tipoSens BYTE DEFAULT 0, bPreRisc INTEGER DEFAULT 0);
+                CREATE TABLE ventMese (IDzona INTEGER, mese INTEGER, thetaSup DOUBLE);
+                INSERT INTO vent (IDzona, bPreRisc) VALUES (1, 1); INSERT INTO ventMese VALUES (1, 1, 14)", cnn)
+            cmd.ExecuteNonQuery()
+            v.Apri(cnn, 1, 0)
+        End Using
+        Assert.Equal(14.0, v.ThetaSup(1), 9)
+        Assert.Equal((20 - 14) / (20 - te), v.Bve(1), 9)
+    End Sub
 End Class
