@@ -149,10 +149,22 @@ Public Class frmVentilazione
                 Case 9
                     If MessageBox.Show("Eliminare il ventilatore " & Prog.edif.ventilatori(IDvent - 1).descr & "?", "Elimina", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                         Prog.edif.ventilatori.RemoveAt(IDvent - 1)
+                        ' Zones of the deleted fan are left with none; those of later fans follow
+                        ' their fan one place down.
+                        For Each z As ClsZona In Prog.edif.zoneH
+                            If z.IDimpVent = IDvent Then
+                                z.IDimpVent = 0
+                            ElseIf z.IDimpVent > IDvent Then
+                                z.IDimpVent -= 1
+                            End If
+                        Next
                         GrdVentilatori.Rows.RemoveAt(e.RowIndex)
                         ' Tree children under ndVentilazione are expected to follow the same order
                         ' as the grid rows.
                         FrmMainLeto.trvProg.Nodes(0).Nodes("ndImp").Nodes("ndVentilazione").Nodes.RemoveAt(e.RowIndex)
+                        ' Both grids are reloaded: the zones' fan names and the fans' numbers change.
+                        CaricaZone()
+                        CaricaVent()
                     End If
             End Select
             GrdVentilatori.ClearSelection()

@@ -267,6 +267,20 @@ Public Class MainTests
         Assert.Equal(1, e.impVent.IDimpFV)
     End Sub
 
+    ''' <summary>frmVentilazione: the first of two fans deleted, the question answered Yes: the zone served by the second is still served by it.</summary>
+    <Fact>
+    Public Sub VentilatoreEliminatoTieneILegamiDegliAltri()
+        Dim e = modLeto.Prog.edif
+        e.ventilatori.Add(New ClsVentilatore With {.descr = "Vent 2"})
+        e.zoneH(0).IDimpVent = 2
+        main.InitNodiVent()
+        main.trvProg.SelectedNode = Nodo("ndImp/ndVentilazione")
+        Application.DoEvents()
+        ConSi(Sub() Clic(Global.Leto.My.MyProject.Forms.frmVentilazione.GrdVentilatori, 9, 0))
+        Assert.Equal({"Vent 2"}, Testi("ndImp/ndVentilazione"))
+        Assert.Equal(1, e.zoneH(0).IDimpVent)
+    End Sub
+
     ''' <summary>FrmCogen: only its year edited, then left through the tree, the question answered Yes: the generator keeps the year.</summary>
     <Fact>
     Public Sub CogeneratoreLasciatoTieneLAnno()
