@@ -113,6 +113,26 @@ Public Class RiaperturaTests
         End Using
     End Sub
 
+    Private Shared Function FileOleDb(nome As String) As OleDb.OleDbConnection
+        Dim file = IO.Path.Combine(Avvio.Cartella, nome)
+        IO.File.WriteAllText(file, "JetSQLite 1" & vbLf)
+        Dim cnn As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & file)
+        cnn.Open()
+        Return cnn
+    End Function
+
+    ''' <summary>ClsControTerra's save through OLE DB into a file with no controterra table yet: the ground opens again with its perimeter.</summary>
+    <Fact>
+    Public Sub ControTerraSalvatoSenzaTabella()
+        Using cnn = FileOleDb("terra1.mdb")
+            Dim t As New ClsControTerra With {.P = 40}
+            t.Salva(cnn, 1)
+            Dim r As New ClsControTerra
+            r.Apri(cnn, 1)
+            Assert.Equal(40.0, r.P, 9)
+        End Using
+    End Sub
+
     ''' <summary>Two lifts serving the one zone (FrmAscens): once opened again each still gives the zone its share by thousandths.</summary>
     <Fact>
     Public Sub SecondoAscensoreRiapertoConLaQuotaDellaZona()

@@ -371,11 +371,13 @@ Public Class ClsControTerra
                                          ZenvozoUtil.VirgPunto(mP.ToString), ZenvozoUtil.VirgPunto(mZ.ToString),
                                          ZenvozoUtil.VirgPunto(mH.ToString), ZenvozoUtil.VirgPunto(mSpess.ToString),
                                          ZenvozoUtil.VirgPunto(mArea.ToString), ZenvozoUtil.VirgPunto(mUpav.ToString))
-        ' A failed insert is taken to mean the table is missing, and the table is created.
+        ' A failed insert is taken to mean the table is missing: the table is created and the
+        ' insert run again.
         Try
             Comm.ExecuteNonQuery()
         Catch
             CreaTabella(cnn)
+            Comm.ExecuteNonQuery()
         End Try
 
         ' The INSERT writes only the geometry columns. This UPDATE fills the ground and screen
