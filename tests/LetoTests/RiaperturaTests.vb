@@ -133,6 +133,20 @@ Public Class RiaperturaTests
         End Using
     End Sub
 
+    ''' <summary>The same ground saved twice through OLE DB: it opens again with the perimeter saved last.</summary>
+    <Fact>
+    Public Sub ControTerraRisalvatoRiapertoColNuovoPerimetro()
+        Using cnn = FileOleDb("terra2.mdb")
+            Dim t As New ClsControTerra With {.P = 40}
+            t.Salva(cnn, 1)
+            t.P = 50
+            t.Salva(cnn, 1)
+            Dim r As New ClsControTerra
+            r.Apri(cnn, 1)
+            Assert.Equal(50.0, r.P, 9)
+        End Using
+    End Sub
+
     ''' <summary>Two lifts serving the one zone (FrmAscens): once opened again each still gives the zone its share by thousandths.</summary>
     <Fact>
     Public Sub SecondoAscensoreRiapertoConLaQuotaDellaZona()

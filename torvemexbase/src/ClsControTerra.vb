@@ -365,15 +365,19 @@ Public Class ClsControTerra
 
     Public Sub Salva(ByVal cnn As OleDb.OleDbConnection, ByVal ID As Integer)
         Dim Comm As New OleDb.OleDbCommand("", cnn)
+        Dim Canc As New OleDb.OleDbCommand("DELETE FROM controterra WHERE IDpar=@IDpar", cnn)
+        Canc.Parameters.AddWithValue("@IDpar", ID)
 
         Comm.CommandText = String.Format("INSERT INTO controterra (IDpar,bVesp,P,z,h,spess,area,Upav) " &
                                          "VALUES ({0},{1},{2},{3},{4},{5},{6},{7})", ID, mBvesp,
                                          ZenvozoUtil.VirgPunto(mP.ToString), ZenvozoUtil.VirgPunto(mZ.ToString),
                                          ZenvozoUtil.VirgPunto(mH.ToString), ZenvozoUtil.VirgPunto(mSpess.ToString),
                                          ZenvozoUtil.VirgPunto(mArea.ToString), ZenvozoUtil.VirgPunto(mUpav.ToString))
-        ' A failed insert is taken to mean the table is missing: the table is created and the
+        ' The rows for this ID are removed first so the insert leaves one row per IDpar. A failed
+        ' delete or insert is taken to mean the table is missing: the table is created and the
         ' insert run again.
         Try
+            Canc.ExecuteNonQuery()
             Comm.ExecuteNonQuery()
         Catch
             CreaTabella(cnn)
