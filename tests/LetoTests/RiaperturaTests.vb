@@ -147,6 +147,21 @@ Public Class RiaperturaTests
         End Using
     End Sub
 
+    ''' <summary>A wall's orientation rows (parOrient) read through OLE DB: the areas add up and the shading angle is read.</summary>
+    <Fact>
+    Public Sub PareteOrientamentiApertiDaOleDb()
+        Using cnn = FileOleDb("orient.mdb")
+            Dim cmd As New OleDb.OleDbCommand("CREATE TABLE parOrient (IDpar INT, area DOUBLE, orient INT, angOstrEst DOUBLE, angAggOrizz DOUBLE, angAggVert DOUBLE)", cnn)
+            cmd.ExecuteNonQuery()
+            cmd.CommandText = "INSERT INTO parOrient VALUES (7, 10, 1, 30, 0, 0), (7, 5, 3, 0, 0, 0)"
+            cmd.ExecuteNonQuery()
+            Dim par As New ClsPareteLeto
+            par.ApriOrient(cnn, 7)
+            Assert.Equal(15.0, par.Area, 9)
+            Assert.Equal(30.0, par.Ombre.Ang(0, 1), 9)
+        End Using
+    End Sub
+
     ''' <summary>Two lifts serving the one zone (FrmAscens): once opened again each still gives the zone its share by thousandths.</summary>
     <Fact>
     Public Sub SecondoAscensoreRiapertoConLaQuotaDellaZona()

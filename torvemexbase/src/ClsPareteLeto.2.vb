@@ -235,9 +235,8 @@ Public Class ClsPareteLeto
             ' its current area.
             mArea = 0
             Do While DR.Read
-                ' Each row goes through the full Apri, so fields read from the last row override
-                ' those from earlier rows.
-                Apri(DR)
+                ' Each row adds its orientation's area and shading.
+                ApriOrient(DR)
             Loop
             DR.Close()
         Catch
