@@ -26,4 +26,19 @@ Public Class FinestraTests
             main.Close()
         End Using
     End Sub
+
+    ''' <summary>A window with a typed Q saved into an older archive table that has neither indQ nor Q: it opens again with its Q.</summary>
+    <Fact>
+    Public Sub QSalvatoInUnArchivioVecchio()
+        Using cnn As New SQLite.SQLiteConnection("Data Source=:memory:")
+            cnn.Open()
+            Dim cmd As New SQLite.SQLiteCommand("CREATE TABLE finestre (ID INT, descr VARCHAR(255), area DOUBLE, Ff DOUBLE, U DOUBLE, eps DOUBLE, tipoDato TINYINT, indSpess TINYINT, indEps TINYINT, indGas TINYINT, tipo TINYINT, opa TINYINT, Lw DOUBLE, Hw DOUBLE, Lg DOUBLE, Hg DOUBLE, Hg2 DOUBLE)", cnn)
+            cmd.ExecuteNonQuery()
+            Dim fin As New torvemex.base.ClsFinestra With {.Descr = "Vecchia", .Q = 3.3}
+            fin.Salva(cnn, 1)
+            Dim r As New torvemex.base.ClsFinestra
+            r.Apri(cnn, 1)
+            Assert.Equal(3.3, r.Q, 9)
+        End Using
+    End Sub
 End Class

@@ -1043,6 +1043,12 @@ Public Class ClsFinestra
             cmd.Parameters.AddWithValue("@ID", ID)
             cmd.ExecuteNonQuery()
         Catch
+            ' Tables without Q (older archives, whose indQ is added above) get the column, and
+            ' then this row's value is written.
+            cmd.CommandText = "ALTER TABLE finestre ADD Q DOUBLE DEFAULT 1"
+            cmd.ExecuteNonQuery()
+            cmd.CommandText = "UPDATE finestre SET Q=@Q WHERE ID=@ID"
+            cmd.ExecuteNonQuery()
         End Try
         cmd.Parameters.Clear()
 
