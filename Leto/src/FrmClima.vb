@@ -140,6 +140,8 @@ Public Class FrmClima
                 cboProv2.SelectedItem = cbp2
             End If
 
+            .Alt = alt
+            ScriviDatiStag()
             .LatGr = lGr
             .LatMin = lMin
             .LatSec = lSec

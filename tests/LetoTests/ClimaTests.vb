@@ -40,6 +40,19 @@ Public Class ClimaTests
         Assert.Equal(0.4 - (660 - 239) / 178.0, c.Mesi(1).Te, 6)
     End Sub
 
+    ''' <summary>FrmClima activated on a project of the norm: the project's own altitude stays, with its degree days, not the municipality's.</summary>
+    <Fact>
+    Public Sub FormMantieneLaQuotaDelProgetto()
+        Progetto.Avvia()
+        Dim p = Progetto.Nuovo()
+        p.Clima.Alt = 660
+        Using f As New Global.Leto.FrmClima
+            f.Show()
+            GetType(Windows.Forms.Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {EventArgs.Empty})
+            Assert.Equal((660.0, (2650.0 + 1.82 * 400).ToString("0")), (p.Clima.Alt, f.lblGG.Text))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ClimaUtenteSommaIGradiGiornoDeiMesiFreddi()
         Dim c = Comune("NA", 9)
