@@ -10,6 +10,8 @@ Public Class FrmDatiApeConv
         CaricaCert()
     End Sub
     Private Sub CaricaSprl()
+        ' Checking rbtSoprallSi copies the picker's date into dc, so the stored date is kept first.
+        Dim data As Date = dc.dataSoprall
         If dc.bSoprall = 1 Then
             rbtSoprallSi.Checked = True
         Else
@@ -18,7 +20,7 @@ Public Class FrmDatiApeConv
         Try
             ' DateTimePicker throws when the value lies outside MinDate..MaxDate; the picker then
             ' keeps its previous date.
-            dtpSopralluogo.Value = dc.dataSoprall
+            dtpSopralluogo.Value = data
         Catch ex As Exception
 
         End Try

@@ -138,6 +138,22 @@ Public Class FormeTests
         Assert.True(errori.Count = 0, errori.Count & " failed:" & vbLf & String.Join(vbLf, errori))
     End Sub
 
+    ''' <summary>FrmDatiApeConv activated on a certificate with an inspection: its stored date stays, not the picker's.</summary>
+    <Fact>
+    Public Sub DataSopralluogoMantenuta()
+        Dim p = Progetto.Nuovo()
+        Dim data As New Date(2020, 3, 15)
+        For Each c In {p.edif.certEdif, p.edif.certConv}
+            c.datiCert.bSoprall = 1
+            c.datiCert.dataSoprall = data
+        Next
+        Using f As New FrmDatiApeConv
+            f.Show()
+            GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {EventArgs.Empty})
+        End Using
+        Assert.Equal(data, p.edif.certConv.datiCert.dataSoprall)
+    End Sub
+
     ''' <summary>The year box of a generator or PV form: "-", a key the box lets through, stores year 0 instead of stopping the form.</summary>
     <Theory>
     <InlineData("FrmPompaC")>
