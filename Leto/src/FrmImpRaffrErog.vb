@@ -134,7 +134,7 @@ Public Class FrmImpRaffrErog
         With grdThetaWemiss
             If .Rows.Count >= 1 Then
                 For i = 1 To 12
-                    .Rows(i - 1).Cells(0).Value = emi(i).ToString("0.00")
+                    .Rows(i - 1).Cells(0).Value = emi.FC(i).ToString("0.00")
                     .Rows(i - 1).Cells(1).Value = emi(i).ToString("0.00")
                     .Rows(i - 1).Cells(2).Value = (emi.ThetaWavg(i)).ToString("0.00")
                     .Rows(i - 1).Cells(3).Value = (emi.ThetaWf(i)).ToString("0.00")

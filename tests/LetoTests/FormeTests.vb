@@ -154,6 +154,20 @@ Public Class FormeTests
         Assert.Equal(data, p.edif.certConv.datiCert.dataSoprall)
     End Sub
 
+    ''' <summary>FrmImpRaffrErog's monthly grid: the first column is the emitters' load factor, the second their mean power.</summary>
+    <Fact>
+    Public Sub ErogazioneRaffrescamentoMostraIlFattoreDiCarico()
+        Dim p = Progetto.Nuovo()
+        p.edif.AggNuovoImp(3)
+        p.edif.zoneH(0).IDimpRaffr = 1
+        Using f As New FrmImpRaffrErog With {.indImp = 1, .indZona = 1}
+            f.Show()
+            GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {EventArgs.Empty})
+            Dim emi = p.edif.impRaffr(0).emiss(0)
+            Assert.Equal(Enumerable.Range(1, 12).Select(Function(i) emi.FC(i).ToString("0.00")), f.grdThetaWemiss.Rows.Cast(Of DataGridViewRow).Take(12).Select(Function(r) r.Cells(0).Value.ToString))
+        End Using
+    End Sub
+
     ''' <summary>The year box of a generator or PV form: "-", a key the box lets through, stores year 0 instead of stopping the form.</summary>
     <Theory>
     <InlineData("FrmPompaC")>
