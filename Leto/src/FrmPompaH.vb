@@ -823,6 +823,7 @@ Public Class FrmPompaH
     Private Sub BtnCd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCd.Click
         With FrmCd
             .bCdUte = pdc.BcdUte
+            .bMod = pdc.Bmod
 
             For n = 1 To 10
                 .cd(n) = pdc.CdGue(n)

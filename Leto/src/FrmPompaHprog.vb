@@ -724,6 +724,7 @@ Public Class FrmPompaHprog
             ' Factors 1 to 10 go to FrmCd and are copied back whatever the dialog result. Index 0,
             ' the minimum-modulation factor, is left to txtCdMin.
             .bCdUte = pdc.BcdUte
+            .bMod = pdc.Bmod
             For i = 1 To 10
                 .cd(i) = pdc.CdGue(i)
             Next

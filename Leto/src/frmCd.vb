@@ -8,6 +8,7 @@ Public Class FrmCd
     ''' </summary>
     Public cd(10) As Double
     Public bCdUte As Byte
+    Public bMod As Byte
     Public Sub New()
 
         ' This call is required by the designer.
@@ -61,8 +62,11 @@ Public Class FrmCd
         Dim i As Integer
 
         bCdUte = 0
+        ' A pump of the same working mode (Bmod) with no user factors holds the default ones.
+        Dim pdc As New ClsPompaH(0) With {.Bmod = bMod}
 
         For i = 1 To 10
+            cd(i) = pdc.CdGue(i)
             grdCd.Rows(i - 1).Cells(0).Value = cd(i).ToString
         Next i
 

@@ -168,6 +168,17 @@ Public Class FormeTests
         End Using
     End Sub
 
+    ''' <summary>FrmCd's default button after an edit: the default factors of a modulating pump come back.</summary>
+    <Fact>
+    Public Sub CdTornaAiValoriDiDefault()
+        Using f As New FrmCd With {.bCdUte = 1, .bMod = 1}
+            f.cd(1) = 0.5
+            f.Show()
+            f.btnDefault.PerformClick()
+            Assert.Equal((0.72, 0.72.ToString), (f.cd(1), f.grdCd.Rows(0).Cells(0).Value.ToString))
+        End Using
+    End Sub
+
     ''' <summary>The year box of a generator or PV form: "-", a key the box lets through, stores year 0 instead of stopping the form.</summary>
     <Theory>
     <InlineData("FrmPompaC")>
