@@ -1066,6 +1066,12 @@ Partial Public Class ClsFinestra
             cmdB.Parameters.AddWithValue("@ID", ID)
             cmdB.ExecuteNonQuery()
         Catch
+            ' Tables without Q (older archives, whose indQ is added above) get the column, and
+            ' then this row's value is written.
+            cmdB.CommandText = "ALTER TABLE finestre ADD Q DOUBLE DEFAULT 1"
+            cmdB.ExecuteNonQuery()
+            cmdB.CommandText = "UPDATE finestre SET Q=@Q WHERE ID=@ID"
+            cmdB.ExecuteNonQuery()
         End Try
         cmdB.Parameters.Clear()
 
