@@ -391,11 +391,13 @@ Public Class ClsVent
             .DestUso = mDestUso
             .Area = mArea
             .Vol = mVol
+            .TipoZona = mTipoZona
             .TipoVent = mTipoVent
             .Perm = mPerm
             .Scherm = mScherm
             .BresMono = mBresMono
             .Besp = mBesp
+            .Nnat = mNnat
             .QveSup = mQveSup
             .QveExt = mQveExt
             .BfreeCool = mBfreeCool

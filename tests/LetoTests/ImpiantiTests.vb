@@ -442,4 +442,16 @@ Public Class ImpiantiTests
         Assert.Equal(14.0, v.ThetaSup(1), 9)
         Assert.Equal((20 - 14) / (20 - te), v.Bve(1), 9)
     End Sub
+
+    ''' <summary>ClsVent.Clone of a zone of type 1 with its own natural air-change rate: the clone has the same type, rate and flows.</summary>
+    <Fact>
+    Public Sub VentilazioneClonataConTipoZonaENnat()
+        Dim v = Progetto.Nuovo().edif.zoneH(0).vent
+        v.TipoZona = 1 : v.Nnat = 2
+        Dim c = v.Clone()
+        Assert.Equal(1, CInt(c.TipoZona))
+        Assert.Equal(2.0, c.Nnat, 9)
+        Assert.Equal(v.Qve(1), c.Qve(1), 9)
+    End Sub
+
 End Class
