@@ -268,7 +268,7 @@ Public Class ClsVent
                 dr = cmd.ExecuteReader
             Catch ex As Exception
             End Try
-            If Not dr Is Nothing Then
+            If Not dr Is Nothing AndAlso Not dr.IsClosed Then
                 While dr.Read
                     ss = dr("ID")
                     ' mDestUso must be set before loading, because each subzone is built with

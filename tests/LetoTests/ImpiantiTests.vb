@@ -454,4 +454,18 @@ Public Class ImpiantiTests
         Assert.Equal(v.Qve(1), c.Qve(1), 9)
     End Sub
 
+    ''' <summary>ClsVent.Apri on a project file whose subZone table is missing: the zone still opens, with its one subzone of use 1.</summary>
+    <Fact>
+    Public Sub VentilazioneApertaSenzaSottozone()
+        Dim v = Progetto.Nuovo().edif.zoneH(0).vent
+        Dim f = IO.Path.Combine(Avvio.Cartella, "subZone.leto")
+        IO.File.Copy(IO.Path.Combine(ZenvozoIO.percorsoAppl, "PROG", "progLeto.mdb"), f, True)
+        Using cnn As New OleDb.OleDbConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.OleDb, f))
+            cnn.Open()
+            v.Salva(cnn, 1, 0)
+            Call New OleDb.OleDbCommand("DROP TABLE subZone", cnn).ExecuteNonQuery()
+            v.Apri(cnn, 1, 0)
+        End Using
+        Assert.Single(v.subZone)
+    End Sub
 End Class
