@@ -1962,7 +1962,7 @@ Public Class ClsCertificato
             With Prog.edif.zoneH(indZona - 1)
                 If .BriscAssente = 1 Then
                     If Prog.edif.impRiscTot.QoutTotClass > 0 Then
-                        QPHnrenClass += Prog.edif.impRiscTot.QpNrenTotClass * .QHndImpTotRif(annoRif) / Prog.edif.impRiscTot.QoutTotClass
+                        QPHnrenClass += Prog.edif.impRiscTot.QpNrenTotClass * .QHndFabbTotRif(annoRif) / Prog.edif.impRiscTot.QoutTotClass
                         QPHrenClass += Prog.edif.impRiscTot.QpRenTotClass * .QHndFabbTotRif(annoRif) / Prog.edif.impRiscTot.QoutTotClass
                     End If
                 Else

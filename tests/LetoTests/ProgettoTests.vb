@@ -251,6 +251,19 @@ Public Class ProgettoTests
         Assert.True(p.edif.EPnren * z.AreaN >= p.edif.impRiscTot.QpNrenTot + p.edif.impAcsTot.QpNrenTot - 0.001)
     End Sub
 
+    ''' <summary>FrmUte, heating absent and the ventilation heated apart (plant need below the fabric need): classification gives the one zone all of the conventional plant's primary energy, non-renewable as renewable.</summary>
+    <Fact>
+    Public Sub ClasseConRiscaldamentoAssente()
+        Dim p = Progetto.Nuovo()
+        p.edif.zoneH(0).BriscAssente = 1
+        p.edif.zoneH(0).vent.Brisc = 1
+        p.edif.bAnnoRif = 1
+        Progetto.Calcola(p)
+        Dim t = p.edif.impRiscTot, c = p.edif.certEdif
+        Assert.Equal(t.QpNrenTotClass, c.QPHnrenClass, 6)
+        Assert.Equal(t.QpRenTotClass, c.QPHrenClass, 6)
+    End Sub
+
     <Fact>
     Public Sub SalvatoERiapertoConGliStessiValori()
         Dim p = Progetto.Nuovo()
