@@ -421,7 +421,7 @@ Public Class ClsCertificato
         ' Goes through the BnZeb setter. A copied 0 or 1 is therefore replaced by VerBquasiZero
         ' run on the new object's own fields, while 2 or more is copied unchanged.
         Clone.BnZeb = mBnZeb
-        Clone.datiCert = datiCert
+        Clone.datiCert = datiCert.Clone
     End Function
 
     Public Property Descr() As String

@@ -251,7 +251,7 @@ Public Class ClsCertificato
     End Sub
 
     ''' <summary>
-    ''' datiCert is assigned, not copied, so the clone and this object share the same instance.
+    ''' datiCert is copied through its own Clone, so editing the clone's data leaves this object's alone.
     ''' </summary>
     Function Clone() As ClsCertificato
         Dim cert As New ClsCertificato
@@ -259,7 +259,7 @@ Public Class ClsCertificato
         ' The BnZeb setter recomputes 0 and 1 through VerBquasiZero on the new object, which has
         ' not been calculated. Only values of 2 or more pass through unchanged.
         cert.BnZeb = mBnZeb
-        cert.datiCert = datiCert
+        cert.datiCert = datiCert.Clone
         Return cert
     End Function
     Public Property Descr As String

@@ -476,6 +476,16 @@ Public Class ZoneTests
         End Using
     End Sub
 
+    ''' <summary>A unit (FrmUI) copied, then its copy's certificate data edited: the original keeps its own.</summary>
+    <Fact>
+    Public Sub UnitaCopiataConIPropriDati()
+        Dim u = DueUnita().edif.UnitImm(0)
+        u.datiCert.note = "prima"
+        Dim copia = u.Clone
+        copia.datiCert.note = "copia"
+        Assert.Equal("prima", u.datiCert.note)
+    End Sub
+
     ''' <summary>FrmUte: a zone kept at 22 °C (TxtTintI), then duplicated in FrmZone: the copy is kept at 22 °C too.</summary>
     <Fact>
     Public Sub ZonaDuplicataConLaSuaTemperatura()
