@@ -149,11 +149,13 @@ Partial Public Class ClsEdificio
         Me.UnitImm.RemoveAt(Index)
         Me.UnitImm.Insert(Index + Npos, U)
         For Each zH As ClsZona In Me.zoneH
-            If zH.IDcert = Index + 1 Or zH.IDcert = Index + Npos + 1 Then
-                ' Maps the old and new 1-based unit numbers onto each other and leaves every other
-                ' IDcert unchanged: with Index = 1 and Npos = 2 the sum is 6, so IDcert 2 becomes
-                ' 4 and 4 becomes 2.
-                zH.IDcert = 0 - zH.IDcert + 2 * (Index + 1) + Npos
+            If zH.IDcert = Index + 1 Then
+                ' The moved unit takes its new 1-based number and the units it passed shift by one
+                ' towards its old place: with Index = 1 and Npos = 2, IDcert 2 becomes 4, 3 becomes
+                ' 2 and 4 becomes 3; every other IDcert is unchanged.
+                zH.IDcert = Index + Npos + 1
+            ElseIf zH.IDcert > Math.Min(Index, Index + Npos) AndAlso zH.IDcert <= Math.Max(Index, Index + Npos) + 1 Then
+                zH.IDcert -= Math.Sign(Npos)
             End If
         Next
     End Sub

@@ -486,6 +486,22 @@ Public Class ZoneTests
         Assert.Equal("prima", u.datiCert.note)
     End Sub
 
+    ''' <summary>FrmZone: the first of three units moved two places down and back: each zone still points at its own unit.</summary>
+    <Fact>
+    Public Sub UnitaSpostataDiDuePosti()
+        Dim p = DueUnita()
+        With p.edif
+            .AddZonaH()
+            .UnitImm.Add(New ClsCertificato With {.Descr = "UI 3"})
+            .zoneH(2).IDcert = 3
+            .SpostaUI(0, 2)
+            Assert.Equal({"UI 2", "UI 3", "UI 1"}, .UnitImm.Select(Function(u) u.Descr))
+            Assert.Equal({"UI 1", "UI 2", "UI 3"}, .zoneH.Select(Function(z) .UnitImm(z.IDcert - 1).Descr))
+            .SpostaUI(2, -2) ' and back up
+            Assert.Equal({1, 2, 3}, .zoneH.Select(Function(z) z.IDcert))
+        End With
+    End Sub
+
     ''' <summary>FrmUte: a zone kept at 22 °C (TxtTintI), then duplicated in FrmZone: the copy is kept at 22 °C too.</summary>
     <Fact>
     Public Sub ZonaDuplicataConLaSuaTemperatura()
