@@ -605,9 +605,9 @@ Partial Public Class ClsEdificio
                             End If
                         Else
                             If zona.BriscAssente = 1 Then
-                                ' Heating need of absent terminals is taken at year 1 here,
-                                ' whereas the reference totals use bAnnoRif.
-                                impAssente.QoutClass(mese) += zona.QHndFabbRif(1, mese)
+                                ' Heating need of absent terminals at bAnnoRif, with 0 taken as
+                                ' 1, the year CalcolaClass computes the zones at.
+                                impAssente.QoutClass(mese) += zona.QHndFabbRif(If(bAnnoRif = 0, 1, bAnnoRif), mese)
                             End If
                         End If
                     Next

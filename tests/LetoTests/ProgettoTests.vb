@@ -257,11 +257,11 @@ Public Class ProgettoTests
         Dim p = Progetto.Nuovo()
         p.edif.zoneH(0).BriscAssente = 1
         p.edif.zoneH(0).vent.Brisc = 1
-        p.edif.bAnnoRif = 1
         Progetto.Calcola(p)
         Dim t = p.edif.impRiscTot, c = p.edif.certEdif
         Assert.Equal(t.QpNrenTotClass, c.QPHnrenClass, 6)
         Assert.Equal(t.QpRenTotClass, c.QPHrenClass, 6)
+        Assert.True(c.QPHnrenClass > 0)
     End Sub
 
     <Fact>
