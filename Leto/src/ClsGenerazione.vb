@@ -252,9 +252,9 @@ Public Class ClsGenerazione
     Public Sub OrdinaGen()
         Dim lst As List(Of ClsGeneratore) = New List(Of ClsGeneratore)
 
-        ' The list is rebuilt from clones. Only categories 1 to 6 are copied back, so generators
-        ' of other categories drop out. Walking backwards reverses the order within a category:
-        ' boilers A, B come back as B, A.
+        ' The list is rebuilt from clones. Categories 1 to 6 come back first, then water heaters,
+        ' direct emission and generic generators. Walking backwards reverses the order within a
+        ' category: boilers A, B come back as B, A.
         For k As Integer = generatori.Count - 1 To 0 Step -1
             Select Case generatori(k).CatGen
                 Case ClsGeneratore.EnumCatGen.caldaia
@@ -280,6 +280,8 @@ Public Class ClsGenerazione
                 Case ClsGeneratore.EnumCatGen.SolTerm
                     Dim cal As ClsSolTerm = DirectCast(generatori(k), ClsSolTerm).Clone
                     lst.Add(cal)
+                Case Else
+                    lst.Add(generatori(k).Clone)
             End Select
             generatori.RemoveAt(k)
         Next
@@ -295,6 +297,9 @@ Public Class ClsGenerazione
             Next
             index -= 1
         Loop While index >= 1
+        For Each gen2 As ClsGeneratore In lst
+            If gen2.CatGen < 1 Or gen2.CatGen > 6 Then generatori.Add(gen2)
+        Next
 
     End Sub
 

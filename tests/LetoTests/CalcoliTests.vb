@@ -169,4 +169,17 @@ Public Class CalcoliTests
         Assert.True(c.FC(1) > 1, "FC " & c.FC(1))
         Assert.Equal(c.Qout(1) * (c.FC(1) - 1) / c.FC(1), c.Qres(1), 6)
     End Sub
+
+    ''' <summary>ClsGenerazione.OrdinaGen on a plant with a boiler, a water heater, a direct emission and a generic generator: all four stay, the boiler first.</summary>
+    <Fact>
+    Public Sub OrdinaGenTieneOgniGeneratore()
+        Dim gen As New ClsGenerazione(1)
+        gen.generatori.Add(New ClsScaldaAcqua With {.descr = "Scaldaacqua"})
+        gen.generatori.Add(New ClsCaldaia(1) With {.descr = "Caldaia"})
+        gen.generatori.Add(New ClsEmissDir With {.descr = "Stufa"})
+        gen.generatori.Add(New ClsGeneratore(1))
+        gen.OrdinaGen()
+        Assert.Equal(1, gen.generatori(0).CatGen)
+        Assert.Equal({-1, 0, 1, 7}, gen.generatori.Select(Function(x) x.CatGen).OrderBy(Function(c) c))
+    End Sub
 End Class
