@@ -376,6 +376,9 @@ Public Class ClsTrasporto
             For i As Integer = 1 To 12
                 .Dmese(i) = mDmese(i)
             Next
+            .bZona = New List(Of Byte)(bZona)
+            .pPiano = New List(Of Double)(pPiano)
+            .pMill = New List(Of Double)(pMill)
         End With
         Return Dest
     End Function

@@ -66,6 +66,19 @@ Public Class CalcoliTests
         Assert.Equal(2 * ep(0), ep(1), 6)
     End Sub
 
+    ''' <summary>FrmTrasporto's duplicate button on a lift serving the zone: the copy serves it with the same shares.</summary>
+    <Fact>
+    Public Sub TrasportoDuplicatoConLeQuoteDelleZone()
+        Dim p = Progetto.Nuovo()
+        p.edif.zoneH(0).mill = 500 : p.edif.zoneH(0).piano = 1
+        Dim asc = Ascensore()
+        asc.bZona(0) = 1
+        p.edif.trasporti.Add(asc)
+        p.edif.CalcPtrasp(1)
+        Dim copia = asc.Clone()
+        Assert.Equal({1.0, 0.5, 1.0}, {CDbl(copia.bZona(0)), copia.pMill(0), copia.pPiano(0)})
+    End Sub
+
     ''' <summary>FrmFotovolt, "Altri impianti" with only transport above zero: ticking its row gives the field to transport.</summary>
     <Fact>
     Public Sub CampoFvAlTrasporto()
