@@ -240,7 +240,7 @@ Public Class FrmCogen
                 .Rows(i - 1).Cells(0).Value = cog.Qout(i).ToString("0.00")
                 .Rows(i - 1).Cells(1).Value = cog.Alpha(i).ToString("0.000")
                 .Rows(i - 1).Cells(2).Value = cog(i).ToString
-                .Rows(i - 1).Cells(3).Value = cog(i).ToString("0.000")
+                .Rows(i - 1).Cells(3).Value = cog.FC(i).ToString("0.000")
 
                 'cogeneratore - dati intermedi
                 .Rows(i - 1).Cells(4).Value = cog.Qter(i).ToString("0.00")

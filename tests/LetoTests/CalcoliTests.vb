@@ -66,6 +66,22 @@ Public Class CalcoliTests
         Assert.Equal(2 * ep(0), ep(1), 6)
     End Sub
 
+    ''' <summary>FrmCogen, "metodo 2": the grid's FC column shows January's load factor, not the count of running units again.</summary>
+    <Fact>
+    Public Sub CogeneratoreMetodo2MostraFC()
+        Dim p = Progetto.Nuovo()
+        Dim cg As New ClsCogeneratore(0) With {.descr = "CHP", .NrUnit = 2, .EtaTer = 0.55, .EtaEl = 0.3, .PhiElNom = 1}
+        p.edif.impRisc(0).generazione.generatori.Insert(0, cg)
+        cg.TipoGen = 1 : cg.IndCombust = 1 : cg.TipoCalc = ClsGeneratore.enumCalcGen.noCti
+        Progetto.Calcola(p)
+        Using d As New Dialoghi, f As New FrmCogen With {.indImp = 1, .indGen = 1}
+            f.Show()
+            Evento(f, "Activated", EventArgs.Empty)
+            Assert.NotEqual(Math.Round(cg.FC(1)), cg.FC(1))
+            Assert.Equal(cg.FC(1).ToString("0.000"), f.grdQ2.Rows(0).Cells(3).Value)
+        End Using
+    End Sub
+
     ''' <summary>FrmTrasporto's duplicate button on a lift serving the zone: the copy serves it with the same shares.</summary>
     <Fact>
     Public Sub TrasportoDuplicatoConLeQuoteDelleZone()
