@@ -190,6 +190,25 @@ Public Class ClsCaldaia
                     oCmd.CommandText = "UPDATE " & sSql & " SET bMult = 1,bRisc = " & mBrisc & ",PhiCnMin = " & ZenvozoUtil.VirgPunto(mPhiCnMin.ToString) & ",P1chOnMin = " & ZenvozoUtil.VirgPunto(mP1chOnMin.ToString) & ",WauxP0 = " & ZenvozoUtil.VirgPunto(mWbrMin.ToString) & " WHERE IDimp=" & IDimp & " AND ID=" & IDgen & " AND bServizio=" & mBservizio
                     oCmd.ExecuteNonQuery()
                 End If
+                If mBmod = 1 Then
+                    ' Module data of a modulating unit. Tables without these columns (older files
+                    ' and the template) get them, and then the row is written.
+                    Dim cmdMod As New OleDb.OleDbCommand("UPDATE " & sSql & " SET bMod = 1,tipoMod = ?,Nt = ?,PhiMinMod = ?,PhiMaxMod = ? WHERE IDimp=? AND ID=? AND bServizio=?", cnn)
+                    cmdMod.Parameters.AddWithValue("tipoMod", mTipoMod)
+                    cmdMod.Parameters.AddWithValue("Nt", mNt)
+                    cmdMod.Parameters.AddWithValue("PhiMinMod", mPhiMinMod)
+                    cmdMod.Parameters.AddWithValue("PhiMaxMod", mPhiMaxMod)
+                    cmdMod.Parameters.AddWithValue("IDimp", IDimp)
+                    cmdMod.Parameters.AddWithValue("ID", IDgen)
+                    cmdMod.Parameters.AddWithValue("bServizio", mBservizio)
+                    Try
+                        cmdMod.ExecuteNonQuery()
+                    Catch ex As Exception
+                        oCmd.CommandText = "ALTER TABLE " & sSql & " ADD bMod BYTE DEFAULT 0, tipoMod BYTE DEFAULT 1, Nt INTEGER DEFAULT 0, PhiMinMod DOUBLE DEFAULT 0, PhiMaxMod DOUBLE DEFAULT 0"
+                        oCmd.ExecuteNonQuery()
+                        cmdMod.ExecuteNonQuery()
+                    End Try
+                End If
 
 
                 If mBcond = 1 Then
@@ -304,6 +323,21 @@ Public Class ClsCaldaia
                         mP1chOnMin = CDbl(oRd("P1chOnMin"))
                         mWbrMin = CDbl(oRd("WauxP0"))
                     End If
+                    ' Tables without the module columns leave the unit non-modulating. Every
+                    ' month starts with Nt modules, as the Nt setter gives.
+                    Try
+                        mBmod = CByte(oRd("bMod"))
+                        If mBmod = 1 Then
+                            mTipoMod = CByte(oRd("tipoMod"))
+                            mNt = CInt(oRd("Nt"))
+                            mPhiMinMod = CDbl(oRd("PhiMinMod"))
+                            mPhiMaxMod = CDbl(oRd("PhiMaxMod"))
+                            For i As Integer = 1 To 12
+                                mNmod(i) = mNt
+                            Next
+                        End If
+                    Catch ex As Exception
+                    End Try
             End Select
 
 
@@ -446,6 +480,25 @@ Public Class ClsCaldaia
                     oCmd.CommandText = "UPDATE " & sSql & " SET bMult = 1,bRisc = " & mBrisc & ",PhiCnMin = " & ZenvozoUtil.VirgPunto(mPhiCnMin.ToString) & ",P1chOnMin = " & ZenvozoUtil.VirgPunto(mP1chOnMin.ToString) & ",WauxP0 = " & ZenvozoUtil.VirgPunto(mWbrMin.ToString) & " WHERE IDimp=" & IDimp & " AND ID=" & IDgen & " AND bServizio=" & mBservizio
                     oCmd.ExecuteNonQuery()
                 End If
+                If mBmod = 1 Then
+                    Dim cmdMod As New SQLite.SQLiteCommand("UPDATE " & sSql & " SET bMod = 1,tipoMod = @tipoMod,Nt = @Nt,PhiMinMod = @PhiMinMod,PhiMaxMod = @PhiMaxMod WHERE IDimp=@IDimp AND ID=@ID AND bServizio=@bServizio", cnn)
+                    cmdMod.Parameters.AddWithValue("@tipoMod", mTipoMod)
+                    cmdMod.Parameters.AddWithValue("@Nt", mNt)
+                    cmdMod.Parameters.AddWithValue("@PhiMinMod", mPhiMinMod)
+                    cmdMod.Parameters.AddWithValue("@PhiMaxMod", mPhiMaxMod)
+                    cmdMod.Parameters.AddWithValue("@IDimp", IDimp)
+                    cmdMod.Parameters.AddWithValue("@ID", IDgen)
+                    cmdMod.Parameters.AddWithValue("@bServizio", mBservizio)
+                    Try
+                        cmdMod.ExecuteNonQuery()
+                    Catch ex As Exception
+                        For Each col As String In {"bMod BYTE DEFAULT 0", "tipoMod BYTE DEFAULT 1", "Nt INTEGER DEFAULT 0", "PhiMinMod DOUBLE DEFAULT 0", "PhiMaxMod DOUBLE DEFAULT 0"}
+                            oCmd.CommandText = "ALTER TABLE " & sSql & " ADD " & col
+                            oCmd.ExecuteNonQuery()
+                        Next
+                        cmdMod.ExecuteNonQuery()
+                    End Try
+                End If
                 If mBcond = 1 Then
                     oCmd.CommandText = "UPDATE " & sSql & " SET bCond = 1,HUMair =  " & ZenvozoUtil.VirgPunto(mHUMair.ToString) & ",HUMfl =  " & ZenvozoUtil.VirgPunto(mHUMfl.ToString) & ",DeltaWfl =  " & ZenvozoUtil.VirgPunto(mDeltaThetaWfl.ToString) & ",O2flDry =  " & ZenvozoUtil.VirgPunto(mO2flDry.ToString) & " WHERE IDimp=" & IDimp & " AND ID=" & IDgen & " AND bServizio=" & mBservizio
                     oCmd.ExecuteNonQuery()
@@ -545,6 +598,19 @@ Public Class ClsCaldaia
                         mP1chOnMin = CDbl(oRd("P1chOnMin"))
                         mWbrMin = CDbl(oRd("WauxP0"))
                     End If
+                    Try
+                        mBmod = CByte(oRd("bMod"))
+                        If mBmod = 1 Then
+                            mTipoMod = CByte(oRd("tipoMod"))
+                            mNt = CInt(oRd("Nt"))
+                            mPhiMinMod = CDbl(oRd("PhiMinMod"))
+                            mPhiMaxMod = CDbl(oRd("PhiMaxMod"))
+                            For i As Integer = 1 To 12
+                                mNmod(i) = mNt
+                            Next
+                        End If
+                    Catch ex As Exception
+                    End Try
             End Select
         End If
         oRd.Close()

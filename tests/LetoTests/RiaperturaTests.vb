@@ -36,6 +36,36 @@ Public Class RiaperturaTests
         Assert.Equal(espc, t(1).Espc, 9)
     End Sub
 
+    ''' <summary>FrmCald, method 3, "Modulante" with three modules of 8 kW (2 kW minimum), count by load: opened again it is the same modulating unit.</summary>
+    <Fact>
+    Public Sub CaldaiaModulanteRiaperta()
+        Dim p = Progetto.Nuovo()
+        Dim c = CType(p.edif.impRisc(0).generazione.generatori(0), ClsCaldaia)
+        c.TipoCalc = 3 : c.TipoGen = 1
+        c.Bmod = 1 : c.TipoMod = 2 : c.Nt = 3 : c.PhiMaxMod = 8 : c.PhiMinMod = 2
+        Progetto.Calcola(p)
+        Dim qin = c.QinTot
+        Dim r = CType(Riapri("modulante.leto").edif.impRisc(0).generazione.generatori(0), ClsCaldaia)
+        Assert.Equal({1.0, 2, 3, 8, 2}, {r.Bmod, r.TipoMod, r.Nt, r.PhiMaxMod, r.PhiMinMod})
+        Assert.Equal(qin, r.QinTot, 6)
+    End Sub
+
+    ''' <summary>The same modulating boiler saved and opened through SQLite (the ClsCaldaia overloads on SQLiteConnection).</summary>
+    <Fact>
+    Public Sub CaldaiaModulanteRiapertaDaSQLite()
+        Progetto.Nuovo()
+        Using cnn As New SQLite.SQLiteConnection("Data Source=:memory:")
+            cnn.Open()
+            Dim c As New ClsCaldaia(0) With {.descr = "Caldaia"}
+            c.TipoCalc = 3 : c.TipoGen = 1 : c.IndCombust = 1
+            c.Bmod = 1 : c.TipoMod = 3 : c.Nt = 2 : c.PhiMaxMod = 12 : c.PhiMinMod = 4
+            c.Salva(cnn, 1, 1, 0)
+            Dim r As New ClsCaldaia(0)
+            r.Apri(cnn, 1, 1, 0)
+            Assert.Equal({1.0, 3, 2, 12, 4}, {r.Bmod, r.TipoMod, r.Nt, r.PhiMaxMod, r.PhiMinMod})
+        End Using
+    End Sub
+
     ''' <summary>The building's house number (the ER XML's NumeroCivico) as a project opened with one holds it.</summary>
     <Fact>
     Public Sub NumeroCivicoRiaperto()
