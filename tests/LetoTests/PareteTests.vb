@@ -60,4 +60,33 @@ Public Class PareteTests
         Dim muratura = p.stratiBounds(1)
         Assert.Equal(2, p.DropIndex(New Drawing.Point(CInt(muratura.X + 5), CInt(muratura.Top + 5))))
     End Sub
+
+    ''' <summary>Runs prova with two ft rows for material type 13 (0.004 up to 20 °C, 0.008 above it), taken away after.</summary>
+    Private Shared Sub ConClasse13(prova As Action)
+        Avvio.Avvia()
+        Dim cmd As New OleDb.OleDbCommand("INSERT INTO ft (ID, IDmat, lambda, ft) VALUES (90, 13, 0.03, 0.004), (91, 13, 0.03, 0.008)", ZenvozoIO.conn)
+        cmd.ExecuteNonQuery()
+        Try
+            prova()
+        Finally
+            cmd.CommandText = "DELETE FROM ft WHERE IDmat = 13"
+            cmd.ExecuteNonQuery()
+        End Try
+    End Sub
+
+    ''' <summary>A type 13 material keeps both temperature slopes when its design data are set after the type and when it is saved and opened again.</summary>
+    <Fact>
+    Public Sub CarDinaMatClasse13TieneLeDuePendenze()
+        ConClasse13(Sub()
+                        Dim m As New ClsCarDinaMat With {.Tipo = 13, .LambdaD = 0.04, .UrProg = 0.5, .Tprog = 30}
+                        Assert.Equal(0.04 * Math.Exp(0.004 * 10 + 0.008 * 10), m.LambdaP, 9)
+                        Using cnn As New SQLite.SQLiteConnection("Data Source=:memory:")
+                            cnn.Open()
+                            m.Salva(cnn, "ISO", 1, 2)
+                            Dim r As New ClsCarDinaMat
+                            r.Apri(cnn, "ISO", 1, 2)
+                            Assert.Equal(m.LambdaP, r.LambdaP, 9)
+                        End Using
+                    End Sub)
+    End Sub
 End Class

@@ -13,6 +13,9 @@ Public Class ClsCarDinaMat
 	Private mFw As Double = 4
 	Private mURprog As Double
 	Private mA As Double = 0.1
+	' Type 13 temperature factors, up to 20 °C and above it, kept by CalcF for LambdaProg.
+	Private mFt1 As Double
+	Private mFt2 As Double
 
 	''' <summary>
 	''' Tipo is set first because its setter runs CalcF, which can overwrite TipoUM, W100, Wrif,
@@ -79,7 +82,7 @@ Public Class ClsCarDinaMat
 			End Try
 		End If
 		rsData.Close()
-		mLambdaP = LambdaProg(mTprog, mURprog)
+		If mTipo = 13 Then CalcF() Else mLambdaP = LambdaProg(mTprog, mURprog)
 
 	End Sub
 	Public Sub Apri(ByRef cnn As OleDb.OleDbConnection, cat As String, IDpar As Integer, IDmat As Integer)
@@ -116,7 +119,7 @@ Public Class ClsCarDinaMat
 
 		End If
 		rsData.Close()
-		mLambdaP = LambdaProg(mTprog, mURprog)
+		If mTipo = 13 Then CalcF() Else mLambdaP = LambdaProg(mTprog, mURprog)
 
 	End Sub
 
@@ -332,6 +335,7 @@ Public Class ClsCarDinaMat
 		' This returns before Ft is set, so Ft keeps its earlier value.
 		If mTipo = 13 Then
 			'classe materiale
+			mFt1 = ft(1) : mFt2 = ft(2)
 			mLambdaP = LambdaProg(mTprog, mURprog, 1, ft(1), ft(2))
 
 			Exit Sub
@@ -376,8 +380,10 @@ Public Class ClsCarDinaMat
 	''' <summary>
 	''' Conductivity is LambdaD·exp(Ft·(T−10))·exp(Fw·(W(URp)−W(0.5))). For example, LambdaD 0.04,
 	''' Ft 0.001 and T 20 give 0.04·e^0.01 ≈ 0.0404, and at URp 0.5 the moisture factor is 1.
+	''' Type 13 always takes the class mode, with the two factors CalcF kept.
 	''' </summary>
 	Function LambdaProg(ByVal Tp As Double, ByVal URp As Double, Optional ByVal tipoCalc As Byte = 0, Optional ByVal ft1 As Double = 0, Optional ByVal ft2 As Double = 0) As Double
+		If tipoCalc = 0 AndAlso mTipo = 13 Then Return LambdaProg(Tp, URp, 1, mFt1, mFt2)
 		Dim Tdef As Double = 10
 		Dim Lamb As Double
 
