@@ -89,4 +89,20 @@ Public Class PareteTests
                         End Using
                     End Sub)
     End Sub
+
+    ''' <summary>A layer's type 13 dynamic data keep both temperature slopes when the design temperature changes, and when saved and opened again.</summary>
+    <Fact>
+    Public Sub CarDinaClasse13TieneLeDuePendenze()
+        ConClasse13(Sub()
+                        Dim c As New ClsCarDina With {.Bdina = 1, .Tipo = 13, .LambdaD = 0.04, .UrProg = 0.5, .Tprog = 30}
+                        Assert.Equal(0.04 * Math.Exp(0.004 * 10 + 0.008 * 10), c.LambdaP, 9)
+                        Using cnn As New SQLite.SQLiteConnection("Data Source=:memory:")
+                            cnn.Open()
+                            c.Salva(cnn, 2, 1, 1)
+                            Dim r As New ClsCarDina With {.Bdina = -1}
+                            r.Apri(cnn, 2, 1, 1)
+                            Assert.Equal(c.LambdaP, r.LambdaP, 9)
+                        End Using
+                    End Sub)
+    End Sub
 End Class

@@ -25,6 +25,9 @@ Public Class ClsCarDina
     Dim mFt As Double
     Dim mFw As Double
     Dim mA As Double
+    ' Type 13 temperature factors, up to 20°C and above it, kept by CalcF for LambdaProg.
+    Dim mFt1 As Double
+    Dim mFt2 As Double
     ' variabili solo per caso 2
     Dim mURprog As Double
     Public Wmis As New ClsDatoDina
@@ -136,7 +139,7 @@ Public Class ClsCarDina
         dr.Close()
         If Bdina = 1 Then
             '-- lettura per ora necessaria solo per caso 1
-            mLambdaP = LambdaProg(mTprog, mURprog)
+            If mTipo = 13 Then CalcF() Else mLambdaP = LambdaProg(mTprog, mURprog)
         ElseIf Bdina = 2 Then
             ' Each data set is stored under its own code, and Salva must write with the same
             ' codes.
@@ -177,7 +180,7 @@ Public Class ClsCarDina
         ' LambdaP is computed here even when no row was found.
         If Bdina = 1 Then
             '-- lettura per ora necessaria solo per caso 1
-            mLambdaP = LambdaProg(mTprog, mURprog)
+            If mTipo = 13 Then CalcF() Else mLambdaP = LambdaProg(mTprog, mURprog)
         ElseIf Bdina = 2 Then
             Wmis.Apri(cnn, ID, IDpar, nr, 1)
             Dws.Apri(cnn, ID, IDpar, nr, 2)
@@ -383,6 +386,7 @@ Public Class ClsCarDina
         ' Type 13 uses two temperature slopes, ftv(1) up to 20°C and ftv(2) above it, instead of a
         ' single Ft.
         If mTipo = 13 Then
+            mFt1 = ftv(1) : mFt2 = ftv(2)
             mLambdaP = LambdaProg(mTprog, mURprog, 1, ftv(1), ftv(2))
             Return
         End If
@@ -430,8 +434,10 @@ Public Class ClsCarDina
     ''' <summary>
     ''' λ = LambdaD·exp(Ft·(Tp−10))·exp(Fw·(W(URp)−W(0.5))), which equals LambdaD at 10°C and 50%
     ''' humidity. For example, Ft = 0.01 at 30°C gives a factor of exp(0.2) ≈ 1.221.
+    ''' Type 13 always takes the two slopes, with the factors CalcF kept.
     ''' </summary>
     Public Function LambdaProg(Tp As Double, URp As Double, Optional ByVal tipoCalc As Byte = 0, Optional ByVal ft1 As Double = 0, Optional ByVal ft2 As Double = 0) As Double
+        If tipoCalc = 0 AndAlso mTipo = 13 Then Return LambdaProg(Tp, URp, 1, mFt1, mFt2)
         Dim lam As Double
         Dim t0 As Double = 10.0
         ' The two exponentials meet at 20°C, so λ is continuous there.
