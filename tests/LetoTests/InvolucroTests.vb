@@ -86,4 +86,28 @@ Public Class InvolucroTests
         cs.Up = 0.5
         Assert.Equal(cs.Te(1), cs.Clone.Te(1), 6)
     End Sub
+
+    ''' <summary>Ground opened for an ID with no saved row, through SQLite and OLE DB: each reader is closed again.</summary>
+    <Fact>
+    Public Sub ControTerraSenzaRigaChiudeIlLettore()
+        Dim file = IO.Path.Combine(Avvio.Cartella, "terra0.mdb")
+        IO.File.WriteAllText(file, "JetSQLite 1" & vbLf)
+        Dim aperti As Integer
+        Dim conta As SQLite.SQLiteConnectionEventHandler = Sub(s, e)
+                                                               If e.EventType = SQLite.SQLiteConnectionEventType.NewDataReader Then aperti += 1
+                                                               If e.EventType = SQLite.SQLiteConnectionEventType.ClosingDataReader Then aperti -= 1
+                                                           End Sub
+        Using cnn As New SQLite.SQLiteConnection("Data Source=:memory:"), ole As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & file)
+            cnn.Open()
+            ole.Open()
+            Dim t As New ClsControTerra With {.P = 40}
+            t.Salva(cnn, 1)
+            t.Salva(ole, 1)
+            AddHandler SQLite.SQLiteConnection.Changed, conta
+            t.Apri(cnn, 2)
+            t.Apri(ole, 2)
+            RemoveHandler SQLite.SQLiteConnection.Changed, conta
+        End Using
+        Assert.Equal(0, aperti)
+    End Sub
 End Class

@@ -448,8 +448,8 @@ Public Class ClsControTerra
                 mVvent = mrd.Item("Vvent")
             Catch
             End Try
-            mrd.Close()
         End If
+        mrd.Close()
     End Sub
 
     Public Sub Apri(ByVal cnn As System.Data.SQLite.SQLiteConnection, ByVal ID As Integer)
@@ -481,8 +481,8 @@ Public Class ClsControTerra
                 mVvent = mrd.Item("Vvent")
             Catch
             End Try
-            mrd.Close()
         End If
+        mrd.Close()
     End Sub
 
     ''' <summary>
