@@ -110,4 +110,26 @@ Public Class InvolucroTests
         End Using
         Assert.Equal(0, aperti)
     End Sub
+
+    ''' <summary>Ground saved and opened again through SQLite and OLE DB: its transmittance, Ls and ground resistance come from the loaded data.</summary>
+    <Fact>
+    Public Sub ControTerraRiapertoRicalcolaUeLs()
+        Dim file = IO.Path.Combine(Avvio.Cartella, "terra3.mdb")
+        IO.File.WriteAllText(file, "JetSQLite 1" & vbLf)
+        Dim t As New ClsControTerra With {.P = 40, .Area = 100, .Z = 1, .Spess = 0.3, .Upav = 0.5, .LambdaG = 2.5}
+        Using cnn As New SQLite.SQLiteConnection("Data Source=:memory:"), ole As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & file)
+            cnn.Open()
+            ole.Open()
+            t.Salva(cnn, 1)
+            t.Salva(ole, 1)
+            Dim r1 As New ClsControTerra, r2 As New ClsControTerra
+            r1.Apri(cnn, 1)
+            r2.Apri(ole, 1)
+            For Each r In {r1, r2}
+                Assert.Equal(t.U(0), r.U(0), 9)
+                Assert.Equal(t.Ls, r.Ls, 9)
+                Assert.Equal(0.2, r.Rg, 9)
+            Next
+        End Using
+    End Sub
 End Class

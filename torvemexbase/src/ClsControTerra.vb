@@ -426,8 +426,9 @@ Public Class ClsControTerra
             Exit Sub
         End Try
 
-        ' Only the first row for the ID is read. Fields are assigned directly, so Rg, ChiG, Hv, B,
-        ' Dt, Dw, Ubf, Ubw and Ls are not recomputed from the loaded values.
+        ' Only the first row for the ID is read. Fields are assigned directly, then Rg, Hv, B, Dt,
+        ' Dw, Ubf, Ubw and Ls are recomputed from the loaded values (ChiG is not: RhoG and Cg are
+        ' not stored).
         If mrd.HasRows Then
             mrd.Read()
             ' A failing column stops the loading there. Fields read before it keep the new values,
@@ -448,6 +449,8 @@ Public Class ClsControTerra
                 mVvent = mrd.Item("Vvent")
             Catch
             End Try
+            If mLambdaG > 0 Then mRg = (0.5 / mLambdaG)
+            CalcHV()
         End If
         mrd.Close()
     End Sub
@@ -461,8 +464,8 @@ Public Class ClsControTerra
             Exit Sub
         End Try
 
-        ' Only the first row for the ID is read. Fields are assigned directly, so derived values
-        ' are not recomputed.
+        ' Only the first row for the ID is read. Fields are assigned directly, then the derived
+        ' values are recomputed from them.
         If mrd.HasRows Then
             mrd.Read()
             Try
@@ -481,6 +484,8 @@ Public Class ClsControTerra
                 mVvent = mrd.Item("Vvent")
             Catch
             End Try
+            If mLambdaG > 0 Then mRg = (0.5 / mLambdaG)
+            CalcHV()
         End If
         mrd.Close()
     End Sub
