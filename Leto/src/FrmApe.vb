@@ -160,8 +160,8 @@ Public Class FrmApe
 
         Col = GrdZone.Rows
         Col.Clear()
-        ' GrdZone_CellMouseUp uses the row index as the UnitImm index and row UnitImm.Count as the
-        ' conventional row. This holds only while every unit has at least one zone.
+        ' Units without zones get no row, so GrdZone_CellMouseUp reads a unit row's UnitImm position
+        ' from its header (IndCert) and takes the last row as the conventional one.
         For Z = 1 To Prog.edif.UnitImm.Count
             If Prog.edif.UnitImm(Z - 1).indZone.Count > 0 Then
                 Col.Add()
@@ -295,7 +295,7 @@ Public Class FrmApe
         ' the box.
         If e.RowIndex >= 0 AndAlso e.ColumnIndex = 0 Then
             '*** Colonna con la check
-            If e.RowIndex = Prog.edif.UnitImm.Count Then
+            If e.RowIndex = GrdZone.Rows.Count - 1 Then
                 ' ** Iserisce tutte le zone nel certificato convenzionale
                 If CType(GrdZone.Rows(e.RowIndex).Cells(0).Value, Boolean) = False Then
                     For Z = 1 To Prog.edif.zoneH.Count
@@ -304,21 +304,21 @@ Public Class FrmApe
                         End If
                     Next
 
-                    For Z = 0 To Prog.edif.UnitImm.Count - 1
+                    For Z = 0 To GrdZone.Rows.Count - 2
                         GrdZone.Rows(Z).Cells(0).Value = True
                     Next
                 End If
 
             ElseIf CType(GrdZone.Rows(e.RowIndex).Cells(0).Value, Boolean) = False Then
                 '*** Inserisce zona
-                For Each Z In Prog.edif.UnitImm(e.RowIndex).indZone
+                For Each Z In Prog.edif.UnitImm(CInt(GrdZone.Rows(e.RowIndex).HeaderCell.Value) - 1).indZone
                     If Prog.edif.certConv.indZone.Contains(Z) = False Then
                         Prog.edif.certConv.indZone.Add(Z)
                     End If
                 Next
             Else
                 '*** Rimuove zona
-                For Each Z In Prog.edif.UnitImm(e.RowIndex).indZone
+                For Each Z In Prog.edif.UnitImm(CInt(GrdZone.Rows(e.RowIndex).HeaderCell.Value) - 1).indZone
                     If Prog.edif.certConv.indZone.Contains(Z) = True Then
                         Prog.edif.certConv.indZone.Remove(Z)
                     End If

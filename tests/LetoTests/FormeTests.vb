@@ -154,6 +154,22 @@ Public Class FormeTests
         Assert.Equal(data, p.edif.certConv.datiCert.dataSoprall)
     End Sub
 
+    ''' <summary>FrmApe with a first unit that has no zones: unticking the row of the second unit takes its zone out of the conventional certificate.</summary>
+    <Fact>
+    Public Sub ApeRigaDellUnitaDopoUnaSenzaZone()
+        Dim p = Progetto.Nuovo()
+        p.edif.UnitImm.Add(New ClsCertificato With {.Descr = "Vuota"})
+        p.edif.UnitImm.Add(New ClsCertificato With {.Descr = "Con zona"})
+        p.edif.zoneH(0).IDcert = 2
+        p.edif.AggiornaCert()
+        Using f As New FrmApe
+            f.Show()
+            GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {EventArgs.Empty})
+            GetType(FrmApe).GetMethod("GrdZone_CellMouseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {f.GrdZone, New DataGridViewCellMouseEventArgs(0, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+        End Using
+        Assert.Empty(p.edif.certConv.indZone)
+    End Sub
+
     ''' <summary>FrmImpRaffrErog's monthly grid: the first column is the emitters' load factor, the second their mean power.</summary>
     <Fact>
     Public Sub ErogazioneRaffrescamentoMostraIlFattoreDiCarico()
