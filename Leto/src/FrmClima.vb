@@ -315,9 +315,9 @@ Public Class FrmClima
             Prog.Clima.LatGr = 0
         Else
             Prog.Clima.LatGr = ZenvozoUtil.Val(ZenvozoUtil.VirgPunto(txtLatGr.Text))
-            ' CInt rounds to the nearest integer, so 45.6 gives 46. When the typed degrees no
-            ' longer match, minutes and seconds are reset to zero.
-            If CInt(Prog.Clima.Lat) <> Prog.Clima.LatGr Then
+            ' Fix drops the fraction, so 45.6 gives 45 whatever the stored minutes. When the typed
+            ' degrees no longer match, minutes and seconds are reset to zero.
+            If Fix(Prog.Clima.Lat) <> Prog.Clima.LatGr Then
                 Prog.Clima.LatMin = 0
                 Prog.Clima.LatSec = 0
                 txtLatPr.Text = ""

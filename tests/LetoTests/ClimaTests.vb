@@ -53,6 +53,21 @@ Public Class ClimaTests
         End Using
     End Sub
 
+    ''' <summary>FrmClima: a key in the latitude degrees box, the degrees unchanged, keeps the stored 40 minutes and 10 seconds.</summary>
+    <Fact>
+    Public Sub FormGradiLatitudineMantengonoIMinuti()
+        Progetto.Avvia()
+        Dim p = Progetto.Nuovo()
+        p.Clima.LatGr = 45 : p.Clima.LatMin = 40 : p.Clima.LatSec = 10
+        Using f As New Global.Leto.FrmClima
+            f.Show()
+            GetType(Windows.Forms.Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {EventArgs.Empty})
+            f.txtLatGr.Text = "45"
+            GetType(Global.Leto.FrmClima).GetMethod("TxtLatGr_KeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {f.txtLatGr, New Windows.Forms.KeyEventArgs(Windows.Forms.Keys.D5)})
+            Assert.Equal((40, 10, "40"), (p.Clima.LatMin, p.Clima.LatSec, f.txtLatPr.Text))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ClimaUtenteSommaIGradiGiornoDeiMesiFreddi()
         Dim c = Comune("NA", 9)
