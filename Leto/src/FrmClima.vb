@@ -347,7 +347,7 @@ Public Class FrmClima
             Prog.Clima.LongGr = 0
         Else
             Prog.Clima.LongGr = ZenvozoUtil.Val(ZenvozoUtil.VirgPunto(txtLongGr.Text))
-            If CInt(Prog.Clima.Longitudine) <> Prog.Clima.LongGr Then
+            If Fix(Prog.Clima.Longitudine) <> Prog.Clima.LongGr Then
                 Prog.Clima.LongMin = 0
                 Prog.Clima.LongSec = 0
                 txtLongPr.Text = ""

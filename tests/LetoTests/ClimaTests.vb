@@ -68,6 +68,21 @@ Public Class ClimaTests
         End Using
     End Sub
 
+    ''' <summary>FrmClima: a key in the longitude degrees box, the degrees unchanged, keeps the stored 40 minutes and 10 seconds.</summary>
+    <Fact>
+    Public Sub FormGradiLongitudineMantengonoIMinuti()
+        Progetto.Avvia()
+        Dim p = Progetto.Nuovo()
+        p.Clima.LongGr = 7 : p.Clima.LongMin = 40 : p.Clima.LongSec = 10
+        Using f As New Global.Leto.FrmClima
+            f.Show()
+            GetType(Windows.Forms.Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {EventArgs.Empty})
+            f.txtLongGr.Text = "7"
+            GetType(Global.Leto.FrmClima).GetMethod("TxtLongGr_KeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {f.txtLongGr, New Windows.Forms.KeyEventArgs(Windows.Forms.Keys.D7)})
+            Assert.Equal((40, 10, "40"), (p.Clima.LongMin, p.Clima.LongSec, f.txtLongPr.Text))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ClimaUtenteSommaIGradiGiornoDeiMesiFreddi()
         Dim c = Comune("NA", 9)
