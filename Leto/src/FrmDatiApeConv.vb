@@ -102,8 +102,8 @@ Public Class FrmDatiApeConv
             CboCatasto.Visible = True
             CboCatasto.SelectedIndex = 0
         End If
-        CaricaCatasto(0)
         IDcat = 0
+        CaricaCatasto(0)
     End Sub
 
     Private Sub CaricaInfoGen()

@@ -170,6 +170,29 @@ Public Class FormeTests
         Assert.Empty(p.edif.certConv.indZone)
     End Sub
 
+    ''' <summary>FrmDatiApeConv activated again after the third cadastral entry was picked, the data now down to one entry: entry 0 is shown and kept.</summary>
+    <Fact>
+    Public Sub DatiCatastaliRicaricatiSullaPrimaVoce()
+        Dim p = Progetto.Nuovo()
+        For Each c In {p.edif.certEdif, p.edif.certConv}
+            c.datiCert.indirEdif = "Via Roma 1"
+            c.datiCert.Catasto(0).foglio = "10" : c.datiCert.Catasto(0).particella = "1"
+            c.datiCert.Catasto.Add(New ClsCatasto With {.foglio = "20"})
+            c.datiCert.Catasto.Add(New ClsCatasto With {.foglio = "30"})
+        Next
+        Dim attiva = GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Using f As New FrmDatiApeConv
+            f.Show()
+            attiva.Invoke(f, {EventArgs.Empty})
+            f.CboCatasto.SelectedIndex = 2
+            For Each c In {p.edif.certEdif, p.edif.certConv}
+                c.datiCert.Catasto.RemoveRange(1, 2)
+            Next
+            attiva.Invoke(f, {EventArgs.Empty})
+            Assert.Equal(("10", "10"), (f.txtFoglio.Text, p.edif.certConv.datiCert.Catasto(0).foglio))
+        End Using
+    End Sub
+
     ''' <summary>FrmImpRaffrErog's monthly grid: the first column is the emitters' load factor, the second their mean power.</summary>
     <Fact>
     Public Sub ErogazioneRaffrescamentoMostraIlFattoreDiCarico()
