@@ -8,6 +8,7 @@ Public Class FrmDatiApeConv
         CaricaInfoGen()
         CaricaSprl()
         CaricaCert()
+        DtpEmiss.Value = dc.DataEmiss
     End Sub
     Private Sub CaricaSprl()
         ' Checking rbtSoprallSi copies the picker's date into dc, so the stored date is kept first.

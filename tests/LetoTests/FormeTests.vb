@@ -193,6 +193,24 @@ Public Class FormeTests
         End Using
     End Sub
 
+    ''' <summary>FrmDatiApeConv activated on a certificate with an emission date: the picker shows it and it stays.</summary>
+    <Fact>
+    Public Sub DataEmissioneCaricata()
+        Dim p = Progetto.Nuovo()
+        Dim data As New Date(2020, 5, 4)
+        With p.edif.certConv.datiCert
+            .DataEmiss = data
+            .indirEdif = "Via Roma 1"
+            .Catasto(0).foglio = "10" : .Catasto(0).particella = "1"
+            .bSoprall = 1 : .dataSoprall = data
+        End With
+        Using f As New FrmDatiApeConv
+            f.Show()
+            GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {EventArgs.Empty})
+            Assert.Equal((data, data), (f.DtpEmiss.Value, p.edif.certConv.datiCert.DataEmiss))
+        End Using
+    End Sub
+
     ''' <summary>FrmImpRaffrErog's monthly grid: the first column is the emitters' load factor, the second their mean power.</summary>
     <Fact>
     Public Sub ErogazioneRaffrescamentoMostraIlFattoreDiCarico()
