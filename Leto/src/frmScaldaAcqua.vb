@@ -1,6 +1,8 @@
 Imports torvemex.base
 Public Class FrmScaldaAcqua
     Private scld As New ClsScaldaAcqua
+    ' The generator as it was when loaded, put back by Annulla; Nothing once OK or Annulla ends the edit.
+    Private scldV As ClsScaldaAcqua
     Public indImp, indGen As Integer
     Public Sub New()
         MyBase.New()
@@ -57,6 +59,7 @@ Public Class FrmScaldaAcqua
             Exit Sub
         End If
         ' Hide keeps the instance and its fields for the next Show.
+        scldV = Nothing
         Hide()
         FrmImpAcsGen.indImp = indImp
         FrmImpAcsGen.Show()
@@ -64,7 +67,8 @@ Public Class FrmScaldaAcqua
 
     Private Sub FrmScaldaAcqua_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         ' indImp and indGen are 1-based and must be set before showing; the generator is fetched
-        ' again on every activation.
+        ' again on every activation. Its copy is taken only when a generator starts being edited.
+        If scldV Is Nothing OrElse scld IsNot prog.edif.impAcs(indImp - 1).generazione.generatori(indGen - 1) Then scldV = prog.edif.impAcs(indImp - 1).generazione.generatori(indGen - 1).Clone
         scld = prog.edif.impAcs(indImp - 1).generazione.generatori(indGen - 1)
         Carica()
     End Sub
@@ -108,8 +112,9 @@ Public Class FrmScaldaAcqua
     End Sub
 
     Private Sub BtnAnn_Click(sender As Object, e As EventArgs) Handles btnAnn.Click
-        ' An empty description is the state that OK refuses.
-        scld.descr = ""
+        ' The stored generator goes back to its copy from before the edit.
+        prog.edif.impAcs(indImp - 1).generazione.generatori(indGen - 1) = scldV
+        scldV = Nothing
         Hide()
     End Sub
 

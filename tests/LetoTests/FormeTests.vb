@@ -225,6 +225,22 @@ Public Class FormeTests
         End Using
     End Sub
 
+    ''' <summary>FrmScaldaAcqua on a stored water heater, description and power edited, then Annulla: the stored generator is as before.</summary>
+    <Fact>
+    Public Sub ScaldaAcquaAnnullaRipristina()
+        Dim p = Progetto.Nuovo()
+        p.edif.impAcs(0).generazione.generatori.Add(New ClsScaldaAcqua With {.descr = "Scaldaacqua", .PhiPn = 10})
+        Using f As New FrmScaldaAcqua With {.indImp = 1, .indGen = 2}
+            f.Show()
+            GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {EventArgs.Empty})
+            f.txtDescr.Text = "Cambiato"
+            f.txtPhiPn.Text = "20"
+            GetType(FrmScaldaAcqua).GetMethod("BtnAnn_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {f.btnAnn, EventArgs.Empty})
+        End Using
+        Dim gen = p.edif.impAcs(0).generazione.generatori(1)
+        Assert.Equal(("Scaldaacqua", 10.0), (gen.descr, gen.PhiPn))
+    End Sub
+
     ''' <summary>FrmCd's default button after an edit: the default factors of a modulating pump come back.</summary>
     <Fact>
     Public Sub CdTornaAiValoriDiDefault()
