@@ -436,6 +436,7 @@ Public Class ClsDatiCert
             .validAPE = validAPE
             .codAQE = codAQE
             .validAQE = validAQE
+            .DataEmiss = DataEmiss
             .tipoOgg = tipoOgg
             .tipoCert = tipoCert
             .certAltro = certAltro

@@ -481,9 +481,11 @@ Public Class ZoneTests
     Public Sub UnitaCopiataConIPropriDati()
         Dim u = DueUnita().edif.UnitImm(0)
         u.datiCert.note = "prima"
+        u.datiCert.DataEmiss = #3/1/2026#
         Dim copia = u.Clone
         copia.datiCert.note = "copia"
         Assert.Equal("prima", u.datiCert.note)
+        Assert.Equal(#3/1/2026#, copia.datiCert.DataEmiss)
     End Sub
 
     ''' <summary>FrmZone: the first of three units moved two places down and back: each zone still points at its own unit.</summary>
