@@ -103,6 +103,7 @@ Partial Public Class FrmDatiAttDM
         Catch ex As Exception
             dtpSopralluogo.Value = Now
         End Try
+        DtpEmiss.Value = dc.DataEmiss
     End Sub
 
     Private Sub CaricaCert()

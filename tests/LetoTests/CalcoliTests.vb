@@ -134,15 +134,17 @@ Public Class CalcoliTests
         End Using
     End Sub
 
-    ''' <summary>FrmDatiAttDM on a unit: the address typed there is the unit's; the building keeps its own.</summary>
+    ''' <summary>FrmDatiAttDM on a unit: the picker shows the unit's emission date; the address typed there is the unit's; the building keeps its own.</summary>
     <Fact>
     Public Sub IndirizzoDellUnita()
         Dim p = Progetto.Nuovo()
         p.edif.certEdif.datiCert.indirEdif = "Via Roma 1"
         p.edif.UnitImm.Add(New ClsCertificato With {.Descr = "Alloggio"})
+        p.edif.UnitImm(0).datiCert.DataEmiss = #5/4/2020#
         Using d As New Dialoghi, f As New FrmDatiAttDM With {.IDcert = 1}
             f.Show()
             Evento(f, "Activated", EventArgs.Empty)
+            Assert.Equal(#5/4/2020#, f.DtpEmiss.Value)
             f.txtIndir.Text = "Via Verdi 2"
         End Using
         Assert.Equal({"Via Roma 1", "Via Verdi 2"}, {p.edif.certEdif.datiCert.indirEdif, p.edif.UnitImm(0).datiCert.indirEdif})
