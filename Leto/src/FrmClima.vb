@@ -314,10 +314,12 @@ Public Class FrmClima
         If txtLatGr.Text = "" Then
             Prog.Clima.LatGr = 0
         Else
+            ' Setting LatGr recomputes Lat, so the stored whole degrees are taken first: Fix drops the
+            ' fraction, so 45°40' gives 45. When the typed degrees no longer match, minutes and
+            ' seconds are reset to zero.
+            Dim grPrima As Double = Fix(Prog.Clima.Lat)
             Prog.Clima.LatGr = ZenvozoUtil.Val(ZenvozoUtil.VirgPunto(txtLatGr.Text))
-            ' Fix drops the fraction, so 45.6 gives 45 whatever the stored minutes. When the typed
-            ' degrees no longer match, minutes and seconds are reset to zero.
-            If Fix(Prog.Clima.Lat) <> Prog.Clima.LatGr Then
+            If grPrima <> Prog.Clima.LatGr Then
                 Prog.Clima.LatMin = 0
                 Prog.Clima.LatSec = 0
                 txtLatPr.Text = ""
@@ -346,8 +348,9 @@ Public Class FrmClima
         If txtLongGr.Text = "" Then
             Prog.Clima.LongGr = 0
         Else
+            Dim grPrima As Double = Fix(Prog.Clima.Longitudine)
             Prog.Clima.LongGr = ZenvozoUtil.Val(ZenvozoUtil.VirgPunto(txtLongGr.Text))
-            If Fix(Prog.Clima.Longitudine) <> Prog.Clima.LongGr Then
+            If grPrima <> Prog.Clima.LongGr Then
                 Prog.Clima.LongMin = 0
                 Prog.Clima.LongSec = 0
                 txtLongPr.Text = ""

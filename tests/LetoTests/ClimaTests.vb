@@ -53,7 +53,7 @@ Public Class ClimaTests
         End Using
     End Sub
 
-    ''' <summary>FrmClima: a key in the latitude degrees box, the degrees unchanged, keeps the stored 40 minutes and 10 seconds.</summary>
+    ''' <summary>FrmClima: a key in the latitude degrees box, the degrees unchanged, keeps the stored 40 minutes and 10 seconds; new degrees clear them.</summary>
     <Fact>
     Public Sub FormGradiLatitudineMantengonoIMinuti()
         Progetto.Avvia()
@@ -65,10 +65,13 @@ Public Class ClimaTests
             f.txtLatGr.Text = "45"
             GetType(Global.Leto.FrmClima).GetMethod("TxtLatGr_KeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {f.txtLatGr, New Windows.Forms.KeyEventArgs(Windows.Forms.Keys.D5)})
             Assert.Equal((40, 10, "40"), (p.Clima.LatMin, p.Clima.LatSec, f.txtLatPr.Text))
+            f.txtLatGr.Text = "46"
+            GetType(Global.Leto.FrmClima).GetMethod("TxtLatGr_KeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {f.txtLatGr, New Windows.Forms.KeyEventArgs(Windows.Forms.Keys.D6)})
+            Assert.Equal((0, 0, ""), (p.Clima.LatMin, p.Clima.LatSec, f.txtLatPr.Text))
         End Using
     End Sub
 
-    ''' <summary>FrmClima: a key in the longitude degrees box, the degrees unchanged, keeps the stored 40 minutes and 10 seconds.</summary>
+    ''' <summary>FrmClima: a key in the longitude degrees box, the degrees unchanged, keeps the stored 40 minutes and 10 seconds; new degrees clear them.</summary>
     <Fact>
     Public Sub FormGradiLongitudineMantengonoIMinuti()
         Progetto.Avvia()
@@ -80,6 +83,9 @@ Public Class ClimaTests
             f.txtLongGr.Text = "7"
             GetType(Global.Leto.FrmClima).GetMethod("TxtLongGr_KeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {f.txtLongGr, New Windows.Forms.KeyEventArgs(Windows.Forms.Keys.D7)})
             Assert.Equal((40, 10, "40"), (p.Clima.LongMin, p.Clima.LongSec, f.txtLongPr.Text))
+            f.txtLongGr.Text = "8"
+            GetType(Global.Leto.FrmClima).GetMethod("TxtLongGr_KeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {f.txtLongGr, New Windows.Forms.KeyEventArgs(Windows.Forms.Keys.D8)})
+            Assert.Equal((0, 0, ""), (p.Clima.LongMin, p.Clima.LongSec, f.txtLongPr.Text))
         End Using
     End Sub
 
