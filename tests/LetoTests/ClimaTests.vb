@@ -121,7 +121,8 @@ Public Class ClimaTests
         dt.Columns.Add("A")
         dt.Columns.Add("B")
         For m = 1 To 12
-            dt.Rows.Add((m + 0.5).ToString(New Globalization.CultureInfo("it-IT")), "60")
+            ' December is text with a decimal dot, as a cell typed that way gives.
+            dt.Rows.Add((m + 0.5).ToString(If(m = 12, Globalization.CultureInfo.InvariantCulture, New Globalization.CultureInfo("it-IT"))), "60")
         Next
         Dim dati = Enumerable.Range(0, 15).Select(Function(i) (i = 0 OrElse i = 13, If(i = 0, 1, 2))).ToArray
         Using d As New Dialoghi

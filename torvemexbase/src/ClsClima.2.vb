@@ -424,8 +424,8 @@ Public Class ClsClima
                 ' row index 2, column 1, and December from row index 13.
                 Dim v = dt.Rows(importIni + mese - 2)(term.col - 1).ToString
                 Dim dVal As Double = 0
-                Dim nStyle As NumberStyles = NumberStyles.AllowLeadingSign Or NumberStyles.AllowDecimalPoint Or NumberStyles.AllowThousands
-                ' Italian format is tried first, then invariant; a cell neither accepts is stored
+                Dim nStyle As NumberStyles = NumberStyles.AllowLeadingSign Or NumberStyles.AllowDecimalPoint
+                ' Italian format is tried first, then invariant for a decimal dot; a cell neither accepts is stored
                 ' as 0.
                 If Not Double.TryParse(v, nStyle, New Globalization.CultureInfo("it-IT"), dVal) Then
                     'fallback per separatore decimale='.'

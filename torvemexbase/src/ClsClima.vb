@@ -361,10 +361,10 @@ Public Class ClsClima
                 ' 0–11 of column index 2.
                 Dim vs As String = dt.Rows(importIni + k - 2)(act.Item1 - 1).ToString
                 Dim v As Double = 0
-                Dim s As NumberStyles = NumberStyles.AllowLeadingSign Or NumberStyles.AllowDecimalPoint Or NumberStyles.AllowThousands
-                ' Italian format is tried first, so "12,5" gives 12.5. "12.5" also parses there,
-                ' as 125, because the dot is the thousands separator. The invariant culture only
-                ' sees strings the Italian one rejects, and a cell neither accepts becomes 0.
+                Dim s As NumberStyles = NumberStyles.AllowLeadingSign Or NumberStyles.AllowDecimalPoint
+                ' Italian format is tried first, so "12,5" gives 12.5. "12.5" has no thousands
+                ' separator to match there, so the invariant culture reads it as 12.5. A cell
+                ' neither accepts becomes 0.
                 If Not Double.TryParse(vs, s, New CultureInfo("it-IT"), v) Then
                     Double.TryParse(vs, s, CultureInfo.InvariantCulture, v)
                 End If
