@@ -323,21 +323,7 @@ Public Class ClsCaldaia
                         mP1chOnMin = CDbl(oRd("P1chOnMin"))
                         mWbrMin = CDbl(oRd("WauxP0"))
                     End If
-                    ' Tables without the module columns leave the unit non-modulating. Every
-                    ' month starts with Nt modules, as the Nt setter gives.
-                    Try
-                        mBmod = CByte(oRd("bMod"))
-                        If mBmod = 1 Then
-                            mTipoMod = CByte(oRd("tipoMod"))
-                            mNt = CInt(oRd("Nt"))
-                            mPhiMinMod = CDbl(oRd("PhiMinMod"))
-                            mPhiMaxMod = CDbl(oRd("PhiMaxMod"))
-                            For i As Integer = 1 To 12
-                                mNmod(i) = mNt
-                            Next
-                        End If
-                    Catch ex As Exception
-                    End Try
+                    ApriMod(oRd)
             End Select
 
 
@@ -598,19 +584,7 @@ Public Class ClsCaldaia
                         mP1chOnMin = CDbl(oRd("P1chOnMin"))
                         mWbrMin = CDbl(oRd("WauxP0"))
                     End If
-                    Try
-                        mBmod = CByte(oRd("bMod"))
-                        If mBmod = 1 Then
-                            mTipoMod = CByte(oRd("tipoMod"))
-                            mNt = CInt(oRd("Nt"))
-                            mPhiMinMod = CDbl(oRd("PhiMinMod"))
-                            mPhiMaxMod = CDbl(oRd("PhiMaxMod"))
-                            For i As Integer = 1 To 12
-                                mNmod(i) = mNt
-                            Next
-                        End If
-                    Catch ex As Exception
-                    End Try
+                    ApriMod(oRd)
             End Select
         End If
         oRd.Close()
@@ -618,6 +592,26 @@ Public Class ClsCaldaia
         Me.CalcThetaA()
         Me.CalcQin()
 
+    End Sub
+
+    ''' <summary>
+    ''' Module data of a modulating unit, for both Apri. Tables without the module columns leave the
+    ''' unit non-modulating. Every month starts with Nt modules, as the Nt setter gives.
+    ''' </summary>
+    Private Sub ApriMod(oRd As IDataRecord)
+        Try
+            mBmod = CByte(oRd("bMod"))
+            If mBmod = 1 Then
+                mTipoMod = CByte(oRd("tipoMod"))
+                mNt = CInt(oRd("Nt"))
+                mPhiMinMod = CDbl(oRd("PhiMinMod"))
+                mPhiMaxMod = CDbl(oRd("PhiMaxMod"))
+                For i As Integer = 1 To 12
+                    mNmod(i) = mNt
+                Next
+            End If
+        Catch ex As Exception
+        End Try
     End Sub
 
     ''' <summary>
